@@ -1,0 +1,4 @@
+Partial Class frmReport
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,20 @@
+namespace graphtoprofit
+{
+	public partial class frmReference : System.Windows.Forms.Form
+	{
+		private System.ComponentModel.IContainer components;
+		protected override void Dispose(bool disposing)
+		{
+			if (disposing && components != null) {
+				components.Dispose();
+			}
+			base.Dispose(disposing);
+		}
+		private void InitializeComponent()
+		{
+			this.components = new System.ComponentModel.Container();
+			this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
+			this.Text = "frmReference";
+		}
+	}
+}

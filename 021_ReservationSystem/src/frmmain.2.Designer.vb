@@ -1,0 +1,51 @@
+Partial Class frmmain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResortContractToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TOContractToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrefixToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TickerHandlingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuReport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CMS_Help As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Reports As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Default As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Main As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Master As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_File As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Window As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Market As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Country As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_City As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_PersonType As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_RoomCategory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_RoomType As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_MealsPlan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Facilities As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Supplements As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_SpecialRequest As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_PaymentMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_ResortAgent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Resort As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_TourOperator As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_FlightSchedule As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Rates As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_SpecialOffer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_StopSales As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Contracts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Reservation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_UpdateBookingRates As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_ClientHandling As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_ViewReservation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_ViewClientHandling As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_TicketHandling As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Setting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Alert As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_ChangePassword As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Prefix As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_ResortContract As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_TOContract As System.Windows.Forms.ToolStripMenuItem
+End Class
