@@ -37,28 +37,28 @@ Public Class WriteEventLog
                     objLog.Log = "FI-ES Applications"
                     ' Event ID and category are both 1. The message layout matches EmailBody and
                     ' DisplayMessage.
-                    objLog.WriteEntry("Origin: " & objEx.TargetSite.ReflectedType.Name.ToString & ", Event: " & objEx.TargetSite.Name.ToString & ", Company ID: " & CompanyID & ", User ID: " & UserID & ", Interface ID: " & InterfaceID & ", Mode: " & Mode & ", Error Message: " & objEx.Message & ", Error Number: " & objErr.Number & ", Details: " & objEx.StackTrace.ToString() & ", Contact: http://www.fi-es.example", System.Diagnostics.EventLogEntryType.Error, 1, 1)
+                    objLog.WriteEntry("Origin: " & objEx.TargetSite.ReflectedType.Name.ToString & ", Event: " & objEx.TargetSite.Name.ToString & ", Company ID: " & CompanyID & ", User ID: " & UserID & ", Interface ID: " & InterfaceID & ", Mode: " & Mode & ", Error Message: " & objEx.Message & ", Error Number: " & objErr.Number & ", Details: " & objEx.StackTrace.ToString() & ", Contact: http://www.fi-es.example", System.Diagnostics.EventLogEntryType.Error, 1, 1S)
                 Case "Magnolia 2008"
                     If Not System.Diagnostics.EventLog.SourceExists("Magnolia 2008") Then
                         System.Diagnostics.EventLog.CreateEventSource("Magnolia 2008", "FI-ES Applications")
                     End If
                     objLog.Source = "Magnolia 2008"
                     objLog.Log = "FI-ES Applications"
-                    objLog.WriteEntry("Origin: " & objEx.TargetSite.ReflectedType.Name.ToString & ", Event: " & objEx.TargetSite.Name.ToString & ", Company ID: " & CompanyID & ", User ID: " & UserID & ", Interface ID: " & InterfaceID & ", Mode: " & Mode & ", Error Message: " & objEx.Message & ", Error Number: " & objErr.Number & ", Details: " & objEx.StackTrace.ToString() & ", Contact: http://www.fi-es.example", System.Diagnostics.EventLogEntryType.Error, 1, 1)
+                    objLog.WriteEntry("Origin: " & objEx.TargetSite.ReflectedType.Name.ToString & ", Event: " & objEx.TargetSite.Name.ToString & ", Company ID: " & CompanyID & ", User ID: " & UserID & ", Interface ID: " & InterfaceID & ", Mode: " & Mode & ", Error Message: " & objEx.Message & ", Error Number: " & objErr.Number & ", Details: " & objEx.StackTrace.ToString() & ", Contact: http://www.fi-es.example", System.Diagnostics.EventLogEntryType.Error, 1, 1S)
                 Case "Andromeda"
                     If Not System.Diagnostics.EventLog.SourceExists("Andromeda") Then
                         System.Diagnostics.EventLog.CreateEventSource("Andromeda", "FI-ES Applications")
                     End If
                     objLog.Source = "Andromeda"
                     objLog.Log = "FI-ES Applications"
-                    objLog.WriteEntry("Origin: " & objEx.TargetSite.ReflectedType.Name.ToString & ", Event: " & objEx.TargetSite.Name.ToString & ", Company ID: " & CompanyID & ", User ID: " & UserID & ", Interface ID: " & InterfaceID & ", Mode: " & Mode & ", Error Message: " & objEx.Message & ", Error Number: " & objErr.Number & ", Details: " & objEx.StackTrace.ToString() & ", Contact: http://www.fi-es.example", System.Diagnostics.EventLogEntryType.Error, 1, 1)
+                    objLog.WriteEntry("Origin: " & objEx.TargetSite.ReflectedType.Name.ToString & ", Event: " & objEx.TargetSite.Name.ToString & ", Company ID: " & CompanyID & ", User ID: " & UserID & ", Interface ID: " & InterfaceID & ", Mode: " & Mode & ", Error Message: " & objEx.Message & ", Error Number: " & objErr.Number & ", Details: " & objEx.StackTrace.ToString() & ", Contact: http://www.fi-es.example", System.Diagnostics.EventLogEntryType.Error, 1, 1S)
                 Case "HRMS"
                     If Not System.Diagnostics.EventLog.SourceExists("HRMS") Then
                         System.Diagnostics.EventLog.CreateEventSource("HRMS", "FI-ES Applications")
                     End If
                     objLog.Source = "HRMS"
                     objLog.Log = "FI-ES Applications"
-                    objLog.WriteEntry("Origin: " & objEx.TargetSite.ReflectedType.Name.ToString & ", Event: " & objEx.TargetSite.Name.ToString & ", Company ID: " & CompanyID & ", User ID: " & UserID & ", Interface ID: " & InterfaceID & ", Mode: " & Mode & ", Error Message: " & objEx.Message & ", Error Number: " & objErr.Number & ", Details: " & objEx.StackTrace.ToString() & ", Contact: http://www.fi-es.example", System.Diagnostics.EventLogEntryType.Error, 1, 1)
+                    objLog.WriteEntry("Origin: " & objEx.TargetSite.ReflectedType.Name.ToString & ", Event: " & objEx.TargetSite.Name.ToString & ", Company ID: " & CompanyID & ", User ID: " & UserID & ", Interface ID: " & InterfaceID & ", Mode: " & Mode & ", Error Message: " & objEx.Message & ", Error Number: " & objErr.Number & ", Details: " & objEx.StackTrace.ToString() & ", Contact: http://www.fi-es.example", System.Diagnostics.EventLogEntryType.Error, 1, 1S)
                 ' An unknown product name writes nothing, but the globals above have already been
                 ' overwritten.
                 Case Else

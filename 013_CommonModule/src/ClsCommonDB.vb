@@ -296,6 +296,112 @@ Public Class ClsCommonDB
         Nextt = 31
         Generate_Voucher = 32
         Custom = 33
+        ActivateReportPreview = 34
+        ActivityApplication = 35
+        ActivityCancel = 36
+        ActivityChangePwd = 37
+        ActivityExited = 38
+        ActivityOK = 39
+        act_Close = 40
+        AddAmend = 41
+        Added_Amended = 42
+        ADD_FACILITIES = 43
+        Btn_Close = 44
+        Btn_Print = 45
+        Cancel = 46
+        Canceled = 47
+        CancelLogin = 48
+        cCancel = 49
+        Clicked_Cancel_Button = 50
+        Clicked_OK_Button = 51
+        Click_Clear = 52
+        Click_Close = 53
+        Click_Find = 54
+        Click_View = 55
+        cLogOff = 56
+        Close = 57
+        Closed = 58
+        ClosedReinstate = 59
+        ClosedWindow = 60
+        CloseForm = 61
+        CloseWindow = 62
+        Close_Form = 63
+        cmdClose_Click = 64
+        cmdFullScreen_Click = 65
+        COPY = 66
+        Create = 67
+        Created = 68
+        Delete = 69
+        Deleted = 70
+        DeleteRecord = 71
+        DirectExit = 72
+        eDeActivated = 73
+        EDIT = 74
+        EditData = 75
+        Edited = 76
+        Editedrecord = 77
+        EditRecord = 78
+        eExited = 79
+        eGenerateConfirmationforTO = 80
+        eGenerateVoucher = 81
+        emailsend = 82
+        emailview = 83
+        eResetted = 84
+        eResortConfirmationRequestGenerationviaGrid = 85
+        eSearch = 86
+        Exit1 = 87
+        FaxEmailPrint = 88
+        fClose = 89
+        FormClose = 90
+        FormClosing = 91
+        Generate = 92
+        getPrint = 93
+        getUpdate = 94
+        getValidate = 95
+        InApplication = 96
+        Insert = 97
+        InsertRecord = 98
+        LogOff = 99
+        Marked_as_Processed = 100
+        Modi = 101
+        Modified = 102
+        Modify = 103
+        Mofidy = 104
+        NAVIGA = 105
+        NewRecord = 106
+        New_ = 107
+        None = 108
+        OpenCancel = 109
+        opened = 110
+        Opening = 111
+        PRINTING = 112
+        ReInstante = 113
+        Report = 114
+        RoomStatuspopulated = 115
+        Saved = 116
+        SavedRecord = 117
+        Search = 118
+        SendEMail = 119
+        SendMail = 120
+        ShowForm = 121
+        Terminate = 122
+        TOCONFIRMATION = 123
+        Txt_Entry = 124
+        Update = 125
+        Updated = 126
+        UserAdded = 127
+        UserClosed = 128
+        UserDeleted = 129
+        UserEdited = 130
+        ViewClosed = 131
+        Viewed = 132
+        ViewOnely = 133
+        ViewRate = 134
+        ViewReports = 135
+        ViewReservation = 136
+        VOUCHERS = 137
+        ldClose = 138
+        ldDetailEdit = 139
     End Enum
 
 
@@ -369,6 +475,218 @@ Public Class ClsCommonDB
                 Return "Next"
             Case ClsCommonDB.Activity.Generate_Voucher
                 Return "Generate Voucher"
+            Case ClsCommonDB.Activity.ActivateReportPreview
+                Return "ActivateReportPreview"
+            Case ClsCommonDB.Activity.ActivityApplication
+                Return "ActivityApplication"
+            Case ClsCommonDB.Activity.ActivityCancel
+                Return "ActivityCancel"
+            Case ClsCommonDB.Activity.ActivityChangePwd
+                Return "ActivityChangePwd"
+            Case ClsCommonDB.Activity.ActivityExited
+                Return "ActivityExited"
+            Case ClsCommonDB.Activity.ActivityOK
+                Return "ActivityOK"
+            Case ClsCommonDB.Activity.act_Close
+                Return "act_Close"
+            Case ClsCommonDB.Activity.AddAmend
+                Return "AddAmend"
+            Case ClsCommonDB.Activity.Added_Amended
+                Return "Added_Amended"
+            Case ClsCommonDB.Activity.ADD_FACILITIES
+                Return "ADD_FACILITIES"
+            Case ClsCommonDB.Activity.Btn_Close
+                Return "Btn_Close"
+            Case ClsCommonDB.Activity.Btn_Print
+                Return "Btn_Print"
+            Case ClsCommonDB.Activity.Cancel
+                Return "Cancel"
+            Case ClsCommonDB.Activity.Canceled
+                Return "Canceled"
+            Case ClsCommonDB.Activity.CancelLogin
+                Return "CancelLogin"
+            Case ClsCommonDB.Activity.cCancel
+                Return "cCancel"
+            Case ClsCommonDB.Activity.Clicked_Cancel_Button
+                Return "Clicked_Cancel_Button"
+            Case ClsCommonDB.Activity.Clicked_OK_Button
+                Return "Clicked_OK_Button"
+            Case ClsCommonDB.Activity.Click_Clear
+                Return "Click_Clear"
+            Case ClsCommonDB.Activity.Click_Close
+                Return "Click_Close"
+            Case ClsCommonDB.Activity.Click_Find
+                Return "Click_Find"
+            Case ClsCommonDB.Activity.Click_View
+                Return "Click_View"
+            Case ClsCommonDB.Activity.cLogOff
+                Return "cLogOff"
+            Case ClsCommonDB.Activity.Close
+                Return "Close"
+            Case ClsCommonDB.Activity.Closed
+                Return "Closed"
+            Case ClsCommonDB.Activity.ClosedReinstate
+                Return "ClosedReinstate"
+            Case ClsCommonDB.Activity.ClosedWindow
+                Return "ClosedWindow"
+            Case ClsCommonDB.Activity.CloseForm
+                Return "CloseForm"
+            Case ClsCommonDB.Activity.CloseWindow
+                Return "CloseWindow"
+            Case ClsCommonDB.Activity.Close_Form
+                Return "Close_Form"
+            Case ClsCommonDB.Activity.cmdClose_Click
+                Return "cmdClose_Click"
+            Case ClsCommonDB.Activity.cmdFullScreen_Click
+                Return "cmdFullScreen_Click"
+            Case ClsCommonDB.Activity.COPY
+                Return "COPY"
+            Case ClsCommonDB.Activity.Create
+                Return "Create"
+            Case ClsCommonDB.Activity.Created
+                Return "Created"
+            Case ClsCommonDB.Activity.Delete
+                Return "Delete"
+            Case ClsCommonDB.Activity.Deleted
+                Return "Deleted"
+            Case ClsCommonDB.Activity.DeleteRecord
+                Return "DeleteRecord"
+            Case ClsCommonDB.Activity.DirectExit
+                Return "DirectExit"
+            Case ClsCommonDB.Activity.eDeActivated
+                Return "eDeActivated"
+            Case ClsCommonDB.Activity.EDIT
+                Return "EDIT"
+            Case ClsCommonDB.Activity.EditData
+                Return "EditData"
+            Case ClsCommonDB.Activity.Edited
+                Return "Edited"
+            Case ClsCommonDB.Activity.Editedrecord
+                Return "Editedrecord"
+            Case ClsCommonDB.Activity.EditRecord
+                Return "EditRecord"
+            Case ClsCommonDB.Activity.eExited
+                Return "eExited"
+            Case ClsCommonDB.Activity.eGenerateConfirmationforTO
+                Return "eGenerateConfirmationforTO"
+            Case ClsCommonDB.Activity.eGenerateVoucher
+                Return "eGenerateVoucher"
+            Case ClsCommonDB.Activity.emailsend
+                Return "emailsend"
+            Case ClsCommonDB.Activity.emailview
+                Return "emailview"
+            Case ClsCommonDB.Activity.eResetted
+                Return "eResetted"
+            Case ClsCommonDB.Activity.eResortConfirmationRequestGenerationviaGrid
+                Return "eResortConfirmationRequestGenerationviaGrid"
+            Case ClsCommonDB.Activity.eSearch
+                Return "eSearch"
+            Case ClsCommonDB.Activity.Exit1
+                Return "Exit1"
+            Case ClsCommonDB.Activity.FaxEmailPrint
+                Return "FaxEmailPrint"
+            Case ClsCommonDB.Activity.fClose
+                Return "fClose"
+            Case ClsCommonDB.Activity.FormClose
+                Return "FormClose"
+            Case ClsCommonDB.Activity.FormClosing
+                Return "FormClosing"
+            Case ClsCommonDB.Activity.Generate
+                Return "Generate"
+            Case ClsCommonDB.Activity.getPrint
+                Return "getPrint"
+            Case ClsCommonDB.Activity.getUpdate
+                Return "getUpdate"
+            Case ClsCommonDB.Activity.getValidate
+                Return "getValidate"
+            Case ClsCommonDB.Activity.InApplication
+                Return "InApplication"
+            Case ClsCommonDB.Activity.Insert
+                Return "Insert"
+            Case ClsCommonDB.Activity.InsertRecord
+                Return "InsertRecord"
+            Case ClsCommonDB.Activity.LogOff
+                Return "LogOff"
+            Case ClsCommonDB.Activity.Marked_as_Processed
+                Return "Marked_as_Processed"
+            Case ClsCommonDB.Activity.Modi
+                Return "Modi"
+            Case ClsCommonDB.Activity.Modified
+                Return "Modified"
+            Case ClsCommonDB.Activity.Modify
+                Return "Modify"
+            Case ClsCommonDB.Activity.Mofidy
+                Return "Mofidy"
+            Case ClsCommonDB.Activity.NAVIGA
+                Return "NAVIGA"
+            Case ClsCommonDB.Activity.NewRecord
+                Return "NewRecord"
+            Case ClsCommonDB.Activity.New_
+                Return "New_"
+            Case ClsCommonDB.Activity.None
+                Return "None"
+            Case ClsCommonDB.Activity.OpenCancel
+                Return "OpenCancel"
+            Case ClsCommonDB.Activity.opened
+                Return "opened"
+            Case ClsCommonDB.Activity.Opening
+                Return "Opening"
+            Case ClsCommonDB.Activity.PRINTING
+                Return "PRINTING"
+            Case ClsCommonDB.Activity.ReInstante
+                Return "ReInstante"
+            Case ClsCommonDB.Activity.Report
+                Return "Report"
+            Case ClsCommonDB.Activity.RoomStatuspopulated
+                Return "RoomStatuspopulated"
+            Case ClsCommonDB.Activity.Saved
+                Return "Saved"
+            Case ClsCommonDB.Activity.SavedRecord
+                Return "SavedRecord"
+            Case ClsCommonDB.Activity.Search
+                Return "Search"
+            Case ClsCommonDB.Activity.SendEMail
+                Return "SendEMail"
+            Case ClsCommonDB.Activity.SendMail
+                Return "SendMail"
+            Case ClsCommonDB.Activity.ShowForm
+                Return "ShowForm"
+            Case ClsCommonDB.Activity.Terminate
+                Return "Terminate"
+            Case ClsCommonDB.Activity.TOCONFIRMATION
+                Return "TOCONFIRMATION"
+            Case ClsCommonDB.Activity.Txt_Entry
+                Return "Txt_Entry"
+            Case ClsCommonDB.Activity.Update
+                Return "Update"
+            Case ClsCommonDB.Activity.Updated
+                Return "Updated"
+            Case ClsCommonDB.Activity.UserAdded
+                Return "UserAdded"
+            Case ClsCommonDB.Activity.UserClosed
+                Return "UserClosed"
+            Case ClsCommonDB.Activity.UserDeleted
+                Return "UserDeleted"
+            Case ClsCommonDB.Activity.UserEdited
+                Return "UserEdited"
+            Case ClsCommonDB.Activity.ViewClosed
+                Return "ViewClosed"
+            Case ClsCommonDB.Activity.Viewed
+                Return "Viewed"
+            Case ClsCommonDB.Activity.ViewOnely
+                Return "ViewOnely"
+            Case ClsCommonDB.Activity.ViewRate
+                Return "ViewRate"
+            Case ClsCommonDB.Activity.ViewReports
+                Return "ViewReports"
+            Case ClsCommonDB.Activity.ViewReservation
+                Return "ViewReservation"
+            Case ClsCommonDB.Activity.VOUCHERS
+                Return "VOUCHERS"
+            Case ClsCommonDB.Activity.ldClose
+                Return "ldClose"
+            Case ClsCommonDB.Activity.ldDetailEdit
+                Return "ldDetailEdit"
             Case Else
                 Return "None"
         End Select

@@ -1,0 +1,208 @@
+-- Views the code reads, built from the tables it writes.
+use reservation;
+
+create or replace view vwstartenddate as
+  select CompanyID, RateSheetID, min(StartDate) as MinDate, max(EndDate) as MaxDate
+  from ratesheetdetail group by CompanyID, RateSheetID;
+
+create or replace view vwstartenddatesplitted as
+  select CompanyID, RateSheetID, RateCodePeriodID, StartDate as MinDate, EndDate as MaxDate
+  from ratesheetdetail;
+
+create or replace view vwnofpax as
+  select CompanyID, ReservationID, sum(NoOfRooms) as NoOfRooms, sum(NoOfAdults) as NoOfAdults,
+         sum(NoOfChild) as NoOfChild, sum(NoOfInfants) as NoOfInfants
+  from reservationaccomodationdetails group by CompanyID, ReservationID;
+
+create or replace view vwreservationaccomodationdetails as
+  select * from reservationaccomodationdetails;
+
+create or replace view vwtoreplay as
+  select rh.CompanyID, rh.ReservationID, t.TOName, rad.NoOfAdults, rad.ArrDate, rad.DepDate, rh.ConfirmChk, rh.CancelledBit
+  from reservationheader rh
+  join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  join reservationaccomodationdetails rad on rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID;
+
+create or replace view vwclienthandling as
+  select ch.CompanyID, ch.ClientHeaderID, cd.ClientDetailID, r.Name as ResortName, t.TOName, cd.PaxNo,
+         cd.ArrivalDate, cd.DepDate, ch.Cancelled, ch.TicketHandling
+  from clientheader ch
+  join clientdetails cd on cd.CompanyID = ch.CompanyID and cd.ClientHeaderID = ch.ClientHeaderID
+  left join resort r on r.CompanyID = cd.CompanyID and r.ResortID = cd.ResortID
+  left join touroperator t on t.CompanyID = ch.CompanyID and t.TOID = ch.TOID;
+
+create or replace view vwhandlingclient as
+  select ch.CompanyID, ch.ClientHeaderID, ch.ClientHandlingNo, ch.BookingDate, ch.BookingRefNo, ch.Remarks, ch.UserID,
+         ch.Cancelled, ch.TicketHandling, t.TOName, cd.ClientDetailID, cd.PaxName as Name, cd.PaxNo,
+         r.Name as ResortName, rc.RoomCategoryCode, rt.RoomDescription, mp.MealCode, cd.NoOfRooms,
+         cd.NoOfAdult, cd.NoOfChild, cd.NoOfInfant, cd.ArrivalDate as ArrDate, cd.DepDate,
+         af.ArrFltNo as ArrFlightNo, df.DepFltNo as DepFlightNo, ar.Name as ArrResortName, dr.Name as DepResortName,
+         att.TransferDescription as ArrTransfer, dtt.TransferDescription as DepTransfer
+  from clientheader ch
+  join clientdetails cd on cd.CompanyID = ch.CompanyID and cd.ClientHeaderID = ch.ClientHeaderID
+  left join touroperator t on t.CompanyID = ch.CompanyID and t.TOID = ch.TOID
+  left join resort r on r.CompanyID = cd.CompanyID and r.ResortID = cd.ResortID
+  left join roomcategory rc on rc.CompanyID = cd.CompanyID and rc.RoomCategoryID = cd.RoomCategoryID
+  left join roomtype rt on rt.CompanyID = cd.CompanyID and rt.RoomTypeID = cd.RoomTypeID
+  left join mealplans mp on mp.CompanyID = cd.CompanyID and mp.MealID = cd.MealPlanID
+  left join flightschedules af on af.CompanyID = cd.CompanyID and af.FlightSheduleID = cd.ArrivalFlightID
+  left join flightschedules df on df.CompanyID = cd.CompanyID and df.FlightSheduleID = cd.DepFlightID
+  left join resort ar on ar.CompanyID = cd.CompanyID and ar.ResortID = cd.ArrResortID
+  left join resort dr on dr.CompanyID = cd.CompanyID and dr.ResortID = cd.DepResortID
+  left join transfertype att on att.CompanyID = cd.CompanyID and att.TransferTypeID = cd.ArrivalTransferID
+  left join transfertype dtt on dtt.CompanyID = cd.CompanyID and dtt.TransferTypeID = cd.DepTransferID;
+
+create or replace view vwbookings as
+  select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortRequestNo, rh.ReservationDate, r.Name as ResortName,
+         t.TOName, rpd.PaxName, rh.ArrDate, rh.DepDate, rh.ReservationStatus
+  from reservationheader rh
+  left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
+  left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  left join reservationpaxdetails rpd on rpd.CompanyID = rh.CompanyID and rpd.ReservationID = rh.ReservationID and rpd.PaxID = 1;
+
+create or replace view vwbookinglist as
+  select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ReservationDate, rh.ReservationStatus, rh.ResortStatus,
+         rh.TOStatus, rh.ToReqNo, rh.ResortID, r.Name as ResortName, t.TOName, ra.Name as AgentName, rh.UserID,
+         rh.ResortRemarks, rh.TORemarks, rh.UserRemarks, rh.InternalRemarks, rh.AccountsRemarks, rh.Airportremaks,
+         rh.SpecialRequest, rh.ModeOfPayments, du.Criteria as DayUseCriteria, rpd.PaxName, c.CountryName,
+         af.ArrFltNo as ArrFlightNo, df.DepFltNo as DepFlightNo, rpd.ArrTransfer, rpd.DepTransfer, rad.OffDays
+  from reservationheader rh
+  left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
+  left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  left join resortagent ra on ra.CompanyID = rh.CompanyID and ra.AgentID = rh.ResortAgentID
+  left join resortdayuserate du on du.CompanyID = rh.CompanyID and du.DayUseID = rh.DayUseID
+  left join reservationpaxdetails rpd on rpd.CompanyID = rh.CompanyID and rpd.ReservationID = rh.ReservationID
+  left join country c on c.CompanyID = rpd.CompanyID and c.CountryID = rpd.CountryID
+  left join flightschedules af on af.CompanyID = rpd.CompanyID and af.FlightSheduleID = rpd.ArrFlightNo
+  left join flightschedules df on df.CompanyID = rpd.CompanyID and df.FlightSheduleID = rpd.DepFlightNo
+  left join reservationaccomodationdetails rad on rad.CompanyID = rpd.CompanyID and rad.ReservationID = rpd.ReservationID and rad.ResAccID = rpd.ResAccID;
+
+create or replace view vwratesheetrep as
+  select rh.CompanyID, rh.RateSheetID, rd.RateCodePeriodID as RateSheetPeriodID, rh.RType, rh.RateSheetCode, rh.RateSheetDesc,
+         m.MarketName, r.Name as ResortName, t.TOName, rh.ResortID,
+         concat(date_format(rd.StartDate, '%d/%m/%Y'), ' - ', date_format(rd.EndDate, '%d/%m/%Y')) as Period,
+         ra.RoomCategoryID, rc.RoomCategoryCode, rrc.DOrder as RCDOrder, rt.RoomTypeCode, mp.MealCode, mp.DOrder as MPDOrder,
+         ra.Rate, ra.ChildRate, rh.InfantBedRate
+  from ratesheetheader rh
+  join ratesheetdetail rd on rd.CompanyID = rh.CompanyID and rd.RateSheetID = rh.RateSheetID
+  join ratesheetaccodetail ra on ra.CompanyID = rd.CompanyID and ra.RateSheetID = rd.RateSheetID and ra.RateSheetPeriodID = rd.RateCodePeriodID
+  left join market m on m.CompanyID = rh.CompanyID and m.MarketID = rh.MarketID
+  left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
+  left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  left join roomcategory rc on rc.CompanyID = ra.CompanyID and rc.RoomCategoryID = ra.RoomCategoryID
+  left join resortroomcategory rrc on rrc.CompanyID = ra.CompanyID and rrc.ResortID = rh.ResortID and rrc.RoomCategoryID = ra.RoomCategoryID
+  left join roomtype rt on rt.CompanyID = ra.CompanyID and rt.RoomTypeID = ra.RoomTypeID
+  left join mealplans mp on mp.CompanyID = ra.CompanyID and mp.MealID = ra.MealPlanID;
+
+-- Contract periods (012 T/O contracts list, 030 resort contracts list): one row per contract detail line.
+create or replace view vwtocontractsubperiod as
+  select cd.CompanyID, cd.TOContractID, cd.TOContractDetailID, cd.ResortID, cd.FromDate, cd.ToDate, cd.ReleasePeriod, cd.MinBedNights
+  from tocontractdetail cd;
+
+create or replace view vwresortcontractsubperiod as
+  select cd.CompanyID, cd.ResContractID, cd.ResortContractDetailID, cd.FromDate, cd.ToDate, cd.ReleasePeriod, cd.MinBedNights
+  from resortcontractdetail cd;
+
+-- Contracts with their periods, for the contract reports' selections (CompanyID, FromDate, ToDate, ResortID, TOID).
+create or replace view vwtocontract as
+  select ch.CompanyID, ch.TOContractID, ch.ContractNo, ch.ContractDate, ch.TOID, t.TOName, cd.TOContractDetailID, cd.ResortID,
+         r.Name as ResortName, cd.FromDate, cd.ToDate, cd.ReleasePeriod, cd.MinBedNights, a.RoomCategoryID, rc.RoomCategoryCode,
+         a.NoOfRooms, ch.Cancelled, ch.SignedBy, ch.Remarks
+  from tocontractheader ch
+  join tocontractdetail cd on cd.CompanyID = ch.CompanyID and cd.TOContractID = ch.TOContractID
+  left join tocontractallotmentdetail a on a.CompanyID = cd.CompanyID and a.TOContractID = cd.TOContractID and a.TOContractDetailID = cd.TOContractDetailID
+  left join touroperator t on t.CompanyID = ch.CompanyID and t.TOID = ch.TOID
+  left join resort r on r.CompanyID = cd.CompanyID and r.ResortID = cd.ResortID
+  left join roomcategory rc on rc.CompanyID = a.CompanyID and rc.RoomCategoryID = a.RoomCategoryID;
+
+create or replace view vwresortcontract as
+  select ch.CompanyID, ch.ResContractID, ch.ContractNo, ch.ContractDate, ch.ResortID, r.Name as ResortName, cd.ResortContractDetailID,
+         cd.FromDate, cd.ToDate, cd.ReleasePeriod, cd.MinBedNights, a.RoomCategoryID, rc.RoomCategoryCode, a.NoOfRooms,
+         ch.Cancelled, ch.SignedBy, ch.Remarks, ch.CreditLimit, ch.ModeOfPayment
+  from resortcontractheader ch
+  join resortcontractdetail cd on cd.CompanyID = ch.CompanyID and cd.ResContractID = ch.ResContractID
+  left join resortcontractallotmentdetail a on a.CompanyID = cd.CompanyID and a.ResContractID = cd.ResContractID and a.ResContractDetailID = cd.ResortContractDetailID
+  left join resort r on r.CompanyID = ch.CompanyID and r.ResortID = ch.ResortID
+  left join roomcategory rc on rc.CompanyID = a.CompanyID and rc.RoomCategoryID = a.RoomCategoryID;
+
+-- 007 T/O occupancy: the operators' room category allotments (uncancelled contracts) and confirmed, live bookings.
+create or replace view vwtoroomcategoryalloment as
+  select ch.CompanyID, ch.TOID, ch.TOContractID, cd.TOContractDetailID, cd.ResortID, a.RoomCategoryID, a.NoOfRooms, cd.FromDate, cd.ToDate,
+         cd.ReleasePeriod
+  from tocontractheader ch
+  join tocontractdetail cd on cd.CompanyID = ch.CompanyID and cd.TOContractID = ch.TOContractID
+  join tocontractallotmentdetail a on a.CompanyID = cd.CompanyID and a.TOContractID = cd.TOContractID and a.TOContractDetailID = cd.TOContractDetailID
+  where coalesce(ch.Cancelled, 0) = 0;
+
+create or replace view vwconfirmedbookings as
+  select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.TOID, rh.ResortID, rad.ResAccID, rad.RoomCategoryID, rad.NoOfRooms,
+         rad.NoOfAdults, rad.NoOfChild, rad.NoOfInfants, rad.ArrDate, rad.DepDate
+  from reservationheader rh
+  join reservationaccomodationdetails rad on rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID
+  where rh.ConfirmChk = 1 and coalesce(rh.CancelledBit, 0) = 0;
+
+-- Resort request and voucher prints (record selections on ReservationID, CompanyID, ResortID): one row per room line.
+create or replace view vwresortreq as
+  select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortRequestNo, rh.RequestDate, rh.ResortID, r.Name as ResortName,
+         rh.TOID, t.TOName, rh.ToReqNo, rh.ReservationStatus, rh.ResortStatus, rh.ResortRemarks, rh.SpecialRequest,
+         rad.ResAccID, rc.RoomCategoryCode, rc.RoomCategoryDescription, rt.RoomTypeCode, rt.RoomDescription, mp.MealCode,
+         mp.MealDescription, rad.NoOfRooms, rad.NoOfAdults, rad.NoOfChild, rad.NoOfInfants, rad.ArrDate, rad.DepDate
+  from reservationheader rh
+  left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
+  left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  left join reservationaccomodationdetails rad on rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID
+  left join roomcategory rc on rc.CompanyID = rad.CompanyID and rc.RoomCategoryID = rad.RoomCategoryID
+  left join roomtype rt on rt.CompanyID = rad.CompanyID and rt.RoomTypeID = rad.RoomTypeID
+  left join mealplans mp on mp.CompanyID = rad.CompanyID and mp.MealID = rad.MealPlanID;
+
+create or replace view vwvoucher as
+  select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.VoucherNo, rh.ResortID, r.Name as ResortName, r.Address1 as ResortAddress,
+         rh.TOID, t.TOName, rh.ToReqNo, rh.ResortConfirmRefNo, rpd.PaxName, rad.ResAccID, rc.RoomCategoryDescription,
+         rt.RoomDescription, mp.MealDescription, rad.NoOfRooms, rad.NoOfAdults, rad.NoOfChild, rad.NoOfInfants, rad.ArrDate, rad.DepDate
+  from reservationheader rh
+  left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
+  left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  left join reservationpaxdetails rpd on rpd.CompanyID = rh.CompanyID and rpd.ReservationID = rh.ReservationID and rpd.PaxID = 1
+  left join reservationaccomodationdetails rad on rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID
+  left join roomcategory rc on rc.CompanyID = rad.CompanyID and rc.RoomCategoryID = rad.RoomCategoryID
+  left join roomtype rt on rt.CompanyID = rad.CompanyID and rt.RoomTypeID = rad.RoomTypeID
+  left join mealplans mp on mp.CompanyID = rad.CompanyID and mp.MealID = rad.MealPlanID;
+
+use accounts;
+
+-- 003 reservation details: the invoices (first column InvoiceID) that carry a reservation's rates.
+create or replace view vwinvoicereservations as
+  select distinct x.InvoiceID, x.CompanyID, x.ReservationID
+  from (select InvoiceID, CompanyID, ReservationID from resaccomodationrates
+        union select InvoiceID, CompanyID, ReservationID from restransferrates) x;
+
+-- Customer ledger (003 credit check, 002 difference tool): the invoiced amounts of the customer whose
+-- tour operator made the reservation. The accounts tables hold no receipt amounts or invoice dates,
+-- so payments are 0 and tDate is empty; c-columns equal the plain ones (no exchange rates held).
+create or replace view vwcustomerledgerdetailed as
+  select cast(null as datetime) as tDate, i.InvoiceID as tNo, i.CompanyID, cm.CustomerID,
+         sum(coalesce(ra.Amount, 0)) as invamt, cast(0 as decimal(18,4)) as PmtAmt,
+         sum(coalesce(ra.Amount, 0)) as cinvamt, cast(0 as decimal(18,4)) as cPmtAmt
+  from resaccountsinvoice i
+  join resaccomodationrates ra on ra.CompanyID = i.CompanyID and ra.InvoiceID = i.InvoiceID
+  join reservation.reservationheader rh on rh.CompanyID = ra.CompanyID and rh.ReservationID = ra.ReservationID
+  join customermaster cm on cm.CompanyID = rh.CompanyID and cm.TOID = rh.TOID
+  where coalesce(i.Cancelled, 0) = 0
+  group by i.InvoiceID, i.CompanyID, cm.CustomerID;
+
+create or replace view vwcustomerledger as
+  select tDate, tNo, CompanyID, CustomerID, invamt, PmtAmt, cinvamt, cPmtAmt from vwcustomerledgerdetailed;
+
+-- Supplier ledger (006 difference tool): the billed amounts of the resort's vendor; same limits as above.
+create or replace view vwsupplierledgerdetailed as
+  select cast(null as datetime) as tDate, b.BillID as tNo, b.CompanyID, vm.VendorID,
+         sum(coalesce(br.Amount, 0)) as BillAmt, cast(0 as decimal(18,4)) as PmtAmt,
+         sum(coalesce(br.Amount, 0)) as cBillAmt, cast(0 as decimal(18,4)) as cPmtAmt
+  from resaccountsbill b
+  join resaccomodationbillrates br on br.CompanyID = b.CompanyID and br.BillID = b.BillID
+  join reservation.reservationheader rh on rh.CompanyID = br.CompanyID and rh.ReservationID = br.ReservationID
+  join vendormaster vm on vm.CompanyID = rh.CompanyID and vm.ResortID = rh.ResortID
+  where coalesce(b.Cancelled, 0) = 0
+  group by b.BillID, b.CompanyID, vm.VendorID;
+
+use reservation;

@@ -1,0 +1,1145 @@
+// Stand-in for the Infragistics WinForms library: Infragistics.Win.UltraWinGrid.UltraGrid, a data grid built on
+// System.Windows.Forms.DataGridView (virtual mode). It binds a DataTable, DataView, DataSet(+DataMember) or
+// UltraDataSource, shows and edits the rows, writes edits back to the bound rows and raises the grid's events.
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Data;
+using System.Drawing;
+using System.Globalization;
+using System.Linq;
+using System.Windows.Forms;
+using Infragistics.Win.UltraWinDataSource;
+
+namespace Infragistics.Win.UltraWinGrid
+{
+    public class UltraGrid : UserControl, ISupportInitialize
+    {
+        readonly GridView dgv;
+        readonly Label captionLabel = new Label { Dock = DockStyle.Top, Height = 20, Visible = false, TextAlign = ContentAlignment.MiddleLeft, BackColor = SystemColors.ActiveCaption, ForeColor = SystemColors.ActiveCaptionText };
+        readonly Label summaryLabel = new Label { Dock = DockStyle.Bottom, Height = 20, Visible = false, TextAlign = ContentAlignment.MiddleRight };
+        readonly UltraGridLayout layout;
+        readonly RowsCollection rowsCollection;
+        readonly Selected selected;
+        object dataSource;
+        string dataMember = "";
+        DataView view;
+        readonly Dictionary<DataRow, UltraGridRow> rowMap = new Dictionary<DataRow, UltraGridRow>();
+        List<UltraGridRow> allRows = new List<UltraGridRow>();
+        List<UltraGridRow> visibleRows = new List<UltraGridRow>();
+        List<UltraGridColumn> shownColumns = new List<UltraGridColumn>();
+        bool rowsDirty = true, layoutDirty = true, pending, syncing, initializing, refreshing, selectionSyncing;
+        UltraGridRow activeRow;
+        UltraGridColumn activeColumn;
+        UltraGridCell updatingCell;
+        readonly HashSet<Control> hookedEditors = new HashSet<Control>();
+
+        public UltraGrid()
+        {
+            layout = new UltraGridLayout(this);
+            rowsCollection = new RowsCollection(this);
+            selected = new Selected(this);
+            dgv = new GridView(this) { Dock = DockStyle.Fill };
+            Controls.Add(dgv);
+            Controls.Add(summaryLabel);
+            Controls.Add(captionLabel);
+            HookGrid();
+        }
+
+        // ---- events -------------------------------------------------------------------------------
+        public event InitializeLayoutEventHandler InitializeLayout;
+        public event InitializeRowEventHandler InitializeRow;
+        public event DoubleClickRowEventHandler DoubleClickRow;
+        public event DoubleClickCellEventHandler DoubleClickCell;
+        public event CellEventHandler AfterCellUpdate;
+        public event BeforeCellUpdateEventHandler BeforeCellUpdate;
+        public event CellEventHandler CellChange;
+        public event CellEventHandler ClickCellButton;
+        public event CellEventHandler CellListSelect;
+        public event CellEventHandler AfterCellListCloseUp;
+        public event BeforeRowsDeletedEventHandler BeforeRowsDeleted;
+        public event EventHandler AfterRowsDeleted;
+        public event EventHandler AfterRowActivate;
+        public event RowEventHandler AfterRowInsert;
+        public event RowEventHandler AfterRowUpdate;
+        public event CancelableRowEventHandler BeforeRowUpdate;
+        public event EventHandler AfterCellActivate;
+        public event CancelableCellEventHandler BeforeCellActivate;
+        public event CancelEventHandler BeforeCellDeactivate;
+        public event AfterSelectChangeEventHandler AfterSelectChange;
+        public event BeforeExitEditModeEventHandler BeforeExitEditMode;
+        public event EventHandler AfterExitEditMode;
+        public event CancelEventHandler BeforeEnterEditMode;
+        public event EventHandler AfterEnterEditMode;
+        public event ErrorEventHandler Error;
+        public event CellDataErrorEventHandler CellDataError;
+        public event BeforeDisplayDataErrorTooltipEventHandler BeforeDisplayDataErrorTooltip;
+        public event FilterCellValueChangedEventHandler FilterCellValueChanged;
+
+        // ---- public members -----------------------------------------------------------------------
+        [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public UltraGridLayout DisplayLayout { get { return layout; } }
+        [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public RowsCollection Rows { get { Sync(); return rowsCollection; } }
+        [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public Selected Selected { get { return selected; } }
+        public bool UseAppStyling { get; set; }
+        public bool UseOsThemes { get; set; }
+        public bool SyncWithCurrencyManager { get; set; }
+        public UpdateMode UpdateMode { get; set; }
+
+        [Browsable(true), EditorBrowsable(EditorBrowsableState.Always), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)]
+        public override string Text
+        {
+            get { return base.Text; }
+            set { base.Text = value; captionLabel.Text = value; LayoutChanged(); }
+        }
+
+        public object DataSource
+        {
+            get { return dataSource; }
+            set { SetDataBinding(value, dataMember); }
+        }
+        public string DataMember
+        {
+            get { return dataMember; }
+            set { SetDataBinding(dataSource, value); }
+        }
+
+        public void SetDataBinding(object source, string member)
+        {
+            dataSource = source;
+            dataMember = member ?? "";
+            Bind();
+        }
+        public void DataBind() { Bind(); }
+
+        public UltraGridRow ActiveRow
+        {
+            get { Sync(); return activeRow != null && activeRow.IsLive && allRows.Contains(activeRow) ? activeRow : null; }
+            set
+            {
+                Sync();
+                activeRow = value;
+                if (value == null) activeColumn = null;
+                else if (activeColumn == null || activeColumn.Hidden) activeColumn = FirstShownColumn();
+                MoveDgvToActive();
+            }
+        }
+
+        public UltraGridCell ActiveCell
+        {
+            get
+            {
+                var r = ActiveRow;
+                return r == null || activeColumn == null || !Band0.Columns.List.Contains(activeColumn) ? null : r.Cells[activeColumn];
+            }
+            set
+            {
+                Sync();
+                if (value == null) { activeColumn = null; MoveDgvToActive(); return; }
+                activeRow = value.Row; activeColumn = value.Column;
+                MoveDgvToActive();
+            }
+        }
+
+        /// <summary>Commits the cell being edited into the bound row.</summary>
+        public void UpdateData()
+        {
+            if (dgv.IsCurrentCellInEditMode) dgv.EndEdit();
+            foreach (var r in allRows)
+                if (r.dataRow != null && r.dataRow.HasVersion(DataRowVersion.Proposed)) r.dataRow.EndEdit();
+        }
+
+        public bool PerformAction(UltraGridAction action) { return PerformAction(action, false, false); }
+        public bool PerformAction(UltraGridAction action, bool shift, bool control)
+        {
+            EnsureDisplay();
+            var cur = dgv.CurrentCell;
+            switch (action)
+            {
+                case UltraGridAction.EnterEditMode:
+                case UltraGridAction.EnterEditModeAndDropdown:
+                    if (cur == null) return false;
+                    if (!dgv.Focused && dgv.CanFocus) dgv.Focus();
+                    return dgv.IsCurrentCellInEditMode || dgv.BeginEdit(true);
+                case UltraGridAction.ExitEditMode:
+                    return !dgv.IsCurrentCellInEditMode || dgv.EndEdit();
+                case UltraGridAction.CommitRow:
+                    UpdateData(); return true;
+                case UltraGridAction.UndoCell:
+                case UltraGridAction.UndoRow:
+                    return dgv.CancelEdit();
+                case UltraGridAction.DeactivateCell:
+                    if (dgv.IsCurrentCellInEditMode && !dgv.EndEdit()) return false;
+                    activeColumn = null;
+                    return true;
+                case UltraGridAction.AboveCell:
+                case UltraGridAction.AboveRow:
+                case UltraGridAction.PrevRow:
+                    return MoveTo(cur, -1, 0);
+                case UltraGridAction.BelowCell:
+                case UltraGridAction.BelowRow:
+                case UltraGridAction.NextRow:
+                    return MoveTo(cur, 1, 0);
+                case UltraGridAction.NextCell:
+                case UltraGridAction.NextCellByTab:
+                    return MoveTo(cur, 0, 1);
+                case UltraGridAction.PrevCell:
+                case UltraGridAction.PrevCellByTab:
+                    return MoveTo(cur, 0, -1);
+                case UltraGridAction.FirstRowInBand:
+                case UltraGridAction.FirstRowInGrid:
+                    if (visibleRows.Count == 0) return false;
+                    ActiveRow = visibleRows[0]; return true;
+                case UltraGridAction.LastRowInBand:
+                case UltraGridAction.LastRowInGrid:
+                    if (visibleRows.Count == 0) return false;
+                    ActiveRow = visibleRows[visibleRows.Count - 1]; return true;
+                case UltraGridAction.FirstCellInRow:
+                case UltraGridAction.LastCellInRow:
+                    if (cur == null) return false;
+                    var cols = dgv.Columns.Cast<DataGridViewColumn>().Where(c => c.Visible).OrderBy(c => c.DisplayIndex).ToList();
+                    if (cols.Count == 0) return false;
+                    dgv.CurrentCell = dgv.Rows[cur.RowIndex].Cells[(action == UltraGridAction.FirstCellInRow ? cols[0] : cols[cols.Count - 1]).Index];
+                    return true;
+                case UltraGridAction.ToggleCheckbox:
+                    var c0 = ActiveCell;
+                    if (c0 == null) return false;
+                    SetCellValue(c0, !AsBool(c0.Value), true); return true;
+                case UltraGridAction.ToggleDropdown:
+                    var c1 = ActiveCell;
+                    if (c1 == null) return false;
+                    SetDroppedDown(c1, !IsDroppedDown(c1)); return true;
+                case UltraGridAction.DeleteRows:
+                    return DeleteRows(Selected.Rows.Cast<UltraGridRow>().ToArray(), true);
+                case UltraGridAction.ToggleRowSel:
+                    var r = ActiveRow;
+                    if (r == null) return false;
+                    SetRowSelected(r, !r.Selected); return true;
+                case UltraGridAction.ActivateCell:
+                case UltraGridAction.ToggleCellSel:
+                case UltraGridAction.ExpandRow:
+                case UltraGridAction.CollapseRow:
+                    return true;
+            }
+            return false;
+        }
+
+        public void ResetDisplayLayout() { Band0.Reset(); }
+        public void BeginUpdate() { }
+        public void EndUpdate() { EnsureDisplay(); }
+        public void Print() { }
+        public void PrintPreview() { }
+        public void BeginInit() { initializing = true; }
+        public void EndInit() { initializing = false; LayoutChanged(); }
+        public override void Refresh() { RefreshRows(false); base.Refresh(); }
+
+        // ---- binding ------------------------------------------------------------------------------
+        internal UltraGridBand Band0 { get { return layout.Bands.Band0; } }
+        internal List<UltraGridRow> AllRows { get { Sync(); return allRows; } }
+        internal List<UltraGridRow> VisibleRows { get { Sync(); return visibleRows; } }
+
+        void Bind()
+        {
+            if (dgv.IsCurrentCellInEditMode) { try { dgv.CancelEdit(); dgv.EndEdit(); } catch (Exception) { } }
+            if (view != null) view.ListChanged -= View_ListChanged;
+            view = ResolveView(dataSource, dataMember);
+            if (view != null) view.ListChanged += View_ListChanged;
+            rowMap.Clear();
+            allRows = new List<UltraGridRow>(); visibleRows = new List<UltraGridRow>();
+            activeRow = null; activeColumn = null;
+            Band0.Columns.Bind(view == null ? null : view.Table.Columns);
+            if (view != null && !string.IsNullOrEmpty(view.Table.TableName)) Band0.Key = view.Table.TableName;
+            rowsDirty = true; layoutDirty = true;
+            if (InitializeLayout != null) InitializeLayout(this, new InitializeLayoutEventArgs(layout));
+            Sync();
+            RefreshDisplay();
+        }
+
+        static DataView ResolveView(object source, string member)
+        {
+            if (source == null) return null;
+            var uds = source as UltraDataSource;
+            if (uds != null) return uds.Table.DefaultView;
+            var dv = source as DataView;
+            if (dv != null) return dv;
+            var dt = source as DataTable;
+            if (dt != null) return dt.DefaultView;
+            var ds = source as DataSet;
+            if (ds != null)
+            {
+                if (!string.IsNullOrEmpty(member) && ds.Tables.Contains(member)) return ds.Tables[member].DefaultView;
+                return ds.Tables.Count > 0 ? ds.Tables[0].DefaultView : null;
+            }
+            var dvm = source as DataViewManager;
+            if (dvm != null && dvm.DataSet != null) return ResolveView(dvm.DataSet, member);
+            var ls = source as IListSource;
+            if (ls != null) return ResolveView(ls.GetList(), member);
+            var bs = source as BindingSource;
+            if (bs != null) return ResolveView(bs.DataSource, bs.DataMember);
+            var list = source as System.Collections.IEnumerable;
+            if (list != null) return ListToTable(list).DefaultView;
+            return null;
+        }
+
+        /// <summary>A list of objects is shown through a table of their public properties (read from the objects once).</summary>
+        static DataTable ListToTable(System.Collections.IEnumerable list)
+        {
+            var t = new DataTable("List");
+            PropertyDescriptorCollection props = null;
+            foreach (object o in list)
+            {
+                if (props == null)
+                {
+                    props = TypeDescriptor.GetProperties(o);
+                    foreach (PropertyDescriptor p in props)
+                        t.Columns.Add(p.Name, Nullable.GetUnderlyingType(p.PropertyType) ?? p.PropertyType);
+                }
+                var row = t.NewRow();
+                foreach (PropertyDescriptor p in props) row[p.Name] = p.GetValue(o) ?? DBNull.Value;
+                t.Rows.Add(row);
+            }
+            return t;
+        }
+
+        void View_ListChanged(object sender, ListChangedEventArgs e)
+        {
+            if (e.ListChangedType == ListChangedType.PropertyDescriptorAdded || e.ListChangedType == ListChangedType.PropertyDescriptorDeleted
+                || e.ListChangedType == ListChangedType.PropertyDescriptorChanged)
+            {
+                Band0.Columns.Bind(view.Table.Columns);
+                layoutDirty = true;
+            }
+            if (e.ListChangedType == ListChangedType.ItemChanged && !Band0.ColumnFilters.Active && Band0.SortedColumns.Count == 0)
+            {
+                if (e.NewIndex >= 0 && e.NewIndex < view.Count)
+                {
+                    UltraGridRow r;
+                    if (rowMap.TryGetValue(view[e.NewIndex].Row, out r)) InvalidateRow(r);
+                }
+                return;
+            }
+            rowsDirty = true;
+            Schedule();
+        }
+
+        internal void ResetUnboundValues() { foreach (var r in allRows) r.unbound.Clear(); }
+
+        /// <summary>Brings the row list up to date with the bound rows, sorting and filters.</summary>
+        internal void Sync()
+        {
+            if (!rowsDirty || syncing) return;
+            syncing = true;
+            var created = new List<UltraGridRow>();
+            try
+            {
+                rowsDirty = false;
+                var list = new List<UltraGridRow>();
+                if (view != null)
+                {
+                    var live = new HashSet<DataRow>();
+                    foreach (DataRowView drv in view)
+                    {
+                        var dr = drv.Row;
+                        live.Add(dr);
+                        UltraGridRow r;
+                        if (!rowMap.TryGetValue(dr, out r)) { r = new UltraGridRow(this, dr); rowMap[dr] = r; created.Add(r); }
+                        list.Add(r);
+                    }
+                    foreach (var dead in rowMap.Keys.Where(k => !live.Contains(k)).ToList()) rowMap.Remove(dead);
+                }
+                var band = Band0;
+                if (band.SortedColumns.Count > 0)
+                {
+                    var keys = band.SortedColumns.Cast<UltraGridColumn>().ToList();
+                    var order = list.Select((r, i) => new { r, i }).ToList();
+                    order.Sort((a, b) =>
+                    {
+                        foreach (var c in keys)
+                        {
+                            int d = FilterCondition.Compare(GetCellValue(a.r, c), GetCellValue(b.r, c));
+                            if (c.SortIndicator == SortIndicator.Descending) d = -d;
+                            if (d != 0) return d;
+                        }
+                        return a.i.CompareTo(b.i);
+                    });
+                    list = order.Select(x => x.r).ToList();
+                }
+                var vis = new List<UltraGridRow>();
+                for (int i = 0; i < list.Count; i++)
+                {
+                    var r = list[i];
+                    r.index = i;
+                    r.filteredOut = band.ColumnFilters.Active && !band.ColumnFilters.Passes(r);
+                    r.visibleIndex = -1;
+                    if (!r.hidden && !r.filteredOut) { r.visibleIndex = vis.Count; vis.Add(r); }
+                }
+                allRows = list; visibleRows = vis;
+            }
+            finally { syncing = false; }
+            if (InitializeRow != null)
+                foreach (var r in created) InitializeRow(this, new InitializeRowEventArgs(r, false));
+            Schedule();
+        }
+
+        internal void RefreshRows(bool fireInitializeRow)
+        {
+            rowsDirty = true; Sync();
+            if (fireInitializeRow && InitializeRow != null)
+                foreach (var r in allRows.ToList()) InitializeRow(this, new InitializeRowEventArgs(r, true));
+            RefreshDisplay();
+        }
+
+        internal void LayoutChanged() { layoutDirty = true; Schedule(); }
+        internal void FilterOrSortChanged() { rowsDirty = true; Schedule(); }
+
+        void Schedule()
+        {
+            if (pending || initializing) return;
+            if (IsHandleCreated && !IsDisposed)
+            {
+                pending = true;
+                try { BeginInvoke(new MethodInvoker(ApplyPending)); } catch (Exception) { pending = false; }
+            }
+        }
+        void ApplyPending() { pending = false; if (!IsDisposed) { Sync(); RefreshDisplay(); } }
+        void EnsureDisplay() { Sync(); if (layoutDirty || dgv.RowCount != visibleRows.Count) RefreshDisplay(); }
+        protected override void OnHandleCreated(EventArgs e) { base.OnHandleCreated(e); Sync(); RefreshDisplay(); }
+
+        internal int ListIndexOf(UltraGridRow r)
+        {
+            if (view == null || r.dataRow == null) return -1;
+            for (int i = 0; i < view.Count; i++) if (view[i].Row == r.dataRow) return i;
+            return -1;
+        }
+        internal object ListObjectOf(UltraGridRow r)
+        {
+            int i = ListIndexOf(r);
+            return i < 0 ? (object)r.dataRow : view[i];
+        }
+        internal UltraGridRow RowWithListIndex(int i)
+        {
+            Sync();
+            if (view == null || i < 0 || i >= view.Count) return null;
+            UltraGridRow r;
+            return rowMap.TryGetValue(view[i].Row, out r) ? r : null;
+        }
+
+        // ---- cell values --------------------------------------------------------------------------
+        internal object GetCellValue(UltraGridRow row, UltraGridColumn col)
+        {
+            if (col.dataColumn != null && row.dataRow != null && col.dataColumn.Table == row.dataRow.Table)
+            {
+                var dr = row.dataRow;
+                if (dr.RowState == DataRowState.Deleted) return dr.HasVersion(DataRowVersion.Original) ? dr[col.dataColumn, DataRowVersion.Original] : DBNull.Value;
+                if (dr.RowState == DataRowState.Detached && !dr.HasVersion(DataRowVersion.Proposed)) return DBNull.Value;
+                return dr[col.dataColumn];
+            }
+            object v;
+            if (row.unbound.TryGetValue(col, out v)) return v;
+            return col.DefaultCellValue ?? DBNull.Value;
+        }
+
+        /// <summary>Writes a cell's value into the bound row (or the row's unbound store), between BeforeCellUpdate and AfterCellUpdate.</summary>
+        internal void SetCellValue(UltraGridCell cell, object value, bool fromUser)
+        {
+            var col = cell.Column;
+            if (value == null) value = DBNull.Value;
+            bool outer = updatingCell == null;
+            if (outer && BeforeCellUpdate != null)
+            {
+                updatingCell = cell;
+                try
+                {
+                    var be = new BeforeCellUpdateEventArgs(cell, value);
+                    BeforeCellUpdate(this, be);
+                    if (be.Cancel) { InvalidateRow(cell.Row); return; }
+                }
+                finally { updatingCell = null; }
+            }
+            cell.KeepOriginal(GetCellValue(cell.Row, col));
+            if (col.dataColumn != null && cell.Row.dataRow != null)
+            {
+                var dc = col.dataColumn;
+                object v = value;
+                if (!(v is DBNull) && v.GetType() != dc.DataType)
+                {
+                    if (v is string && ((string)v).Length == 0 && dc.DataType != typeof(string)) v = DBNull.Value;
+                    else
+                    {
+                        try { v = Convert.ChangeType(v, dc.DataType, CultureInfo.CurrentCulture); }
+                        catch (Exception) { }
+                    }
+                }
+                cell.Row.dataRow[dc] = v;
+            }
+            else
+            {
+                object v = value;
+                if (col.dataType != null && !(v is DBNull) && v.GetType() != col.dataType)
+                {
+                    if (v is string && ((string)v).Length == 0 && col.dataType != typeof(string)) v = DBNull.Value;
+                    else { try { v = Convert.ChangeType(v, col.dataType, CultureInfo.CurrentCulture); } catch (Exception) { } }
+                }
+                cell.Row.unbound[col] = v;
+            }
+            InvalidateRow(cell.Row);
+            if (outer && AfterCellUpdate != null)
+            {
+                updatingCell = cell;
+                try { AfterCellUpdate(this, new CellEventArgs(cell)); }
+                finally { updatingCell = null; }
+            }
+        }
+
+        internal string GetCellText(UltraGridCell cell)
+        {
+            if (IsEditing(cell) && dgv.EditingControl != null) return dgv.EditingControl.Text;
+            return FormatValue(cell.Column, GetCellValue(cell.Row, cell.Column));
+        }
+
+        internal static string FormatValue(UltraGridColumn col, object v)
+        {
+            if (v == null || v is DBNull) return col.NullText ?? "";
+            var vl = col.ValueListObject;
+            if (vl != null) return vl.GetText(v);
+            if (!string.IsNullOrEmpty(col.Format) && v is IFormattable)
+                return ((IFormattable)v).ToString(col.Format, CultureInfo.CurrentCulture);
+            if (v is DateTime)
+            {
+                var d = (DateTime)v;
+                return d.TimeOfDay == TimeSpan.Zero ? d.ToString("d", CultureInfo.CurrentCulture) : d.ToString(CultureInfo.CurrentCulture);
+            }
+            return Convert.ToString(v, CultureInfo.CurrentCulture);
+        }
+
+        static bool AsBool(object v)
+        {
+            if (v == null || v is DBNull) return false;
+            if (v is bool) return (bool)v;
+            if (v is string)
+            {
+                bool b; double d;
+                if (bool.TryParse((string)v, out b)) return b;
+                return double.TryParse((string)v, out d) && d != 0;
+            }
+            try { return Convert.ToDouble(v) != 0; } catch (Exception) { return false; }
+        }
+
+        // ---- rows: add / delete / select ----------------------------------------------------------
+        internal UltraGridRow AddNewRow()
+        {
+            if (dgv.IsCurrentCellInEditMode) dgv.EndEdit();
+            if (view == null)
+            {
+                if (Band0.Columns.Count == 0) throw new InvalidOperationException("The grid has no data source to add a row to.");
+                // A grid without a data source keeps its rows in a table of its own.
+                var t = new DataTable(Band0.Key);
+                dataSource = t;
+                Bind();
+            }
+            var table = view.Table;
+            var dr = table.NewRow();
+            foreach (UltraGridColumn c in Band0.Columns)
+                if (c.dataColumn != null && c.DefaultCellValue != null) dr[c.dataColumn] = c.DefaultCellValue;
+            table.Rows.Add(dr);
+            rowsDirty = true;
+            Sync();
+            UltraGridRow r;
+            if (!rowMap.TryGetValue(dr, out r)) return null;
+            ActiveRow = r;
+            if (AfterRowInsert != null) AfterRowInsert(this, new RowEventArgs(r));
+            return r;
+        }
+
+        internal bool DeleteRows(UltraGridRow[] rows, bool displayPrompt)
+        {
+            if (rows.Length == 0) return false;
+            if (dgv.IsCurrentCellInEditMode) dgv.CancelEdit();
+            var e = new BeforeRowsDeletedEventArgs(rows, displayPrompt);
+            if (BeforeRowsDeleted != null) BeforeRowsDeleted(this, e);
+            if (e.Cancel) return false;
+            if (e.DisplayPromptMsg &&
+                MessageBox.Show("You have selected " + rows.Length + " row(s) for deletion.\r\nChoose Yes to delete the row(s) or No to exit.",
+                    "Delete Rows", MessageBoxButtons.YesNo, MessageBoxIcon.Question) != DialogResult.Yes) return false;
+            foreach (var r in rows)
+            {
+                r.selected = false;
+                if (r.dataRow != null && r.dataRow.RowState != DataRowState.Deleted && r.dataRow.RowState != DataRowState.Detached)
+                    r.dataRow.Delete();
+                if (r == activeRow) activeRow = null;
+            }
+            rowsDirty = true;
+            Sync();
+            RefreshDisplay();
+            if (AfterRowsDeleted != null) AfterRowsDeleted(this, EventArgs.Empty);
+            return true;
+        }
+
+        internal void SyncSelection()
+        {
+            if (selectionSyncing || dgv.RowCount != visibleRows.Count) return;
+            foreach (var r in visibleRows) r.selected = false;
+            foreach (DataGridViewRow gr in dgv.SelectedRows)
+                if (gr.Index >= 0 && gr.Index < visibleRows.Count) visibleRows[gr.Index].selected = true;
+        }
+
+        internal void SetRowSelected(UltraGridRow row, bool value)
+        {
+            EnsureDisplay();
+            SyncSelection();
+            row.selected = value;
+            if (row.visibleIndex >= 0 && row.visibleIndex < dgv.RowCount)
+            {
+                selectionSyncing = true;
+                try
+                {
+                    if (value && !dgv.MultiSelect)
+                        foreach (var r in allRows) if (r != row) r.selected = false;
+                    dgv.Rows[row.visibleIndex].Selected = value;
+                }
+                catch (Exception) { }
+                finally { selectionSyncing = false; }
+            }
+            if (AfterSelectChange != null) AfterSelectChange(this, new AfterSelectChangeEventArgs(typeof(UltraGridRow)));
+        }
+
+        internal bool IsCellSelected(UltraGridCell cell)
+        {
+            var dc = DgvCell(cell);
+            return dc != null && dc.Selected;
+        }
+        internal void SetCellSelected(UltraGridCell cell, bool value)
+        {
+            EnsureDisplay();
+            var dc = DgvCell(cell);
+            if (dc != null) { try { dc.Selected = value; } catch (Exception) { } }
+        }
+        internal List<UltraGridCell> SelectedCellList()
+        {
+            var l = new List<UltraGridCell>();
+            foreach (DataGridViewCell c in dgv.SelectedCells)
+                if (c.RowIndex >= 0 && c.RowIndex < visibleRows.Count && c.ColumnIndex < shownColumns.Count)
+                    l.Add(visibleRows[c.RowIndex].Cells[shownColumns[c.ColumnIndex]]);
+            return l;
+        }
+        internal void ClearCellSelection() { dgv.ClearSelection(); }
+
+        DataGridViewCell DgvCell(UltraGridCell cell)
+        {
+            int ci = shownColumns.IndexOf(cell.Column);
+            int ri = cell.Row.visibleIndex;
+            if (ci < 0 || ri < 0 || ri >= dgv.RowCount || ci >= dgv.ColumnCount) return null;
+            return dgv.Rows[ri].Cells[ci];
+        }
+
+        // ---- editing state ------------------------------------------------------------------------
+        internal bool IsEditing(UltraGridCell cell)
+        {
+            var cur = dgv.CurrentCell;
+            return cur != null && dgv.IsCurrentCellInEditMode && cur.RowIndex == cell.Row.visibleIndex
+                && cur.ColumnIndex >= 0 && cur.ColumnIndex < shownColumns.Count && shownColumns[cur.ColumnIndex] == cell.Column;
+        }
+        internal bool IsDroppedDown(UltraGridCell cell)
+        {
+            var cb = IsEditing(cell) ? dgv.EditingControl as ComboBox : null;
+            return cb != null && cb.DroppedDown;
+        }
+        internal void SetDroppedDown(UltraGridCell cell, bool value)
+        {
+            if (value)
+            {
+                ActiveCell = cell;
+                if (!dgv.IsCurrentCellInEditMode) dgv.BeginEdit(false);
+            }
+            var cb = IsEditing(cell) ? dgv.EditingControl as ComboBox : null;
+            if (cb != null) { try { cb.DroppedDown = value; } catch (Exception) { } }
+        }
+        internal int EditSel(UltraGridCell cell, int which)
+        {
+            var tb = IsEditing(cell) ? dgv.EditingControl as TextBoxBase : null;
+            if (tb == null) return which == 0 ? 0 : cell.Text.Length;
+            return which == 0 ? tb.SelectionStart : tb.SelectionLength;
+        }
+        internal void SetEditSel(UltraGridCell cell, int which, int value)
+        {
+            var tb = IsEditing(cell) ? dgv.EditingControl as TextBoxBase : null;
+            if (tb == null) return;
+            if (which == 0) tb.SelectionStart = value; else tb.SelectionLength = value;
+        }
+        internal string EditSelText(UltraGridCell cell)
+        {
+            var tb = IsEditing(cell) ? dgv.EditingControl as TextBoxBase : null;
+            return tb == null ? "" : tb.SelectedText;
+        }
+        internal void SetEditSelText(UltraGridCell cell, string value)
+        {
+            var tb = IsEditing(cell) ? dgv.EditingControl as TextBoxBase : null;
+            if (tb != null) tb.SelectedText = value;
+        }
+
+        // ---- display ------------------------------------------------------------------------------
+        UltraGridColumn FirstShownColumn()
+        {
+            return Band0.Columns.List.Where(c => !c.Hidden).OrderBy(c => c.Header.VisiblePosition).FirstOrDefault();
+        }
+
+        internal void InvalidateRow(UltraGridRow r)
+        {
+            if (r.visibleIndex >= 0 && r.visibleIndex < dgv.RowCount && !refreshing) dgv.InvalidateRow(r.visibleIndex);
+        }
+
+        internal void AutoResizeColumn(UltraGridColumn c)
+        {
+            EnsureDisplay();
+            int i = shownColumns.IndexOf(c);
+            if (i >= 0) dgv.AutoResizeColumn(i, DataGridViewAutoSizeColumnMode.AllCells);
+        }
+
+        void RefreshDisplay()
+        {
+            if (refreshing) return;
+            refreshing = true;
+            try
+            {
+                if (layoutDirty) RebuildColumns();
+                var keepRow = activeRow; var keepCol = activeColumn;
+                var sel = allRows.Where(r => r.selected).ToList();
+                if (dgv.RowCount != visibleRows.Count)
+                {
+                    if (dgv.IsCurrentCellInEditMode) { try { dgv.EndEdit(); } catch (Exception) { } }
+                    dgv.RowCount = visibleRows.Count;
+                }
+                selectionSyncing = true;
+                try
+                {
+                    dgv.ClearSelection();
+                    foreach (var r in sel)
+                        if (r.visibleIndex >= 0 && r.visibleIndex < dgv.RowCount) { r.selected = true; dgv.Rows[r.visibleIndex].Selected = true; }
+                }
+                catch (Exception) { }
+                finally { selectionSyncing = false; }
+                activeRow = keepRow; activeColumn = keepCol;
+                MoveDgvToActive();
+                UpdateSummaries();
+                dgv.Invalidate();
+            }
+            finally { refreshing = false; }
+        }
+
+        bool moving;
+        void MoveDgvToActive()
+        {
+            if (moving || dgv.RowCount != visibleRows.Count) return;
+            var r = activeRow;
+            if (r == null || r.visibleIndex < 0 || r.visibleIndex >= dgv.RowCount) return;
+            var col = activeColumn ?? FirstShownColumn();
+            int ci = col == null ? -1 : shownColumns.IndexOf(col);
+            if (ci < 0 || ci >= dgv.ColumnCount || !dgv.Columns[ci].Visible)
+            {
+                ci = -1;
+                foreach (DataGridViewColumn c in dgv.Columns) if (c.Visible) { ci = c.Index; break; }
+            }
+            if (ci < 0) return;
+            var target = dgv.Rows[r.visibleIndex].Cells[ci];
+            if (dgv.CurrentCell == target) return;
+            moving = true;
+            try { dgv.CurrentCell = target; }
+            catch (Exception) { }
+            finally { moving = false; }
+            activeRow = r;
+        }
+
+        bool MoveTo(DataGridViewCell cur, int dRow, int dCol)
+        {
+            if (cur == null) return false;
+            if (dgv.IsCurrentCellInEditMode && !dgv.EndEdit()) return false;
+            int ri = cur.RowIndex, ci = cur.ColumnIndex;
+            if (dRow != 0)
+            {
+                ri += dRow;
+                if (ri < 0 || ri >= dgv.RowCount) return false;
+            }
+            else
+            {
+                var cols = dgv.Columns.Cast<DataGridViewColumn>().Where(c => c.Visible).OrderBy(c => c.DisplayIndex).ToList();
+                int p = cols.FindIndex(c => c.Index == ci) + dCol;
+                if (p >= cols.Count) { p = 0; ri++; }
+                if (p < 0) { p = cols.Count - 1; ri--; }
+                if (ri < 0 || ri >= dgv.RowCount || cols.Count == 0) return false;
+                ci = cols[p].Index;
+            }
+            try { dgv.CurrentCell = dgv.Rows[ri].Cells[ci]; } catch (Exception) { return false; }
+            return true;
+        }
+
+        bool ColumnReadOnly(UltraGridColumn c)
+        {
+            var o = layout.Override;
+            if (o.AllowUpdate == DefaultableBoolean.False) return true;
+            if (o.CellClickAction == CellClickAction.RowSelect || o.CellClickAction == CellClickAction.CellSelect) return true;
+            return c.CellActivation != Activation.AllowEdit || (c.dataColumn != null && c.dataColumn.ReadOnly);
+        }
+
+        static bool IsCheckColumn(UltraGridColumn c)
+        {
+            return c.Style == ColumnStyle.CheckBox || c.Style == ColumnStyle.TriStateCheckBox
+                || (c.Style == ColumnStyle.Default && c.DataType == typeof(bool) && c.ValueListObject == null);
+        }
+
+        void RebuildColumns()
+        {
+            layoutDirty = false;
+            var o = layout.Override;
+            if (dgv.IsCurrentCellInEditMode) { try { dgv.EndEdit(); } catch (Exception) { } }
+            int rowCount = dgv.RowCount;
+            shownColumns = Band0.Columns.List.ToList();
+            dgv.RowCount = 0;
+            dgv.Columns.Clear();
+            bool fill = layout.AutoFitStyle == AutoFitStyle.ResizeAllColumns;
+            bool sortable = o.HeaderClickAction == HeaderClickAction.SortSingle || o.HeaderClickAction == HeaderClickAction.SortMulti
+                || o.HeaderClickAction == HeaderClickAction.ExternalSortSingle || o.HeaderClickAction == HeaderClickAction.ExternalSortMulti;
+            foreach (var c in shownColumns)
+            {
+                DataGridViewColumn gc;
+                var vl = c.ValueListObject;
+                if (IsCheckColumn(c)) gc = new DataGridViewCheckBoxColumn { ThreeState = c.Style == ColumnStyle.TriStateCheckBox };
+                else if (c.Style == ColumnStyle.Button || c.Style == ColumnStyle.EditButton) gc = new DataGridViewButtonColumn();
+                else if (vl != null && c.Style != ColumnStyle.Edit)
+                {
+                    var cb = new DataGridViewComboBoxColumn { DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle = FlatStyle.Flat };
+                    cb.Items.Add("");
+                    foreach (ValueListItem it in vl.ValueListItems) if (!cb.Items.Contains(it.DisplayText)) cb.Items.Add(it.DisplayText);
+                    gc = cb;
+                }
+                else
+                {
+                    var tc = new DataGridViewTextBoxColumn();
+                    if (c.MaxLength > 0) tc.MaxInputLength = c.MaxLength;
+                    var t = c.DataType;
+                    if (t != typeof(string) && t != typeof(object) && !t.IsArray) tc.ValueType = t;
+                    gc = tc;
+                }
+                gc.Name = c.Key;
+                gc.HeaderText = c.Header.Caption;
+                gc.DefaultCellStyle.NullValue = gc is DataGridViewCheckBoxColumn ? (object)false : "";
+                gc.DefaultCellStyle.DataSourceNullValue = DBNull.Value;
+                if (!string.IsNullOrEmpty(c.Format)) gc.DefaultCellStyle.Format = c.Format;
+                var ca = c.CellAppearanceOrNull;
+                if (ca != null && ca.TextHAlign != HAlign.Default) gc.DefaultCellStyle.Alignment = Align(ca.TextHAlign);
+                if (c.Header.HasAppearance && c.Header.Appearance.TextHAlign != HAlign.Default) gc.HeaderCell.Style.Alignment = Align(c.Header.Appearance.TextHAlign);
+                gc.ReadOnly = ColumnReadOnly(c);
+                gc.SortMode = sortable ? DataGridViewColumnSortMode.Programmatic : DataGridViewColumnSortMode.NotSortable;
+                gc.MinimumWidth = Math.Max(2, c.MinWidth);
+                gc.Width = Math.Max(gc.MinimumWidth, c.Width);
+                gc.Visible = !c.Hidden;
+                gc.Frozen = false;
+                if (fill) { gc.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill; gc.FillWeight = Math.Max(1, c.Width); }
+                dgv.Columns.Add(gc);
+            }
+            int pos = 0;
+            foreach (var c in shownColumns.OrderBy(x => x.Header.VisiblePosition).ThenBy(x => x.Index))
+            {
+                try { dgv.Columns[shownColumns.IndexOf(c)].DisplayIndex = pos++; } catch (Exception) { }
+            }
+            foreach (var c in shownColumns)
+            {
+                var gc = dgv.Columns[shownColumns.IndexOf(c)];
+                if (c.SortIndicator == SortIndicator.Ascending) gc.HeaderCell.SortGlyphDirection = SortOrder.Ascending;
+                else if (c.SortIndicator == SortIndicator.Descending) gc.HeaderCell.SortGlyphDirection = SortOrder.Descending;
+            }
+            dgv.RowHeadersVisible = o.RowSelectors != DefaultableBoolean.False;
+            dgv.ColumnHeadersVisible = Band0.ColHeadersVisible;
+            dgv.SelectionMode = o.CellClickAction == CellClickAction.RowSelect ? DataGridViewSelectionMode.FullRowSelect : DataGridViewSelectionMode.RowHeaderSelect;
+            dgv.MultiSelect = o.SelectTypeRow != SelectType.Single && o.SelectTypeRow != SelectType.SingleAutoDrag && o.SelectTypeRow != SelectType.None;
+            dgv.StandardTab = layout.TabNavigation != TabNavigation.NextCell;
+            dgv.EditMode = o.CellClickAction == CellClickAction.Edit || o.CellClickAction == CellClickAction.EditAndSelectText
+                ? DataGridViewEditMode.EditOnEnter : DataGridViewEditMode.EditOnKeystrokeOrF2;
+            var sa = o.SelectedRowAppearance;
+            if (sa != null && !sa.BackColor.IsEmpty) dgv.DefaultCellStyle.SelectionBackColor = sa.BackColor;
+            if (sa != null && !sa.ForeColor.IsEmpty) dgv.DefaultCellStyle.SelectionForeColor = sa.ForeColor;
+            var la = layout.Appearance;
+            if (la != null && !la.BackColor.IsEmpty && la.BackColor.A == 255) dgv.BackgroundColor = la.BackColor;
+            captionLabel.Visible = layout.CaptionVisible != DefaultableBoolean.False && !string.IsNullOrEmpty(Text) && layout.CaptionVisible == DefaultableBoolean.True;
+            dgv.RowCount = rowCount;
+        }
+
+        static DataGridViewContentAlignment Align(HAlign h)
+        {
+            return h == HAlign.Center ? DataGridViewContentAlignment.MiddleCenter : h == HAlign.Right ? DataGridViewContentAlignment.MiddleRight : DataGridViewContentAlignment.MiddleLeft;
+        }
+
+        void UpdateSummaries()
+        {
+            var s = Band0.Summaries;
+            summaryLabel.Visible = s.Count > 0;
+            if (s.Count == 0) return;
+            var rows = visibleRows;
+            summaryLabel.Text = string.Join("   ", s.Cast<SummarySettings>().Select(x => x.Text(rows)).ToArray());
+        }
+
+        // ---- DataGridView glue --------------------------------------------------------------------
+        UltraGridRow RowAt(int i) { return i >= 0 && i < visibleRows.Count ? visibleRows[i] : null; }
+        UltraGridColumn ColAt(int i) { return i >= 0 && i < shownColumns.Count ? shownColumns[i] : null; }
+        UltraGridCell CellAt(int r, int c)
+        {
+            var row = RowAt(r); var col = ColAt(c);
+            return row == null || col == null ? null : row.Cells[col];
+        }
+
+        void HookGrid()
+        {
+            dgv.CellValueNeeded += (s, e) =>
+            {
+                var row = RowAt(e.RowIndex); var col = ColAt(e.ColumnIndex);
+                if (row == null || col == null) return;
+                object v = GetCellValue(row, col);
+                var gc = dgv.Columns[e.ColumnIndex];
+                if (gc is DataGridViewCheckBoxColumn) e.Value = AsBool(v);
+                else if (gc is DataGridViewComboBoxColumn) e.Value = FormatValue(col, v);
+                else e.Value = v;
+            };
+            dgv.CellValuePushed += (s, e) =>
+            {
+                var cell = CellAt(e.RowIndex, e.ColumnIndex);
+                if (cell == null) return;
+                object v = e.Value;
+                var gc = dgv.Columns[e.ColumnIndex];
+                if (gc is DataGridViewComboBoxColumn)
+                {
+                    string text = Convert.ToString(v);
+                    var it = cell.Column.ValueListObject == null ? null : cell.Column.ValueListObject.ValueListItems.Cast<ValueListItem>().FirstOrDefault(x => x.DisplayText == text);
+                    v = it != null ? it.DataValue : (string.IsNullOrEmpty(text) ? (object)DBNull.Value : text);
+                }
+                SetCellValue(cell, v, true);
+            };
+            dgv.CellFormatting += (s, e) =>
+            {
+                var row = RowAt(e.RowIndex); var col = ColAt(e.ColumnIndex);
+                if (row == null || col == null) return;
+                var gc = dgv.Columns[e.ColumnIndex];
+                if (!(gc is DataGridViewCheckBoxColumn) && !(gc is DataGridViewComboBoxColumn))
+                {
+                    e.Value = FormatValue(col, GetCellValue(row, col));
+                    e.FormattingApplied = true;
+                }
+                var o = layout.Override;
+                var cell = row.Cells[col];
+                Color back = Pick(a => a.BackColor, cell.AppearanceOrNull, row.AppearanceOrNull, col.CellAppearanceOrNull,
+                    e.RowIndex % 2 == 1 ? o.RowAlternateAppearance : null, o.RowAppearance, o.CellAppearance);
+                Color fore = Pick(a => a.ForeColor, cell.AppearanceOrNull, row.AppearanceOrNull, col.CellAppearanceOrNull, o.RowAppearance, o.CellAppearance);
+                if (!back.IsEmpty && back.A == 255) e.CellStyle.BackColor = back;
+                if (!fore.IsEmpty) e.CellStyle.ForeColor = fore;
+                var fa = cell.AppearanceOrNull ?? row.AppearanceOrNull;
+                if (fa != null)
+                {
+                    var f = fa.FontData.Apply(e.CellStyle.Font ?? dgv.Font);
+                    if (f != null) e.CellStyle.Font = f;
+                }
+            };
+            dgv.DataError += (s, e) =>
+            {
+                e.ThrowException = false;
+                var cell = CellAt(e.RowIndex, e.ColumnIndex);
+                var cde = new CellDataErrorEventArgs(false);
+                if (CellDataError != null) CellDataError(this, cde);
+                if (cde.RaiseErrorEvent)
+                {
+                    string msg = "Unable to update the data value: " + (e.Exception == null ? "invalid value" : e.Exception.Message);
+                    var ee = new ErrorEventArgs(ErrorType.Data, msg, new DataErrorInfo(e.Exception, dgv.EditingControl == null ? null : dgv.EditingControl.Text, cell == null ? null : cell.Row, cell, DataErrorSource.CellUpdate, msg));
+                    if (Error != null) Error(this, ee);
+                    if (!ee.Cancel) MessageBox.Show(ee.ErrorText, "Data Error", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                }
+                if (cde.RestoreOriginalValue || !cde.StayInEditMode) { try { dgv.CancelEdit(); } catch (Exception) { } e.Cancel = false; }
+                else e.Cancel = true;
+            };
+            dgv.CurrentCellChanged += (s, e) =>
+            {
+                if (moving || refreshing) { TrackCurrent(false); return; }
+                TrackCurrent(true);
+            };
+            dgv.SelectionChanged += (s, e) =>
+            {
+                if (selectionSyncing || refreshing) return;
+                SyncSelection();
+                if (AfterSelectChange != null) AfterSelectChange(this, new AfterSelectChangeEventArgs(typeof(UltraGridRow)));
+            };
+            dgv.CellDoubleClick += (s, e) =>
+            {
+                if (e.RowIndex < 0) return;
+                var row = RowAt(e.RowIndex);
+                if (row == null) return;
+                var cell = CellAt(e.RowIndex, e.ColumnIndex);
+                if (cell != null && DoubleClickCell != null) DoubleClickCell(this, new DoubleClickCellEventArgs(cell));
+                if (DoubleClickRow != null) DoubleClickRow(this, new DoubleClickRowEventArgs(row));
+            };
+            dgv.RowHeaderMouseDoubleClick += (s, e) =>
+            {
+                var row = RowAt(e.RowIndex);
+                if (row != null && DoubleClickRow != null) DoubleClickRow(this, new DoubleClickRowEventArgs(row));
+            };
+            dgv.CellContentClick += (s, e) =>
+            {
+                var cell = CellAt(e.RowIndex, e.ColumnIndex);
+                if (cell != null && dgv.Columns[e.ColumnIndex] is DataGridViewButtonColumn && ClickCellButton != null)
+                    ClickCellButton(this, new CellEventArgs(cell));
+            };
+            dgv.CurrentCellDirtyStateChanged += (s, e) =>
+            {
+                var cur = dgv.CurrentCell;
+                if (cur == null || !dgv.IsCurrentCellDirty) return;
+                var gc = dgv.Columns[cur.ColumnIndex];
+                if (gc is DataGridViewCheckBoxColumn || gc is DataGridViewComboBoxColumn)
+                {
+                    var cell = CellAt(cur.RowIndex, cur.ColumnIndex);
+                    dgv.CommitEdit(DataGridViewDataErrorContexts.Commit);
+                    if (cell == null) return;
+                    if (gc is DataGridViewComboBoxColumn && CellListSelect != null) CellListSelect(this, new CellEventArgs(cell));
+                    if (CellChange != null) CellChange(this, new CellEventArgs(cell));
+                }
+            };
+            dgv.CellBeginEdit += (s, e) =>
+            {
+                if (BeforeEnterEditMode != null)
+                {
+                    var ce = new CancelEventArgs();
+                    BeforeEnterEditMode(this, ce);
+                    if (ce.Cancel) { e.Cancel = true; return; }
+                }
+            };
+            dgv.EditingControlShowing += (s, e) =>
+            {
+                var ctl = e.Control;
+                if (ctl != null && hookedEditors.Add(ctl))
+                {
+                    ctl.TextChanged += (s2, e2) =>
+                    {
+                        if (!dgv.IsCurrentCellInEditMode || dgv.EditingControl != ctl || ctl is ComboBox) return;
+                        var cur = dgv.CurrentCell;
+                        var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
+                        if (cell != null && CellChange != null) CellChange(this, new CellEventArgs(cell));
+                    };
+                    ctl.KeyDown += (s2, e2) => OnKeyDown(e2);
+                    ctl.KeyPress += (s2, e2) => OnKeyPress(e2);
+                    ctl.KeyUp += (s2, e2) => OnKeyUp(e2);
+                    var combo = ctl as ComboBox;
+                    if (combo != null)
+                        combo.DropDownClosed += (s2, e2) =>
+                        {
+                            var cur = dgv.CurrentCell;
+                            var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
+                            if (cell != null && AfterCellListCloseUp != null) AfterCellListCloseUp(this, new CellEventArgs(cell));
+                        };
+                }
+                var tb = ctl as TextBox;
+                if (tb != null && layout.Override.CellClickAction == CellClickAction.EditAndSelectText) tb.SelectAll();
+                if (AfterEnterEditMode != null) AfterEnterEditMode(this, EventArgs.Empty);
+            };
+            dgv.CellValidating += (s, e) =>
+            {
+                if (!dgv.IsCurrentCellInEditMode || BeforeExitEditMode == null) return;
+                var be = new BeforeExitEditModeEventArgs(false, false);
+                BeforeExitEditMode(this, be);
+                if (be.Cancel) e.Cancel = true;
+            };
+            dgv.CellEndEdit += (s, e) => { if (AfterExitEditMode != null) AfterExitEditMode(this, EventArgs.Empty); };
+            dgv.ColumnHeaderMouseClick += (s, e) =>
+            {
+                var o = layout.Override;
+                var col = ColAt(e.ColumnIndex);
+                if (col == null || dgv.Columns[e.ColumnIndex].SortMode == DataGridViewColumnSortMode.NotSortable) return;
+                var next = col.SortIndicator == SortIndicator.Ascending ? SortIndicator.Descending : SortIndicator.Ascending;
+                if (o.HeaderClickAction == HeaderClickAction.SortMulti && (ModifierKeys & Keys.Control) != 0) col.SortIndicator = next;
+                else Band0.SortedColumns.SetOnly(col, next);
+                foreach (DataGridViewColumn gc in dgv.Columns)
+                {
+                    var c = ColAt(gc.Index);
+                    gc.HeaderCell.SortGlyphDirection = c == null || c.SortIndicator == SortIndicator.None || c.SortIndicator == SortIndicator.Disabled ? SortOrder.None
+                        : c.SortIndicator == SortIndicator.Ascending ? SortOrder.Ascending : SortOrder.Descending;
+                }
+                Sync(); RefreshDisplay();
+            };
+            dgv.KeyDown += (s, e) =>
+            {
+                OnKeyDown(e);
+                if (e.Handled || e.KeyCode != Keys.Delete || dgv.IsCurrentCellInEditMode) return;
+                if (layout.Override.AllowDelete == DefaultableBoolean.False) return;
+                var rows = Selected.Rows.Cast<UltraGridRow>().ToArray();
+                if (rows.Length > 0) { e.Handled = true; DeleteRows(rows, true); }
+            };
+            dgv.KeyPress += (s, e) => OnKeyPress(e);
+            dgv.KeyUp += (s, e) => OnKeyUp(e);
+            dgv.Click += (s, e) => OnClick(e);
+            dgv.DoubleClick += (s, e) => OnDoubleClick(e);
+            dgv.MouseDown += (s, e) => OnMouseDown(Shift(e));
+            dgv.MouseUp += (s, e) => OnMouseUp(Shift(e));
+            dgv.MouseMove += (s, e) => OnMouseMove(Shift(e));
+            dgv.MouseClick += (s, e) => OnMouseClick(Shift(e));
+            dgv.MouseDoubleClick += (s, e) => OnMouseDoubleClick(Shift(e));
+            dgv.MouseEnter += (s, e) => OnMouseEnter(e);
+            dgv.MouseLeave += (s, e) => OnMouseLeave(e);
+            dgv.MouseHover += (s, e) => OnMouseHover(e);
+            dgv.GotFocus += (s, e) => OnGotFocus(e);
+            dgv.LostFocus += (s, e) => OnLostFocus(e);
+        }
+
+        static Color Pick(Func<AppearanceBase, Color> get, params AppearanceBase[] list)
+        {
+            foreach (var a in list) if (a != null && !get(a).IsEmpty) return get(a);
+            return Color.Empty;
+        }
+
+        MouseEventArgs Shift(MouseEventArgs e) { return new MouseEventArgs(e.Button, e.Clicks, e.X + dgv.Left, e.Y + dgv.Top, e.Delta); }
+
+        void TrackCurrent(bool fire)
+        {
+            var cur = dgv.CurrentCell;
+            if (cur == null) return;
+            var row = RowAt(cur.RowIndex); var col = ColAt(cur.ColumnIndex);
+            if (row == null) return;
+            bool rowChanged = row != activeRow, cellChanged = rowChanged || col != activeColumn;
+            activeRow = row; activeColumn = col;
+            if (!fire) return;
+            if (rowChanged && AfterRowActivate != null) AfterRowActivate(this, EventArgs.Empty);
+            if (cellChanged && AfterCellActivate != null) AfterCellActivate(this, EventArgs.Empty);
+        }
+
+        /// <summary>Enter ends the edit and goes to the grid's KeyDown (it does not move to the next row).</summary>
+        internal bool HandleEnter(Keys keyData)
+        {
+            var e = new KeyEventArgs(keyData);
+            OnKeyDown(e);
+            if (!e.Handled && dgv.IsCurrentCellInEditMode) dgv.EndEdit();
+            return true;
+        }
+
+        class GridView : DataGridView
+        {
+            readonly UltraGrid owner;
+            public GridView(UltraGrid owner)
+            {
+                this.owner = owner;
+                VirtualMode = true;
+                AllowUserToAddRows = false;
+                AllowUserToDeleteRows = false;
+                AllowUserToResizeRows = false;
+                RowHeadersWidth = 20;
+                BackgroundColor = SystemColors.Window;
+                BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle;
+            }
+            protected override bool ProcessDialogKey(Keys keyData)
+            {
+                if ((keyData & Keys.KeyCode) == Keys.Enter && IsCurrentCellInEditMode) return owner.HandleEnter(keyData);
+                return base.ProcessDialogKey(keyData);
+            }
+            protected override bool ProcessDataGridViewKey(KeyEventArgs e)
+            {
+                if (e.KeyCode == Keys.Enter) return true;
+                return base.ProcessDataGridViewKey(e);
+            }
+        }
+    }
+
+    public enum UpdateMode { OnRowChange, OnCellChange, OnUpdate, OnRowChangeOrLostFocus, OnCellChangeOrLostFocus }
+}

@@ -1,0 +1,28 @@
+#!/usr/bin/env bash
+# Builds and runs every test project under tests/ with xunit's console runner under Mono and Xvfb.
+# Ends with the line "N passed, N failed"; exits non-zero when a test fails or nothing ran.
+set -uo pipefail
+cd "$(dirname "$0")/.."
+export MONO_IOMAP=all LANG=en_GB.UTF-8 LC_ALL=en_GB.UTF-8
+out=build/test-results; rm -rf "$out"; mkdir -p "$out"
+dlls=()
+for proj in tests/*/*.vbproj tests/*/*.csproj; do
+  [ -f "$proj" ] || continue
+  name=$(basename "$proj" | sed 's/\.[a-z]*proj$//')
+  dotnet build "$proj" -nologo -v q -clp:ErrorsOnly || { echo "build of $proj failed"; echo "0 passed, 1 failed"; exit 1; }
+  dlls+=("build/bin/$name/Debug/$name.dll")
+done
+{ bash run.sh --services-only || { echo "services did not start"; echo "0 passed, 1 failed"; exit 1; }; }
+runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
+xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "${dlls[@]}" -xml "$out/results.xml" -noshadow -parallel none
+python3 - "$out/results.xml" <<'PY'
+import sys, xml.etree.ElementTree as ET
+try:
+    r = ET.parse(sys.argv[1]).getroot()
+    p = sum(int(a.get("passed", 0)) for a in r.iter("assembly"))
+    f = sum(int(a.get("failed", 0)) + int(a.get("errors", 0) or 0) for a in r.iter("assembly"))
+except Exception:
+    p, f = 0, 1
+print(f"{p} passed, {f} failed")
+sys.exit(1 if f or not p else 0)
+PY
