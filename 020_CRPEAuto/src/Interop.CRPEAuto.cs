@@ -292,7 +292,7 @@ namespace CRPEAuto
 
         public void Dispose()
         {
-            Finalize();
+            ReleaseSinks();
             global::System.GC.SuppressFinalize(this);
         }
     }

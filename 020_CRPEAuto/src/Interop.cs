@@ -288,6 +288,26 @@ namespace CRPEAuto
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(7)]
         public virtual extern void Close();
+        public virtual extern event _DWindowEvents_ClosePrintWindowEventHandler ClosePrintWindow;
+        public virtual extern event _DWindowEvents_ActivatePrintWindowEventHandler ActivatePrintWindow;
+        public virtual extern event _DWindowEvents_ExportButtonClickedEventHandler ExportButtonClicked;
+        public virtual extern event _DWindowEvents_FirstPageButtonClickedEventHandler FirstPageButtonClicked;
+        public virtual extern event _DWindowEvents_LastPageButtonClickedEventHandler LastPageButtonClicked;
+        public virtual extern event _DWindowEvents_PrevPageButtonClickedEventHandler PrevPageButtonClicked;
+        public virtual extern event _DWindowEvents_NextPageButtonClickedEventHandler NextPageButtonClicked;
+        public virtual extern event _DWindowEvents_PrintButtonClickedEventHandler PrintButtonClicked;
+        public virtual extern event _DWindowEvents_CancelButtonClickedEventHandler CancelButtonClicked;
+        public virtual extern event _DWindowEvents_DeactivatePrintWindowEventHandler DeactivatePrintWindow;
+        public virtual extern event _DWindowEvents_CloseButtonClickedEventHandler CloseButtonClicked;
+        public virtual extern event _DWindowEvents_SearchButtonClickedEventHandler SearchButtonClicked;
+        public virtual extern event _DWindowEvents_PrintSetupButtonClickedEventHandler PrintSetupButtonClicked;
+        public virtual extern event _DWindowEvents_RefreshButtonClickedEventHandler RefreshButtonClicked;
+        public virtual extern event _DWindowEvents_ZoomLevelChangingEventHandler ZoomLevelChanging;
+        public virtual extern event _DWindowEvents_GroupTreeButtonClickedEventHandler GroupTreeButtonClicked;
+        public virtual extern event _DWindowEvents_DrillOnGroupEventHandler DrillOnGroup;
+        public virtual extern event _DWindowEvents_DrillOnDetailEventHandler DrillOnDetail;
+        public virtual extern event _DWindowEvents_ShowGroupEventHandler ShowGroup;
+        public virtual extern event _DWindowEvents_RightMouseClickedEventHandler RightMouseClicked;
     }
 
     /// <summary>

@@ -77,5 +77,8 @@ namespace CRPEAuto
         /// </summary>
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0x2a)]
         public virtual extern void ReadRecords();
+        public virtual extern event _DReportEvents_StartEventHandler Start;
+        public virtual extern event _DReportEvents_StopEventHandler Stop;
+        public virtual extern event _DReportEvents_ReadingRecordsEventHandler ReadingRecords;
     }
 }
