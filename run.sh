@@ -49,7 +49,7 @@ set_admin_password() {
 
 load_databases() {
   if [ -n "$("${SQL[@]}" -N -e "show databases like 'reservation'")" ]; then return; fi
-  for f in reservation accounts views procs seed mirror login; do
+  for f in reservation accounts views procs seed mirror; do
     "${SQL[@]}" <"$ROOT/db/$f.sql"
   done
   set_admin_password
@@ -60,7 +60,7 @@ start_standin() {
   if [ ! -f "$TDS_DIR/SqlServer.dll" ] || [ -n "$(find "$ROOT/stubs/SqlServer" -newer "$TDS_DIR/SqlServer.dll" -name '*.cs' -print -quit)" ]; then
     dotnet build "$ROOT/stubs/SqlServer/SqlServer.csproj" -c Release -o "$TDS_DIR" -nologo -v q >"$BUILD/sqlserver-build.log" 2>&1
   fi
-  TDS_PORT=$TDS_PORT TDS_MYSQL_SOCKET=$SOCK \
+  TDS_PORT=$TDS_PORT TDS_MYSQL_SOCKET=$SOCK TDS_MYSQL_USER=root \
     setsid dotnet "$TDS_DIR/SqlServer.dll" </dev/null >"$BUILD/sqlserver.log" 2>&1 &
   for _ in $(seq 60); do
     grep -q listening "$BUILD/sqlserver.log" 2>/dev/null && return

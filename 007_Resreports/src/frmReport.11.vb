@@ -50,9 +50,9 @@ Partial Public Class frmReport
                 strselectedKey = strselectedKey & intObjVariable
                 Me.UtabReportViewer.Tabs.Add(strselectedKey)
                 tabcon = Me.UtabReportViewer.Tabs(strselectedKey).TabPage
-                tabcon.Controls.Add(Excel)
+                tabcon.Controls.Add(axExcel)
                 Me.UtabReportViewer.Tabs(strselectedKey).Text = strselectedtext
-                intKey = tabcon.Controls.GetChildIndex(Excel)
+                intKey = tabcon.Controls.GetChildIndex(axExcel)
                 tabcon.Controls(intKey).Dock = DockStyle.Fill
                 Me.UtabReportViewer.Tabs(strselectedKey).Selected = True
 

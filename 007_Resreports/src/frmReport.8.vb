@@ -579,7 +579,7 @@ Partial Public Class frmReport
         ' A new viewer, spreadsheet and chart are created on every click, and each branch below
         ' uses only one of them.
         rptVw = New CrystalDecisions.Windows.Forms.CrystalReportViewer
-        Excel = New AxOWC10.AxSpreadsheet
+        axExcel = New AxOWC10.AxSpreadsheet
         UChart = New Infragistics.Win.UltraWinChart.UltraChart
         rptVw.ShowGroupTreeButton = False
         rptVw.EnableDrillDown = False
@@ -600,7 +600,7 @@ Partial Public Class frmReport
                 Showgraph(UChart)
 
             Case "Room Category Status T/O wise ", "Room Status Operator wise ", "Room Status Resort wise "
-                ExcelReport(Excel)
+                ExcelReport(axExcel)
 
             Case "Occupancy Forecast Resort wise ", "Occupancy forecast Tour Operator wise "
                 OccupancyTOWise()

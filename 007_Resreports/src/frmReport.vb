@@ -50,7 +50,7 @@ Partial Public Class frmReport
     ''' <summary>
     ''' Office Web Components spreadsheet control, hosted through its ActiveX wrapper.
     ''' </summary>
-    Private Excel As AxSpreadsheet
+    Private axExcel As AxSpreadsheet
     Dim intSepratevoucherno As Integer
     Dim drp As DataTable
     Dim Mydataset As DataTable

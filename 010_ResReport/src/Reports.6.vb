@@ -30,7 +30,7 @@ Partial Public Class Reports
     Public Sub GetCompanyDetails()
         Dim dr As Data.SqlClient.SqlDataReader
 
-        dr = objclsrep.fnReturnRecordset("select companyname, companyaddress1,companyaddress2,companyaddress3 from company where companyid = " & Gintcompanyid & "")
+        dr = objclsres.fnReturnRecordset("select companyname, companyaddress1,companyaddress2,companyaddress3 from company where companyid = " & Gintcompanyid & "")
         ' Item is read without calling Read first, so this also assumes the reader comes back on
         ' its first row. If there is no row, the company fields keep whatever values they held
         ' before.
@@ -43,7 +43,7 @@ Partial Public Class Reports
             strAddress3 = dr.Item("companyaddress3")
         End If
 
-        dr = objclsrep.fnReturnRecordset("Select username from userheader where userid = " & GintuserId & "")
+        dr = objclsres.fnReturnRecordset("Select username from userheader where userid = " & GintuserId & "")
         If dr.HasRows Then
             strusername = dr.Item("username")
         End If
