@@ -54,7 +54,10 @@ create or replace view vwhandlingclient as
 
 create or replace view vwbookings as
   select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortRequestNo, rh.ReservationDate, r.Name as ResortName,
-         t.TOName, rpd.PaxName, rh.ArrDate, rh.DepDate, rh.ReservationStatus
+         t.TOName, rpd.PaxName,
+         (select min(rad.ArrDate) from reservationaccomodationdetails rad where rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID) as ArrDate,
+         (select max(rad.DepDate) from reservationaccomodationdetails rad where rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID) as DepDate,
+         rh.ReservationStatus, rh.TOID
   from reservationheader rh
   left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
   left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
