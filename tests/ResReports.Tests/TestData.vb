@@ -85,8 +85,8 @@ Friend Module TestData
             Exec(con, "insert into tocontractdetail (companyid, tocontractid, tocontractdetailid, resortid, fromdate, todate, releaseperiod) values (@p0, @p1, @p1, @p1, @p2, @p3, 3)", CompanyId, Id, arr.AddDays(-30), arr.AddDays(30))
             Exec(con, "insert into tocontractallotmentdetail (companyid, tcadid, tocontractid, tocontractdetailid, roomcategoryid, noofrooms) values (@p0, @p1, @p1, @p1, @p1, 1)", CompanyId, Id)
             ' the booking: one room, two adults, confirmed, no voucher yet
-            Exec(con, "insert into reservationheader (companyid, reservationid, reservationno, resortid, toid, reservationdate, arrdate, depdate, confirmchk, cancelledbit, rejectchk, voucherchkbit, amend, groupchk) " &
-                      "values (@p0, @p1, @p2, @p1, @p1, @p3, @p3, @p4, 1, 0, 0, 0, 0, 0)", CompanyId, Id, ReservationNo, arr, dep)
+            Exec(con, "insert into reservationheader (companyid, reservationid, reservationno, resortid, toid, reservationdate, confirmchk, cancelledbit, rejectchk, voucherchkbit, amend, groupchk) " &
+                      "values (@p0, @p1, @p2, @p1, @p1, @p3, 1, 0, 0, 0, 0, 0)", CompanyId, Id, ReservationNo, arr)
             Exec(con, "insert into reservationaccomodationdetails (companyid, reservationid, resaccid, arrdate, depdate, roomcategoryid, noofrooms, noofadults, noofchild, noofinfants, totalpax) " &
                       "values (@p0, @p1, 1, @p2, @p3, @p1, 1, 2, 0, 0, 2)", CompanyId, Id, arr, dep)
             Exec(con, "insert into reservationpaxdetails (companyid, reservationid, paxid, resaccid, paxname) values (@p0, @p1, 1, 1, @p2)", CompanyId, Id, "Test Guest")
