@@ -402,6 +402,7 @@ Public Class ClsCommonDB
         VOUCHERS = 137
         ldClose = 138
         ldDetailEdit = 139
+        Redo = 140
     End Enum
 
 
@@ -583,6 +584,8 @@ Public Class ClsCommonDB
                 Return "eSearch"
             Case ClsCommonDB.Activity.Exit1
                 Return "Exit1"
+            Case ClsCommonDB.Activity.Redo
+                Return "Redo"
             Case ClsCommonDB.Activity.FaxEmailPrint
                 Return "FaxEmailPrint"
             Case ClsCommonDB.Activity.fClose

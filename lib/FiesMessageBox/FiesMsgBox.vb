@@ -4,6 +4,12 @@
 ''' </summary>
 Partial Public Class FiesMsgBox
 
+    ' 022 passes these button sets and icons on the class itself
+    Public Const CYOk As CYButtons = CYButtons.CYOK
+    Public Const CYYesNo As CYButtons = CYButtons.CYYesNo
+    Public Const CYWarning As CYIcon = CYIcon.CYWarning
+    Public Const CYQuestion As CYIcon = CYIcon.CYQuestion
+
     Public Shared Function Show(ByVal Text As String, Optional ByVal Caption As String = "", Optional ByVal CYButtons As CYButtons = CYButtons.OK, Optional ByVal CYIcon As CYIcon = 0) As DialogResult
         Return CaldanixMessageBox.CaldanixMsgBox.Show(Text, Caption, CType(CInt(CYButtons), CaldanixMessageBox.CaldanixMsgBox.CYButtons), CType(CInt(CYIcon), CaldanixMessageBox.CaldanixMsgBox.CYIcon))
     End Function
