@@ -24,7 +24,7 @@ create or replace view vwtoreplay as
   join reservationaccomodationdetails rad on rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID;
 
 create or replace view vwclienthandling as
-  select ch.CompanyID, ch.ClientHeaderID, cd.ClientDetailID, r.Name as ResortName, t.TOName, cd.PaxNo,
+  select ch.CompanyID, ch.ClientHeaderID, cd.ClientDetailID, r.Name as ResortName, ch.TOID, t.TOName, cd.PaxNo,
          cd.ArrivalDate, cd.DepDate, ch.Cancelled, ch.TicketHandling
   from clientheader ch
   join clientdetails cd on cd.CompanyID = ch.CompanyID and cd.ClientHeaderID = ch.ClientHeaderID
@@ -32,12 +32,16 @@ create or replace view vwclienthandling as
   left join touroperator t on t.CompanyID = ch.CompanyID and t.TOID = ch.TOID;
 
 create or replace view vwhandlingclient as
-  select ch.CompanyID, ch.ClientHeaderID, ch.ClientHandlingNo, ch.BookingDate, ch.BookingRefNo, ch.Remarks, ch.UserID,
-         ch.Cancelled, ch.TicketHandling, t.TOName, cd.ClientDetailID, cd.PaxName as Name, cd.PaxNo,
-         r.Name as ResortName, rc.RoomCategoryCode, rt.RoomDescription, mp.MealCode, cd.NoOfRooms,
-         cd.NoOfAdult, cd.NoOfChild, cd.NoOfInfant, cd.ArrivalDate as ArrDate, cd.DepDate,
-         af.ArrFltNo as ArrFlightNo, df.DepFltNo as DepFlightNo, ar.Name as ArrResortName, dr.Name as DepResortName,
-         att.TransferDescription as ArrTransfer, dtt.TransferDescription as DepTransfer
+  -- 025's frmView reads this view by position as well as by name: 2 BookingDate, 4 UserID, 5 Remarks,
+  -- 6 ClientHandlingNo, 19 TOName, 23 Name (pax), 26 ArrDate, 27 DepDate, 37 and 41 the nationality.
+  select ch.CompanyID, ch.ClientHeaderID, ch.BookingDate, ch.TOID, ch.UserID, ch.Remarks, ch.ClientHandlingNo,
+         ch.BookingRefNo, ch.Cancelled, ch.TicketHandling, ch.InvoiceChk, cd.ClientDetailID, cd.ResortID,
+         r.Name as ResortName, r.ResortCode, rc.RoomCategoryCode, rt.RoomDescription, mp.MealCode, t.TOCode, t.TOName,
+         cd.NoOfRooms, cd.NoOfAdult, cd.NoOfChild, cd.PaxName as Name, cd.PaxNo, cd.NoOfInfant,
+         cd.ArrivalDate as ArrDate, cd.DepDate, af.ArrFltNo as ArrFlightNo, df.DepFltNo as DepFlightNo,
+         ar.Name as ArrResortName, dr.Name as DepResortName, att.TransferDescription as ArrTransfer,
+         dtt.TransferDescription as DepTransfer, cd.Status, cd.ConfirmedDate, cd.CountryID, c.Nationality,
+         c.CountryName, cd.ArrivalFlightID, cd.DepFlightID, c.Nationality as PaxNationality
   from clientheader ch
   join clientdetails cd on cd.CompanyID = ch.CompanyID and cd.ClientHeaderID = ch.ClientHeaderID
   left join touroperator t on t.CompanyID = ch.CompanyID and t.TOID = ch.TOID
@@ -50,7 +54,8 @@ create or replace view vwhandlingclient as
   left join resort ar on ar.CompanyID = cd.CompanyID and ar.ResortID = cd.ArrResortID
   left join resort dr on dr.CompanyID = cd.CompanyID and dr.ResortID = cd.DepResortID
   left join transfertype att on att.CompanyID = cd.CompanyID and att.TransferTypeID = cd.ArrivalTransferID
-  left join transfertype dtt on dtt.CompanyID = cd.CompanyID and dtt.TransferTypeID = cd.DepTransferID;
+  left join transfertype dtt on dtt.CompanyID = cd.CompanyID and dtt.TransferTypeID = cd.DepTransferID
+  left join country c on c.CompanyID = cd.CompanyID and c.CountryID = cd.CountryID;
 
 create or replace view vwbookings as
   select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortRequestNo, rh.ReservationDate, r.Name as ResortName,

@@ -17,7 +17,7 @@ Partial Friend Class frmClientHandling
 	''' Shows the tour-operator hint in the first status-bar panel while the combo has focus. Leave
 	''' clears it again.
 	''' </summary>
-	Private Sub cmbTOName_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmbTOName_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbTOName1.Enter
         Try
             StatusBar.Panels(0).Text = "Select Tour Operator"
         Catch ex As Exception
@@ -55,7 +55,7 @@ Partial Friend Class frmClientHandling
         End Try
     End Sub
 
-    Private Sub cmbTOName_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbTOName_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbTOName1.Leave
         Try
             StatusBar.Panels(0).Text = ""
         Catch ex As Exception
