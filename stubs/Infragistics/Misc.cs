@@ -7,10 +7,10 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.Misc
 {
-    public enum GroupBoxViewStyle { Default, Office2000, Office2003, OfficeXP, XP, Visio, VisualStudio2005, Office2007 }
-    public enum GroupBoxBorderStyle { Default, None, Rectangular3D, RectangularSolid, RectangularInset, RectangularDotted, RectangularDashed, RectangularSolidDouble, Rounded, HeaderDouble, HeaderSolid, UltraFlat }
-    public enum GroupBoxCaptionAlignment { Default, Near, Center, Far }
-    public enum GroupBoxExpansionIndicator { Default, None, Near, Far }
+    public enum GroupBoxViewStyle { Default, Office2003, XP, Visio }
+    public enum GroupBoxBorderStyle { Default, RectangularSolid, UltraFlat }
+    public enum GroupBoxCaptionAlignment { Default, Near }
+    public enum GroupBoxExpansionIndicator { Default, Near }
 
     public class UltraButton : Button, ISupportInitialize
     {
@@ -33,10 +33,9 @@ namespace Infragistics.Win.Misc
     public class UltraGroupBox : GroupBox, ISupportInitialize
     {
         public GroupBoxViewStyle ViewStyle { get; set; }
-        public new GroupBoxBorderStyle BorderStyle { get; set; }
+        public GroupBoxBorderStyle BorderStyle { get; set; }
         public Infragistics.Win.Appearance Appearance { get; set; } = new Infragistics.Win.Appearance();
         public Infragistics.Win.Appearance ContentAreaAppearance { get; set; } = new Infragistics.Win.Appearance();
-        public Infragistics.Win.Appearance HeaderAppearance { get; set; } = new Infragistics.Win.Appearance();
         public GroupBoxCaptionAlignment CaptionAlignment { get; set; }
         public bool SupportThemes { get; set; } = true;
         public void BeginInit() { }
@@ -52,7 +51,7 @@ namespace Infragistics.Win.Misc
     /// <summary>A group box with a caption band that collapses it to the band and expands it to ExpandedSize.</summary>
     public class UltraExpandableGroupBox : Panel, ISupportInitialize
     {
-        private bool expanded = true;
+        private bool expanded = true, initializing;
         private Size expandedSize;
 
         public UltraExpandableGroupBox()
@@ -70,13 +69,13 @@ namespace Infragistics.Win.Misc
         public GroupBoxExpansionIndicator ExpansionIndicator { get; set; }
         public Infragistics.Win.Appearance Appearance { get; set; } = new Infragistics.Win.Appearance();
         public Infragistics.Win.Appearance ContentAreaAppearance { get; set; } = new Infragistics.Win.Appearance();
-        public Infragistics.Win.Appearance HeaderAppearance { get; set; } = new Infragistics.Win.Appearance();
         public bool SupportThemes { get; set; } = true;
 
         [Browsable(true), EditorBrowsable(EditorBrowsableState.Always)]
-        public override string Text { get { return base.Text; } set { base.Text = value; Invalidate(); } }
+        public override string Text { get { return base.Text; } set { base.Text = value; Padding = new Padding(3, HeaderHeight, 3, 3); Invalidate(); } }
 
-        private int HeaderHeight { get { return Font.Height + 8; } }
+        /// <summary>The caption band; a box without caption has none (and its content starts at the top).</summary>
+        private int HeaderHeight { get { return string.IsNullOrEmpty(Text) ? 0 : Font.Height + 3; } }
 
         public Size ExpandedSize
         {
@@ -91,14 +90,14 @@ namespace Infragistics.Win.Misc
             {
                 if (value == expanded) return;
                 var ce = new CancelEventArgs();
-                ExpandedStateChanging?.Invoke(this, ce);
+                if (!initializing) ExpandedStateChanging?.Invoke(this, ce);
                 if (ce.Cancel) return;
                 if (!value) expandedSize = Size;
                 expanded = value;
                 foreach (Control c in Controls) c.Visible = value;
-                Size = value ? ExpandedSize : new Size(Width, HeaderHeight);
+                Size = value ? ExpandedSize : new Size(Width, Math.Max(HeaderHeight, 4));
                 Invalidate();
-                ExpandedStateChanged?.Invoke(this, EventArgs.Empty);
+                if (!initializing) ExpandedStateChanged?.Invoke(this, EventArgs.Empty);
             }
         }
 
@@ -130,6 +129,7 @@ namespace Infragistics.Win.Misc
         {
             base.OnPaint(e);
             var g = e.Graphics;
+            if (HeaderHeight == 0) { g.DrawRectangle(SystemPens.ControlDark, 0, 0, Width - 1, Height - 1); return; }
             var head = new Rectangle(0, 0, Width - 1, HeaderHeight - 1);
             using (var b = new SolidBrush(SystemColors.ControlLight)) g.FillRectangle(b, head);
             g.DrawRectangle(SystemPens.ControlDark, head);
@@ -144,7 +144,8 @@ namespace Infragistics.Win.Misc
                 TextFormatFlags.VerticalCenter | TextFormatFlags.Left | TextFormatFlags.EndEllipsis);
         }
 
-        public void BeginInit() { }
-        public void EndInit() { }
+        /// <summary>No expansion events while the designer sets the box up.</summary>
+        public void BeginInit() { initializing = true; }
+        public void EndInit() { initializing = false; }
     }
 }

@@ -11,13 +11,13 @@ using Infragistics.UltraChart.Shared.Styles;
 
 namespace Infragistics.UltraChart.Shared.Styles
 {
-    public enum ChartType { ColumnChart, BarChart, AreaChart, LineChart, PieChart, StackBarChart, StackColumnChart, DoughnutChart, DoughnutChart3D, PieChart3D, ColumnChart3D }
-    public enum TextOrientation { Horizontal, VerticalLeftFacing, VerticalRightFacing, Custom }
-    public enum LineDrawStyle { Solid, Dash, Dot, DashDot, DashDotDot }
-    public enum AxisLabelLayoutBehaviors { None, Auto, UseCollection }
-    public enum AxisTickStyle { Percentage, DataInterval, Smart }
-    public enum ColorModels { LinearRange, CustomLinear, CustomRandom, CustomSkin, Office2007Style, PureRandom, Grayscale }
-    public enum PaintElementType { None, SolidFill, Gradient, Hatch, Image, CustomBrush }
+    public enum ChartType { ColumnChart, LineChart, StackBarChart, DoughnutChart3D }
+    public enum TextOrientation { Horizontal, VerticalLeftFacing, Custom }
+    public enum LineDrawStyle { Solid, Dot }
+    public enum AxisLabelLayoutBehaviors { None, Auto }
+    public enum AxisTickStyle { Percentage, Smart }
+    public enum ColorModels { LinearRange, CustomLinear }
+    public enum PaintElementType { None, SolidFill }
 }
 
 namespace Infragistics.UltraChart.Resources.Appearance
@@ -147,8 +147,8 @@ namespace Infragistics.Win.UltraWinChart
 {
     /// <summary>
     /// A chart of the bound table: the first text column labels the rows, each number column is a series
-    /// (SwapRowsAndColumns exchanges the two). Column, bar and stacked types draw bars, LineChart lines,
-    /// pie and doughnut types a pie of the row totals.
+    /// (SwapRowsAndColumns exchanges the two). ColumnChart draws columns, StackBarChart stacked bars,
+    /// LineChart lines, DoughnutChart3D a (flat) doughnut of the row totals.
     /// </summary>
     public class UltraChart : Control, ISupportInitialize
     {
@@ -264,7 +264,7 @@ namespace Infragistics.Win.UltraWinChart
 
         private bool IsPie
         {
-            get { return chartType == ChartType.PieChart || chartType == ChartType.PieChart3D || chartType == ChartType.DoughnutChart || chartType == ChartType.DoughnutChart3D; }
+            get { return chartType == ChartType.DoughnutChart3D; }
         }
 
         private void DrawPie(Graphics g, Rectangle area, int rows, int cols)
@@ -286,17 +286,14 @@ namespace Infragistics.Win.UltraWinChart
                 using (var b = new SolidBrush(Palette[r % Palette.Length])) g.FillRectangle(b, pie.Right + 10, y + 3, 10, 10);
                 TextRenderer.DrawText(g, categories[r] + " (" + totals[r] + ")", Font, new Rectangle(pie.Right + 24, y, area.Right - pie.Right - 24, 16), ForeColor, TextFormatFlags.EndEllipsis);
             }
-            if (chartType == ChartType.DoughnutChart || chartType == ChartType.DoughnutChart3D)
-            {
-                var hole = pie; hole.Inflate(-d / 4, -d / 4);
-                using (var b = new SolidBrush(BackColor)) g.FillEllipse(b, hole);
-            }
+            var hole = pie; hole.Inflate(-d / 4, -d / 4);
+            using (var b = new SolidBrush(BackColor)) g.FillEllipse(b, hole);
         }
 
         private void DrawSeries(Graphics g, Rectangle area, int rows, int cols)
         {
-            bool stacked = chartType == ChartType.StackBarChart || chartType == ChartType.StackColumnChart;
-            bool horizontal = chartType == ChartType.BarChart || chartType == ChartType.StackBarChart;
+            bool stacked = chartType == ChartType.StackBarChart;
+            bool horizontal = stacked;
             double max = 0;
             for (int r = 0; r < rows; r++)
             {
@@ -321,7 +318,7 @@ namespace Infragistics.Win.UltraWinChart
                     using (var b = new SolidBrush(Palette[c % Palette.Length]))
                     using (var pen = new Pen(Palette[c % Palette.Length], 2))
                     {
-                        if (chartType == ChartType.LineChart || chartType == ChartType.AreaChart)
+                        if (chartType == ChartType.LineChart)
                         {
                             var p = new PointF((float)(plot.X + slot * (r + 0.5)), (float)(plot.Bottom - plot.Height * v / max));
                             if (r > 0) g.DrawLine(pen, prev[c], p);

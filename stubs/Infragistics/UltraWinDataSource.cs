@@ -33,6 +33,7 @@ namespace Infragistics.Win.UltraWinDataSource
         public DefaultableBoolean AllowAdd { get; set; }
         public DefaultableBoolean AllowDelete { get; set; }
         public DefaultableBoolean ReadOnly { get; set; }
+        public object Tag { get; set; }
     }
 
     public class UltraDataColumnsCollection : IEnumerable

@@ -8,13 +8,12 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinDock
 {
-    public enum DockedLocation { Floating, DockedLeft, DockedRight, DockedTop, DockedBottom }
-    public enum WindowStyle { Standard, VisualStudio2005, Office2003, Office2007, VisualStudio2008 }
+    public enum DockedLocation { DockedLeft, DockedRight, DockedTop, DockedBottom }
+    public enum WindowStyle { Default }
 
     public class PaneSettings
     {
         public Infragistics.Win.DefaultableBoolean AllowPin { get; set; }
-        public Infragistics.Win.DefaultableBoolean AllowClose { get; set; }
     }
 
     public abstract class DockablePaneBase
@@ -180,8 +179,9 @@ namespace Infragistics.Win.UltraWinDock
                     window.Caption.Text = pane.Text;
                     if (!window.Controls.Contains(window.Caption))
                     {
-                        var pin = new Button { Text = "\u2022", Dock = DockStyle.Right, Width = 20, FlatStyle = FlatStyle.Flat };
+                        var pin = new Button { Text = "Pin", Dock = DockStyle.Right, Width = 32, FlatStyle = FlatStyle.Flat, BackColor = SystemColors.Control, ForeColor = SystemColors.ControlText };
                         pin.Click += (s, e) => pane.Pinned = !pane.Pinned;
+                        pin.Visible = pane.Settings.AllowPin != Infragistics.Win.DefaultableBoolean.False;
                         window.Caption.Controls.Add(pin);
                         window.Controls.Add(window.Caption);
                     }
@@ -190,6 +190,8 @@ namespace Infragistics.Win.UltraWinDock
                     window.Dock = DockStyle.Fill;
                 }
             arranged = true;
+            // the fly-out shows only while an unpinned pane's tab is clicked
+            foreach (var c in parts) if (c is AutoHideControl) c.Visible = false;
             foreach (var pane in sideOf.Keys) Update(pane);
             // docking areas left without a window take no room
             foreach (var c in parts) if (c is WindowDockingArea && !HasWindow(c)) c.Visible = false;
@@ -214,20 +216,28 @@ namespace Infragistics.Win.UltraWinDock
 
             if (pane.Pinned)
             {
-                if (tab != null) { tab.Parent?.Controls.Remove(tab); tabsOf.Remove(pane); }
+                if (tab != null)
+                {
+                    var strip = tab.Parent;
+                    strip?.Controls.Remove(tab);
+                    tabsOf.Remove(pane);
+                    if (strip != null && strip.Controls.Count == 0) { if (vertical) strip.Width = 0; else strip.Height = 0; }
+                }
                 var area = window.Parent as WindowDockingArea;
                 if (area == null)
                 {
                     var fly = window.Parent as AutoHideControl;
                     if (fly != null) fly.Visible = false;
-                    area = Find<WindowDockingArea>(a => a.Dock == side && !HasWindow(a));
+                    int w = pane.FlyoutSize.Width > 0 ? pane.FlyoutSize.Width : window.Width;
+                    int h = pane.FlyoutSize.Height > 0 ? pane.FlyoutSize.Height : window.Height;
+                    area = Find<WindowDockingArea>(x => x.Dock == side && !HasWindow(x));
                     if (area == null)
                     {
                         area = new WindowDockingArea { Dock = side };
                         area.Owner = this;
-                        if (vertical) area.Width = window.Width + 5; else area.Height = window.Height + 5;
                         host?.Controls.Add(area);
                     }
+                    if (vertical) area.Width = w + 4; else area.Height = h + 4;
                     area.Controls.Add(window);
                 }
                 area.Visible = !pane.Closed;
@@ -248,6 +258,7 @@ namespace Infragistics.Win.UltraWinDock
                 tab.Click += (s, e) => ToggleFlyout(pane, flyout, tabs, side);
                 tabsOf[pane] = tab;
                 tabs.Controls.Add(tab);
+                flyout.Visible = false;
             }
             if (vertical && tabs.Width < 21) tabs.Width = 21;
             if (!vertical && tabs.Height < 21) tabs.Height = 21;

@@ -8,10 +8,10 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinExplorerBar
 {
-    public enum UltraExplorerBarStyle { ExplorerBar, Listbar, OutlookNavigationPane, Toolbox, VisualStudio2005Toolbox }
-    public enum UltraExplorerBarViewStyle { Default, Standard, XP, Office2000, Office2003, Office2007, VisualStudio2005 }
-    public enum GroupStyle { Default, LargeImages, SmallImages, LargeImagesWithText, SmallImagesWithText, ControlContainer = 6 }
-    public enum AnimationSpeed { Default, None, Slow, Medium, Fast }
+    public enum UltraExplorerBarStyle { ExplorerBar, OutlookNavigationPane }
+    public enum UltraExplorerBarViewStyle { Default, Office2003 }
+    public enum GroupStyle { Default, SmallImagesWithText, ControlContainer = 6 }
+    public enum AnimationSpeed { Default, Medium }
 
     public class ItemEventArgs : EventArgs
     {
@@ -57,7 +57,6 @@ namespace Infragistics.Win.UltraWinExplorerBar
         public UltraExplorerBarItem(string key, string text) { Key = key; Text = text; }
         public string Key { get; set; } = "";
         public string Text { get; set; } = "";
-        public object Tag { get; set; }
         public ItemSettings Settings { get; } = new ItemSettings();
         public UltraExplorerBarGroup Group { get { return OwnerGroup; } }
         internal LinkLabel Link;
@@ -79,20 +78,20 @@ namespace Infragistics.Win.UltraWinExplorerBar
         {
             get
             {
-                foreach (UltraExplorerBarItem i in List) if (i.Key == key) return i;
+                foreach (UltraExplorerBarItem i in List) if (string.Equals(i.Key, key, StringComparison.OrdinalIgnoreCase)) return i;
                 throw new ArgumentException("No item with key " + key);
             }
         }
-        public bool Exists(string key) { foreach (UltraExplorerBarItem i in List) if (i.Key == key) return true; return false; }
+
+        private bool Contains(string key) { foreach (UltraExplorerBarItem i in List) if (string.Equals(i.Key, key, StringComparison.OrdinalIgnoreCase)) return true; return false; }
 
         public UltraExplorerBarItem Add(string key, string text)
         {
-            if (!string.IsNullOrEmpty(key) && Exists(key)) throw new ArgumentException("Key already exists: " + key);
+            if (!string.IsNullOrEmpty(key) && Contains(key)) throw new ArgumentException("Key already exists: " + key);
             var it = new UltraExplorerBarItem(key, text);
             List.Add(it);
             return it;
         }
-        public UltraExplorerBarItem Add(string key) { return Add(key, key); }
 
         protected override void OnInsertComplete(int index, object value) { ((UltraExplorerBarItem)value).OwnerGroup = group; group.Changed(); }
         protected override void OnRemoveComplete(int index, object value) { group.Changed(); }
@@ -105,7 +104,7 @@ namespace Infragistics.Win.UltraWinExplorerBar
         internal readonly Button Header = new Button { FlatStyle = FlatStyle.Flat, TextAlign = ContentAlignment.MiddleLeft, Height = 24 };
         internal FlowLayoutPanel ItemPanel;
         private UltraExplorerBarContainerControl container;
-        private bool expanded = true, visible = true;
+        private bool expanded = true;
         internal int ContainerHeight;
 
         public UltraExplorerBarGroup()
@@ -120,7 +119,6 @@ namespace Infragistics.Win.UltraWinExplorerBar
         public UltraExplorerBarItemsCollection Items { get; }
         public GroupSettings Settings { get; } = new GroupSettings();
         public ItemSettings ItemSettings { get; } = new ItemSettings();
-        public int Index { get { return Bar == null ? -1 : Bar.Groups.IndexOf(this); } }
 
         public UltraExplorerBarContainerControl Container
         {
@@ -129,12 +127,6 @@ namespace Infragistics.Win.UltraWinExplorerBar
         }
 
         public bool Expanded { get { return expanded; } set { expanded = value; Bar?.PerformLayout(); } }
-        public bool Visible { get { return visible; } set { visible = value; Bar?.PerformLayout(); } }
-        public bool Selected
-        {
-            get { return Bar != null && Bar.SelectedGroup == this; }
-            set { if (value && Bar != null) Bar.SelectedGroup = this; }
-        }
 
         internal Control Content
         {
@@ -198,21 +190,21 @@ namespace Infragistics.Win.UltraWinExplorerBar
         {
             get
             {
-                foreach (UltraExplorerBarGroup g in List) if (g.Key == key) return g;
+                foreach (UltraExplorerBarGroup g in List) if (string.Equals(g.Key, key, StringComparison.OrdinalIgnoreCase)) return g;
                 throw new ArgumentException("No group with key " + key);
             }
         }
-        public bool Exists(string key) { foreach (UltraExplorerBarGroup g in List) if (g.Key == key) return true; return false; }
         public int IndexOf(UltraExplorerBarGroup g) { return List.IndexOf(g); }
+
+        private bool Contains(string key) { foreach (UltraExplorerBarGroup g in List) if (string.Equals(g.Key, key, StringComparison.OrdinalIgnoreCase)) return true; return false; }
 
         public UltraExplorerBarGroup Add(string key, string text)
         {
-            if (!string.IsNullOrEmpty(key) && Exists(key)) throw new ArgumentException("Key already exists: " + key);
+            if (!string.IsNullOrEmpty(key) && Contains(key)) throw new ArgumentException("Key already exists: " + key);
             var g = new UltraExplorerBarGroup(key) { Text = text };
             List.Add(g);
             return g;
         }
-        public UltraExplorerBarGroup Add(string key) { return Add(key, key); }
         public void AddRange(UltraExplorerBarGroup[] groups) { foreach (var g in groups) List.Add(g); }
 
         protected override void OnInsertComplete(int index, object value) { bar.Attach((UltraExplorerBarGroup)value); }
@@ -249,13 +241,13 @@ namespace Infragistics.Win.UltraWinExplorerBar
         public bool ShowDefaultContextMenu { get; set; }
         public Infragistics.Win.DefaultableBoolean AcceptsFocus { get; set; }
 
-        public UltraExplorerBarGroup SelectedGroup
+        internal UltraExplorerBarGroup SelectedGroup
         {
             get { return selectedGroup; }
             set { selectedGroup = value; PerformLayout(); }
         }
 
-        private bool IsPane { get { return style == UltraExplorerBarStyle.OutlookNavigationPane || style == UltraExplorerBarStyle.Listbar; } }
+        private bool IsPane { get { return style == UltraExplorerBarStyle.OutlookNavigationPane; } }
 
         internal void Attach(UltraExplorerBarGroup g)
         {
@@ -290,15 +282,13 @@ namespace Infragistics.Win.UltraWinExplorerBar
             base.OnLayout(levent);
             if (Groups == null) return;
             int w = ClientSize.Width, headers = 0;
-            foreach (UltraExplorerBarGroup g in Groups) if (g.Visible) headers += g.Header.Height;
+            foreach (UltraExplorerBarGroup g in Groups) headers += g.Header.Height;
             int y = AutoScrollPosition.Y;
             foreach (UltraExplorerBarGroup g in Groups)
             {
                 var content = g.Content;
                 if (content.Parent != this) Controls.Add(content);
                 g.ShowImages();
-                g.Header.Visible = g.Visible;
-                if (!g.Visible) { content.Visible = false; continue; }
                 g.Header.SetBounds(0, y, w, g.Header.Height);
                 y += g.Header.Height;
                 bool show = IsPane ? g == selectedGroup : g.Expanded;

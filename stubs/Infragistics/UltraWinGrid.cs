@@ -229,8 +229,6 @@ namespace Infragistics.Win.UltraWinGrid
         public void ResetDisplayLayout() { Band0.Reset(); }
         public void BeginUpdate() { }
         public void EndUpdate() { EnsureDisplay(); }
-        public void Print() { }
-        public void PrintPreview() { }
         public void BeginInit() { initializing = true; }
         public void EndInit() { initializing = false; LayoutChanged(); }
         public override void Refresh() { RefreshRows(false); base.Refresh(); }
@@ -404,7 +402,9 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
         void ApplyPending() { pending = false; if (!IsDisposed) { Sync(); RefreshDisplay(); } }
-        void EnsureDisplay() { Sync(); if (layoutDirty || dgv.RowCount != visibleRows.Count) RefreshDisplay(); }
+        void EnsureDisplay() { Sync(); if (layoutDirty || dgv.RowCount != ShownRowCount) RefreshDisplay(); }
+        /// <summary>Rows the DataGridView shows (none while it has no columns: it would add a column of its own).</summary>
+        int ShownRowCount { get { return dgv.ColumnCount > 0 ? visibleRows.Count : 0; } }
         protected override void OnHandleCreated(EventArgs e) { base.OnHandleCreated(e); Sync(); RefreshDisplay(); }
 
         internal int ListIndexOf(UltraGridRow r)
@@ -438,14 +438,13 @@ namespace Infragistics.Win.UltraWinGrid
             }
             object v;
             if (row.unbound.TryGetValue(col, out v)) return v;
-            return col.DefaultCellValue ?? DBNull.Value;
+            return col.DefaultCellValue;
         }
 
         /// <summary>Writes a cell's value into the bound row (or the row's unbound store), between BeforeCellUpdate and AfterCellUpdate.</summary>
         internal void SetCellValue(UltraGridCell cell, object value, bool fromUser)
         {
             var col = cell.Column;
-            if (value == null) value = DBNull.Value;
             bool outer = updatingCell == null;
             if (outer && BeforeCellUpdate != null)
             {
@@ -462,7 +461,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (col.dataColumn != null && cell.Row.dataRow != null)
             {
                 var dc = col.dataColumn;
-                object v = value;
+                object v = value ?? DBNull.Value;
                 if (!(v is DBNull) && v.GetType() != dc.DataType)
                 {
                     if (v is string && ((string)v).Length == 0 && dc.DataType != typeof(string)) v = DBNull.Value;
@@ -477,7 +476,7 @@ namespace Infragistics.Win.UltraWinGrid
             else
             {
                 object v = value;
-                if (col.dataType != null && !(v is DBNull) && v.GetType() != col.dataType)
+                if (col.dataType != null && v != null && !(v is DBNull) && v.GetType() != col.dataType)
                 {
                     if (v is string && ((string)v).Length == 0 && col.dataType != typeof(string)) v = DBNull.Value;
                     else { try { v = Convert.ChangeType(v, col.dataType, CultureInfo.CurrentCulture); } catch (Exception) { } }
@@ -512,6 +511,16 @@ namespace Infragistics.Win.UltraWinGrid
                 return d.TimeOfDay == TimeSpan.Zero ? d.ToString("d", CultureInfo.CurrentCulture) : d.ToString(CultureInfo.CurrentCulture);
             }
             return Convert.ToString(v, CultureInfo.CurrentCulture);
+        }
+
+        /// <summary>True when the DataGridView gives back what the cell already holds (it commits unchanged cells too).</summary>
+        static bool SameValue(object old, object v, DataGridViewColumn gc)
+        {
+            bool on = old == null || old is DBNull, vn = v == null || v is DBNull || (v is string && ((string)v).Length == 0);
+            if (on || vn) return on && vn;
+            if (gc is DataGridViewCheckBoxColumn) return AsBool(old) == AsBool(v);
+            if (gc is DataGridViewComboBoxColumn) return false;
+            return Equals(old, v);
         }
 
         static bool AsBool(object v)
@@ -706,10 +715,10 @@ namespace Infragistics.Win.UltraWinGrid
                 if (layoutDirty) RebuildColumns();
                 var keepRow = activeRow; var keepCol = activeColumn;
                 var sel = allRows.Where(r => r.selected).ToList();
-                if (dgv.RowCount != visibleRows.Count)
+                if (dgv.RowCount != ShownRowCount)
                 {
                     if (dgv.IsCurrentCellInEditMode) { try { dgv.EndEdit(); } catch (Exception) { } }
-                    dgv.RowCount = visibleRows.Count;
+                    dgv.RowCount = ShownRowCount;
                 }
                 selectionSyncing = true;
                 try
@@ -778,8 +787,15 @@ namespace Infragistics.Win.UltraWinGrid
         {
             var o = layout.Override;
             if (o.AllowUpdate == DefaultableBoolean.False) return true;
-            if (o.CellClickAction == CellClickAction.RowSelect || o.CellClickAction == CellClickAction.CellSelect) return true;
             return c.CellActivation != Activation.AllowEdit || (c.dataColumn != null && c.dataColumn.ReadOnly);
+        }
+
+        /// <summary>Whether the user may edit the cell: the layout, column, row and cell activations together.</summary>
+        bool CanEdit(UltraGridCell cell)
+        {
+            if (layout.Override.AllowUpdate == DefaultableBoolean.False) return false;
+            if (cell.IgnoreRowColActivation) return cell.Activation == Activation.AllowEdit;
+            return !ColumnReadOnly(cell.Column) && cell.Row.Activation == Activation.AllowEdit && cell.Activation == Activation.AllowEdit;
         }
 
         static bool IsCheckColumn(UltraGridColumn c)
@@ -793,7 +809,6 @@ namespace Infragistics.Win.UltraWinGrid
             layoutDirty = false;
             var o = layout.Override;
             if (dgv.IsCurrentCellInEditMode) { try { dgv.EndEdit(); } catch (Exception) { } }
-            int rowCount = dgv.RowCount;
             shownColumns = Band0.Columns.List.ToList();
             dgv.RowCount = 0;
             dgv.Columns.Clear();
@@ -829,7 +844,7 @@ namespace Infragistics.Win.UltraWinGrid
                 var ca = c.CellAppearanceOrNull;
                 if (ca != null && ca.TextHAlign != HAlign.Default) gc.DefaultCellStyle.Alignment = Align(ca.TextHAlign);
                 if (c.Header.HasAppearance && c.Header.Appearance.TextHAlign != HAlign.Default) gc.HeaderCell.Style.Alignment = Align(c.Header.Appearance.TextHAlign);
-                gc.ReadOnly = ColumnReadOnly(c);
+                gc.ReadOnly = o.CellClickAction == CellClickAction.RowSelect || o.CellClickAction == CellClickAction.CellSelect;
                 gc.SortMode = sortable ? DataGridViewColumnSortMode.Programmatic : DataGridViewColumnSortMode.NotSortable;
                 gc.MinimumWidth = Math.Max(2, c.MinWidth);
                 gc.Width = Math.Max(gc.MinimumWidth, c.Width);
@@ -862,7 +877,6 @@ namespace Infragistics.Win.UltraWinGrid
             var la = layout.Appearance;
             if (la != null && !la.BackColor.IsEmpty && la.BackColor.A == 255) dgv.BackgroundColor = la.BackColor;
             captionLabel.Visible = layout.CaptionVisible != DefaultableBoolean.False && !string.IsNullOrEmpty(Text) && layout.CaptionVisible == DefaultableBoolean.True;
-            dgv.RowCount = rowCount;
         }
 
         static DataGridViewContentAlignment Align(HAlign h)
@@ -906,6 +920,7 @@ namespace Infragistics.Win.UltraWinGrid
                 if (cell == null) return;
                 object v = e.Value;
                 var gc = dgv.Columns[e.ColumnIndex];
+                if (SameValue(GetCellValue(cell.Row, cell.Column), v, gc)) return;
                 if (gc is DataGridViewComboBoxColumn)
                 {
                     string text = Convert.ToString(v);
@@ -982,6 +997,15 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.CellContentClick += (s, e) =>
             {
                 var cell = CellAt(e.RowIndex, e.ColumnIndex);
+                // A check box click is committed at once (as the grid's check box cells do), then CellChange follows.
+                if (cell != null && dgv.Columns[e.ColumnIndex] is DataGridViewCheckBoxColumn && IsHandleCreated)
+                    BeginInvoke(new MethodInvoker(() =>
+                    {
+                        if (!dgv.IsCurrentCellInEditMode || dgv.CurrentCell == null || dgv.CurrentCell.RowIndex != e.RowIndex || dgv.CurrentCell.ColumnIndex != e.ColumnIndex) return;
+                        object before = GetCellValue(cell.Row, cell.Column);
+                        dgv.EndEdit();
+                        if (!Equals(before, GetCellValue(cell.Row, cell.Column)) && CellChange != null) CellChange(this, new CellEventArgs(cell));
+                    }));
                 if (cell != null && dgv.Columns[e.ColumnIndex] is DataGridViewButtonColumn && ClickCellButton != null)
                     ClickCellButton(this, new CellEventArgs(cell));
             };
@@ -1001,6 +1025,8 @@ namespace Infragistics.Win.UltraWinGrid
             };
             dgv.CellBeginEdit += (s, e) =>
             {
+                var bc = CellAt(e.RowIndex, e.ColumnIndex);
+                if (bc == null || !CanEdit(bc)) { e.Cancel = true; return; }
                 if (BeforeEnterEditMode != null)
                 {
                     var ce = new CancelEventArgs();
@@ -1020,6 +1046,7 @@ namespace Infragistics.Win.UltraWinGrid
                         var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
                         if (cell != null && CellChange != null) CellChange(this, new CellEventArgs(cell));
                     };
+                    // Keys typed into the cell editor reach the grid's key events (the editor does not pass them on itself).
                     ctl.KeyDown += (s2, e2) => OnKeyDown(e2);
                     ctl.KeyPress += (s2, e2) => OnKeyPress(e2);
                     ctl.KeyUp += (s2, e2) => OnKeyUp(e2);

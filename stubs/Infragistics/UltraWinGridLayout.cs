@@ -5,6 +5,7 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Globalization;
+using System.Linq;
 using System.Text.RegularExpressions;
 
 namespace Infragistics.Win.UltraWinGrid
@@ -97,6 +98,11 @@ namespace Infragistics.Win.UltraWinGrid
         public Appearance RowSelectorAppearance { get; set; }
         public Appearance SelectedRowAppearance { get; set; }
         public Appearance TemplateAddRowAppearance { get; set; }
+        public Appearance SelectedCellAppearance { get; set; }
+        public Appearance MergedCellAppearance { get; set; }
+        public SummaryDisplayAreas SummaryDisplayArea { get; set; }
+        public FixedRowSortOrder FixedRowSortOrder { get; set; }
+        public RowSelectorNumberStyle RowSelectorNumberStyle { get; set; }
     }
 
     public class GroupByBox
@@ -279,6 +285,8 @@ namespace Infragistics.Win.UltraWinGrid
         public void AddRange(object[] columns)
         {
             foreach (UltraGridColumn c in columns) if (Find(c.Key) == null) Attach(c);
+            foreach (UltraGridColumn c in columns)
+                if (c.sortIndicator0 == SortIndicator.Ascending || c.sortIndicator0 == SortIndicator.Descending) c.SortIndicator = c.sortIndicator0;
             band.Changed();
         }
         public void Remove(UltraGridColumn column) { list.Remove(column); Reindex(); band.Changed(); }
@@ -308,6 +316,7 @@ namespace Infragistics.Win.UltraWinGrid
             foreach (var c in old)
                 if (c.unbound || c.designerUnbound) { c.unbound = true; c.dataColumn = null; list.Add(c); }
             Reindex();
+            foreach (var c in band.SortedColumns.Cast<UltraGridColumn>().Where(x => !list.Contains(x)).ToList()) band.SortedColumns.Remove(c);
         }
         internal void ResetAll()
         {
@@ -337,7 +346,13 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridColumn(string key) { Key = key; header.column = this; }
         /// <summary>An unbound column of the designer's band layout.</summary>
         public UltraGridColumn(string key, int visiblePosition) : this(key) { designerUnbound = true; unbound = true; }
-        public UltraGridColumn(string key, int visiblePosition, object valueList, string valueListKey) : this(key, visiblePosition) { this.valueList = valueList; }
+        /// <summary>A designer column with its sorting (a negative position marks a bound column).</summary>
+        public UltraGridColumn(string key, int visiblePosition, object valueList, int sortedIndex, SortIndicator sortIndicator, bool hidden) : this(key)
+        {
+            designerUnbound = unbound = visiblePosition >= 0;
+            this.valueList = valueList; sortIndicator0 = sortIndicator; this.hidden = hidden;
+        }
+        internal SortIndicator sortIndicator0;
 
         public string Key { get; set; }
         public int Index { get { return index; } }

@@ -122,6 +122,8 @@ namespace Infragistics.Win.UltraWinGrid
         public object Tag { get; set; }
         public string ToolTipText { get; set; }
         public Activation Activation { get; set; }
+        /// <summary>The cell's own Activation decides, whatever its row and column allow.</summary>
+        public bool IgnoreRowColActivation { get; set; }
         public object ValueList { get { return column.ValueList; } set { column.ValueList = value; } }
         public bool Hidden { get; set; }
         public bool DataChanged { get; internal set; }

@@ -32,6 +32,9 @@ namespace Infragistics.Win.UltraWinGrid
     public enum ErrorType { Generic, Data, MultiCellOperation, Printing, Export, Mask }
     public enum GroupBySummaryDisplayStyle { Default, Text, SummaryCells, SummaryCellsAlwaysBelowDescription }
     public enum CellDisplayStyle { Default, FormattedText, PlainText, FullEditorDisplay }
+    [Flags] public enum SummaryDisplayAreas { Default = 0, None = 1, Top = 2, TopFixed = 4, Bottom = 8, BottomFixed = 16, GroupByRowsFooter = 32, InGroupByRows = 64, HideDataRowFooters = 128, RootRowsFootersOnly = 256 }
+    public enum FixedRowSortOrder { Default, Sorted, FixOrder }
+    public enum RowSelectorNumberStyle { Default, None, VisibleIndex, RowIndex, ListIndex }
     public enum DataErrorSource { Unknown, CellUpdate, RowUpdate, RowAdd, RowDelete }
     public enum UltraGridAction
     {

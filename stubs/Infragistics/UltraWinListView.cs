@@ -6,14 +6,13 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinListView
 {
-    public enum UltraListViewStyle { Details, List, Icons, Tiles, Thumbnails }
-    public enum CheckBoxStyle { None, CheckBox, RadioButton }
+    public enum UltraListViewStyle { Details }
+    public enum CheckBoxStyle { None, CheckBox }
 
     public class UltraListViewMainColumn
     {
         internal ColumnHeader Header = new ColumnHeader();
         public string Key { get { return Header.Text; } set { Header.Text = value; } }
-        public string Text { get { return Header.Text; } set { Header.Text = value; } }
         public int Width { get { return Header.Width; } set { Header.Width = value; } }
         public Infragistics.Win.Appearance ItemAppearance { get; set; } = new Infragistics.Win.Appearance();
     }
@@ -36,7 +35,6 @@ namespace Infragistics.Win.UltraWinListView
         internal UltraListViewItem(string key, object value) { Key = key; Value = value; Inner = new ListViewItem(Convert.ToString(value)) { Tag = this }; }
         public string Key { get; }
         public object Value { get; }
-        public string Text { get { return Inner.Text; } }
         public CheckState CheckState
         {
             get { return Inner.Checked ? CheckState.Checked : CheckState.Unchecked; }
@@ -52,7 +50,6 @@ namespace Infragistics.Win.UltraWinListView
 
         public int Count { get { return items.Count; } }
         public UltraListViewItem this[int index] { get { return items[index]; } }
-        public UltraListViewItem this[string key] { get { return items.Find(i => i.Key == key); } }
 
         public UltraListViewItem Add(string key, object value)
         {
@@ -62,8 +59,6 @@ namespace Infragistics.Win.UltraWinListView
             owner.Inner.Items.Add(it.Inner);
             return it;
         }
-
-        public void Clear() { items.Clear(); owner.Inner.Items.Clear(); }
     }
 
     /// <summary>The items whose check box is checked, in list order.</summary>
@@ -88,7 +83,6 @@ namespace Infragistics.Win.UltraWinListView
     public class UltraListView : UserControl, ISupportInitialize
     {
         internal readonly ListView Inner = new ListView { Dock = DockStyle.Fill, View = System.Windows.Forms.View.Details, FullRowSelect = true, HideSelection = false, HeaderStyle = ColumnHeaderStyle.Nonclickable };
-        private UltraListViewStyle view;
 
         public UltraListView()
         {
@@ -105,11 +99,8 @@ namespace Infragistics.Win.UltraWinListView
         public UltraListViewDetailsSettings ViewSettingsDetails { get; }
         public UltraListViewItemSettings ItemSettings { get; } = new UltraListViewItemSettings();
 
-        public UltraListViewStyle View
-        {
-            get { return view; }
-            set { view = value; Inner.View = value == UltraListViewStyle.Details ? System.Windows.Forms.View.Details : value == UltraListViewStyle.List ? System.Windows.Forms.View.List : System.Windows.Forms.View.LargeIcon; }
-        }
+        /// <summary>Only the details view is used (the list view shows details).</summary>
+        public UltraListViewStyle View { get; set; }
 
         public void BeginInit() { }
         public void EndInit() { }

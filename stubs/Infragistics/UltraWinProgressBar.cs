@@ -16,6 +16,9 @@ namespace Infragistics.Win.UltraWinProgressBar
             SetStyle(ControlStyles.ResizeRedraw | ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.UserPaint, true);
         }
 
+        public Infragistics.Win.Appearance Appearance { get; set; } = new Infragistics.Win.Appearance();
+        public Infragistics.Win.Appearance FillAppearance { get; set; } = new Infragistics.Win.Appearance();
+
         public int Minimum { get { return min; } set { min = value; if (max < min) max = min; Value = val; } }
         public int Maximum { get { return max; } set { max = value; if (min > max) min = max; Value = val; } }
         public int Value

@@ -8,15 +8,16 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinStatusBar
 {
-    public enum ViewStyle { Standard, Office2003, Office2007, VisualStudio2005, XP = Office2003 }
-    public enum PanelStyle { Text, AutoStatusText, Button, StateButton, ControlContainer, Date, Time, Marquee, Progress, KeyState, CursorPosition, SlideShow, TimeOfDay, HostControl = ControlContainer, ProgressBar = Progress }
+    public enum ViewStyle { Standard, Office2003, Office2007, XP }
+    public enum PanelStyle { Text, Marquee = 7, Progress, SlideShow = 11, TimeOfDay, HostControl, ProgressBar = Progress }
     public enum PanelSizingMode { Fixed, Adjustable, Automatic, Spring }
-    public enum MarqueeStyle { Continuous, Bounce, Slide, Circular, DiagonalStripes, MarqueeAnimation, Infragistics }
-    public enum Direction { LeftToRight, RightToLeft, TopToBottom, BottomToTop, Left = RightToLeft, Right = LeftToRight }
+    public enum MarqueeStyle { Continuous, Bounce, Slide, Circular, DiagonalStripes, MarqueeAnimation, Infragistics, ScrollByAnimationTimer }
+    public enum Direction { LeftToRight, Left, Right = LeftToRight }
 
     public class MarqueeInfo
     {
         public int Delay { get; set; }
+        public bool IsActive { get; set; }
         public Direction MarqueeDirection { get; set; }
         public MarqueeStyle MarqueeStyle { get; set; }
     }
@@ -81,9 +82,7 @@ namespace Infragistics.Win.UltraWinStatusBar
                 return;
             }
             var lbl = (ToolStripStatusLabel)Item;
-            lbl.Text = style == PanelStyle.Date ? DateTime.Now.ToShortDateString()
-                     : style == PanelStyle.Time || style == PanelStyle.TimeOfDay ? DateTime.Now.ToLongTimeString()
-                     : text;
+            lbl.Text = style == PanelStyle.TimeOfDay ? DateTime.Now.ToLongTimeString() : text;
             lbl.Spring = sizing == PanelSizingMode.Spring;
             lbl.AutoSize = sizing == PanelSizingMode.Automatic || sizing == PanelSizingMode.Spring;
             if (!lbl.AutoSize) lbl.Width = Math.Max(width, MinWidth);
@@ -105,13 +104,6 @@ namespace Infragistics.Win.UltraWinStatusBar
             }
         }
 
-        public UltraStatusPanel Add(string key)
-        {
-            var p = new UltraStatusPanel { Key = key };
-            List.Add(p);
-            return p;
-        }
-
         public void AddRange(UltraStatusPanel[] panels) { foreach (var p in panels) List.Add(p); }
 
         protected override void OnInsertComplete(int index, object value) { ((UltraStatusPanel)value).Bar = bar; bar.Rebuild(); }
@@ -128,7 +120,7 @@ namespace Infragistics.Win.UltraWinStatusBar
         {
             Panels = new StatusPanelsCollection(this);
             SizingGrip = false;
-            clock.Tick += (s, e) => { foreach (UltraStatusPanel p in Panels) if (p.Style == PanelStyle.Time || p.Style == PanelStyle.TimeOfDay || p.Style == PanelStyle.Date) p.Apply(); };
+            clock.Tick += (s, e) => { foreach (UltraStatusPanel p in Panels) if (p.Style == PanelStyle.TimeOfDay) p.Apply(); };
         }
 
         public StatusPanelsCollection Panels { get; }
@@ -137,6 +129,8 @@ namespace Infragistics.Win.UltraWinStatusBar
         public Infragistics.Win.DefaultableBoolean UseFlatMode { get; set; }
         public Infragistics.Win.DefaultableBoolean UseOsThemes { get; set; }
         public int InterPanelSpacing { get; set; }
+        public bool FlatMode { get; set; }
+        public bool SupportThemes { get; set; } = true;
         public Color ImageTransparentColor { get; set; }
 
         internal void Rebuild()
@@ -146,7 +140,7 @@ namespace Infragistics.Win.UltraWinStatusBar
             foreach (UltraStatusPanel p in Panels)
             {
                 Items.Add(p.CreateItem());
-                timed |= p.Style == PanelStyle.Time || p.Style == PanelStyle.TimeOfDay || p.Style == PanelStyle.Date;
+                timed |= p.Style == PanelStyle.TimeOfDay;
             }
             clock.Enabled = timed;
         }

@@ -8,21 +8,19 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinTabControl
 {
-    public enum ViewStyle { Default, Standard, Office2003, VisualStudio2005, Office2007 }
-    public enum NavigationStyle { Default, NextPreviousTab, NextPreviousTabPage, AutoSelect }
+    public enum ViewStyle { Default, Office2003, VisualStudio2005, Office2007 }
+    public enum NavigationStyle { Default }
 
     public class SelectedTabChangedEventArgs : EventArgs
     {
-        public SelectedTabChangedEventArgs(UltraTab tab, UltraTab previousSelectedTab) { Tab = tab; PreviousSelectedTab = previousSelectedTab; }
+        public SelectedTabChangedEventArgs(UltraTab tab) { Tab = tab; }
         public UltraTab Tab { get; }
-        public UltraTab PreviousSelectedTab { get; }
     }
 
     public class ActiveTabChangedEventArgs : EventArgs
     {
-        public ActiveTabChangedEventArgs(UltraTab tab, UltraTab previousActiveTab) { Tab = tab; PreviousActiveTab = previousActiveTab; }
+        public ActiveTabChangedEventArgs(UltraTab tab) { Tab = tab; }
         public UltraTab Tab { get; }
-        public UltraTab PreviousActiveTab { get; }
     }
 
     public class ActiveTabChangingEventArgs : CancelEventArgs
@@ -52,15 +50,15 @@ namespace Infragistics.Win.UltraWinTabControl
         internal readonly ToolStripButton Button = new ToolStripButton { DisplayStyle = ToolStripItemDisplayStyle.Text };
         private UltraTabPageControl page;
 
-        public UltraTab() { Button.Click += (s, e) => Owner?.Select(this, true); }
+        public UltraTab() { Button.Click += (s, e) => { Owner?.Select(this, true); Owner?.RaiseClick(); }; }
         public UltraTab(string key) : this() { Key = key; }
         public UltraTab(string key, string text) : this(key) { Text = text; }
 
         public string Key { get; set; } = "";
         public string Text { get { return Button.Text; } set { Button.Text = value; } }
         public string ToolTipText { get { return Button.ToolTipText; } set { Button.ToolTipText = value; } }
-        public object Tag { get; set; }
         public Infragistics.Win.Appearance Appearance { get; set; } = new Infragistics.Win.Appearance();
+        public int Index { get { return Owner == null ? -1 : Owner.Tabs.IndexOf(this); } }
 
         public UltraTabPageControl TabPage
         {
@@ -68,15 +66,11 @@ namespace Infragistics.Win.UltraWinTabControl
             set { page = value; if (page != null) page.Tab = this; }
         }
 
-        public int Index { get { return Owner == null ? -1 : Owner.Tabs.IndexOf(this); } }
-
         public bool Visible
         {
             get { return Button.Available; }
             set { Button.Available = value; if (!value && Selected) Owner?.SelectFirstVisible(); }
         }
-
-        public bool Enabled { get { return Button.Enabled; } set { Button.Enabled = value; } }
 
         public bool Selected
         {
@@ -101,24 +95,24 @@ namespace Infragistics.Win.UltraWinTabControl
         {
             get
             {
-                foreach (UltraTab t in List) if (string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase)) return t;
-                throw new ArgumentException("No tab with key " + key);
+                var t = Find(key);
+                if (t == null) throw new ArgumentException("No tab with key " + key);
+                return t;
             }
         }
 
-        public bool Exists(string key)
+        private UltraTab Find(string key)
         {
-            foreach (UltraTab t in List) if (string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase)) return true;
-            return false;
+            foreach (UltraTab t in List) if (string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase)) return t;
+            return null;
         }
 
         public int IndexOf(UltraTab tab) { return List.IndexOf(tab); }
 
-        public UltraTab Add(string key) { return Add(key, key); }
-        public UltraTab Add(string key, string text)
+        public UltraTab Add(string key, string text = null)
         {
-            if (!string.IsNullOrEmpty(key) && Exists(key)) throw new ArgumentException("Key already exists: " + key);
-            var t = new UltraTab(key, text) { TabPage = new UltraTabPageControl() };
+            if (!string.IsNullOrEmpty(key) && Find(key) != null) throw new ArgumentException("Key already exists: " + key);
+            var t = new UltraTab(key, text ?? key) { TabPage = new UltraTabPageControl() };
             List.Add(t);
             return t;
         }
@@ -128,7 +122,12 @@ namespace Infragistics.Win.UltraWinTabControl
 
         protected override void OnInsertComplete(int index, object value) { owner.Attach((UltraTab)value, index); }
         protected override void OnRemoveComplete(int index, object value) { owner.Detach((UltraTab)value); }
-        protected override void OnClear() { foreach (UltraTab t in new System.Collections.ArrayList(List)) owner.Detach(t); }
+        protected override void OnClear()
+        {
+            owner.Clearing = true;
+            try { foreach (UltraTab t in new System.Collections.ArrayList(List)) owner.Detach(t); }
+            finally { owner.Clearing = false; }
+        }
     }
 
     /// <summary>A tab control: a row of tab buttons, and the selected tab's page below it.</summary>
@@ -136,13 +135,17 @@ namespace Infragistics.Win.UltraWinTabControl
     {
         private readonly ToolStrip header = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.None, AutoSize = false, RenderMode = ToolStripRenderMode.System, CanOverflow = false };
         private UltraTab selected, active;
+        private bool initializing;
+        internal bool Clearing;
         private UltraTabSharedControlsPage shared;
         private readonly List<Control> sharedControls = new List<Control>();
 
         public UltraTabControl()
         {
+            SetStyle(ControlStyles.SupportsTransparentBackColor, true);
             Tabs = new UltraTabsCollection(this);
             header.Height = 24;
+            header.Paint += (s, e) => ShowImages();
             Controls.Add(header);
         }
 
@@ -174,7 +177,7 @@ namespace Infragistics.Win.UltraWinTabControl
         }
 
         public UltraTab SelectedTab { get { return selected; } set { if (value != null) Select(value, false); } }
-        public UltraTab ActiveTab { get { return active; } set { if (value != null) Select(value, false); } }
+        internal UltraTab ActiveTab { get { return active; } }
 
         internal void Attach(UltraTab tab, int index)
         {
@@ -193,8 +196,25 @@ namespace Infragistics.Win.UltraWinTabControl
             header.Items.Remove(tab.Button);
             if (tab.TabPage != null && tab.TabPage.Parent == this) Controls.Remove(tab.TabPage);
             tab.Owner = null;
-            if (tab == selected) { selected = null; active = null; SelectFirstVisible(); }
+            if (tab == selected) { selected = null; active = null; if (!Clearing) SelectFirstVisible(); }
         }
+
+        /// <summary>The shared page's controls show on the selected tab's page.</summary>
+        private void MoveSharedControls()
+        {
+            var page = selected?.TabPage;
+            if (page == null) return;
+            foreach (var c in sharedControls) if (!c.IsDisposed && c.Parent != page) page.Controls.Add(c);
+        }
+
+        protected override void OnCreateControl()
+        {
+            base.OnCreateControl();
+            MoveSharedControls();
+        }
+
+        /// <summary>A click on a tab is a click on the control.</summary>
+        internal void RaiseClick() { OnClick(EventArgs.Empty); }
 
         internal void SelectFirstVisible()
         {
@@ -207,14 +227,12 @@ namespace Infragistics.Win.UltraWinTabControl
             if (tab != active)
             {
                 var ce = new ActiveTabChangingEventArgs(tab);
-                ActiveTabChanging?.Invoke(this, ce);
+                if (!initializing) ActiveTabChanging?.Invoke(this, ce);
                 if (ce.Cancel) return;
-                var prevActive = active;
                 active = tab;
-                ActiveTabChanged?.Invoke(this, new ActiveTabChangedEventArgs(tab, prevActive));
+                if (!initializing) ActiveTabChanged?.Invoke(this, new ActiveTabChangedEventArgs(tab));
             }
             if (tab == selected) return;
-            var prev = selected;
             selected = tab;
             foreach (UltraTab t in Tabs)
             {
@@ -223,17 +241,29 @@ namespace Infragistics.Win.UltraWinTabControl
             }
             if (tab.TabPage != null)
             {
-                foreach (var c in sharedControls) if (!c.IsDisposed) tab.TabPage.Controls.Add(c);
+                MoveSharedControls();
                 LayoutPages();
                 tab.TabPage.Visible = true;
                 tab.TabPage.BringToFront();
             }
-            SelectedTabChanged?.Invoke(this, new SelectedTabChangedEventArgs(tab, prev));
+            if (!initializing) SelectedTabChanged?.Invoke(this, new SelectedTabChangedEventArgs(tab));
+        }
+
+        /// <summary>Shows each tab's Appearance.Image on its button (images are set after the tab is added).</summary>
+        private void ShowImages()
+        {
+            foreach (UltraTab t in Tabs)
+            {
+                var img = t.Appearance.Image as Image;
+                if (ReferenceEquals(t.Button.Image, img)) continue;
+                t.Button.Image = img;
+                t.Button.DisplayStyle = img == null ? ToolStripItemDisplayStyle.Text : ToolStripItemDisplayStyle.ImageAndText;
+            }
         }
 
         private void LayoutPages()
         {
-            header.Bounds = new Rectangle(0, 0, Width, header.Height);
+            header.Bounds = new Rectangle(0, 0, Width, Math.Max(24, header.GetPreferredSize(Size.Empty).Height));
             var r = new Rectangle(0, header.Height, Width, Math.Max(0, Height - header.Height));
             foreach (UltraTab t in Tabs) if (t.TabPage != null) t.TabPage.Bounds = r;
         }
@@ -244,7 +274,8 @@ namespace Infragistics.Win.UltraWinTabControl
             LayoutPages();
         }
 
-        public void BeginInit() { }
-        public void EndInit() { LayoutPages(); }
+        /// <summary>No tab events while the designer sets the control up.</summary>
+        public void BeginInit() { initializing = true; }
+        public void EndInit() { initializing = false; MoveSharedControls(); LayoutPages(); }
     }
 }

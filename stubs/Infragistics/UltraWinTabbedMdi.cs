@@ -4,7 +4,7 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinTabbedMdi
 {
-    public enum ViewStyle { Default, Standard, Office2003, VisualStudio2005, Office2007 }
+    public enum ViewStyle { Default, Office2003, VisualStudio2005, Office2007 }
 
     public class MdiTabGroupSettings
     {

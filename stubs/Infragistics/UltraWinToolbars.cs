@@ -8,11 +8,11 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinToolbars
 {
-    public enum DockedPosition { Left, Right, Top, Bottom, Floating }
-    public enum ToolDisplayStyle { Default, TextOnlyInMenus, TextOnlyAlways, ImageOnlyOnToolbars, ImageAndText, DefaultForToolType }
-    public enum ToolbarStyle { Default, Office2000, OfficeXP, Office2003, VisualStudio2005, Office2007, WindowsXPCommandBar, WindowsVista, Office2010 }
-    public enum FormDisplayStyle { Default, Standard, RoundedFlat, RoundedSizable, Office2007 }
-    public enum MenuAnimationStyle { None, Random, Unfold, Slide, Fade }
+    public enum DockedPosition { Left, Right, Top, Bottom }
+    public enum ToolDisplayStyle { Default, ImageAndText = 4 }
+    public enum ToolbarStyle { Default, VisualStudio2005 }
+    public enum FormDisplayStyle { Default, RoundedFlat, RoundedSizable, Office2007 }
+    public enum MenuAnimationStyle { None }
 
     public class ToolEventArgs : EventArgs
     {
@@ -49,13 +49,12 @@ namespace Infragistics.Win.UltraWinToolbars
         public ToolDisplayStyle DisplayStyle { get { return displayStyle; } set { displayStyle = value; ApplyAll(); } }
         public string CustomizerCaption { get; set; }
         public ToolAppearances AppearancesSmall { get; } = new ToolAppearances();
-        public ToolAppearances AppearancesLarge { get; } = new ToolAppearances();
 
         internal void ApplyAll() { foreach (var i in Items) Apply(i); }
 
         internal Image ResolveImage()
         {
-            object img = AppearancesSmall.Appearance.Image ?? AppearancesLarge.Appearance.Image;
+            object img = AppearancesSmall.Appearance.Image;
             if (img is Image) return (Image)img;
             if (img is Icon) return ((Icon)img).ToBitmap();
             if (img is int && Manager != null)
@@ -76,7 +75,7 @@ namespace Infragistics.Win.UltraWinToolbars
             item.Text = caption;
             var img = ResolveImage();
             if (!ReferenceEquals(item.Image, img)) item.Image = img;
-            item.DisplayStyle = img == null || displayStyle == ToolDisplayStyle.TextOnlyAlways ? ToolStripItemDisplayStyle.Text : ToolStripItemDisplayStyle.ImageAndText;
+            item.DisplayStyle = img == null ? ToolStripItemDisplayStyle.Text : ToolStripItemDisplayStyle.ImageAndText;
         }
     }
 
@@ -97,7 +96,6 @@ namespace Infragistics.Win.UltraWinToolbars
         protected ToolBase(string key) { Key = key; }
 
         public string Key { get; }
-        public object Tag { get; set; }
         public InstanceProps InstanceProps { get; } = new InstanceProps();
         public SharedProps SharedProps { get { return RootTool != null && RootTool != this ? RootTool.SharedProps : ownProps; } }
         internal ToolBase Root { get { return RootTool ?? this; } }
@@ -121,8 +119,7 @@ namespace Infragistics.Win.UltraWinToolbars
     {
         private bool isChecked;
         public StateButtonTool(string key) : base(key) { }
-        public StateButtonTool(string key, string optionSetKey) : base(key) { OptionSetKey = optionSetKey; }
-        public string OptionSetKey { get; }
+        public StateButtonTool(string key, string optionSetKey) : base(key) { }
 
         public bool Checked
         {
@@ -157,6 +154,7 @@ namespace Infragistics.Win.UltraWinToolbars
     public class TextBoxTool : ToolBase
     {
         private string text = "";
+        private bool setting;
         public TextBoxTool(string key) : base(key) { }
 
         public string Text
@@ -166,17 +164,19 @@ namespace Infragistics.Win.UltraWinToolbars
             {
                 var root = (TextBoxTool)Root;
                 root.text = value ?? "";
-                foreach (var i in root.SharedProps.Items) if (i is ToolStripTextBox && i.Text != root.text) i.Text = root.text;
+                root.setting = true;
+                try { foreach (var i in root.SharedProps.Items) if (i is ToolStripTextBox && i.Text != root.text) i.Text = root.text; }
+                finally { root.setting = false; }
             }
         }
 
         internal override ToolStripItem CreateItem(UltraToolbarsManager manager)
         {
-            var t = new ToolStripTextBox { Text = Text };
-            if (InstanceProps.Width > 0) t.Size = new Size(InstanceProps.Width, t.Height);
+            var t = new SizedTextBox { Text = Text, Want = InstanceProps.Width > 0 ? InstanceProps.Width : 100 };
             t.TextChanged += (s, e) =>
             {
-                if (t.Text == Text) return;
+                var root = (TextBoxTool)Root;
+                if (root.setting || t.Text == root.text) return;
                 Text = t.Text;
                 manager.OnToolValueChanged(this);
             };
@@ -192,12 +192,25 @@ namespace Infragistics.Win.UltraWinToolbars
 
         internal override ToolStripItem CreateItem(UltraToolbarsManager manager)
         {
-            var c = new ToolStripComboBox { DropDownStyle = ComboBoxStyle.DropDownList };
+            var c = new SizedComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Want = InstanceProps.Width > 0 ? InstanceProps.Width : 120 };
             var list = ((ComboBoxTool)Root).ValueList;
             if (list != null) foreach (Infragistics.Win.ValueListItem vi in list.ValueListItems) c.Items.Add(vi.DisplayText);
             c.SelectedIndexChanged += (s, e) => { ((ComboBoxTool)Root).index = c.SelectedIndex; manager.OnToolValueChanged(this); };
             return c;
         }
+    }
+
+    /// <summary>A text box of the tool's width (Mono sizes a hosted text box to its text otherwise).</summary>
+    internal class SizedTextBox : ToolStripTextBox
+    {
+        public int Want;
+        public override Size GetPreferredSize(Size constrainingSize) { return new Size(Want, base.GetPreferredSize(constrainingSize).Height); }
+    }
+
+    internal class SizedComboBox : ToolStripComboBox
+    {
+        public int Want;
+        public override Size GetPreferredSize(Size constrainingSize) { return new Size(Want, base.GetPreferredSize(constrainingSize).Height); }
     }
 
     /// <summary>A task pane; the forms give it no content, so it is not shown.</summary>
@@ -230,9 +243,7 @@ namespace Infragistics.Win.UltraWinToolbars
             return null;
         }
 
-        public bool Exists(string key) { return Find(key) != null; }
         public void AddRange(ToolBase[] tools) { foreach (var t in tools) List.Add(t); }
-        public int Add(ToolBase tool) { return List.Add(tool); }
 
         protected override void OnInsertComplete(int index, object value)
         {
@@ -250,7 +261,6 @@ namespace Infragistics.Win.UltraWinToolbars
         public string Key { get; }
         public string Text { get; set; }
         public ToolsCollection NonInheritedTools { get; }
-        public ToolsCollection Tools { get { return NonInheritedTools; } }
         public int DockedColumn { get; set; }
         public int DockedRow { get; set; }
         public DockedPosition DockedPosition { get; set; } = DockedPosition.Top;
@@ -259,10 +269,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public bool Visible { get { return visible; } set { visible = value; if (Strip != null) Strip.Visible = value; } }
     }
 
-    public class UltraToolbarsCollection : List<UltraToolbar>
-    {
-        public UltraToolbar this[string key] { get { return Find(t => string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase)); } }
-    }
+    public class UltraToolbarsCollection : List<UltraToolbar> { }
 
     public class RibbonGroup
     {
@@ -302,7 +309,6 @@ namespace Infragistics.Win.UltraWinToolbars
     public class Ribbon
     {
         public RibbonTabsCollection NonInheritedRibbonTabs { get; } = new RibbonTabsCollection();
-        public RibbonTabsCollection Tabs { get { return NonInheritedRibbonTabs; } }
         public ApplicationMenu ApplicationMenu { get; } = new ApplicationMenu();
         public QuickAccessToolbar QuickAccessToolbar { get; } = new QuickAccessToolbar();
         public bool Visible { get; set; }
@@ -371,7 +377,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public ImageList ImageListSmall { get; set; }
         public ImageList ImageListLarge { get; set; }
 
-        internal void OnToolClick(ToolBase tool) { ToolClick?.Invoke(this, new ToolClickEventArgs(tool)); }
+        internal void OnToolClick(ToolBase tool) { if (tool.SharedProps.Enabled) ToolClick?.Invoke(this, new ToolClickEventArgs(tool)); }
         internal void OnToolValueChanged(ToolBase tool) { ToolValueChanged?.Invoke(this, new ToolEventArgs(tool)); }
 
         private void AddItems(ToolStrip strip, ToolsCollection tools, bool large)
@@ -453,7 +459,7 @@ namespace Infragistics.Win.UltraWinToolbars
                 if (vertical) strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow;
                 AddItems(strip, tb.NonInheritedTools, false);
                 strip.Visible = tb.Visible;
-                Place(strip, tb.DockedPosition == DockedPosition.Floating ? DockedPosition.Top : tb.DockedPosition);
+                Place(strip, tb.DockedPosition);
             }
 
             hostForm = DockWithinContainer as Form ?? DockWithinContainer.FindForm();
