@@ -339,7 +339,6 @@ create table reservationheader (
   modifieddate datetime,
   modifieduser varchar(255),
   paxbit bit,
-  paxid int,
   payabletoresort int,
   proformaresbill varchar(255),
   ratesheetid int,

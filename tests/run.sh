@@ -13,7 +13,10 @@ for proj in tests/*/*.vbproj tests/*/*.csproj; do
   dlls+=("build/bin/$name/Debug/$name.dll")
 done
 { bash run.sh --services-only || { echo "services did not start"; echo "0 passed, 1 failed"; exit 1; }; }
-runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
+# the programs look for files beside their start-up path (Confirm\*.gif): run the runner from a folder that has them
+runner=build/test-runner/xunit.console.exe
+rm -rf build/test-runner; cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472 build/test-runner
+for d in build/bin/*/Debug/Confirm; do [ -d "$d" ] && cp -r "$d" build/test-runner/; done
 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "${dlls[@]}" -xml "$out/results.xml" -noshadow -parallel none
 python3 - "$out/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET

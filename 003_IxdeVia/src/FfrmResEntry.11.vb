@@ -172,7 +172,7 @@ Partial Friend Class FfrmResEntry
 
 
     End Function
-    Private Sub CmbRoomCategory_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbRoomCategory_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbRoomCategory.SelectedValueChanged
 
     End Sub
     Private Sub ugItemDetails_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ugItemDetails.Leave

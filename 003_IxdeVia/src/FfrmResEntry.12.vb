@@ -358,7 +358,7 @@ Partial Friend Class FfrmResEntry
     Private Sub InactiveCaptionText_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles InactiveCaptionText.Enter
 
     End Sub
-    Private Sub ugdummy_InitializeLayout(ByVal eventSender As System.Object, ByVal eventArgs As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub ugdummy_InitializeLayout(ByVal eventSender As System.Object, ByVal eventArgs As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles ugdummy.InitializeLayout
 
     End Sub
 

@@ -58,7 +58,7 @@ Partial Friend Class FfrmResEntry
     End Function
 
 
-    Private Sub cboDayuse_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboDayuse_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboDayuse.GotFocus
         StatusBar1.Panels(0).Text = "Select Day Use"
 
     End Sub
@@ -103,7 +103,7 @@ Partial Friend Class FfrmResEntry
         End If
     End Sub
 
-    Private Sub CmbRoomCategory_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbRoomCategory_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles CmbRoomCategory.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 
@@ -119,7 +119,7 @@ Partial Friend Class FfrmResEntry
 
     End Sub
 
-    Private Sub CmbRoomCategory_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbRoomCategory_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles CmbRoomCategory.KeyUp
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 

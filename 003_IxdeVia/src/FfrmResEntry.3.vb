@@ -194,7 +194,7 @@ Partial Friend Class FfrmResEntry
                     .gintCompanyID = GintCompanyID
                     .gintUserID = GintUserID
                     .strMsgboxCaption = gstrMsgBoxCaption
-                    .strProjectKey = "FIES/VB/PROJ/002"
+                    .strProjectKey = "CALDANIX/VB/PROJ/002"
                     .gintresortid = objfrmReservationDetails1.cmbResortName.SelectedValue
                     ' Both dates are passed as dd/MMM/yyyy text, not Date values.
                     .gdtArrdate = Format(DTPArrDate.Value, "dd/MMM/yyyy")

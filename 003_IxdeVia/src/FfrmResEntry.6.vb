@@ -146,7 +146,7 @@ Partial Friend Class FfrmResEntry
         StatusBar1.Panels(1).Text = " "
     End Sub
 
-    Private Sub txtTotalPax_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTotalPax_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtTotalPax.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim shift As Short = eventArgs.KeyData \ &H10000
 
@@ -155,7 +155,7 @@ Partial Friend Class FfrmResEntry
         Call obclscommGen.NoSingleQuotesValidation(eventArgs, Nothing)
         Call obclscommGen.IsDataNumeric(eventArgs)
     End Sub
-    Private Sub txtTotalPax_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtTotalPax_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTotalPax.Leave
 
         StatusBar1.Panels(1).Text = " "
 

@@ -99,7 +99,7 @@ Partial Friend Class FrmPaxEntry
 	''' <summary>
 	''' Leaving the resort list empty undoes the lock that a resort entry put on the flight list.
 	''' </summary>
-	Private Sub CmbArrResort_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub CmbArrResort_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbArrResort.LostFocus
 		If CmbArrResort.Text = "" Then
 			cmbArrFlightNo.Enabled = True
 		End If
@@ -124,7 +124,7 @@ Partial Friend Class FrmPaxEntry
             cmbArrFlightNo.Enabled = True
 		End If
 	End Sub
-	Private Sub CmbArrResort_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub CmbArrResort_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbArrResort.Enter
 		' Stretches the selection over the whole text length so new typing overwrites the old
 		' entry when the caret is at the start.
 		CmbArrResort.SelectionLength = Len(CmbArrResort.Text)
@@ -138,7 +138,7 @@ Partial Friend Class FrmPaxEntry
 			cmbDepFlightNo.Focus()
 		End If
 	End Sub
-	Private Sub CmbArrResort_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+	Private Sub CmbArrResort_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles CmbArrResort.KeyUp
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 	End Sub
@@ -167,7 +167,7 @@ Partial Friend Class FrmPaxEntry
 			End If
 		End If
 	End Sub
-	Private Sub CmbArrTransfer_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+	Private Sub CmbArrTransfer_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles CmbArrTransfer.KeyUp
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 	End Sub
@@ -185,7 +185,7 @@ Partial Friend Class FrmPaxEntry
 
 		End If
 	End Sub
-	Private Sub cmbCountry_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmbCountry_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbCountry.Enter
 		cmbCountry.SelectionLength = Len(cmbCountry.Text)
 	End Sub
 	Private Sub cmbCountry_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
@@ -207,7 +207,7 @@ Partial Friend Class FrmPaxEntry
 			End If
 		End If
 	End Sub
-	Private Sub cmbCountry_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+	Private Sub cmbCountry_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cmbCountry.KeyUp
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 	End Sub
@@ -242,7 +242,7 @@ Partial Friend Class FrmPaxEntry
 
 		End If
 	End Sub
-	Private Sub cmbDepFlightNo_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmbDepFlightNo_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbDepFlightNo.Enter
 		    cmbDepFlightNo.SelectionLength = Len(cmbDepFlightNo.Text)
 	End Sub
 	Private Sub cmbDepFlightNo_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
@@ -259,7 +259,7 @@ Partial Friend Class FrmPaxEntry
 		End If
 	End Sub
 
-	Private Sub cmbDepFlightNo_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+	Private Sub cmbDepFlightNo_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cmbDepFlightNo.KeyUp
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 	End Sub

@@ -23,7 +23,7 @@ Partial Friend Class FrmPaxEntry
 
         End If
     End Sub
-    Private Sub CmbDepResort_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub CmbDepResort_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbDepResort.Enter
         CmbDepResort.SelectionLength = Len(CmbDepResort.Text)
     End Sub
     Private Sub CmbDepResort_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
@@ -39,7 +39,7 @@ Partial Friend Class FrmPaxEntry
 
         End If
     End Sub
-    Private Sub CmbDepResort_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbDepResort_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles CmbDepResort.KeyUp
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 
@@ -54,7 +54,7 @@ Partial Friend Class FrmPaxEntry
         End If
 
     End Sub
-    Private Sub CmbDepTransfer_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub CmbDepTransfer_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbDepTransfer.Enter
         CmbDepTransfer.SelectionLength = Len(CmbDepTransfer.Text)
 
     End Sub
@@ -77,7 +77,7 @@ Partial Friend Class FrmPaxEntry
         End If
 
     End Sub
-    Private Sub CmbDepTransfer_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbDepTransfer_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles CmbDepTransfer.KeyUp
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 

@@ -303,10 +303,3 @@ Public Class Class1
     End Sub
 
 End Class
-Public Class clsReservationMain
-
-    Public Sub ch()
-
-    End Sub
-
-End Class

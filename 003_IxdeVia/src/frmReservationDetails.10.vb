@@ -16,11 +16,8 @@ Imports System.Data
 Partial Friend Class frmReservationDetails
     Inherits System.Windows.Forms.Form
     'edited in V 3.4.0
-    Dim ResLastNo, TourLast As Integer
     'end of 3.4.0
 
-    Public WithEvents lblRes As System.Windows.Forms.Label
-    Friend WithEvents cmbTOName As System.Windows.Forms.ComboBox
 
     Private Function GenereteReservationNo_TourCodeAddFormat() As String
         ResLastNo = 0

@@ -223,7 +223,7 @@ Partial Friend Class frmReservationDetails
         StatusBar1.Panels.Item(1).Text = "  "
     End Sub
 
-    Private Sub TxtResortRemarks_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TxtResortRemarks_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtResortRemarks.Enter
         If strAction <> "V" Then
             StatusBar1.Panels.Item(1).Text = " Enter messages to Resorts......."
         End If
@@ -251,15 +251,15 @@ Partial Friend Class frmReservationDetails
     End Sub
 
 
-    Private Sub TxtResortRemarks_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtResortRemarks_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtResortRemarks.KeyPress
 
     End Sub
 
-    Private Sub TxtResortRemarks_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TxtResortRemarks_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtResortRemarks.Leave
         StatusBar1.Panels.Item(1).Text = "  "
     End Sub
 
-    Private Sub TxtSpecialRequest_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TxtSpecialRequest_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSpecialRequest.Enter
         If strAction <> "V" Then
             StatusBar1.Panels.Item(1).Text = "Enter Special Request....if any ........  "
         End If

@@ -197,7 +197,7 @@ Partial Friend Class frmReservationDetails
 
     End Sub
 
-    Private Sub cmbResortName_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbResortName_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbResortName.Enter
 
         ' Entering the resort combo without a tour operator shows the warning and sends focus back
         ' to cmbTOName.
@@ -238,14 +238,14 @@ Errhandler:
 
     End Sub
 
-    Private Sub cmbResortName_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbResortName_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cmbResortName.KeyUp
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 
     End Sub
 
 
-    Private Sub cmbTOName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbTOName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTOName.Click
 
     End Sub
 
@@ -281,7 +281,7 @@ Errhandler:
         End Try
     End Sub
 
-    Private Sub cmbTOName_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbTOName_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbTOName.Enter
 
 
         If strAction <> "V" Then
@@ -310,7 +310,7 @@ Errhandler:
 
     End Sub
 
-    Private Sub cmbTOName_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbTOName_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cmbTOName.KeyUp
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 

@@ -51,42 +51,42 @@ Partial Friend Class frmReservationGrid
         ' missing file makes Image.FromFile throw after the grid is already bound, so the rows
         ' stay uncoloured.
         Dim P1, P2, P3, p4, p5, p6, p7, p8, p9 As Image
-        P1 = Image.FromFile(AppPath + "\Confirm\ccc.gif")
-        P2 = Image.FromFile(AppPath + "\Confirm\ccr.gif")
-        P3 = Image.FromFile(AppPath + "\Confirm\ccw.gif")
-        p4 = Image.FromFile(AppPath + "\Confirm\crc.gif")
-        p5 = Image.FromFile(AppPath + "\Confirm\crr.gif")
-        p6 = Image.FromFile(AppPath + "\Confirm\crw.gif")
-        p7 = Image.FromFile(AppPath + "\Confirm\cwc.gif")
-        p8 = Image.FromFile(AppPath + "\Confirm\cwr.gif")
-        p9 = Image.FromFile(AppPath + "\Confirm\cww.gif")
+        P1 = Image.FromFile(AppPath + "/Confirm/ccc.gif")
+        P2 = Image.FromFile(AppPath + "/Confirm/ccr.gif")
+        P3 = Image.FromFile(AppPath + "/Confirm/ccw.gif")
+        p4 = Image.FromFile(AppPath + "/Confirm/crc.gif")
+        p5 = Image.FromFile(AppPath + "/Confirm/crr.gif")
+        p6 = Image.FromFile(AppPath + "/Confirm/crw.gif")
+        p7 = Image.FromFile(AppPath + "/Confirm/cwc.gif")
+        p8 = Image.FromFile(AppPath + "/Confirm/cwr.gif")
+        p9 = Image.FromFile(AppPath + "/Confirm/cww.gif")
 
         Dim WCCPic, WCRPic, WCWPic, WRCPic, WRRPic, WRWPic, WWCPic, WWRPic, WWWPic As Image
 
-        WCCPic = Image.FromFile(AppPath + "\Confirm\wcc.gif")
-        WCRPic = Image.FromFile(AppPath + "\Confirm\wcr.gif")
-        WCWPic = Image.FromFile(AppPath + "\Confirm\wcw.gif")
-        WRCPic = Image.FromFile(AppPath + "\Confirm\wrc.gif")
-        WRRPic = Image.FromFile(AppPath + "\Confirm\wrr.gif")
-        WRWPic = Image.FromFile(AppPath + "\Confirm\wrw.gif")
-        WWCPic = Image.FromFile(AppPath + "\Confirm\wwc.gif")
-        WWRPic = Image.FromFile(AppPath + "\Confirm\wwr.gif")
-        WWWPic = Image.FromFile(AppPath + "\Confirm\www.gif")
+        WCCPic = Image.FromFile(AppPath + "/Confirm/wcc.gif")
+        WCRPic = Image.FromFile(AppPath + "/Confirm/wcr.gif")
+        WCWPic = Image.FromFile(AppPath + "/Confirm/wcw.gif")
+        WRCPic = Image.FromFile(AppPath + "/Confirm/wrc.gif")
+        WRRPic = Image.FromFile(AppPath + "/Confirm/wrr.gif")
+        WRWPic = Image.FromFile(AppPath + "/Confirm/wrw.gif")
+        WWCPic = Image.FromFile(AppPath + "/Confirm/wwc.gif")
+        WWRPic = Image.FromFile(AppPath + "/Confirm/wwr.gif")
+        WWWPic = Image.FromFile(AppPath + "/Confirm/www.gif")
         Dim R1, R2, R3, R4, R5, R6, R7, R8, R9 As Image
 
-        R1 = Image.FromFile(AppPath + "\Confirm\rcc.gif")
-        R2 = Image.FromFile(AppPath + "\Confirm\rcr.gif")
-        R3 = Image.FromFile(AppPath + "\Confirm\rcw.gif")
-        R4 = Image.FromFile(AppPath + "\Confirm\rrc.gif")
-        R5 = Image.FromFile(AppPath + "\Confirm\rrr.gif")
-        R6 = Image.FromFile(AppPath + "\Confirm\rrw.gif")
-        R7 = Image.FromFile(AppPath + "\Confirm\rwc.gif")
-        R8 = Image.FromFile(AppPath + "\Confirm\rwr.gif")
-        R9 = Image.FromFile(AppPath + "\Confirm\rww.gif")
+        R1 = Image.FromFile(AppPath + "/Confirm/rcc.gif")
+        R2 = Image.FromFile(AppPath + "/Confirm/rcr.gif")
+        R3 = Image.FromFile(AppPath + "/Confirm/rcw.gif")
+        R4 = Image.FromFile(AppPath + "/Confirm/rrc.gif")
+        R5 = Image.FromFile(AppPath + "/Confirm/rrr.gif")
+        R6 = Image.FromFile(AppPath + "/Confirm/rrw.gif")
+        R7 = Image.FromFile(AppPath + "/Confirm/rwc.gif")
+        R8 = Image.FromFile(AppPath + "/Confirm/rwr.gif")
+        R9 = Image.FromFile(AppPath + "/Confirm/rww.gif")
 
-        imagebtn = Image.FromFile(AppPath + "\Confirm\can.gif")
+        imagebtn = Image.FromFile(AppPath + "/Confirm/can.gif")
         Dim imagebtn2 As Image
-        imagebtn2 = Image.FromFile(AppPath + "\Confirm\noShow.gif")
+        imagebtn2 = Image.FromFile(AppPath + "/Confirm/noShow.gif")
 
 
         For i = 0 To ugMasterGrid.Rows.Count - 1

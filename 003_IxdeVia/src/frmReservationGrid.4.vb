@@ -438,7 +438,7 @@ ErrHandler:
             ' been updated.
             If objrs.GetValue(0) <> "Cancelled" Then
 
-                objImage = System.Drawing.Image.FromFile(Application.StartupPath & "\Confirm\rrr.gif")
+                objImage = System.Drawing.Image.FromFile(Application.StartupPath & "/Confirm/rrr.gif")
                 ugMasterGrid.Rows(intindex).Cells(20).Appearance.ImageBackground = objImage
                 ugMasterGrid.Rows(intindex).Appearance.ForeColor = System.Drawing.Color.Blue
                 cmdReInstate.Enabled = False
@@ -446,7 +446,7 @@ ErrHandler:
                 cmdRemarks.Enabled = True
 
             Else
-                objImagerej = System.Drawing.Image.FromFile(Application.StartupPath & "\Confirm\can.gif")
+                objImagerej = System.Drawing.Image.FromFile(Application.StartupPath & "/Confirm/can.gif")
                 ugMasterGrid.Rows(intindex).Cells(20).Appearance.ImageBackground = objImagerej
                 ugMasterGrid.Rows(intindex).Appearance.ForeColor = System.Drawing.Color.Red
 

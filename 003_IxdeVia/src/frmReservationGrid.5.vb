@@ -60,7 +60,7 @@ Partial Friend Class frmReservationGrid
                 objclscommRes.fnUpdateSelectedRecord("Update ReservationHeader set CancellationInvoice=1  where companyid=" & GintCompanyID & " and ReservationId=" & Val(tourkey))
                 strPath = Application.StartupPath
 
-                img = Image.FromFile(strPath & "\Confirm\can.gif")
+                img = Image.FromFile(strPath & "/Confirm/can.gif")
                 xindex = ugMasterGrid.ActiveRow.Index
                 ugMasterGrid.Rows(xindex).Cells(11).Value = "Cancelled"
                 ugMasterGrid.Rows(xindex).Appearance.ForeColor = Color.Red

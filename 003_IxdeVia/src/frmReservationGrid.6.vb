@@ -8,8 +8,6 @@ Imports IxdeVia.Module2
 Partial Friend Class frmReservationGrid
     Inherits System.Windows.Forms.Form
 
-    Dim paraValue As CrystalDecisions.Shared.ParameterDiscreteValue
-    Dim currValue As CrystalDecisions.Shared.ParameterValues
 
     Private Sub ugMasterGrid_CellListSelect(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs)
         Dim row As UltraGridRow

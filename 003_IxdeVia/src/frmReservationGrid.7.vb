@@ -229,7 +229,7 @@ Partial Friend Class frmReservationGrid
     End Sub
 
     Private Sub mnuChart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuChart.Click
-        Dim objReser As New RelChart.Class1
+        Dim objReser As New RelChart.ChartLauncher
         objReser.Dsnlogin = "reservation"
         objReser.DsnPassword = "YOUR_DSN_PASSWORD"
         objReser.server = TDsnServer

@@ -44,7 +44,7 @@ Friend Class frmResortConfirmRequest
             Me.Close()
         End Try
     End Sub
-    Private Sub cmbResortName_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbResortName_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbResortName.Enter
         Try
             If cmbResortName.SelectedIndex <> -1 Then
                 cmbResortName.Tag = VB6.GetItemData(cmbResortName, cmbResortName.SelectedIndex)

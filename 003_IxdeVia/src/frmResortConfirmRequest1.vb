@@ -135,7 +135,7 @@ Friend Class frmResortConfirmRequest1
         End Try
     End Sub
 	
-    Private Sub lstResvDetails_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub lstResvDetails_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstResvDetails.SelectedIndexChanged
         Try
             If lstResvDetails.Items.Count > 0 Then
                 cmdprint.Enabled = True
@@ -145,7 +145,7 @@ Friend Class frmResortConfirmRequest1
         End Try
     End Sub
 	
-    Private Sub lstResvDetails_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub lstResvDetails_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles lstResvDetails.KeyPress
 
         Try
             Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
@@ -251,7 +251,7 @@ Friend Class frmResortConfirmRequest1
     End Sub
 	
 
-    Private Sub OptAmend_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub OptAmend_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles OptAmend.KeyDown
 
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
@@ -266,7 +266,7 @@ Friend Class frmResortConfirmRequest1
 
     End Sub
 	
-    Private Sub optArrival_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub optArrival_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optArrival.CheckedChanged
         Try
             If eventSender.Checked Then
                 txtResNo.Enabled = False
@@ -400,7 +400,7 @@ Friend Class frmResortConfirmRequest1
         End Try
 
     End Sub
-    Private Sub optCancel_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub optCancel_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles optCancel.KeyDown
 
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
@@ -414,7 +414,7 @@ Friend Class frmResortConfirmRequest1
 
     End Sub
 
-    Private Sub optRes_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub optRes_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optRes.CheckedChanged
 
         Try
             If eventSender.Checked Then
@@ -463,7 +463,7 @@ Friend Class frmResortConfirmRequest1
 
     End Sub
 
-    Private Sub optSpecialRequest_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub optSpecialRequest_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles optSpecialRequest.KeyDown
 
         Try
             Dim KeyCode As Short = eventArgs.KeyCode

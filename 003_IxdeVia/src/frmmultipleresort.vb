@@ -37,7 +37,7 @@ Friend Class frmmultipleresort
     Dim loadflag As Boolean
     Private Restrans As SqlClient.SqlTransaction
     Dim Res As New SqlClient.SqlConnection
-    Private Sub cboMarket_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboMarket_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboMarket.Enter
         cboMarket.SelectionLength = Len(cboMarket.Text)
     End Sub
     Private Sub cboResort_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
@@ -53,7 +53,7 @@ Friend Class frmmultipleresort
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 
     End Sub
-    Private Sub cboTo_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboTo_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboTo.Enter
 
     End Sub
 
@@ -72,7 +72,7 @@ Friend Class frmmultipleresort
     End Sub
 
 
-    Private Sub cboTo_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub cboTo_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboTo.KeyUp
 
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
@@ -208,7 +208,7 @@ Friend Class frmmultipleresort
                     objOccupancy.gintCompanyID = GintCompanyID
                     objOccupancy.gintUserID = GintUserID
                     objOccupancy.strMsgboxCaption = gstrMsgBoxCaption
-                    objOccupancy.strProjectKey = "FIES/VB/PROJ/002"
+                    objOccupancy.strProjectKey = "CALDANIX/VB/PROJ/002"
                     objOccupancy.gintresortid = iResortId
                     ' The chart receives the dates as dd/MM/yyyy text.
                     objOccupancy.gdtArrdate = Format(dtmarrivaldate, "dd/MM/yyyy")

@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 Imports CommonModule.ClsCommonDB
-Imports CommonModule.ClsCommonDB.Activity
 Imports System.Data.SqlClient
 Imports FiesMessageBox
 Imports FiesMessageBox.FiesMsgBox.CYButtons
@@ -278,7 +277,7 @@ Friend Class frmFlightShedule
                     dtpValidFrom.Checked = False
                     chkDate.Enabled = False
                 Else
-                    dtpValidFrom.Value = Format(dr("ValidFrom"), "yyyy/MM/dd")
+                    dtpValidFrom.Value = Strings.Format(dr("ValidFrom"), "yyyy/MM/dd")
                 End If
 
                 If IsDBNull(dr("ValidTo")) Then
@@ -286,7 +285,7 @@ Friend Class frmFlightShedule
                     dtpValidTo.Checked = False
                     chkDate.Enabled = False
                 Else
-                    dtpValidTo.Value = Format(dr("ValidTo"), "yyyy/MM/dd")
+                    dtpValidTo.Value = Strings.Format(dr("ValidTo"), "yyyy/MM/dd")
                 End If
                 If IsDBNull(dr("Route")) Then
                 Else
@@ -320,7 +319,7 @@ Friend Class frmFlightShedule
                         ' one row and then advances.
                         Do While True
                             dt = dr.GetValue(0)
-                            Format(dt, "dd/mm/yyyy")
+                            Strings.Format(dt, "dd/mm/yyyy")
                             For Cnt = 0 To lvwDates.Items.Count - 1
                                 If dt = lvwDates.Items(Cnt).Text Then
                                     lvwDates.Items(Cnt).Checked = True
@@ -402,8 +401,8 @@ Friend Class frmFlightShedule
             chDate = 0
         End If
 
-        Dim Arrtime As String = Format(dtArrTime.Value, "hh:mm:ss")
-        Dim DeptTime As String = Format(dtDeptTime.Value, "hh:mm:ss")
+        Dim Arrtime As String = Strings.Format(dtArrTime.Value, "hh:mm:ss")
+        Dim DeptTime As String = Strings.Format(dtDeptTime.Value, "hh:mm:ss")
 
         Dim intMaxNo As Integer
         If Me.Tag = "new" Then
@@ -463,7 +462,7 @@ Friend Class frmFlightShedule
                 ' DepFltNo, DepFltDay, DepTime, DepTo, AircraftType, Route, Remark, Date,
                 ' FlightSheduleNo. Adding or reordering a table column breaks this statement.
                 ' Unchecked pickers write NULL, and single quotes in free text are doubled.
-                objclsComnRes.TransactionfnInsertRecord("insert into FlightSchedules values(" & GintCompanyID & "," & "" & intMaxNo & "," & IIf(dtpValidFrom.Checked, "'" & Format(dtpValidFrom.Value, "yyyy-MM-dd") & "'", "NULL") & "," & IIf(dtpValidTo.Checked, "'" & Format(dtpValidTo.Value, "yyyy-MM-dd") & "'", "NULL") & ",'" & txtArrFlt.Text.Replace("'", "''") & "','" & cboArrDay.Text & "'," & "" & IIf(dtArrTime.Checked, "'" & dtArrTime.Value.TimeOfDay.ToString & "'", "NULL") & "," & "'" & txtFrom.Text.Replace("'", "''") & "', '" & txtDeptFlt.Text.Replace("'", "''") & "'," & "'" & cboDeptDay.Text & "'," & "" & IIf(dtDeptTime.Checked, "'" & dtDeptTime.Value.TimeOfDay.ToString & "'", "NULL") & "," & "'" & txtTo.Text.Replace("'", "''") & "','" & txtActype.Text.Replace("'", "''") & "'," & "'" & txtRoute.Text.Replace("'", "''") & "','" & txtRmark.Text.Replace("'", "''") & "'," & "" & chDate & "," & "'" & strMaxFlightSheduleNo.Replace("'", "''") & "')", Restrans, Res)
+                objclsComnRes.TransactionfnInsertRecord("insert into FlightSchedules values(" & GintCompanyID & "," & "" & intMaxNo & "," & IIf(dtpValidFrom.Checked, "'" & Strings.Format(dtpValidFrom.Value, "yyyy-MM-dd") & "'", "NULL") & "," & IIf(dtpValidTo.Checked, "'" & Strings.Format(dtpValidTo.Value, "yyyy-MM-dd") & "'", "NULL") & ",'" & txtArrFlt.Text.Replace("'", "''") & "','" & cboArrDay.Text & "'," & "" & IIf(dtArrTime.Checked, "'" & dtArrTime.Value.TimeOfDay.ToString & "'", "NULL") & "," & "'" & txtFrom.Text.Replace("'", "''") & "', '" & txtDeptFlt.Text.Replace("'", "''") & "'," & "'" & cboDeptDay.Text & "'," & "" & IIf(dtDeptTime.Checked, "'" & dtDeptTime.Value.TimeOfDay.ToString & "'", "NULL") & "," & "'" & txtTo.Text.Replace("'", "''") & "','" & txtActype.Text.Replace("'", "''") & "'," & "'" & txtRoute.Text.Replace("'", "''") & "','" & txtRmark.Text.Replace("'", "''") & "'," & "" & chDate & "," & "'" & strMaxFlightSheduleNo.Replace("'", "''") & "')", Restrans, Res)
             End If
 
             If Me.Tag = "edit" Then
@@ -476,7 +475,7 @@ Friend Class frmFlightShedule
                 ' All detail dates are deleted and then rebuilt from the ticked items below.
                 ' Saving with chkDate unticked therefore leaves the schedule with no detail rows.
                 objclsComnRes.TransactionfnDeleteSelectedRecord("FlightSheduleDetails", Restrans, Res, " CompanyId= " & GintCompanyID & " and FlightSheduleID =" & id)
-                objclsComnRes.TransactionfnUpdateSelectedRecord("update FlightSchedules set CompanyId=" & GintCompanyID & ",FlightSheduleID=" & id & ",ValidFrom=" & IIf(dtpValidFrom.Checked, "'" & Format(dtpValidFrom.Value, "yyyy-MM-dd") & "'", "NULL") & "," & "ValidTo=" & IIf(dtpValidTo.Checked, "'" & Format(dtpValidTo.Value, "yyyy-MM-dd") & "'", "NULL") & ",ArrFltNo='" & txtArrFlt.Text.Replace("'", "''") & "',ArrFltDay='" & cboArrDay.Text & "',ArrTime=" & IIf(dtArrTime.Checked, "'" & dtArrTime.Value.TimeOfDay.ToString & "'", "NULL") & ",ArrFrom='" & txtFrom.Text.Replace("'", "''") & "',DepFltNo='" & txtDeptFlt.Text.Replace("'", "''") & "'," & "DepFltDay='" & cboDeptDay.Text & "',DepTime=" & IIf(dtDeptTime.Checked, "'" & dtDeptTime.Value.TimeOfDay.ToString & "'", "NULL") & ",DepTo='" & txtTo.Text.Replace("'", "''") & "',AircraftType='" & txtActype.Text.Replace("'", "''") & "',Route='" & txtRoute.Text.Replace("'", "''") & "',Remark='" & txtRmark.Text.Replace("'", "''") & "',Date=" & chDate & ",FlightSheduleNo='" & Replace(strNo, "'", "''") & "'" & "where FlightSheduleID=" & id & " and CompanyId=" & GintCompanyID & "", Restrans, Res)
+                objclsComnRes.TransactionfnUpdateSelectedRecord("update FlightSchedules set CompanyId=" & GintCompanyID & ",FlightSheduleID=" & id & ",ValidFrom=" & IIf(dtpValidFrom.Checked, "'" & Strings.Format(dtpValidFrom.Value, "yyyy-MM-dd") & "'", "NULL") & "," & "ValidTo=" & IIf(dtpValidTo.Checked, "'" & Strings.Format(dtpValidTo.Value, "yyyy-MM-dd") & "'", "NULL") & ",ArrFltNo='" & txtArrFlt.Text.Replace("'", "''") & "',ArrFltDay='" & cboArrDay.Text & "',ArrTime=" & IIf(dtArrTime.Checked, "'" & dtArrTime.Value.TimeOfDay.ToString & "'", "NULL") & ",ArrFrom='" & txtFrom.Text.Replace("'", "''") & "',DepFltNo='" & txtDeptFlt.Text.Replace("'", "''") & "'," & "DepFltDay='" & cboDeptDay.Text & "',DepTime=" & IIf(dtDeptTime.Checked, "'" & dtDeptTime.Value.TimeOfDay.ToString & "'", "NULL") & ",DepTo='" & txtTo.Text.Replace("'", "''") & "',AircraftType='" & txtActype.Text.Replace("'", "''") & "',Route='" & txtRoute.Text.Replace("'", "''") & "',Remark='" & txtRmark.Text.Replace("'", "''") & "',Date=" & chDate & ",FlightSheduleNo='" & Replace(strNo, "'", "''") & "'" & "where FlightSheduleID=" & id & " and CompanyId=" & GintCompanyID & "", Restrans, Res)
             End If
 
 
@@ -675,7 +674,7 @@ Friend Class frmFlightShedule
             blnOk = True
             fomkeypressed = False
             objUserActivity.GetNewValues(Me)
-            objUserActivity.LogActivityDetail(GintCompanyID, GintUserId, GintInterfaceid, ldDetailEdit, Me, Me.Tag, "None", "None")
+            objUserActivity.LogActivityDetail(GintCompanyID, GintUserId, GintInterfaceid, Activity.ldDetailEdit, Me, Me.Tag, "None", "None")
 
         Catch excp As Exception
             FiesMsgBox.Show(excp.Message, GStrMsgBoxCaption, OK, CRITICAL)
@@ -690,7 +689,7 @@ Friend Class frmFlightShedule
     ''' count as duplicates.
     ''' </summary>
     Private Function duplicateCheck() As Boolean
-        dr = objclsComnRes.fnReturnRecordset("select * from FlightSchedules where CompanyId=" & GintCompanyID & " and ValidFrom=" & IIf(dtpValidFrom.Checked, "'" & Format(dtpValidFrom.Value, "yyyy-MM-dd") & "'", "NULL") & " " & " and ValidTo=" & IIf(dtpValidTo.Checked, "'" & Format(dtpValidTo.Value, "yyyy-MM-dd") & "'", "NULL") & " and ArrFltNo='" & txtArrFlt.Text.Replace("'", "''") & "' and ArrFltDay='" & cboArrDay.Text & "' and ArrTime=" & IIf(dtArrTime.Checked, "'" & dtArrTime.Value.TimeOfDay.ToString & "'", "NULL") & " and DepFltNo='" & txtDeptFlt.Text.Replace("'", "''") & "' and " & "DepFltDay='" & cboDeptDay.Text & "' and DepTime=" & IIf(dtDeptTime.Checked, "'" & dtDeptTime.Value.TimeOfDay.ToString & "'", "NULL") & " and flightsheduleid<> " & id & "")
+        dr = objclsComnRes.fnReturnRecordset("select * from FlightSchedules where CompanyId=" & GintCompanyID & " and ValidFrom=" & IIf(dtpValidFrom.Checked, "'" & Strings.Format(dtpValidFrom.Value, "yyyy-MM-dd") & "'", "NULL") & " " & " and ValidTo=" & IIf(dtpValidTo.Checked, "'" & Strings.Format(dtpValidTo.Value, "yyyy-MM-dd") & "'", "NULL") & " and ArrFltNo='" & txtArrFlt.Text.Replace("'", "''") & "' and ArrFltDay='" & cboArrDay.Text & "' and ArrTime=" & IIf(dtArrTime.Checked, "'" & dtArrTime.Value.TimeOfDay.ToString & "'", "NULL") & " and DepFltNo='" & txtDeptFlt.Text.Replace("'", "''") & "' and " & "DepFltDay='" & cboDeptDay.Text & "' and DepTime=" & IIf(dtDeptTime.Checked, "'" & dtDeptTime.Value.TimeOfDay.ToString & "'", "NULL") & " and flightsheduleid<> " & id & "")
         If dr.HasRows Then
             FiesMsgBox.Show("Data already exists", GStrMsgBoxCaption, OK, EXCLAMATION)
             duplicateCheck = True
@@ -706,7 +705,7 @@ Friend Class frmFlightShedule
         Me.Close()
         intCheckBox = 0
 
-        objUserActivity.LogActivity(GintCompanyID, GintUserId, GintInterfaceid, ldClose, Me, "None", "None")
+        objUserActivity.LogActivity(GintCompanyID, GintUserId, GintInterfaceid, Activity.ldClose, Me, "None", "None")
 
     End Sub
 
@@ -796,7 +795,7 @@ Friend Class frmFlightShedule
                             If dr.HasRows Then
                                 Do While True
                                     dt = dr.GetValue(0)
-                                    Format(dt, "dd/mm/yyyy")
+                                    Strings.Format(dt, "dd/mm/yyyy")
                                     For Cnt = 0 To lvwDates.Items.Count - 1
                                         ' Dates are matched by text, so the stored ArrDate must
                                         ' convert to the same string that CStr produces in
