@@ -659,6 +659,7 @@ create table stopsalesdetails (
 );
 create table stopsalesheader (
   cancelled bit,
+  cancelleddate datetime,
   cancelledremarks varchar(1000),
   companyid int,
   confirmed bit,

@@ -77,7 +77,7 @@ Friend Class FrmRateView
             Me.Close()
         End Try
     End Sub
-    Private Sub DTPDep_CloseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub DTPDep_CloseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DTPDep.CloseUp
         Try
 
             LoadRates()

@@ -22,6 +22,12 @@ Module Module1
     Public intResortID As Integer
 
     Public gdtProcessDate As Date
+    ''' <summary>
+    ''' StopSalesID of the record the entry form opens in edit mode, and whether it was opened
+    ''' directly by clsStopSales.edit (non-zero) rather than from the list.
+    ''' </summary>
+    Public MasterID As Integer
+    Public directEdit As Integer
     Public GstrNewnew As Boolean
 
     ''' <summary>

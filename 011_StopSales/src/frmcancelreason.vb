@@ -13,6 +13,8 @@ Friend Class frmcancelreason
             If Trim(txtcanreason.Text) <> "" Then
                 ' This writes the master form's own field, not the module-level strcancelreason.
                 objfrmmaster.strcancelreason = txtcanreason.Text
+                ' The detail log compares value tables that Init creates; with no values read they are empty.
+                objUserActivity.Init()
                 objUserActivity.LogActivityDetail(intCompanyID, intUserID, intInterfaceid, 15, Me, GStrMasterNewEditFlag, "None", "None")
                 ' A disabled OK tells FormClosing the reason is already taken, so Close does not
                 ' run this handler again.

@@ -175,7 +175,7 @@ Friend Class FrmTO
                 ' intToconid is the contract chosen before this form opened. Its TOID drives both
                 ' the combo selection and the list query.
                 intToid = Val(objclsComnRes.fnReturnField("select toid from tocontractheader where TocontractID = " & intToconid & ""))
-                CboTOList.SelectedValue = Val(objclsComnRes.fnReturnField("select toid from tocontractheader where TocontractID = " & intToconid & ""))
+                CboTOList.SelectedValue = intToid
                 intresid = intToid
 				LstData.Items.Clear()
 				If CboTOList.SelectedIndex > -1 Then

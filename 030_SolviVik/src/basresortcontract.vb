@@ -82,6 +82,21 @@ Module basresortcontract
     Public T_Server As String
     Public T_Database As String
 
+    ''' <summary>
+    ''' Column positions of frmResortContract.ugPeriodDetails, as frmPeriods fills them: 0 serial id,
+    ''' 3 start, 4 end, 5 release period, 6 minimum bed nights, 7 category code, 8 rooms, 9 category ID.
+    ''' </summary>
+    Public Enum ColIndex
+        ID = 0
+        FromDate = 3
+        Todate = 4
+        ReleasePeriod = 5
+        MinimumBedNights = 6
+        RoomCategory = 7
+        NoOfRooms = 8
+        RoomCategoryid = 9
+    End Enum
+
     Public Sub populatecombo(ByRef cbocntrl As Windows.Forms.ComboBox, ByRef Table As String, ByRef FieldCode As String, ByRef FieldName As String, Optional ByRef wherecondition As Object = Nothing)
     End Sub
     Public Sub populateTwoFields(ByRef cbocntrl As Windows.Forms.ComboBox, ByRef Table As String, ByRef FieldCode As String, ByRef FieldName As String, Optional ByRef wherecondition As String = "")

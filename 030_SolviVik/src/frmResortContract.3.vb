@@ -47,7 +47,7 @@ Partial Friend Class frmResortContract
             Me.Close()
         End Try
     End Sub
-    Private Sub dtpdate_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub dtpdate_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles dtpdate.Enter
         Try
             Me.StatusBarMessage(" Select the Contract Date and press Enter...")
             blnMsgEnter = True

@@ -138,7 +138,7 @@ Partial Friend Class frmResortContract
     ''' Runs only for the button becoming checked, not the one being cleared. In edit action "E" it
     ''' enables OK so a payment change can be saved.
     ''' </summary>
-    Private Sub optAdvance_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub optAdvance_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optAdvance.CheckedChanged
         Try
             If eventSender.Checked Then
                 If strAction = "E" And Not CmdOK.Enabled = True Then
@@ -164,7 +164,7 @@ Partial Friend Class frmResortContract
     ''' <summary>
     ''' Enter on a payment option moves focus to the next control.
     ''' </summary>
-    Private Sub optAdvance_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub optAdvance_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles optAdvance.KeyDown
             Try
                 Dim KeyCode As Short = eventArgs.KeyCode
                 Dim Shift As Short = eventArgs.KeyData \ &H10000
@@ -182,7 +182,7 @@ Partial Friend Class frmResortContract
     ''' <summary>
     ''' Same rule as the advance option: a newly checked payment mode in edit action enables OK.
     ''' </summary>
-    Private Sub optDirect_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub optDirect_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optDirect.CheckedChanged
         Try
             If eventSender.Checked Then
                 If strAction = "E" And Not CmdOK.Enabled = True Then
@@ -207,7 +207,7 @@ Partial Friend Class frmResortContract
     ''' <summary>
     ''' Enter moves focus on, as for the other payment options.
     ''' </summary>
-    Private Sub optDirect_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub optDirect_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles optDirect.KeyDown
 
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
@@ -226,7 +226,7 @@ Partial Friend Class frmResortContract
     ''' <summary>
     ''' Same rule as the other payment modes: checking invoice in edit action enables OK.
     ''' </summary>
-    Private Sub optInvoice_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub optInvoice_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optInvoice.CheckedChanged
         Try
             If eventSender.Checked Then
                 If strAction = "E" And Not CmdOK.Enabled = True Then
@@ -253,7 +253,7 @@ Partial Friend Class frmResortContract
     ''' <summary>
     ''' Enter moves focus on, as for the other payment options.
     ''' </summary>
-    Private Sub optInvoice_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub optInvoice_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles optInvoice.KeyDown
 
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
@@ -306,7 +306,7 @@ Partial Friend Class frmResortContract
             Me.Close()
         End Try
     End Sub
-    Private Sub txtGeneralremarks_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtGeneralremarks_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtGeneralremarks.KeyDown
         ' Static keeps the count between key presses. Two Enters in a row move focus on, and any
         ' other key resets it. For example, Enter, Enter tabs out, but Enter, "a", Enter does not.
         Static sKeyPress As Short

@@ -58,7 +58,7 @@ Partial Friend Class frmResortContract
                 txtSignedBy.Text = dr.Item("signedby")
 
                 ' Val turns an empty or non-numeric lookup result into 0.
-                CboResortList.SelectedValue = Val(objclsComnRes.fnReturnField("Select ResortID from Resort where CompanyId=" & GintCompanyID & "and ResortID =" & resid & ""))
+                CboResortList.SelectedValue = CInt(Val(objclsComnRes.fnReturnField("Select ResortID from Resort where CompanyId=" & GintCompanyID & "and ResortID =" & resid & "")))
 
                 ' The column order of this select list fixes the grid positions used below: 0
                 ' detail ID, 1 contract ID, 2 company ID, 3 to 8 shown fields, 9 room category ID.

@@ -48,7 +48,7 @@ Partial Friend Class frmResortContract
 
     End Sub
 
-    Private Sub ugPeriodDetails_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ugPeriodDetails_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ugPeriodDetails.Enter
         StatusBarMessage("DoubleClick/Press Spacebar here to Enter Period.....................")
     End Sub
 

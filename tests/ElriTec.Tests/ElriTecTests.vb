@@ -1,0 +1,132 @@
+Imports Xunit
+
+''' <summary>
+''' Tour operator contracts through ElriTec.Clstoc as the hub calls it: the list (show with the hub
+''' as MDI parent) with its preview and its cancellation with a reason, and the direct edit (Edit)
+''' that the hub's search opens.
+''' </summary>
+Public Class ElriTecTests
+    Const Id As Integer = 9402
+
+    Private Shared Sub Seed()
+        Cleanup()
+        Exec("insert into resort (resortid, companyid, resortcode, name) values (@p0, 1, 'CTR', 'Contract Resort')", Id)
+        Exec("insert into touroperator (toid, companyid, tocode, toname) values (@p0, 1, 'CTO', 'Contract Tours')", Id)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription, active) values (@p0, 1, 'CTRC', 'Contract room', 1)", Id)
+        Exec("insert into tocontractheader (companyid, tocontractid, contractno, contractdate, toid, cancelled, signedby, remarks) values (1, @p0, 'TC-9402', '2024-01-10', @p0, 0, 'Signer', 'terms')", Id)
+        Exec("insert into tocontractdetail (companyid, tocontractid, tocontractdetailid, resortid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, @p0, @p0, '2024-02-01', '2024-04-30', 7, 3)", Id)
+        Exec("insert into tocontractallotmentdetail (companyid, tocontractid, tocontractdetailid, tcadid, roomcategoryid, noofrooms) values (1, @p0, @p0, 1, @p0, 5)", Id)
+        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1502, 'NEDP')", Id)
+    End Sub
+
+    Private Shared Sub Cleanup()
+        Exec("delete from tocontractallotmentdetail where tocontractid = @p0", Id)
+        Exec("delete from tocontractdetail where tocontractid = @p0", Id)
+        Exec("delete from tocontractheader where tocontractid = @p0", Id)
+        Exec("delete from roomcategory where roomcategoryid = @p0", Id)
+        Exec("delete from touroperator where toid = @p0", Id)
+        Exec("delete from resort where resortid = @p0", Id)
+        Exec("delete from userrightsdetails where userid = @p0", Id)
+    End Sub
+
+    Private Shared Function Launcher() As ElriTec.Clstoc
+        Dim c As New ElriTec.Clstoc
+        c.Server = Setting("conres", "server")
+        c.database = Setting("conres", "database")
+        c.userid = Setting("conres", "user")
+        c.password = Setting("conres", "pwd")
+        c.dtmProductDate = New Date(2024, 1, 31)
+        c.gstrMsgBoxCaption = "T/O contract test"
+        c.intCompanyID = 1
+        c.intUserID = Id
+        c.strProjectKey = "CALDANIX/VB/PROJ/002"
+        Return c
+    End Function
+
+    Private Shared Function ContractRow(ByVal grid As Object) As Object
+        For i As Integer = 0 To grid.Rows.Count - 1
+            If grid.Rows(i).Cells(0).Text = CStr(Id) Then Return grid.Rows(i)
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub ListPreviewsThenCancelsTheContractWithAReason()
+        Seed()
+        Try
+            Dim hub As Form = Nothing
+            Dim master As Form = Nothing
+            Run(Sub()
+                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                    hub.Show()
+                    Launcher().show(hub)
+                End Sub,
+                Function()
+                    master = VisibleForm("FrmMaster")
+                    If master Is Nothing Then Return False
+                    Dim row As Object = ContractRow(Ctl(master, "Ugmastergrid"))
+                    Assert.NotNull(row)
+                    Assert.Equal("TC-9402", row.Cells(1).Text)
+                    Assert.Equal("Contract Tours", row.Cells(2).Text)
+                    Assert.Equal("No", row.Cells(7).Text)
+                    row.Activated = True
+                    row.Selected = True
+                    Return Click(Ctl(master, "cmdPrint"))
+                End Function,
+                Function()
+                    Dim r As Form = VisibleForm("frmReport")
+                    If r Is Nothing Then Return False
+                    Dim shown As String = Texts(r)
+                    Assert.Contains("rptTOContract", shown)
+                    Assert.Contains("{TOContractHeader.TOContractID}=9402", shown)
+                    r.Close()
+                    Return True
+                End Function,
+                Function()
+                    If VisibleForm("frmReport") IsNot Nothing Then Return False
+                    Return Click(Ctl(master, "CmdDelete"))
+                End Function,
+                Function() Answer("Yes"),
+                Function()
+                    Dim f As Form = VisibleForm("frmCancel")
+                    If f Is Nothing Then Return False
+                    Ctl(f, "txtReason").Text = "Operator withdrew"
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("frmCancel") IsNot Nothing Then Return False
+                    Assert.Equal("Yes", ContractRow(Ctl(master, "Ugmastergrid")).Cells(7).Text)
+                    master.Close()
+                    hub.Close()
+                    Return True
+                End Function)
+            Assert.True(CBool(Scalar("select cancelled from tocontractheader where companyid = 1 and tocontractid = @p0", Id)))
+            Assert.Equal("Operator withdrew", Trim(CStr(Scalar("select cancelledremarks from tocontractheader where companyid = 1 and tocontractid = @p0", Id))))
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditFromSearchOpensTheOperatorsContracts()
+        Seed()
+        Try
+            Dim c As ElriTec.Clstoc = Launcher()
+            c.intTocontractID = Id
+            Run(Sub() c.Edit(),
+                Function()
+                    Dim f As Form = VisibleForm("FrmTO")
+                    If f Is Nothing Then Return False
+                    Assert.Equal("Contract Tours", Ctl(f, "CboTOList").Text)
+                    Dim lst As ListBox = CType(Ctl(f, "LstData"), ListBox)
+                    Assert.Equal(1, lst.Items.Count)
+                    Assert.Contains("Contract Resort", lst.Items(0).ToString())
+                    f.Close()
+                    Return True
+                End Function,
+                Function() VisibleForm("FrmTO") Is Nothing)
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+End Class

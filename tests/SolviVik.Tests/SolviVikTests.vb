@@ -1,0 +1,138 @@
+Imports Xunit
+
+''' <summary>
+''' Resort contracts through SolviVik.clsResortContract as the hub calls it: the list (show with
+''' the hub as MDI parent) with its preview and its cancellation with a reason, and the direct edit
+''' (Edit) that the hub's search opens.
+''' </summary>
+Public Class SolviVikTests
+    Const Id As Integer = 9403
+
+    Private Shared Sub Seed()
+        Cleanup()
+        Exec("insert into resort (resortid, companyid, resortcode, name, blockresort) values (@p0, 1, 'RCR', 'Contracted Resort', 0)", Id)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription, active) values (@p0, 1, 'RCRC', 'Contracted room', 1)", Id)
+        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby, remarks, creditlimit, modeofpayment) values (1, @p0, 'RC-9403', '2024-01-12', @p0, 0, 'Manager', 'net rates', 1500, 'A')", Id)
+        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-02-01', '2024-05-31', 14, 2)", Id)
+        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 6)", Id)
+        Exec("insert into resortcontracttandc (companyid, rescontractid, details) values (1, @p0, 'general terms')", Id)
+        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1501, 'NEDP')", Id)
+    End Sub
+
+    Private Shared Sub Cleanup()
+        Exec("delete from resortcontracttandc where rescontractid = @p0", Id)
+        Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", Id)
+        Exec("delete from resortcontractdetail where rescontractid = @p0", Id)
+        Exec("delete from resortcontractheader where rescontractid = @p0", Id)
+        Exec("delete from roomcategory where roomcategoryid = @p0", Id)
+        Exec("delete from resort where resortid = @p0", Id)
+        Exec("delete from userrightsdetails where userid = @p0", Id)
+    End Sub
+
+    Private Shared Function Launcher() As SolviVik.clsResortContract
+        Dim c As New SolviVik.clsResortContract
+        c.Server = Setting("conres", "server")
+        c.database = Setting("conres", "database")
+        c.userid = Setting("conres", "user")
+        c.password = Setting("conres", "pwd")
+        c.Dsnlogin = c.userid
+        c.DsnPassword = c.password
+        c.DsnServer = c.Server
+        c.DsnDatabase = c.database
+        c.dtmProductDate = New Date(2024, 1, 31)
+        c.MsgBoxCaption = "Resort contract test"
+        c.intCompanyID = 1
+        c.intUserID = Id
+        c.strProjectKey = "CALDANIX/VB/PROJ/002"
+        Return c
+    End Function
+
+    Private Shared Function ContractRow(ByVal grid As Object) As Object
+        For i As Integer = 0 To grid.Rows.Count - 1
+            If grid.Rows(i).Cells(0).Text = CStr(Id) Then Return grid.Rows(i)
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub ListPreviewsThenCancelsTheContractWithAReason()
+        Seed()
+        Try
+            Dim hub As Form = Nothing
+            Dim master As Form = Nothing
+            Run(Sub()
+                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                    hub.Show()
+                    Launcher().show(hub)
+                End Sub,
+                Function()
+                    master = VisibleForm("FrmMaster")
+                    If master Is Nothing Then Return False
+                    Dim row As Object = ContractRow(Ctl(master, "ugMasterGrid"))
+                    Assert.NotNull(row)
+                    Assert.Equal("RC-9403", row.Cells(1).Text)
+                    Assert.Equal("Contracted Resort", row.Cells(2).Text)
+                    Assert.Equal("No", row.Cells(6).Text)
+                    row.Activated = True
+                    row.Selected = True
+                    Return Click(Ctl(master, "cmdPreview"))
+                End Function,
+                Function()
+                    Dim r As Form = VisibleForm("frmReport")
+                    If r Is Nothing Then Return False
+                    Dim shown As String = Texts(r)
+                    Assert.Contains("rptResortContract", shown)
+                    Assert.Contains("{ResortContractHeader.ResContractID}=9403", shown)
+                    r.Close()
+                    Return True
+                End Function,
+                Function()
+                    If VisibleForm("frmReport") IsNot Nothing Then Return False
+                    Return Click(Ctl(master, "CmdDelete"))
+                End Function,
+                Function() Answer("Yes"),
+                Function()
+                    Dim f As Form = VisibleForm("frmCancel")
+                    If f Is Nothing Then Return False
+                    Ctl(f, "txtReason").Text = "Resort sold"
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("frmCancel") IsNot Nothing Then Return False
+                    Assert.Equal("Yes", ContractRow(Ctl(master, "ugMasterGrid")).Cells(6).Text)
+                    master.Close()
+                    hub.Close()
+                    Return True
+                End Function)
+            Assert.True(CBool(Scalar("select cancelled from resortcontractheader where companyid = 1 and rescontractid = @p0", Id)))
+            Assert.Equal("Resort sold", Trim(CStr(Scalar("select cancelledremarks from resortcontractheader where companyid = 1 and rescontractid = @p0", Id))))
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditFromSearchOpensTheContract()
+        Seed()
+        Try
+            Dim c As SolviVik.clsResortContract = Launcher()
+            c.ResortConID = Id
+            c.intDirEdit = 1
+            c.strCan = "No"
+            Run(Sub() c.Edit(),
+                Function()
+                    Dim f As Form = VisibleForm("frmResortContract")
+                    If f Is Nothing Then Return False
+                    Assert.Equal("RC-9403", Ctl(f, "txtContractNo").Text)
+                    Assert.Equal("Manager", Ctl(f, "txtSignedBy").Text)
+                    Assert.Equal("Contracted Resort", Ctl(f, "CboResortList").Text)
+                    Assert.Equal(1, CInt(CObj(Ctl(f, "ugPeriodDetails")).Rows.Count))
+                    f.Close()
+                    Return True
+                End Function,
+                Function() VisibleForm("frmResortContract") Is Nothing)
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+End Class
