@@ -149,6 +149,7 @@ create table resaccountsinvoice (
   cancelled bit,
   companyid int,
   currencyid int,
+  invoicedate datetime,
   invoiceid int,
   proforma int
 );

@@ -213,4 +213,47 @@ create or replace view vwsupplierledgerdetailed as
   where coalesce(b.Cancelled, 0) = 0
   group by b.BillID, b.CompanyID, vm.VendorID;
 
+-- 018 performance graphs: one row per reservation with its invoiced and billed amounts (uncancelled
+-- invoices and bills), dated by its first invoice. The accounts tables hold no miscellaneous charges
+-- (the Misc amounts are 0); bed nights are the invoiced accommodation nights times rooms.
+create or replace view vwreservationprofit as
+  select l.CompanyID, l.ReservationID, rh.TOID, rh.ResortID, min(l.InvoiceDate) as InvoiceDate,
+         sum(case when l.Kind = 'IA' then l.Amount else 0 end) as InvoiceAccRate,
+         sum(case when l.Kind = 'BA' then l.Amount else 0 end) as BillAccomodationRates,
+         sum(case when l.Kind = 'IT' then l.Amount else 0 end) as InvTransferAmount,
+         sum(case when l.Kind = 'BT' then l.Amount else 0 end) as BillTransferAmount,
+         sum(case when l.Kind = 'IS' then l.Amount else 0 end) as InvSuppAmount,
+         sum(case when l.Kind = 'BS' then l.Amount else 0 end) as BillSuppAmount,
+         sum(case when l.Kind = 'IF' then l.Amount else 0 end) as InvFacilityAmont,
+         sum(case when l.Kind = 'BF' then l.Amount else 0 end) as BillFacilityAmont,
+         cast(0 as decimal(18,4)) as InvoiceMiscAmount, cast(0 as decimal(18,4)) as BillMiscAmount,
+         sum(l.BedNights) as InvoiceBedNight
+  from (select i.CompanyID, r.ReservationID, i.InvoiceDate, 'IA' as Kind, coalesce(r.Amount, 0) as Amount,
+               datediff(r.ToDate, r.FromDate) * coalesce(r.NoOfRooms, 0) as BedNights
+          from resaccomodationrates r join resaccountsinvoice i on i.CompanyID = r.CompanyID and i.InvoiceID = r.InvoiceID
+          where coalesce(i.Cancelled, 0) = 0
+        union all select i.CompanyID, r.ReservationID, i.InvoiceDate, 'IT', coalesce(r.Amount, 0), 0
+          from restransferrates r join resaccountsinvoice i on i.CompanyID = r.CompanyID and i.InvoiceID = r.InvoiceID
+          where coalesce(i.Cancelled, 0) = 0
+        union all select i.CompanyID, r.ReservationID, i.InvoiceDate, 'IS', coalesce(r.Amount, 0), 0
+          from ressuprates r join resaccountsinvoice i on i.CompanyID = r.CompanyID and i.InvoiceID = r.InvoiceID
+          where coalesce(i.Cancelled, 0) = 0
+        union all select i.CompanyID, r.ReservationID, i.InvoiceDate, 'IF', coalesce(r.Amount, 0), 0
+          from resfacilityrates r join resaccountsinvoice i on i.CompanyID = r.CompanyID and i.InvoiceID = r.InvoiceID
+          where coalesce(i.Cancelled, 0) = 0
+        union all select b.CompanyID, r.ReservationID, null, 'BA', coalesce(r.Amount, 0), 0
+          from resaccomodationbillrates r join resaccountsbill b on b.CompanyID = r.CompanyID and b.BillID = r.BillID
+          where coalesce(b.Cancelled, 0) = 0
+        union all select b.CompanyID, r.ReservationID, null, 'BT', coalesce(r.Amount, 0), 0
+          from restransferbillrates r join resaccountsbill b on b.CompanyID = r.CompanyID and b.BillID = r.BillID
+          where coalesce(b.Cancelled, 0) = 0
+        union all select b.CompanyID, r.ReservationID, null, 'BS', coalesce(r.Amount, 0), 0
+          from ressupbillrates r join resaccountsbill b on b.CompanyID = r.CompanyID and b.BillID = r.BillID
+          where coalesce(b.Cancelled, 0) = 0
+        union all select b.CompanyID, r.ReservationID, null, 'BF', coalesce(r.Amount, 0), 0
+          from resfacilitybillrates r join resaccountsbill b on b.CompanyID = r.CompanyID and b.BillID = r.BillID
+          where coalesce(b.Cancelled, 0) = 0) l
+  join reservation.reservationheader rh on rh.CompanyID = l.CompanyID and rh.ReservationID = l.ReservationID
+  group by l.CompanyID, l.ReservationID, rh.TOID, rh.ResortID;
+
 use reservation;

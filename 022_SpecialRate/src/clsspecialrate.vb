@@ -156,8 +156,8 @@ Public Class clsSpecialRate
 
     End Sub
     ''' <summary>
-    ''' Modal entry for the rate editing dialog of editMaster. The accounts connection is not opened
-    ''' here, so it keeps whatever an earlier Show set.
+    ''' Modal entry for the rate editing dialog of editMaster. It opens the same connections as Show,
+    ''' the accounts one included (the rates form reads its currencies there).
     ''' </summary>
     Public Sub edit()
         ' TEST CODE START
@@ -180,6 +180,7 @@ Public Class clsSpecialRate
         objclsComnRes4.initializeConnection(Server, database, userid, password)
         objclsComnRes5.initializeConnection(Server, database, userid, password)
         objclsComnRes6.initializeConnection(Server, database, userid, password)
+        objclsComnAcc.initializeConnection(Server, "accounts", "accounts", "accounts")
 
         GdtProcessDate = CDate(Format([dtProcessDate], "yyyy/MM/dd"))
         GStrMsgBoxCaption = strMsgBoxCaption

@@ -221,6 +221,9 @@ Partial Friend Class frmRateSheetPopup
         Next
 
     End Sub
+    Private Function fnListViewChecked(ByVal lvwObject As System.Windows.Forms.ListView) As Boolean
+        Return lvwObject.CheckedItems.Count > 0
+    End Function
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         ' The activity is logged before fnCmdOk runs, so it is recorded even if that call fails.
         objclsComnRes.LogActivity(GintCompanyID, GintUserID, GintInterfaceid, CommonModule.ClsCommonDB.[Activity].Redo, Me, "None", "None")

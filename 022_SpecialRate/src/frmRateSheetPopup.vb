@@ -313,10 +313,14 @@ Partial Friend Class frmRateSheetPopup
     ''' List clicks count as changes only once blnRateSheetPopupFirst is False, so clicks made while
     ''' it is still True never trigger the save prompt.
     ''' </summary>
-    Private Sub fnCheckKeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lvwMealPlans.Click, lvwRoomCategory.Click, lvwRoomType.Click
+    Private Sub fnCheckKeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lvwMealPlans.Click, lvwRoomCategory.Click, lvwRoomType.Click, lvwMealPlans.ItemChecked, lvwRoomCategory.ItemChecked, lvwRoomType.ItemChecked
         If blnRateSheetPopupFirst = False Then
             blnFromKeypress = True
         End If
+    End Sub
+
+    Private Sub CmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdClose.Click
+        Me.Close()
     End Sub
 
     Private Sub frmRateSheetPopup_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress

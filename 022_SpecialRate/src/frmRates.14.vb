@@ -129,7 +129,7 @@ Partial Friend Class frmRates
             ugTransferDetails.DisplayLayout.Bands(0).Columns(7).MaskInput = "999999.99"
         Catch ex As Exception
             ' On any error the message is logged and shown. Rows already added stay in the grid.
-            objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceid, , "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceid, " ", "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
         End Try
 
@@ -280,7 +280,7 @@ Partial Friend Class frmRates
             End If
             ugSuppleDetails.DisplayLayout.Bands(0).Columns(3).MaskInput = "999999.99"
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceid, , "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceid, " ", "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
         End Try
     End Sub

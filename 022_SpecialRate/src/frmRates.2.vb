@@ -9,7 +9,7 @@ Partial Friend Class frmRates
     Public WithEvents Label1 As System.Windows.Forms.Label
     Public WithEvents lblTariffIssueDate As System.Windows.Forms.Label
 
-    Private Sub cbomarket_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cbomarket_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbomarket.Enter
         ' This keeps the text from entry so that Leave can tell whether the market changed.
         cbomarket.Tag = cbomarket.Text
     End Sub
@@ -39,7 +39,7 @@ Partial Friend Class frmRates
         Call objgen.MatchComboItem(cbomarket, KeyCode)
     End Sub
 
-    Private Sub cbomarket_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cbomarket_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbomarket.Leave
         If Not cbomarket.SelectedIndex = -1 Then
             ' The text is put back to the full list entry so that a partial typed match shows the
             ' selected market. With no selection, intMarketid keeps its earlier value.
@@ -53,7 +53,7 @@ Partial Friend Class frmRates
         End If
     End Sub
 
-    Private Sub cboResort_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboResort_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboResort.Enter
         ' This keeps the resort text from entry for a later change check.
         cboResort.Tag = cboResort.Text
     End Sub

@@ -7,7 +7,7 @@ Partial Friend Class frmRates
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub cboResort_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboResort_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles cboResort.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         ' Enter moves focus with a Tab keystroke, but only while the new-period frame is enabled;
         ' otherwise Enter does nothing here.
@@ -32,7 +32,7 @@ Partial Friend Class frmRates
         objgen.MatchComboItem(cboResort, KeyCode)
     End Sub
 
-    Private Sub cboResort_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboResort_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboResort.Leave
         ' A SelectedIndex of -1 means the typed text matched no list item, so the resort, rate
         ' code and description are left as they were.
         If cboResort.SelectedIndex <> -1 Then

@@ -101,6 +101,8 @@ namespace search
             this.treeViewTrans.Size = new System.Drawing.Size(209, 559);
             this.treeViewTrans.TabIndex = 4;
             this.treeViewTrans.AfterSelect += new System.Windows.Forms.TreeViewEventHandler(this.treeViewTrans_AfterSelect_1);
+            this.treeViewTrans.AfterSelect += new System.Windows.Forms.TreeViewEventHandler(this.treeViewTrans_AfterSelect);
+            this.treeViewTrans.AfterCheck += new System.Windows.Forms.TreeViewEventHandler(this.treeViewTrans_AfterCheck);
             // 
             // imageList1
             // 

@@ -598,7 +598,9 @@ namespace search
                 objfs.intstopsalesid = Convert.ToInt32(e.Row.Cells[1].Text.ToString());
                 objfs.strMsgboxCaption = mesagecaption;
                 objfs.strProjectKey = ProjectKey;
-                objfs.showstopsales();
+                objfs.intMasterEditid = objfs.intstopsalesid;
+                objfs.intEditMode = 1;
+                objfs.edit();
             }
             else if (dbcon.securityCheck(Convert.ToInt32(e.Row.Cells[0].Text.ToString()), companyid, userid) == true && Convert.ToInt32(e.Row.Cells[0].Text.ToString()) == 1509)
             {
