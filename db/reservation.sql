@@ -474,11 +474,31 @@ create table resort (
 create table resortagent (
   agentcode varchar(255),
   agentid int,
+  atoll varchar(255),
   companyid int,
   contactperson varchar(255),
-  emailid int,
+  emailid varchar(255),
   faxno varchar(255),
-  name varchar(255)
+  name varchar(255),
+  phoneno varchar(255)
+);
+create table salespersondetails (
+  companyid int,
+  salespersonid int,
+  salespersonname varchar(255),
+  targettype varchar(255)
+);
+create table contactmaster (
+  companyid int,
+  contactid int,
+  contactname varchar(255),
+  emailid varchar(255),
+  title varchar(255),
+  businessphone varchar(255),
+  homephone varchar(255),
+  mobile varchar(255),
+  address varchar(1000),
+  notes varchar(1000)
 );
 create table resortcontactperson (
   companyid int,

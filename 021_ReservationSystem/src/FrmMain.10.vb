@@ -245,8 +245,9 @@ Partial Public Class frmmain
             objfrmStopSales.intstopsalesid = Convert.ToInt32(e.Row.Cells(1).Text)
             objfrmStopSales.strMsgboxCaption = gStrMsgBoxCaption
             objfrmStopSales.strProjectKey = strProjectCode
-
-
+            objfrmStopSales.intMasterEditid = Convert.ToInt32(e.Row.Cells(1).Text)
+            objfrmStopSales.intEditMode = 1
+            objfrmStopSales.edit()
         ElseIf searchsecurityCheck(Convert.ToInt32(e.Row.Cells(0).Text), intCompanyID, intUserID) = True And Convert.ToInt32(e.Row.Cells(0).Text) = 1509 Then
             Dim objfrmSpecialRate As New SpecialRate.clsSpecialRate
 

@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Imports CommonModule.ClsCommonDB
-Imports CommonModule.ClsCommonDB.Common_Lib.ClsSIProperty
 Imports System.Resources
 Imports CaldanixMessageBox.CaldanixMsgBox
 
@@ -24,7 +23,7 @@ Public Class MealsPlan
             Dim intRes As DialogResult = Nothing
             ' keyprw is set by any key pressed on the form (KeyPreview is on), so this prompt
             ' appears once the user has typed anything since the last load or save.
-            intRes = CaldanixMsgBox.Show("Do you want to save the changes ?", GStrMsgBoxCaption, YesNoCancel, Quest)
+            intRes = CaldanixMsgBox.Show("Do you want to save the changes ?", GStrMsgBoxCaption, CYButtons.YesNoCancel, CYIcon.Question)
             ' Cancel keeps the dialog open and the edits in place.
             If intRes = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
@@ -116,19 +115,19 @@ Public Class MealsPlan
             ' entry is rejected.
             If Trim(txtcode.Text) = Nothing Then
                 Dim intRes As DialogResult = Nothing
-                intRes = CaldanixMsgBox.Show("Enter Code", GStrMsgBoxCaption, MsgBoxButtons, Info)
+                intRes = CaldanixMsgBox.Show("Enter Code", GStrMsgBoxCaption, CYButtons.OK, CYIcon.Info)
                 txtcode.Text = ""
                 txtcode.Focus()
                 Exit Sub
             ElseIf Trim(txtdescription.Text) = Nothing Then
                 Dim intRes As DialogResult = Nothing
-                intRes = CaldanixMsgBox.Show("Enter Description", GStrMsgBoxCaption, MsgBoxButtons, Info)
+                intRes = CaldanixMsgBox.Show("Enter Description", GStrMsgBoxCaption, CYButtons.OK, CYIcon.Info)
                 txtdescription.Text = ""
                 txtdescription.Focus()
                 Exit Sub
             ElseIf Trim(txtvwOrder.Text) = Nothing Then
                 Dim intRes As DialogResult = Nothing
-                intRes = CaldanixMsgBox.Show("Enter View Order", GStrMsgBoxCaption, MsgBoxButtons, Info)
+                intRes = CaldanixMsgBox.Show("Enter View Order", GStrMsgBoxCaption, CYButtons.OK, CYIcon.Info)
                 txtvwOrder.Text = ""
                 txtvwOrder.Focus()
                 Exit Sub
@@ -148,7 +147,7 @@ Public Class MealsPlan
                                                           & " where companyid = " & intCompanyID & " and DORDER=" & Val(txtvwOrder.Text))
                 If drplan.HasRows Then
                     Dim intRes As DialogResult = Nothing
-                    intRes = CaldanixMsgBox.Show("View Order Exists", GStrMsgBoxCaption, MsgBoxButtons, Info)
+                    intRes = CaldanixMsgBox.Show("View Order Exists", GStrMsgBoxCaption, CYButtons.OK, CYIcon.Info)
                     txtvwOrder.Focus()
                     Exit Sub
                 End If
@@ -157,7 +156,7 @@ Public Class MealsPlan
                 drplan = objclscommRes.fnReturnRecordset("select * from MealPlans where companyID=" & intCompanyID & "and ( MealCode = '" & Replace(txtcode.Text, "'", "''") & "' or MealDescription='" & Replace(txtdescription.Text, "'", "''") & "')")
                 If drplan.HasRows Then
                     Dim intRes As DialogResult = Nothing
-                    intRes = CaldanixMsgBox.Show("Code or Description Already Exists", GStrMsgBoxCaption, MsgBoxButtons, Info)
+                    intRes = CaldanixMsgBox.Show("Code or Description Already Exists", GStrMsgBoxCaption, CYButtons.OK, CYIcon.Info)
                     txtcode.Focus()
                     Exit Sub
                 Else
@@ -177,14 +176,14 @@ Public Class MealsPlan
                                      & " where (companyid = " & intCompanyID & " and DORDER=" & Val(txtvwOrder.Text) & " )and  MealId <>" & id)
                 If drplan.HasRows Then
                     Dim intRes As DialogResult = Nothing
-                    intRes = CaldanixMsgBox.Show("View Order Exists", GStrMsgBoxCaption, MsgBoxButtons, Info)
+                    intRes = CaldanixMsgBox.Show("View Order Exists", GStrMsgBoxCaption, CYButtons.OK, CYIcon.Info)
                     txtvwOrder.Focus()
                     Exit Sub
                 End If
                 drplan = objclscommRes.fnReturnRecordset("select * from MealPlans where companyID=" & intCompanyID & "and  ( MealCode = '" & Replace(txtcode.Text, "'", "''") & "' or MealDescription='" & Replace(txtdescription.Text, "'", "''") & "') and MealId <>" & id)
                 If drplan.HasRows Then
                     Dim intRes As DialogResult = Nothing
-                    intRes = CaldanixMsgBox.Show("Code or Description Already Exists", GStrMsgBoxCaption, MsgBoxButtons, Info)
+                    intRes = CaldanixMsgBox.Show("Code or Description Already Exists", GStrMsgBoxCaption, CYButtons.OK, CYIcon.Info)
                     txtcode.Focus()
                     Exit Sub
                 Else

@@ -66,7 +66,7 @@ Public Class frmChangeCompany
         strNewCompany = "\ReservationSystem.exe "
         intNewCompanyId = ugcompany.Selected.Rows(0).Cells(0).Text.ToString().Trim() 'Changed for changing User Permission - 08/20/2009
         intNewUser = objclscommAcc.fnReturnField("Select UserID From Users Where CompanyID=" & intNewCompanyId & " And UserName='" & Replace(strUserName, "'", "''") & "' And UserPwd='" & Replace(strUserPassword, "'", "''") & "'") 'Changed for changing User Permission - 08/20/2009
-        strParameters = intNewCompanyId & ":" & intNewUser & ":" & Format(gdtProcessDate, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+        strParameters = intNewCompanyId & ":" & intNewUser & ":" & Format(gdtProcessDate, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
         If (FiesMessageBox.FiesMsgBox.Show("If you change the company,any related or unsaved data will be lost. Do you wish to continue ?", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.YNy, FiesMessageBox.FiesMsgBox.CYIcon.Question) = Windows.Forms.DialogResult.Yes) Then
             GblnChangeCompany = True
             Shell(My.Application.Info.DirectoryPath & strNewCompany & strParameters, AppWinStyle.NormalFocus)

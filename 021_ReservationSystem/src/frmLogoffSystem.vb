@@ -20,11 +20,9 @@ Public Class frmLogoffSystem
                 End
             ElseIf OptChgDate.Checked = True Then
                 Dim dtLockDate As Date
-                Dim Period As Int16
+                Dim Period As Long
                 Dim strChngDate As String
                 Dim strform As String
-                gdtProcessDate = dtplogDate.Value
-                dtmProductDateR = dtplogDate.Value
                 Dim strCompName As String
                 strCompName = Trim(objclscommAcc.fnReturnField("select name from companymaster c, settinglog s where c.CompanyID=s.CompanyId"))
                 Dim strLockDate As String
@@ -41,6 +39,8 @@ Public Class frmLogoffSystem
                     FiesMessageBox.FiesMsgBox.Show("This Process date has exceeded the Expiry date. So cannot proceed further", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.CYOk, FiesMessageBox.FiesMsgBox.CYIcon.CYError)
                     Exit Sub
                 End If
+                gdtProcessDate = dtplogDate.Value
+                dtmProductDateR = dtplogDate.Value
                 strform = "Reservation"
                 strChngDate = objclscommRes.fnReturnField("select  UserName from UserHeader where CompanyId=" & intCompanyID & " and UserID =" & intUserID)
                 frmmain.Text = "" & Trim(strCompany) & "  - Fi-es " & GStrMsgBoxCaption & "(" & strform & ")-" & Format(gdtProcessDate, "dd/MM/yyyy") & " (" & Trim(strChngDate) & ")"
@@ -88,11 +88,11 @@ Public Class frmLogoffSystem
             Me.Close()
         End Try
     End Sub
-    Private Sub optChgUser_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub optChgUser_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles optChgUser.KeyPress
         objclscommGen.EnterKeyNavigate(e)
     End Sub   
 
-    Private Sub optLogOff_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub optLogOff_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles optLogOff.KeyPress
         objclscommGen.EnterKeyNavigate(e)
     End Sub
 

@@ -1,10 +1,3 @@
-Imports IxdeVia.frmReservation
-Imports SolviVik.frmResortContract
-Imports ClientHandling.frmClientHandling
-Imports FlightSchedule.frmFlightSchedule
-Imports ElriTec.frmTTourOperator
-Imports StopSales.frmstopsales
-Imports SpecialRate.frmSpecialRates
 Imports FiesMessageBox
 
 Partial Public Class frmmain
@@ -129,7 +122,7 @@ Partial Public Class frmmain
                 mainform2.MdiParent = Me
                 mainform2.Text = "Vendor Online Forum"
                 mainform2.URLPath("http://www.vendor.example/component/option,com_fireboard/Itemid,0/")
-            Case "Fies Online"
+            Case "Caldanix Online"
                 mainform3 = New frmBrowser()
                 mainform3.MdiParent = Me
                 mainform3.Text = "Vendor Online"

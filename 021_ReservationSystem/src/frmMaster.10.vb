@@ -1,7 +1,6 @@
 Option Explicit On
 Imports System.Data.SqlClient
 Imports CommonModule
-Imports ClientHandling.frmSearch
 Partial Public Class frmMaster
     Inherits System.Windows.Forms.Form
 

@@ -4,7 +4,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 Imports Microsoft.Win32
 Imports System.Drawing.Printing
 Imports System.ComponentModel
-Imports FlightSchedule.clsFlightSchedule
+Imports FlightSchedule.clsFlightShedule
 
 Imports CrystalDecisions.ReportSource
 Imports System.Drawing.Drawing2D

@@ -8,10 +8,7 @@ Partial Public Class frmResort
 
 #End Region
 
-    'Form level enable disable for item selectionchanged event
-    Dim i As Integer
-    Dim j As Integer
-    Dim intNodeCnt As Integer
+    'Form level enable disable for item selectionchanged event: i, j and intNodeCnt are declared in frmResort.vb
 
     Public WithEvents lstRoomcategory As System.Windows.Forms.ListView
     Public WithEvents OptRoomType As System.Windows.Forms.RadioButton

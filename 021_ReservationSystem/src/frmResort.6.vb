@@ -5,7 +5,7 @@ Partial Public Class frmResort
     ' variable to keep track of changes in textbox
 
     'grid keydown event
-    Private Sub UltraGridResortUse_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub UltraGridResortUse_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles UltraGridResortUse.KeyDown
 
         Dim intRows, intdayuseid, intMaxdayUseId, intCrntRowIndex As Integer
 
@@ -152,7 +152,7 @@ Partial Public Class frmResort
     End Sub
 
     'grid keypress event
-    Private Sub UltraGridResortUse_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub UltraGridResortUse_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UltraGridResortUse.KeyPress
         'condition to restrict all values other than y,Y,n,N from entering
         If Me.UltraGridResortUse.Rows.Count > 0 Then
             ' In the Y/N columns every key except Y, y, N and n is swallowed. Both Else branches
@@ -237,7 +237,7 @@ Partial Public Class frmResort
         End If
     End Sub
 
-    Private Sub UltraGridViewOrder_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub UltraGridViewOrder_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles UltraGridViewOrder.KeyDown
         ' Tab leaves the view-order grid for the first row, column 1, of the resort-use grid.
         If e.KeyCode = Keys.Tab Then
             Me.UltraGridResortUse.Focus()
@@ -427,13 +427,13 @@ Partial Public Class frmResort
         End If
     End Sub
 
-    Private Sub chkBlockResort_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub chkBlockResort_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles chkBlockResort.KeyPress
         If e.KeyChar = ChrW(13) Then
             SendKeys.Send("{Tab}")
         End If
     End Sub
 
-    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Me.Close()
     End Sub
 
@@ -457,7 +457,7 @@ Partial Public Class frmResort
         End Try
     End Sub
 
-    Private Sub UltraGridViewOrder_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub UltraGridViewOrder_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UltraGridViewOrder.KeyPress
         ' Only column 3 of the view-order grid is restricted to numbers.
         If UltraGridViewOrder.ActiveCell.Column.Index = 3 Then
             objclscommGen.IsDataNumeric(e)
@@ -467,7 +467,7 @@ Partial Public Class frmResort
     ''' <summary>
     ''' Double-click cycles the Y/N columns the same way as Left and Right.
     ''' </summary>
-    Private Sub UltraGridResortUse_DoubleClickCell(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickCellEventArgs)
+    Private Sub UltraGridResortUse_DoubleClickCell(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickCellEventArgs) Handles UltraGridResortUse.DoubleClickCell
         If UltraGridResortUse.ActiveCell.Column.Index = 2 Or UltraGridResortUse.ActiveCell.Column.Index = 4 Or _
             UltraGridResortUse.ActiveCell.Column.Index = 6 Then
             If Me.UltraGridResortUse.ActiveCell.Text = "" Then
@@ -517,25 +517,25 @@ Partial Public Class frmResort
         End If
     End Sub
 
-    Private Sub cboAccAcHead_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboAccAcHead_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboAccAcHead.KeyPress
         If e.KeyChar = ChrW(13) Then
             SendKeys.Send("{Tab}")
         End If
     End Sub
 
-    Private Sub cboFacAcHead_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboFacAcHead_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboFacAcHead.KeyPress
         If e.KeyChar = ChrW(13) Then
             SendKeys.Send("{Tab}")
         End If
     End Sub
 
-    Private Sub cboSupAcHead_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboSupAcHead_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboSupAcHead.KeyPress
         If e.KeyChar = ChrW(13) Then
             SendKeys.Send("{Tab}")
         End If
     End Sub
 
-    Private Sub cboTransAcHead_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboTransAcHead_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboTransAcHead.KeyPress
         If e.KeyChar = ChrW(13) Then
             SendKeys.Send("{Tab}")
         End If

@@ -54,7 +54,7 @@ Partial Public Class frmRoomAllocationChart
         objclscommGen.EnterKeyNavigate(e)
     End Sub
 
-    Private Sub cboTouroperator_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboTouroperator_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboTouroperator.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
         objclscommGen.EnterKeyNavigate(e)
     End Sub

@@ -278,16 +278,16 @@ Public Class frmSettingss
     Private Sub chkMultipleClinethandling_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles chkMultipleClinethandling.KeyPress
         objclscommGen.EnterKeyNavigate(e)
     End Sub
-    Private Sub chkSplRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub chkSplRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles chkSplRate.KeyPress
         objclscommGen.EnterKeyNavigate(e)
     End Sub
-    Private Sub optNocheck_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub optNocheck_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles optNocheck.KeyPress
         objclscommGen.EnterKeyNavigate(e)
     End Sub
-    Private Sub optStop_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub optStop_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles optStop.KeyPress
         objclscommGen.EnterKeyNavigate(e)
     End Sub
-    Private Sub optwarning_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub optwarning_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles optwarning.KeyPress
         objclscommGen.EnterKeyNavigate(e)
     End Sub
     Private Sub txtnoofbackdays_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtnoofbackdays.KeyPress

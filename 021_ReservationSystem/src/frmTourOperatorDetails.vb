@@ -493,7 +493,7 @@ Public Class frmTourOperatorDetails
 
     End Sub
 
-    Private Sub txtcode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtcode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcode.KeyDown
         If e.KeyCode = Keys.Enter Then
             If txtcode.Text = "" Then
                 txtcode.Focus()
@@ -503,21 +503,21 @@ Public Class frmTourOperatorDetails
         End If
     End Sub
 
-    Private Sub txtcode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtcode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtcode.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
     End Sub
 
-    Private Sub txtHR_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtHR_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHR.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
         objclscommGen.IsDataNumeric(e)
         objclscommGen.EnterKeyNavigate(e)
     End Sub
 
-    Private Sub chkPercentage_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub chkPercentage_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles chkPercentage.KeyPress
         objclscommGen.EnterKeyNavigate(e)
     End Sub
 
-    Private Sub txtname_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtname_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtname.KeyDown
         If e.KeyCode = Keys.Enter Then
             If txtname.Text = "" Then
                 txtname.Focus()
@@ -527,11 +527,11 @@ Public Class frmTourOperatorDetails
         End If
     End Sub
 
-    Private Sub txtname_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtname_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtname.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
     End Sub
 
-    Private Sub txtaddress_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtaddress_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtaddress.KeyDown
         If e.KeyCode = Keys.Enter Then
             If txtaddress.Text = "" Then
                 SendKeys.Send("{Tab}")
@@ -543,13 +543,13 @@ Public Class frmTourOperatorDetails
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
     End Sub
 
-    Private Sub cbocity_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cbocity_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cbocity.KeyDown
         If e.KeyCode = Keys.Enter Then
             SendKeys.Send("{tab}")
         End If
     End Sub
 
-    Private Sub cboCurrency_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cboCurrency_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboCurrency.KeyDown
         If e.KeyCode = Keys.Enter Then
             If cboCurrency.Text = "" Then
                 cboCurrency.Focus()
@@ -559,34 +559,34 @@ Public Class frmTourOperatorDetails
         End If
     End Sub
 
-    Private Sub cboCurrency_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboCurrency_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboCurrency.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
     End Sub
 
-    Private Sub txtCredit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        objclscommGen.NoSingleQuotesValidation(e, Nothing)
-        objclscommGen.EnterKeyNavigate(e)
-        objclscommGen.IsDataNumeric(e)
-    End Sub
-
-    Private Sub txtemail_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        objclscommGen.NoSingleQuotesValidation(e, Nothing)
-        objclscommGen.EnterKeyNavigate(e)
-    End Sub
-
-    Private Sub txtphoneno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCredit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCredit.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
         objclscommGen.EnterKeyNavigate(e)
         objclscommGen.IsDataNumeric(e)
     End Sub
 
-    Private Sub txtfaxno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtemail_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtemail.KeyPress
+        objclscommGen.NoSingleQuotesValidation(e, Nothing)
+        objclscommGen.EnterKeyNavigate(e)
+    End Sub
+
+    Private Sub txtphoneno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtphoneno.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
         objclscommGen.EnterKeyNavigate(e)
         objclscommGen.IsDataNumeric(e)
     End Sub
 
-    Private Sub txtcontactperson_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtfaxno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtfaxno.KeyPress
+        objclscommGen.NoSingleQuotesValidation(e, Nothing)
+        objclscommGen.EnterKeyNavigate(e)
+        objclscommGen.IsDataNumeric(e)
+    End Sub
+
+    Private Sub txtcontactperson_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtcontactperson.KeyDown
         If e.KeyCode = Keys.Enter Then
             If txtcontactperson.Text = "" Then
                 txtcontactperson.Focus()
@@ -596,38 +596,38 @@ Public Class frmTourOperatorDetails
         End If
     End Sub
 
-    Private Sub txtcontactperson_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtcontactperson_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtcontactperson.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
     End Sub
 
-    Private Sub txtJobTitle_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        objclscommGen.NoSingleQuotesValidation(e, Nothing)
-        objclscommGen.EnterKeyNavigate(e)
-    End Sub
-
-    Private Sub txtPrefix_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtJobTitle_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtJobTitle.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
         objclscommGen.EnterKeyNavigate(e)
     End Sub
 
-    Private Sub txtNextNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtPrefix_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPrefix.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
         objclscommGen.EnterKeyNavigate(e)
-        objclscommGen.IsDataNumeric(e)
     End Sub
 
-    Private Sub txtLastInvNum_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtNextNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNextNo.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
         objclscommGen.EnterKeyNavigate(e)
         objclscommGen.IsDataNumeric(e)
     End Sub
 
-    Private Sub chkStopSales_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtLastInvNum_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtLastInvNum.KeyPress
+        objclscommGen.NoSingleQuotesValidation(e, Nothing)
+        objclscommGen.EnterKeyNavigate(e)
+        objclscommGen.IsDataNumeric(e)
+    End Sub
+
+    Private Sub chkStopSales_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles chkStopSales.KeyPress
         objclscommGen.NoSingleQuotesValidation(e, Nothing)
         objclscommGen.EnterKeyNavigate(e)
     End Sub
 
-    Private Sub cbosalesPerson_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cbosalesPerson_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cbosalesPerson.KeyDown
         If e.KeyCode = Keys.Enter Then
             SendKeys.Send("{tab}")
         End If

@@ -167,7 +167,7 @@ Partial Public Class frmmain
                     RatesToolStripMenuItem.Visible = True
                     RatesToolStripMenuItem.Enabled = True
                     CMS_StopSales.Enabled = True
-                    UltraToolbarsManager1.Tools.Item("Stop Sales").SharedProps.Enabled = True
+                    UltraToolbarsManager1.Tools.Item("Stop sales").SharedProps.Enabled = True
                 End If
 
                 If Rs1("Interfaceid") = 1501 Then
@@ -274,7 +274,7 @@ Partial Public Class frmmain
                 UltraToolbarsManager1.Tools.Item("Online Ticket").SharedProps.Enabled = True
                 UltraToolbarsManager1.Tools.Item("Online Forum").SharedProps.Enabled = True
                 UltraToolbarsManager1.Tools.Item("Feed Back").SharedProps.Enabled = True
-                UltraToolbarsManager1.Tools.Item("Fies Online").SharedProps.Enabled = True
+                UltraToolbarsManager1.Tools.Item("Caldanix Online").SharedProps.Enabled = True
                 UltraToolbarsManager1.Tools.Item("Offline Help").SharedProps.Enabled = True
                 UltraToolbarsManager1.Tools.Item("About").SharedProps.Enabled = True
 

@@ -335,11 +335,10 @@ Partial Public Class frmmain
 #End Region
 #Region "TOURE OPERATOR"
     ''' <summary>
-    ''' Shows the about box modally. No instance is created here, so objfrmAbout must already hold a
-    ''' form.
+    ''' Shows the about box modally (the My.Forms default instance, as the ribbon's About does).
     ''' </summary>
     Private Sub MnuReservation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuReservation.Click
-        objfrmAbout.ShowDialog()
+        frmAbout.ShowDialog()
     End Sub
     ''' <summary>
     ''' Same reuse pattern, using the key "tooroprator". The form variable keeps its own name,
@@ -571,12 +570,12 @@ Partial Public Class frmmain
 #Region "clienthandling"
     ''' <summary>
     ''' Hands the connection settings, the processing date and the session values to the client
-    ''' handling component. It then shows the component owned by this window and disposes it.
+    ''' handling component. It then shows the component owned by this window and releases it.
     ''' </summary>
     Public Sub TS_Clienthandling()
         Dim objClientHandling As New ClientHandling.clsClient
         ' The wait cursor is set after the component is constructed. It is cleared only once show
-        ' has returned and the component is disposed.
+        ' has returned and the component is released.
         Me.Cursor = Cursors.WaitCursor
         With objClientHandling
             .Server = server
@@ -593,9 +592,6 @@ Partial Public Class frmmain
             .strProjectKey = strProjectCode
             ' Passing Me makes this main window the owner of the client handling window.
             .show(Me)
-            ' Dispose runs as soon as show returns. Nothing from the component is used after this
-            ' call.
-            .Dispose()
             objClientHandling = Nothing
         End With
         Me.Cursor = Cursors.Default

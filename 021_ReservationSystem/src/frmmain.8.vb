@@ -214,11 +214,11 @@ Partial Public Class frmmain
     End Sub
 
     Private Sub CMS_ChangePassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_ChangePassword.Click
-        objfrmChangePasswod.ShowDialog()
+        mnuchangepassword_Click(mnuchangepassword, e)
     End Sub
 
     Private Sub CMS_RoomStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_RoomStatus.Click
-        objfrmstatus.ShowDialog()
+        mnuRoomstatus_Click(mnuRoomstatus, e)
     End Sub
 
     Private Sub CMS_Prefix_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_Prefix.Click
@@ -263,7 +263,7 @@ Partial Public Class frmmain
     End Sub
 
     Private Sub CMS_IxdeViaSystem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_IxdeViaSystem.Click
-        objfrmAbout.ShowDialog()
+        frmAbout.ShowDialog()
     End Sub
 
 #End Region

@@ -184,6 +184,10 @@ namespace CrystalDecisions.CrystalReports.Engine
         }
     }
 
+    /// <summary>A table of the report and the report's tables; the hub's confirmation forms declare them and set nothing on them.</summary>
+    public class Table { }
+    public class Tables { }
+
     public class DataSourceConnections
     {
         private readonly ReportDocument _owner;

@@ -1,0 +1,97 @@
+Imports Xunit
+
+''' <summary>The hub's own screens that its File menu and Help ribbon open.</summary>
+Public Class HubScreenTests
+
+    ''' <summary>Main's log-in compares UserPwd with clscryptor.EnCrypt(password, key & UCase(user name)).</summary>
+    Private Shared Function Encoded(ByVal password As String) As String
+        Return New DotnetEncoding.clscryptor().EnCrypt(password, "<ENCRYPTION-KEY>" & "ADMIN")
+    End Function
+
+    <Fact>
+    Public Sub ChangePasswordChecksTheOldOneAndStoresTheNewOneInBothDatabases()
+        Dim oldAcc As Object = Scalar("select UserPwd from accounts.dbo.Users where UserID = 1 and CompanyID = 1")
+        Dim oldRes As Object = Scalar("select UserPwd from UserHeader where UserID = 1 and CompanyID = 1")
+        Exec("update accounts.dbo.Users set UserPwd = @p0 where UserID = 1 and CompanyID = 1", Encoded("admin"))
+        Try
+            OpenTool("Change Password",
+                Function()
+                    Dim f As Form = VisibleForm("frmChangePassword")
+                    If f Is Nothing Then Return False
+                    Ctl(f, "txtOldPassword").Text = "wrong"
+                    Ctl(f, "txtNewPassword").Text = "hub2pw"
+                    Ctl(f, "txtConfirmPassword").Text = "hub2pw"
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function() Answer("OK"),
+                Function()
+                    Dim f As Form = VisibleForm("frmChangePassword")
+                    Assert.NotNull(f)
+                    Ctl(f, "txtOldPassword").Text = "admin"
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function() Answer("OK"),
+                Function() VisibleForm("frmChangePassword") Is Nothing)
+            Assert.Equal("The Password Entered is Not Valid", Messages(0).Trim())
+            Assert.Equal(Encoded("hub2pw"), Scalar("select UserPwd from accounts.dbo.Users where UserID = 1 and CompanyID = 1"))
+            Assert.Equal(Encoded("hub2pw"), Scalar("select UserPwd from UserHeader where UserID = 1 and CompanyID = 1"))
+        Finally
+            Exec("update accounts.dbo.Users set UserPwd = @p0 where UserID = 1 and CompanyID = 1", oldAcc)
+            Exec("update UserHeader set UserPwd = @p0 where UserID = 1 and CompanyID = 1", oldRes)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SettingsSaveUpdatesTheCompanySettingsRow()
+        Dim days As Object = Scalar("select noofpreviousdays from settings where companyid = 1")
+        Dim msg As Object = Scalar("select msgvoucher from settings where companyid = 1")
+        Dim rights As DataTable = Table("select interfaceid, functionrights from userrightsdetails where userid = 1 and companyid = 1 and interfaceid in (1828, 1829)")
+        Try
+            OpenTool("Settings",
+                Function()
+                    Dim f As Form = VisibleForm("frmSettingss")
+                    If f Is Nothing Then Return False
+                    Ctl(f, "txtnoofbackdays").Text = "45"
+                    Ctl(f, "txtvouchermsg").Text = "Thank you for staying"
+                    Return Click(Ctl(f, "cmdok"))
+                End Function,
+                Function() VisibleForm("frmSettingss") Is Nothing)
+            Assert.Equal(45, CInt(Scalar("select noofpreviousdays from settings where companyid = 1")))
+            Assert.Equal("Thank you for staying", Scalar("select msgvoucher from settings where companyid = 1"))
+        Finally
+            Exec("update settings set noofpreviousdays = @p0, msgvoucher = @p1 where companyid = 1", days, msg)
+            Exec("delete from userrightsdetails where userid = 1 and companyid = 1 and interfaceid in (1828, 1829)")
+            For Each r As DataRow In rights.Rows
+                Exec("insert into userrightsdetails (UserID, CompanyID, ModuleCode, InterfaceID, FunctionRights) values (1, 1, 'res', @p0, @p1)", r(0), r(1))
+            Next
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Changing the process date checks the installation's lock date (accounts settinglog). This
+    ''' installation has no lock date, so every date is refused and the process date stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ChangeProcessDateIsRefusedWithoutALockDate()
+        Dim title As String = Nothing
+        Run(Sub()
+                StartHub()
+                title = MainForm.Text
+                Dim f As New ReservationSystem.frmLogoffSystem
+                f.ShowDialog()
+            End Sub,
+            Function()
+                Dim f As Form = VisibleForm("frmLogoffSystem")
+                If f Is Nothing Then Return False
+                CType(Ctl(f, "OptChgDate"), RadioButton).Checked = True
+                CType(Ctl(f, "dtplogDate"), DateTimePicker).Value = New Date(2026, 12, 20)
+                Return Click(Ctl(f, "cmdOK"))
+            End Function,
+            Function() Answer("OK"),
+            Function() VisibleForm("frmLogoffSystem") Is Nothing)
+        Assert.Equal("This Process date has exceeded the Expiry date. So cannot proceed further", Messages(0).Trim())
+        Assert.Equal(New Date(2026, 12, 14), ReservationSystem.Module1.dtmProductDateR)
+        Assert.Equal(New Date(2026, 12, 14), ReservationSystem.Module1.gdtProcessDate)
+        Assert.Equal(title, MainForm.Text)
+    End Sub
+End Class

@@ -1,0 +1,68 @@
+Imports Xunit
+
+''' <summary>The frmMaster lists with their entry forms, opened from the ribbon.</summary>
+Public Class MasterListTests
+    Const Code As String = "ZQ1"
+
+    Private Shared Sub Cleanup()
+        Exec("delete from country where companyid = 1 and countrycode in ('ZQ1', 'ZQ2')")
+    End Sub
+
+    <Fact>
+    Public Sub CountryIsAddedEditedAndDeletedThroughTheList()
+        Cleanup()
+        Try
+            Dim list As Form = Nothing
+            OpenTool("country",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "country" Then Return False
+                    Return Click(Ctl(list, "cmdNew"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmCountry")
+                    If f Is Nothing OrElse CType(Ctl(f, "cboRegion"), ComboBox).Items.Count = 0 Then Return False
+                    Dim cbo As ComboBox = CType(Ctl(f, "cboRegion"), ComboBox)
+                    cbo.SelectedIndex = cbo.FindStringExact("General")
+                    Ctl(f, "txtCode").Text = Code
+                    Ctl(f, "txtName").Text = "Zequland"
+                    Ctl(f, "txtTelePhoneCode").Text = "999"
+                    Ctl(f, "txtNationality").Text = "Zequish"
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmCountry")
+                    If Ctl(f, "txtCode").Text <> "" Then Return False
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function()
+                    If VisibleForm("frmCountry") IsNot Nothing Then Return False
+                    Assert.True(SelectRow(Ctl(list, "ugMasterGrid"), 3, "Zequland"))
+                    Return Click(Ctl(list, "cmdEdit"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmCountry")
+                    If f Is Nothing OrElse Ctl(f, "txtCode").Text <> Code Then Return False
+                    Assert.Equal("Zequish", Ctl(f, "txtNationality").Text)
+                    Ctl(f, "txtName").Text = "Zequland Isles"
+                    Ctl(f, "txtCode").Text = "ZQ2"
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("frmCountry") IsNot Nothing Then Return False
+                    Assert.Equal("Zequland Isles", Scalar("select countryname from country where companyid = 1 and countrycode = 'ZQ2'"))
+                    Assert.True(SelectRow(Ctl(list, "ugMasterGrid"), 3, "Zequland Isles"))
+                    Return Click(Ctl(list, "cmdDelete"))
+                End Function,
+                Function() Answer("Yes"),
+                Function()
+                    If CInt(Scalar("select count(*) from country where companyid = 1 and countrycode = 'ZQ2'")) <> 0 Then Return False
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+            Assert.Equal(0, CInt(Scalar("select count(*) from country where companyid = 1 and countrycode in ('ZQ1', 'ZQ2')")))
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+End Class

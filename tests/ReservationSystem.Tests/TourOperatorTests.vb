@@ -1,0 +1,56 @@
+Imports Xunit
+
+''' <summary>Tour Operator: a new T/O is saved in reservation and as a customer in accounts.</summary>
+Public Class TourOperatorTests
+    Const Country As Integer = 9601
+
+    Private Shared Sub Cleanup()
+        Exec("delete from accounts.dbo.customermaster where companyid = 1 and customercode = 'ZTO'")
+        Exec("delete from TOContactPerson where companyid = 1 and toid in (select toid from touroperator where companyid = 1 and tocode = 'ZTO')")
+        Exec("delete from touroperator where companyid = 1 and tocode = 'ZTO'")
+        Exec("delete from country where companyid = 1 and countryid = @p0", Country)
+    End Sub
+
+    <Fact>
+    Public Sub NewTourOperatorIsAlsoWrittenAsAnAccountsCustomer()
+        Cleanup()
+        Exec("insert into country (companyid, countryid, marketid, countrycode, countryname, countrytelephonecode, nationality) values (1, @p0, 1, 'ZTC', 'Zeta Country', '1', 'Zetan')", Country)
+        Try
+            Dim list As Form = Nothing
+            OpenTool("Tour Operator",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "tooroprator" Then Return False
+                    Return Click(Ctl(list, "cmdNew"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmTourOperatorDetails")
+                    If f Is Nothing OrElse CType(Ctl(f, "cbocountry"), ComboBox).Items.Count = 0 Then Return False
+                    Ctl(f, "txtcode").Text = "ZTO"
+                    Ctl(f, "txtname").Text = "Zeta Tours"
+                    Dim country As ComboBox = CType(Ctl(f, "cbocountry"), ComboBox)
+                    country.SelectedIndex = country.FindStringExact("Zeta Country")
+                    Dim currency As ComboBox = CType(Ctl(f, "cboCurrency"), ComboBox)
+                    currency.SelectedIndex = currency.FindStringExact("US Dollar")
+                    Ctl(f, "txtcontactperson").Text = "Zed"
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmTourOperatorDetails")
+                    If Ctl(f, "txtcode").Text <> "" Then Return False
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function()
+                    If VisibleForm("frmTourOperatorDetails") IsNot Nothing Then Return False
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+            Dim toid As Object = Scalar("select toid from touroperator where companyid = 1 and tocode = 'ZTO' and toname = 'Zeta Tours'")
+            Assert.NotNull(toid)
+            Assert.Equal("Zeta Tours", Scalar("select customername from accounts.dbo.customermaster where companyid = 1 and toid = @p0 and customercode = 'ZTO'", toid))
+            Assert.Equal("Zed", Scalar("select name from TOContactPerson where companyid = 1 and toid = @p0 and personid = 1", toid))
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+End Class
