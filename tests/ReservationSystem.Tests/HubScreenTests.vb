@@ -45,6 +45,7 @@ Public Class HubScreenTests
     Public Sub SettingsSaveUpdatesTheCompanySettingsRow()
         Dim days As Object = Scalar("select noofpreviousdays from settings where companyid = 1")
         Dim msg As Object = Scalar("select msgvoucher from settings where companyid = 1")
+        Dim prefix As Object = Scalar("select voucherprefix from settings where companyid = 1")
         Dim rights As DataTable = Table("select interfaceid, functionrights from userrightsdetails where userid = 1 and companyid = 1 and interfaceid in (1828, 1829)")
         Try
             OpenTool("Settings",
@@ -59,7 +60,7 @@ Public Class HubScreenTests
             Assert.Equal(45, CInt(Scalar("select noofpreviousdays from settings where companyid = 1")))
             Assert.Equal("Thank you for staying", Scalar("select msgvoucher from settings where companyid = 1"))
         Finally
-            Exec("update settings set noofpreviousdays = @p0, msgvoucher = @p1 where companyid = 1", days, msg)
+            Exec("update settings set noofpreviousdays = @p0, msgvoucher = @p1, voucherprefix = @p2 where companyid = 1", days, msg, prefix)
             Exec("delete from userrightsdetails where userid = 1 and companyid = 1 and interfaceid in (1828, 1829)")
             For Each r As DataRow In rights.Rows
                 Exec("insert into userrightsdetails (UserID, CompanyID, ModuleCode, InterfaceID, FunctionRights) values (1, 1, 'res', @p0, @p1)", r(0), r(1))
