@@ -3,7 +3,7 @@ Friend Class frmAboutAdmin
 	
     Dim objLog As New VelraLia.WriteEventLog
 	
-    Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
         Try
             objclsRes.LogActivity(intCompanyid, intUserid, 0, CommonModule.ClsCommonDB.Activity.ActivityApplication, Me, "None", "None")
             Me.Close()

@@ -15,7 +15,7 @@ Friend Class frmChangeAdminPassword
     Dim objLog As New VelraLia.WriteEventLog
 
 
-    Private Sub txtConfirmPassword_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) 
+    Private Sub txtConfirmPassword_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtConfirmPassword.KeyPress
         Try
             Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
             If KeyAscii = 39 Or KeyAscii = 34 Then
@@ -32,7 +32,7 @@ Friend Class frmChangeAdminPassword
         End Try
     End Sub
 
-    Private Sub txtNewPassword_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) 
+    Private Sub txtNewPassword_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtNewPassword.KeyPress
         Try
             Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
             If KeyAscii = 39 Or KeyAscii = 34 Then
@@ -49,7 +49,7 @@ Friend Class frmChangeAdminPassword
         End Try
     End Sub
 
-    Private Sub txtOldPassword_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) 
+    Private Sub txtOldPassword_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtOldPassword.KeyPress
         Try
             Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
             If KeyAscii = 39 Or KeyAscii = 34 Then

@@ -8,7 +8,7 @@ Partial Friend Class frmUser
 	Friend WithEvents chkToolsandDoc As System.Windows.Forms.CheckBox
 	Friend WithEvents chkActiveUser As System.Windows.Forms.CheckBox
 
-    Private Sub chkAccReports_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub chkAccReports_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles chkAccReports.KeyPress
         Try
             Dim KeyAscii As Short = CShort(Asc(eventArgs.KeyChar))
             ' Enter is turned into a Tab so focus moves to the next control. The key itself is not
@@ -29,7 +29,7 @@ Partial Friend Class frmUser
             Me.Close()
         End Try
     End Sub
-    Private Sub chkAccRights_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub chkAccRights_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles chkAccRights.KeyPress
         Try
             Dim KeyAscii As Short = CShort(Asc(eventArgs.KeyChar))
             If KeyAscii = 13 Then
@@ -45,7 +45,7 @@ Partial Friend Class frmUser
             Me.Close()
         End Try
     End Sub
-    Private Sub chkfullbudrights_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub chkfullbudrights_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles chkfullbudrights.KeyPress
         Try
             Dim KeyAscii As Short = CShort(Asc(eventArgs.KeyChar))
             If KeyAscii = 13 Then
@@ -61,7 +61,7 @@ Partial Friend Class frmUser
             Me.Close()
         End Try
     End Sub
-    Private Sub chkFullReservationRights_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub chkFullReservationRights_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles chkFullReservationRights.KeyPress
         Try
             Dim KeyAscii As Short = CShort(Asc(eventArgs.KeyChar))
             If KeyAscii = 13 Then

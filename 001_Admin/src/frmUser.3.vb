@@ -474,7 +474,7 @@ Partial Friend Class frmUser
             ' intUserid may already hold the edited account's id, because the loading steps assign
             ' it, so the log can name that account rather than the signed-in one. The form closes
             ' on any error so it is never left half loaded.
-            objLog.WriteEventLog(intCompanyid, intUserid, enumerrType.Err, objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
 

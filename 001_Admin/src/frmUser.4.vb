@@ -5,7 +5,7 @@ Partial Friend Class frmUser
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub txtConfirmPwd_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtConfirmPwd_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtConfirmPwd.KeyPress
         Try
 
             ' Quote characters are turned into 0 so they never reach the text box.
@@ -31,7 +31,7 @@ Partial Friend Class frmUser
             Me.Close()
         End Try
     End Sub
-    Private Sub txtConfirmPwd_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtConfirmPwd_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtConfirmPwd.Leave
 
         Try
             ' Both values are trimmed, so leading and trailing spaces do not count as a mismatch.
@@ -86,7 +86,7 @@ Partial Friend Class frmUser
         End Try
     End Sub
 
-    Private Sub txtPassword_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtPassword_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtPassword.KeyPress
         Try
 
             Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
@@ -107,7 +107,7 @@ Partial Friend Class frmUser
         End Try
     End Sub
 
-    Private Sub txtUserName_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtUserName_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtUserName.KeyPress
 
         Try
             Dim KeyAscii As Short = Asc(eventArgs.KeyChar)

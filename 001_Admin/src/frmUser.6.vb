@@ -322,7 +322,7 @@ Partial Friend Class frmUser
         End Try
     End Sub
 
-    Private Sub txtConfirmPwd_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtConfirmPwd.KeyPress
+    Private Sub txtConfirmPwd_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         Try
             ' Enter moves focus to the next field instead of being typed into the box.
             objclscommGen.EnterKeyNavigate(e)
@@ -333,7 +333,7 @@ Partial Friend Class frmUser
         End Try
     End Sub
 
-    Private Sub txtPassword_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPassword.KeyPress
+    Private Sub txtPassword_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         Try
             objclscommGen.EnterKeyNavigate(e)
         Catch ex As Exception
@@ -343,7 +343,7 @@ Partial Friend Class frmUser
         End Try
     End Sub
 
-    Private Sub txtUserName_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtUserName.KeyPress
+    Private Sub txtUserName_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         Try
             objclscommGen.EnterKeyNavigate(e)
         Catch ex As Exception

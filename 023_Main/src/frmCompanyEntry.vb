@@ -975,7 +975,7 @@ Public Class frmCompanyEntry
     End Sub
 
     Private Sub chkMastercompany_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMastercompany.CheckedChanged
-        If Me.Tag = "Edit" And objfrmcompany1.blnEditClick = False Then
+        If Me.Tag = "Edit" And objfrmcompany.blnEditClick = False Then
             If chkMastercompany.Checked = False Then
                 If intExpCompanyid = intCompanyid Then
                     FiesMsgBox.Show("Cannot do this process.Please set any other company as the Master company for Expiry key", strMsgCaption, FiesMsgBox.CYButtons.CYOK, FiesMsgBox.CYIcon.CYIcon_Exclamation)

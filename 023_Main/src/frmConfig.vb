@@ -146,7 +146,7 @@ Public Class frmConfig
 
     End Sub
 
-    Private Sub cboReservation_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboReservation_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboReservation.SelectedIndexChanged
 
     End Sub
 

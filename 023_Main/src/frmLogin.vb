@@ -16,7 +16,7 @@ Friend Class frmLogin
     Private Declare Function SetWindowRgn Lib "User32" (ByVal hWnd As Integer, ByVal hRgn As Integer, ByVal bRedraw As Boolean) As Integer
     Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As Integer) As Integer
 
-    Private Sub cmdCancel_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub cmdCancel_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdCancel.Click
     End Sub
     Private Sub frmLogin_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 

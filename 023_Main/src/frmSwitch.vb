@@ -48,7 +48,7 @@ Friend Class frmSwitch
                     ' For company 5 and user 12 the arguments begin "5:12:", then the processing
                     ' date and the fixed last field, all joined by ":". The "/" in the format is
                     ' the current culture's date separator, so the date part uses that separator.
-                    strArgs_Res = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                    strArgs_Res = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                     ' DirectoryPath has no trailing backslash, which is why each command path
                     ' starts with "\". The form is already closing but this line still runs. If
@@ -63,7 +63,7 @@ Friend Class frmSwitch
                     Me.Close()
 
                     strCmd_Admin = "\Admin\Admin.exe"
-                    strArgs_Admin = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                    strArgs_Admin = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                     Call Process.Start((My.Application.Info.DirectoryPath & strCmd_Admin), strArgs_Admin)
 
@@ -75,7 +75,7 @@ Friend Class frmSwitch
                     Me.Close()
 
                     strCmd_Accounts = "\Accounts\Accounts.exe"
-                    strArgs_Accounts = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                    strArgs_Accounts = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                     Call Process.Start((My.Application.Info.DirectoryPath & strCmd_Accounts), strArgs_Accounts)
 
@@ -147,7 +147,7 @@ Friend Class frmSwitch
                 Me.Close()
 
                 strCmd_Admin = "\Admin\Admin.exe"
-                strArgs_Admin = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                strArgs_Admin = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                 Call Process.Start((My.Application.Info.DirectoryPath & strCmd_Admin), strArgs_Admin)
             End If
@@ -211,7 +211,7 @@ Friend Class frmSwitch
                 Me.Close()
 
                 strCmd_Accounts = "\Accounts\Accounts.exe"
-                strArgs_Accounts = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                strArgs_Accounts = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                 Call Process.Start((My.Application.Info.DirectoryPath & strCmd_Accounts), strArgs_Accounts)
             End If
@@ -284,7 +284,7 @@ Friend Class frmSwitch
                 Call objclsRes.LogActivity(intCompanyid, intUserid, intInterfaceID, ClsCommonDB.Activity.ShowForm, Me, "None", "Reservation")
                 Me.Close()
                 strCmd_Res = "\Reservation\ReservationSystem.exe"
-                strArgs_Res = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                strArgs_Res = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                 Call Process.Start((My.Application.Info.DirectoryPath & strCmd_Res), strArgs_Res)
             End If
@@ -365,7 +365,7 @@ Friend Class frmSwitch
                 Me.Close()
 
                 strCmd_Admin = "\Admin\Admin.exe"
-                strArgs_Admin = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                strArgs_Admin = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                 Call Process.Start((My.Application.Info.DirectoryPath & strCmd_Admin), strArgs_Admin)
             End If
@@ -399,7 +399,7 @@ Friend Class frmSwitch
                 Me.Close()
 
                 strCmd_Res = "\Reservation\ReservationSystem.exe"
-                strArgs_Res = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                strArgs_Res = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                 Call Process.Start((My.Application.Info.DirectoryPath & strCmd_Res), strArgs_Res)
             End If
@@ -466,7 +466,7 @@ Friend Class frmSwitch
                 Me.Close()
 
                 strCmd_Res = "\Reservation\ReservationSystem.exe"
-                strArgs_Res = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                strArgs_Res = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                 Call Process.Start((My.Application.Info.DirectoryPath & strCmd_Res), strArgs_Res)
             End If
@@ -498,7 +498,7 @@ Friend Class frmSwitch
                 Me.Close()
 
                 strCmd_Accounts = "\Accounts\Accounts.exe"
-                strArgs_Accounts = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                strArgs_Accounts = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                 Call Process.Start((My.Application.Info.DirectoryPath & strCmd_Accounts), strArgs_Accounts)
             End If
@@ -526,7 +526,7 @@ Friend Class frmSwitch
                 Me.Close()
 
                 strCmd_Accounts = "\Accounts\Accounts.exe"
-                strArgs_Accounts = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "FIES/VB/PROJ/002"
+                strArgs_Accounts = LTrim(Str(intCompanyid)) & ":" & LTrim(Str(intUserid)) & ":" & Format(gprossdate.Date, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
 
                 Call Process.Start((My.Application.Info.DirectoryPath & strCmd_Accounts), strArgs_Accounts)
             End If

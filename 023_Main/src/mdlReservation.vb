@@ -42,7 +42,7 @@ Module mdlReservation
     Public objcryt As New clscryptor
 
     '*************************************************************************************************
-    Public Const strprojkey = "FIES/VB/PROJ/002"
+    Public Const strprojkey = "CALDANIX/VB/PROJ/002"
 
     ''' <summary>
     ''' The A-suffixed entry points take ANSI strings, so String arguments are marshalled as ANSI.

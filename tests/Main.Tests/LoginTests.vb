@@ -1,0 +1,88 @@
+Imports Xunit
+Imports Main
+
+''' <summary>
+''' The log-in screen as a user works it: F9 / Set Company, user name, password and process date,
+''' then Enter on the date. The installation lock date stays in force: the right password reaches
+''' that check and stops there.
+''' </summary>
+<Collection("Main")>
+Public Class LoginTests
+
+    Private Const RegisterPrompt As String = "Please Register/Renewal this Installation , Do you want to register now? "
+
+    ''' <summary>The admin's password stored as the log-in compares it (DotnetEncoding, key and upper-cased user name).</summary>
+    Private Shared Sub SetAdminPassword(ByVal password As String)
+        Dim encoded As String = New DotnetEncoding.clscryptor().EnCrypt(password, "<ENCRYPTION-KEY>" & UCase("admin"))
+        Exec("conacc", "update users set userpwd = @p0 where userid = 1 and companyid = 1", encoded)
+    End Sub
+
+    ''' <summary>F9, choose the company, Set Company: the temporary registration the log-in screen writes.</summary>
+    Private Shared Sub SetCompany(ByVal login As frmLogin)
+        Raise(login, "frmLogin_KeyUp", New KeyEventArgs(Keys.F9))
+        login.cboCompany.SelectedIndex = 0
+        login.cmdSetCompany.PerformClick()
+    End Sub
+
+    ''' <summary>Types the user name and password and presses Enter on the process date.</summary>
+    Private Shared Sub LogIn(ByVal login As frmLogin, ByVal user As String, ByVal password As String)
+        If Val(CStr(Scalar("conacc", "select count(*) from settinglog"))) = 0 Then SetCompany(login)
+        login.txtUserName.Text = user
+        login.txtPassword.Text = password
+        Raise(login, "dtpProccessDate_KeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+    End Sub
+
+    <Fact>
+    Public Sub SetCompany_WritesTheTemporaryRegistration()
+        ' an installation without a registration: the log-in offers the company list behind F9
+        Exec("conacc", "delete from settinglog")
+        Dim company As String = Nothing
+        Dim outcome = Run(Function() New frmLogin(),
+                          Sub(f)
+                              Dim login = CType(f, frmLogin)
+                              SetCompany(login)
+                              company = login.cboCompany.Text
+                          End Sub,
+                          Function(text) "OK")
+        Assert.Contains("This is only a temporary registeration.Please contact Caldanix support with the renewal key excel sheet for the Product Key.", outcome.Messages)
+        Assert.Equal(1, CInt(Scalar("conacc", "select count(*) from settinglog")))
+        Dim companyId = CInt(Scalar("conacc", "select companyid from companymaster where name = @p0", company))
+        Assert.Equal(companyId, CInt(Scalar("conacc", "select companyid from settinglog")))
+        ' the lock date it writes is yesterday, read back as the log-in reads it
+        Dim lockdate = CStr(Scalar("conacc", "select lockdate from settinglog"))
+        Dim decoded = New DotnetEncoding.clscryptor().DeCrypt(lockdate, "<ENCRYPTION-KEY>" & UCase(company).Remove(4))
+        Assert.Equal(Date.Today.AddDays(-1), CDate(decoded).Date)
+    End Sub
+
+    <Fact>
+    Public Sub EmptyUserName_AsksForTheUserName()
+        Dim outcome = Run(Function() New frmLogin(), Sub(f) LogIn(CType(f, frmLogin), "", "x"), Function(text) "OK")
+        Assert.Contains("Enter User Name", outcome.Messages)
+        Assert.Empty(outcome.Windows)
+    End Sub
+
+    <Fact>
+    Public Sub WrongPassword_IsRefused()
+        SetAdminPassword("admin")
+        Dim outcome = Run(Function() New frmLogin(), Sub(f) LogIn(CType(f, frmLogin), "admin", "not-the-password"), Function(text) "OK")
+        Assert.Contains("The User Name/Password Entered is Not Valid", outcome.Messages)
+        Assert.Empty(outcome.Windows)
+    End Sub
+
+    <Fact>
+    Public Sub RightPassword_StopsAtTheLockDateCheck()
+        SetAdminPassword("admin")
+        Dim userName As String = "unset"
+        OnUi(Sub() mdlReservation.strUserName = Nothing)
+        ' the admin is offered the register screen; it is closed without a key
+        Dim outcome = Run(Function() New frmLogin(), Sub(f) LogIn(CType(f, frmLogin), "admin", "admin"),
+                          Function(text) If(text = RegisterPrompt, "Yes", "OK"))
+        OnUi(Sub() userName = mdlReservation.strUserName)
+        Assert.Contains(RegisterPrompt, outcome.Messages)
+        Assert.Single(outcome.Windows)
+        Assert.StartsWith("frmcompany1:Register:", outcome.Windows(0))
+        ' the log-in went no further: no user was signed in and no switch screen opened
+        Assert.Null(userName)
+        Assert.DoesNotContain(outcome.Windows, Function(w) w.StartsWith("frmSwitch"))
+    End Sub
+End Class
