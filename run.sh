@@ -1,12 +1,13 @@
 #!/usr/bin/env bash
 # Starts what a program needs on this machine, then the program:
 #   MariaDB on 127.0.0.1 (data in build/mariadb), the two databases loaded from db/ when missing,
-#   the SQL Server stand-in (stubs/SqlServer), conres/conacc in every <exe>.config under build/app,
+#   the SQL Server stand-in (stubs/SqlServer), the SMTP stand-in (stubs/Smtp, messages into build/mail as .eml),
+#   conres/conacc and SMTP/Port in every <exe>.config under build/app,
 #   and the program under Mono (under Xvfb when there is no display).
 # Usage: ./run.sh --services-only
 #        ./run.sh Main
 #        ./run.sh ReservationSystem "1:1:2024/01/31:CALDANIX/VB/PROJ/002"
-# Environment: MARIADB_PORT (3307), TDS_PORT (1433), APP_DIR (build/app).
+# Environment: MARIADB_PORT (3307), TDS_PORT (1433), SMTP_PORT (2525), APP_DIR (build/app).
 set -euo pipefail
 ROOT=$(cd "$(dirname "$0")" && pwd)
 BUILD=$ROOT/build
@@ -16,6 +17,9 @@ SOCK=$DATA/mysqld.sock
 DB_PORT=${MARIADB_PORT:-3307}
 TDS_PORT=${TDS_PORT:-1433}
 TDS_DIR=$BUILD/sqlserver
+SMTP_PORT=${SMTP_PORT:-2525}
+SMTP_DIR=$BUILD/smtp
+MAIL=$BUILD/mail
 SQL=(mariadb --no-defaults -S "$SOCK" -uroot)
 
 start_mariadb() {
@@ -69,7 +73,21 @@ start_standin() {
   echo "SQL Server stand-in did not start, see $BUILD/sqlserver.log" >&2; exit 1
 }
 
-# conres/conacc as mdlReservation and Module1 read them (appSettings, user=;database=;pwd=;server=).
+start_smtp() {
+  if (exec 3<>/dev/tcp/127.0.0.1/"$SMTP_PORT") 2>/dev/null; then return; fi
+  if [ ! -f "$SMTP_DIR/Smtp.dll" ] || [ -n "$(find "$ROOT/stubs/Smtp" -newer "$SMTP_DIR/Smtp.dll" -name '*.cs' -print -quit)" ]; then
+    dotnet build "$ROOT/stubs/Smtp/Smtp.csproj" -c Release -o "$SMTP_DIR" -nologo -v q >"$BUILD/smtp-build.log" 2>&1
+  fi
+  setsid dotnet "$SMTP_DIR/Smtp.dll" "$SMTP_PORT" "$MAIL" </dev/null >"$BUILD/smtp.log" 2>&1 &
+  for _ in $(seq 60); do
+    grep -q listening "$BUILD/smtp.log" 2>/dev/null && return
+    sleep 0.5
+  done
+  echo "SMTP stand-in did not start, see $BUILD/smtp.log" >&2; exit 1
+}
+
+# conres/conacc as mdlReservation and Module1 read them (appSettings, user=;database=;pwd=;server=),
+# SMTP/Port as 023's frmConfig writes them and lib/Email's MailSettings reads them.
 write_config() {
   local cfg=$1 server=127.0.0.1
   [ "$TDS_PORT" = 1433 ] || server="127.0.0.1,$TDS_PORT"
@@ -80,7 +98,7 @@ write_config() {
   fi
   grep -q '<appSettings' "$cfg" || sed -i 's#</configuration>#  <appSettings>\n  </appSettings>\n</configuration>#' "$cfg"
   sed -i 's#<appSettings */>#<appSettings>\n  </appSettings>#' "$cfg"
-  for kv in "conres|$res" "conacc|$acc"; do
+  for kv in "conres|$res" "conacc|$acc" "SMTP|127.0.0.1" "Port|$SMTP_PORT"; do
     local k=${kv%%|*} v=${kv#*|}
     if grep -q "key=\"$k\"" "$cfg"; then
       sed -i "s#<add key=\"$k\" value=\"[^\"]*\"#<add key=\"$k\" value=\"$v\"#" "$cfg"
@@ -93,6 +111,7 @@ write_config() {
 start_mariadb
 load_databases
 start_standin
+start_smtp
 if [ -d "$APP" ]; then
   while IFS= read -r exe; do write_config "$exe.config"; done < <(find "$APP" -iname '*.exe')
 fi

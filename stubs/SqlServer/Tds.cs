@@ -287,16 +287,16 @@ sealed class TdsReader(byte[] data, int pos = 0)
         static DateTime D1900(long days, long ticks300) => new DateTime(1900, 1, 1).AddDays(days).AddTicks(ticks300 * TimeSpan.TicksPerSecond / 300);
         switch (t)
         {
-            case 0x26: { B(); int n = B(); object v = n switch { 0 => DBNull.Value, 1 => (object)B(), 2 => (short)U16(), 4 => I32(), _ => I64() };
-                    return (n switch { 1 => Kind.TinyInt, 2 => Kind.SmallInt, 8 => Kind.BigInt, _ => Kind.Int }, 0, v, false); }
+            case 0x26: { int max = B(); int n = B(); object v = n switch { 0 => DBNull.Value, 1 => (object)B(), 2 => (short)U16(), 4 => I32(), _ => I64() };
+                    return (max switch { 1 => Kind.TinyInt, 2 => Kind.SmallInt, 8 => Kind.BigInt, _ => Kind.Int }, 0, v, false); }
             case 0x30: return (Kind.TinyInt, 0, B(), false);
             case 0x34: return (Kind.SmallInt, 0, (short)U16(), false);
             case 0x38: return (Kind.Int, 0, I32(), false);
             case 0x7F: return (Kind.BigInt, 0, I64(), false);
             case 0x32: return (Kind.Bit, 0, B() != 0, false);
             case 0x68: { B(); int n = B(); return (Kind.Bit, 0, n == 0 ? DBNull.Value : B() != 0, false); }
-            case 0x6D: { B(); int n = B(); object v = n switch { 0 => DBNull.Value, 4 => (object)BitConverter.Int32BitsToSingle(I32()), _ => BitConverter.Int64BitsToDouble(I64()) };
-                    return (n == 4 ? Kind.Real : Kind.Float, 0, v, false); }
+            case 0x6D: { int max = B(); int n = B(); object v = n switch { 0 => DBNull.Value, 4 => (object)BitConverter.Int32BitsToSingle(I32()), _ => BitConverter.Int64BitsToDouble(I64()) };
+                    return (max == 4 ? Kind.Real : Kind.Float, 0, v, false); }
             case 0x3E: return (Kind.Float, 0, BitConverter.Int64BitsToDouble(I64()), false);
             case 0x6A: case 0x6C:
                 {

@@ -8,6 +8,12 @@ Imports Main
 ''' </summary>
 <Collection("Main")>
 Public Class LoginTests
+    Implements IDisposable
+
+    ''' <summary>The installation starts unregistered again for the next test.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Exec("conacc", "delete from settinglog")
+    End Sub
 
     Private Const RegisterPrompt As String = "Please Register/Renewal this Installation , Do you want to register now? "
 
