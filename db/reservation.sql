@@ -596,7 +596,6 @@ create table resorttransfertypes (
   transfertypeid int
 );
 create table roomcategory (
-  active bit,
   companyid int,
   resortroomcategory varchar(255),
   roomcategorycode varchar(255),

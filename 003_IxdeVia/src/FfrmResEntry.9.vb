@@ -537,7 +537,7 @@ Partial Friend Class FfrmResEntry
             intcontrolcount = 0
             For count = 0 To ugItemDetails.Rows.Count - 2
                 dateFromDate = Format(CDate(ugItemDetails.Rows(count).Cells(9).Value), "dd/MM/yyyy")
-                dateToDate = Format(CDate(ugItemDetails.Rows(count).Cells(10).Value), "dd/MM/yyy")
+                dateToDate = Format(CDate(ugItemDetails.Rows(count).Cells(10).Value), "dd/MM/yyyy")
 
                 ' Looks for a resort contract whose period covers the whole line, from arrival to
                 ' departure, for this room category.
@@ -581,7 +581,7 @@ Partial Friend Class FfrmResEntry
             intcontrolcount = 0
             For count = 0 To ugItemDetails.Rows.Count - 2
                 dateFromDate = Format(CDate(ugItemDetails.Rows(count).Cells(9).Value), "dd/MM/yyyy")
-                dateToDate = Format(CDate(ugItemDetails.Rows(count).Cells(10).Value), "dd/MM/yyy")
+                dateToDate = Format(CDate(ugItemDetails.Rows(count).Cells(10).Value), "dd/MM/yyyy")
 
                 ' Counts lines covered by a T/O contract with an allotment for this tour operator,
                 ' resort and room category.
@@ -623,7 +623,7 @@ Partial Friend Class FfrmResEntry
 
                         If daterelease > 0 Then
                             dateFromDate = Format(CDate(ugItemDetails.Rows(count).Cells(9).Value), "dd/MM/yyyy")
-                            dateToDate = Format(CDate(ugItemDetails.Rows(count).Cells(10).Value), "dd/MM/yyy")
+                            dateToDate = Format(CDate(ugItemDetails.Rows(count).Cells(10).Value), "dd/MM/yyyy")
 
                             If Not blnTOIN Then
                                 If objfrmReservationDetails1.cmbResortName.SelectedIndex > -1 And objfrmReservationDetails1.cmbTOName.SelectedIndex > -1 Then
@@ -766,7 +766,7 @@ Partial Friend Class FfrmResEntry
                 dateFromDate = Format(CDate(ugItemDetails.Rows(count).Cells(9).Value), "yyyy/MM/dd")
                 dateToDate = Format(CDate(ugItemDetails.Rows(count).Cells(10).Value), "yyyy/MM/dd")
                 dateFromDate = Format(CDate(ugItemDetails.Rows(count).Cells(9).Value), "dd/MM/yyyy")
-                dateToDate = Format(CDate(ugItemDetails.Rows(count).Cells(10).Value), "dd/MM/yyy")
+                dateToDate = Format(CDate(ugItemDetails.Rows(count).Cells(10).Value), "dd/MM/yyyy")
 
                 strSQL = "select  rcl.Noofrooms,rc.fromdate,rc.todate  from ResortContractAllotmentDetail  rcl   inner " & _
                     " join ResortContractDetail rc on rc.Companyid = rcl.Companyid and  rcl.ResContractid=rc.ResContractid " & _

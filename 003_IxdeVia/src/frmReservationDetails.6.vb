@@ -86,7 +86,7 @@ Partial Friend Class frmReservationDetails
 
                 ' A null payable amount shows as an empty string.
                 txtPaytoResort.Text = Recordset("PayabletoResort").ToString
-                cmbResortName.SelectedValue = Val(Recordset("resortid"))
+                cmbResortName.SelectedValue = CInt(Val(Recordset("resortid")))
 
                 ' A trailing space is appended to the group name.
                 If OptG.Checked = True Then txtGroupName.Text = Recordset("GroupName") & " "
@@ -129,7 +129,7 @@ Partial Friend Class frmReservationDetails
                 End If
                 If Recordset("ReservationStatus") = "Confirmed" Then optConfirm.Checked = True
                 If Not IsDBNull(Recordset("ReservationStatus")) Then KeyMsg.Text = Recordset("ReservationStatus")
-                cboPayment.SelectedValue = Val(Recordset("ModeOfPayments"))
+                cboPayment.SelectedValue = CInt(Val(Recordset("ModeOfPayments")))
 
                 If Not IsDBNull(Recordset("ReservationStatus")) Then
                     ' The waitlist status is matched against the option's caption, so renaming the
@@ -621,7 +621,7 @@ Partial Friend Class frmReservationDetails
                 End If
                 ' This is overwritten on every pass, so it ends holding the last pax's ticket
                 ' flag.
-                chkTicketCheck.SelectedValue = Val(mrdsPaxDetail.Rows(loopcounterpaxdetail).Item(21).ToString)
+                chkTicketCheck.SelectedValue = CInt(Val(mrdsPaxDetail.Rows(loopcounterpaxdetail).Item(21).ToString))
             Next
             For loopcounterpaxdetail = 0 To introwcntpaxdetail
                 ' Rows are addressed by the loop counter, which assumes the grid is empty before

@@ -176,7 +176,7 @@ namespace Infragistics.Win
         public ValueListDisplayStyle DisplayStyle { get; set; }
         public ValueListSortStyle SortStyle { get; set; }
         public int MaxDropDownItems { get; set; }
-        public Appearance Appearance { get; set; }
+        public Appearance Appearance { get; set; } = new Appearance();
         public int SelectedIndex { get; set; }
 
         /// <summary>The display text for a data value (its text when no item has it).</summary>

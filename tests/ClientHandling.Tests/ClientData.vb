@@ -40,7 +40,7 @@ Friend Module ClientData
         Exec("insert into resort (companyid, resortid, name, resortcode, noofrooms) values (@p0, @p1, @p2, @p3, 10)", CompanyId, Id, ResortName, "TCR")
         Exec("insert into touroperator (companyid, touroperatorid, toid, toname, tocode, stopsales) values (@p0, @p1, @p1, @p2, @p3, 0)", CompanyId, Id, TOName, "TCT")
         Exec("insert into country (CompanyID, CountryID, CountryCode, CountryName, Nationality) values (@p0, @p1, 'TL', 'Testland', 'Testlandic')", CompanyId, Id)
-        Exec("insert into roomcategory (companyid, roomcategoryid, roomcategorycode, roomcategorydescription, active) values (@p0, @p1, 'TDX', 'Test Deluxe', 1)", CompanyId, Id)
+        Exec("insert into roomcategory (companyid, roomcategoryid, roomcategorycode, roomcategorydescription) values (@p0, @p1, 'TDX', 'Test Deluxe')", CompanyId, Id)
         Exec("insert into resortroomcategory (companyid, rrcid, resortid, roomcategoryid, noofrooms, dorder, active) values (@p0, @p1, @p1, @p1, 5, 1, 1)", CompanyId, Id)
         Exec("insert into roomtype (companyid, roomtypeid, roomtypecode, roomdescription, dorder) values (@p0, @p1, 'TDB', 'Test Double', 1)", CompanyId, Id)
         Exec("insert into mealplans (CompanyID, MealID, MealCode, MealDescription, DOrder) values (@p0, @p1, 'THB', 'Test Half Board', 1)", CompanyId, Id)

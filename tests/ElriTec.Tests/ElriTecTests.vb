@@ -12,7 +12,7 @@ Public Class ElriTecTests
         Cleanup()
         Exec("insert into resort (resortid, companyid, resortcode, name) values (@p0, 1, 'CTR', 'Contract Resort')", Id)
         Exec("insert into touroperator (toid, companyid, tocode, toname) values (@p0, 1, 'CTO', 'Contract Tours')", Id)
-        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription, active) values (@p0, 1, 'CTRC', 'Contract room', 1)", Id)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'CTRC', 'Contract room')", Id)
         Exec("insert into tocontractheader (companyid, tocontractid, contractno, contractdate, toid, cancelled, signedby, remarks) values (1, @p0, 'TC-9402', '2024-01-10', @p0, 0, 'Signer', 'terms')", Id)
         Exec("insert into tocontractdetail (companyid, tocontractid, tocontractdetailid, resortid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, @p0, @p0, '2024-02-01', '2024-04-30', 7, 3)", Id)
         Exec("insert into tocontractallotmentdetail (companyid, tocontractid, tocontractdetailid, tcadid, roomcategoryid, noofrooms) values (1, @p0, @p0, 1, @p0, 5)", Id)

@@ -24,7 +24,7 @@ Public Class EvraRixTests
         Cleanup()
         Exec("insert into resort (resortid, companyid, resortcode, name) values (@p0, 1, 'NRR', 'No Rate Resort')", Id)
         Exec("insert into touroperator (toid, companyid, tocode, toname) values (@p0, 1, 'NRT', 'No Rate Tours')", Id)
-        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription, active) values (@p0, 1, 'NRRC', 'No rate room', 1)", Id)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'NRRC', 'No rate room')", Id)
         Exec("insert into reservationheader (reservationid, companyid, reservationno, resortid, toid, reservationdate, cancelledbit, rejectchk, confirmchk, reservationstatus, resortrequestno, toreqno) values (@p0, 1, 'NR-9407', @p0, @p0, '2024-01-15', 0, 0, 1, 'Confirmed', 'RR1', 'TR1')", Id)
         Exec("insert into reservationpaxdetails (reservationid, companyid, paxid, paxname) values (@p0, 1, 1, 'Rateless Guest')", Id)
         Exec("insert into reservationaccomodationdetails (reservationid, companyid, resaccid, roomcategoryid, arrdate, depdate, noofrooms) values (@p0, 1, 1, @p0, '2024-02-10', '2024-02-17', 1)", Id)

@@ -73,7 +73,7 @@ Friend Module TestData
         Dim arr As Date = ProcessDate, dep As Date = ProcessDate.AddDays(2)
         Using con As SqlConnection = Connect()
             Exec(con, "insert into resort (companyid, resortid, name, resortcode, noofrooms) values (@p0, @p1, @p2, @p3, @p4)", CompanyId, Id, ResortName, "TLR", 3)
-            Exec(con, "insert into roomcategory (companyid, roomcategoryid, roomcategorycode, roomcategorydescription, active) values (@p0, @p1, @p2, @p3, 1)", CompanyId, Id, CategoryCode, "Test Deluxe")
+            Exec(con, "insert into roomcategory (companyid, roomcategoryid, roomcategorycode, roomcategorydescription) values (@p0, @p1, @p2, @p3)", CompanyId, Id, CategoryCode, "Test Deluxe")
             Exec(con, "insert into resortroomcategory (companyid, rrcid, resortid, roomcategoryid, noofrooms, dorder, active) values (@p0, @p1, @p1, @p1, @p2, 1, 1)", CompanyId, Id, 3)
             Exec(con, "insert into touroperator (companyid, touroperatorid, toid, toname, tocode, stopsales) values (@p0, @p1, @p1, @p2, @p3, 0)", CompanyId, Id, "Test Tours", "TT")
             ' resort contract: 2 rooms a night, release period 7 days

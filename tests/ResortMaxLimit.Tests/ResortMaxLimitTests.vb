@@ -24,7 +24,7 @@ Public Class ResortMaxLimitTests
         Cleanup()
         Exec("insert into resort (resortid, companyid, resortcode, name) values (@p0, 1, 'MLR', 'Max Limit Resort')", Id)
         Exec("insert into market (marketid, companyid, marketcode, marketname) values (@p0, 1, 'MLM', 'Max Limit Market')", Id)
-        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription, active) values (@p0, 1, 'MLRC', 'Max Limit Room', 1)", Id)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'MLRC', 'Max Limit Room')", Id)
         Exec("insert into resortroomcategory (resortid, roomcategoryid, companyid, active, dorder) values (@p0, @p0, 1, 1, 1)", Id)
         Try
             Dim c As New ResortMaxLimit.clsResortRoomMaxLimit

@@ -11,7 +11,7 @@ Public Class SolviVikTests
     Private Shared Sub Seed()
         Cleanup()
         Exec("insert into resort (resortid, companyid, resortcode, name, blockresort) values (@p0, 1, 'RCR', 'Contracted Resort', 0)", Id)
-        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription, active) values (@p0, 1, 'RCRC', 'Contracted room', 1)", Id)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'RCRC', 'Contracted room')", Id)
         Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby, remarks, creditlimit, modeofpayment) values (1, @p0, 'RC-9403', '2024-01-12', @p0, 0, 'Manager', 'net rates', 1500, 'A')", Id)
         Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-02-01', '2024-05-31', 14, 2)", Id)
         Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 6)", Id)

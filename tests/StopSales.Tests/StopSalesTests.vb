@@ -11,7 +11,7 @@ Public Class StopSalesTests
         Cleanup()
         Exec("insert into resort (resortid, companyid, resortcode, name) values (@p0, 1, 'SSR', 'Stop Resort')", Resort)
         Exec("insert into touroperator (toid, companyid, tocode, toname) values (@p0, 1, 'SST', 'Stop Tours')", Resort)
-        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription, active) values (@p0, 1, 'SSRC', 'Stop room', 1)", Resort)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'SSRC', 'Stop room')", Resort)
         Exec("insert into resortroomcategory (resortid, roomcategoryid, companyid, active, dorder) values (@p0, @p0, 1, 1, 1)", Resort)
         Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1818, 'NEDC')", Resort)
     End Sub

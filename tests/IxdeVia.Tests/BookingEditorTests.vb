@@ -1,0 +1,46 @@
+Imports Xunit
+
+''' <summary>The booking editor (frmReservationDetails) opened from the booking list as the hub's Reservation menu opens it.</summary>
+Public Class BookingEditorTests
+
+    Private Shared Function RowOf(ByVal grid As Object, ByVal reservationID As Integer) As Object
+        For i As Integer = 0 To grid.Rows.Count - 1
+            If Val(grid.Rows(i).Cells(0).Value) = reservationID Then Return grid.Rows(i)
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub Amending_a_booking_stores_the_change_with_its_history_and_marks_it_amended()
+        Bookings.Create(880031, "TT/880031", "Confirmed", ProductDate.AddDays(20), 5, "Mr Lister")
+        UiSession.Run(Sub(mdi) Launcher().Show(mdi),
+            Sub(s)
+                Dim list As Form = s.WaitForm("frmReservationGrid")
+                Dim grid As Object = UiSession.Part(list, "ugMasterGrid")
+                s.WaitUntil("the booking in the list", Function() RowOf(grid, 880031) IsNot Nothing)
+                ' Amend is on the menu a right click on the booking opens.
+                s.OnUi(Sub() UiSession.ClickRow(grid, RowOf(grid, 880031), MouseButtons.Right))
+                s.Post(Sub() UiSession.Part(list, "ToolStripMenuItemAmend").PerformClick())
+                Dim frm As Form = s.WaitForm("frmReservationDetails")
+                Dim shown As String() = s.OnUi(Function() New String() {CStr(UiSession.Part(frm, "lblRes").Text), CStr(UiSession.Part(frm, "cmbTOName").Text),
+                                                                        CStr(UiSession.Part(frm, "cmbResortName").Text), CStr(UiSession.Part(frm, "cboPayment").Text)})
+                Assert.Equal(New String() {"TT/880031", "Test Travel", "Test Island Resort", "Credit"}, shown)
+                s.OnUi(Sub() UiSession.Part(frm, "TxtTORemarks").Text = "Late arrival by seaplane")
+                s.Answer("Yes", "Yes", "Yes", "Yes")
+                s.Post(Sub() CType(UiSession.Part(frm, "cmdOK"), Button).PerformClick())
+                ' The history of the change is shown before it is stored; OK keeps it.
+                Dim history As Form = s.WaitForm("frmRemarks")
+                Dim told As String = s.OnUi(Function() CStr(UiSession.Part(history, "txtRemarks").Text))
+                Assert.Contains("changed to Late arrival by seaplane", told)
+                s.Post(Sub() CType(UiSession.Part(history, "cmdOK"), Button).PerformClick())
+                s.WaitUntil("the amendment to be stored", Function() CStr(Bookings.Header(880031, "toremarks")) = "Late arrival by seaplane", 20)
+            End Sub)
+        Assert.True(Bookings.Flag(880031, "amend"))
+        Assert.Equal(ResortID, CInt(Bookings.Header(880031, "resortid")))
+        Assert.Equal(PaymentModeID, CInt(Bookings.Header(880031, "modeofpayments")))
+        Assert.Contains("changed to Late arrival by seaplane", CStr(Bookings.Header(880031, "internalremarks")))
+        Assert.Equal(2, CInt(Scalar("select count(*) from reservationpaxdetails where companyid = @p0 and reservationid = @p1", CompanyID, 880031)))
+        Assert.Equal(1, CInt(Scalar("select count(*) from reservationaccomodationdetails where companyid = @p0 and reservationid = @p1", CompanyID, 880031)))
+    End Sub
+
+End Class

@@ -1,0 +1,47 @@
+Imports Xunit
+
+''' <summary>The resort request screen (frmResortConfirmRequest) as the hub's Resort Request menu opens it.</summary>
+Public Class ResortRequestTests
+
+    <Fact>
+    Public Sub Requesting_an_amendment_from_the_resort_records_the_request_against_the_booking()
+        Bookings.Create(880041, "TT/880041", "Confirmed", ProductDate.AddDays(12), 4, "Mr Kryten")
+        Exec("update reservationheader set amend = 1 where companyid = @p0 and reservationid = @p1", CompanyID, 880041)
+        Exec("delete from reservationamendments where companyid = @p0 and reservationid = @p1", CompanyID, 880041)
+        Dim before As Integer = CInt(Scalar("select count(*) from reservationamendments where companyid = @p0", CompanyID))
+        UiSession.Run(Sub(mdi) Launcher().ShowResortConfirm(mdi),
+            Sub(s)
+                Dim frm As Form = s.WaitForm("frmResortConfirmRequest")
+                Dim list As ListView = CType(UiSession.Part(frm, "lvwresDetails"), ListView)
+                ' Amendments of the resort's bookings arriving that day.
+                s.OnUi(Sub()
+                           CType(UiSession.Part(frm, "cmbResortName"), ComboBox).SelectedValue = Bookings.ResortID
+                           UiSession.Part(frm, "meArrival").Text = Format(ProductDate.AddDays(12), "dd/MM/yyyy")
+                           UiSession.Part(frm, "meDeparture").Text = Format(ProductDate.AddDays(12), "dd/MM/yyyy")
+                           CType(UiSession.Part(frm, "OptAmend"), RadioButton).Checked = True
+                       End Sub)
+                Dim listed As Integer = s.OnUi(Function()
+                                                   For i As Integer = 0 To list.Items.Count - 1
+                                                       If list.Items(i).SubItems.Count > 7 AndAlso Val(list.Items(i).SubItems(7).Text) = 880041 Then
+                                                           list.Items(i).Checked = True
+                                                           Return i
+                                                       End If
+                                                   Next
+                                                   Return -1
+                                               End Function)
+                Assert.True(listed >= 0, "the amended booking arriving that day is listed")
+                Assert.Equal("TT/880041", s.OnUi(Function() list.Items(listed).Text))
+                s.OnUi(Sub() UiSession.Part(frm, "txtComment").Text = "Please add a baby cot")
+                s.Post(Sub() CType(UiSession.Part(frm, "cmdPreview"), Button).PerformClick())
+                s.WaitUntil("the amendment request to be recorded", Function() CInt(Scalar("select count(*) from reservationamendments where companyid = @p0 and reservationid = @p1", CompanyID, 880041)) = 1)
+            End Sub)
+        Dim a As DataTable = Table("select amendid, resortamendmentdetail, toamendmentdetail, resortstatus, userid, requestdate from reservationamendments where companyid = @p0 and reservationid = @p1", CompanyID, 880041)
+        Assert.Equal("Please add a baby cot", CStr(a.Rows(0)("resortamendmentdetail")))
+        Assert.Equal("Request", CStr(a.Rows(0)("resortstatus")))
+        Assert.Equal(CInt(UserID), CInt(a.Rows(0)("userid")))
+        Assert.Equal(ProductDate, CDate(a.Rows(0)("requestdate")))
+        Assert.Equal(before + 1, CInt(Scalar("select count(*) from reservationamendments where companyid = @p0", CompanyID)))
+        Assert.Equal(CInt(Scalar("select max(amendid) from reservationamendments where companyid = @p0", CompanyID)), CInt(a.Rows(0)("amendid")))
+    End Sub
+
+End Class

@@ -1,0 +1,241 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Plays the user at the screen: runs a hub-like MDI window on its own STA thread, starts a job
+''' of the reservation module in it, and lets the test script read and press what is on screen
+''' from the test thread. Message boxes are answered from a queue of expected answers; every box
+''' shown is kept in Messages (its text), so a test can see what the user would have seen.
+''' </summary>
+Public Class UiSession
+
+    Public Mdi As Form
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly answers As New Queue(Of String)
+    Private ReadOnly ready As New ManualResetEventSlim(False)
+    Private uiFailure As Exception
+
+    ''' <summary>The next message box is answered with this button (OK, Yes, No, Cancel).</summary>
+    Public Sub Answer(ByVal ParamArray buttons() As String)
+        SyncLock answers
+            For Each b As String In buttons
+                answers.Enqueue(b)
+            Next
+        End SyncLock
+    End Sub
+
+    Public Shared Sub Run(ByVal start As Action(Of Form), ByVal script As Action(Of UiSession), Optional ByVal timeoutSeconds As Integer = 120)
+        Dim s As New UiSession
+        Dim ui As New Thread(Sub() s.UiThread(start))
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        If Not s.ready.Wait(TimeSpan.FromSeconds(30)) Then Throw New TimeoutException("the window did not open")
+        Dim scriptFailure As Exception = Nothing
+        Try
+            script(s)
+        Catch ex As Exception
+            scriptFailure = ex
+        Finally
+            s.CloseAll()
+            ui.Join(TimeSpan.FromSeconds(timeoutSeconds))
+        End Try
+        If scriptFailure IsNot Nothing Then
+            Throw New Exception(scriptFailure.Message & " | messages shown: " & String.Join(" / ", s.Messages), scriptFailure)
+        End If
+        If s.uiFailure IsNot Nothing Then Throw New Exception("the screen failed", s.uiFailure)
+    End Sub
+
+    Private Sub UiThread(ByVal start As Action(Of Form))
+        Try
+            Mdi = New Form With {.IsMdiContainer = True, .Text = "Hub", .Size = New Size(1270, 990), .StartPosition = FormStartPosition.Manual, .Location = New Point(0, 0)}
+            Dim watcher As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler watcher.Tick, Sub() AnswerBoxes()
+            AddHandler Mdi.Shown, Sub()
+                                      watcher.Start()
+                                      ready.Set()
+                                      Mdi.BeginInvoke(Sub() start(Mdi))
+                                  End Sub
+            Application.Run(Mdi)
+            watcher.Stop()
+        Catch ex As Exception
+            uiFailure = ex
+            ready.Set()
+        End Try
+    End Sub
+
+    ''' <summary>Finds open message boxes (the vendor's frmCYMessage or a plain MsgBox) and answers them.</summary>
+    Private Sub AnswerBoxes()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Dim kind As String = f.GetType().Name
+            If Not f.Visible OrElse (kind <> "frmCYMessage" AndAlso kind <> "MessageBoxForm") Then Continue For
+            If f.Tag IsNot Nothing AndAlso f.Tag.Equals("answered") Then Continue For
+            Messages.Add(BoxText(f))
+            Dim wanted As String = "OK"
+            SyncLock answers
+                If answers.Count > 0 Then wanted = answers.Dequeue()
+            End SyncLock
+            Dim pressed As Boolean = False
+            For Each b As Button In AllButtons(f)
+                If String.Equals(b.Text.Replace("&", ""), wanted, StringComparison.OrdinalIgnoreCase) OrElse b.Name = "btn" & wanted Then
+                    f.Tag = "answered"
+                    b.PerformClick()
+                    pressed = True
+                    Exit For
+                End If
+            Next
+            If Not pressed Then
+                f.Tag = "answered"
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Private Shared Function BoxText(ByVal f As Form) As String
+        Dim lbl As Control() = f.Controls.Find("lblText", True)
+        If lbl.Length > 0 Then Return lbl(0).Text
+        For Each fi As FieldInfo In f.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
+            If fi.FieldType Is GetType(String) AndAlso fi.Name.ToLower().Contains("text") Then
+                Dim v As Object = fi.GetValue(f)
+                If v IsNot Nothing Then Return CStr(v)
+            End If
+        Next
+        Return f.Text
+    End Function
+
+    Private Shared Function AllButtons(ByVal parent As Control) As List(Of Button)
+        Dim list As New List(Of Button)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button Then list.Add(CType(c, Button))
+            list.AddRange(AllButtons(c))
+        Next
+        Return list
+    End Function
+
+    ''' <summary>Runs f on the screen's thread and returns its result.</summary>
+    Public Function OnUi(Of T)(ByVal f As Func(Of T)) As T
+        Return CType(Mdi.Invoke(f), T)
+    End Function
+
+    Public Sub OnUi(ByVal a As Action)
+        Mdi.Invoke(a)
+    End Sub
+
+    ''' <summary>Starts a on the screen's thread without waiting (for steps that open a dialog).</summary>
+    Public Sub Post(ByVal a As Action)
+        Mdi.BeginInvoke(a)
+    End Sub
+
+    ''' <summary>Waits until cond (run on the screen's thread) holds.</summary>
+    Public Sub WaitUntil(ByVal what As String, ByVal cond As Func(Of Boolean), Optional ByVal seconds As Integer = 30)
+        Dim till As Date = Date.Now.AddSeconds(seconds)
+        Do
+            If OnUi(cond) Then Return
+            If Date.Now > till Then Throw New TimeoutException("waited for " & what)
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
+    ''' <summary>The open form of this class name, once it is visible.</summary>
+    Public Function WaitForm(ByVal className As String, Optional ByVal seconds As Integer = 30) As Form
+        Dim found As Form = Nothing
+        WaitUntil(className & " to open", Function()
+                                                 found = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = className AndAlso f.Visible AndAlso Not f.IsDisposed)
+                                                 Return found IsNot Nothing
+                                             End Function, seconds)
+        Return found
+    End Function
+
+    Public Function IsOpen(ByVal className As String) As Boolean
+        Return OnUi(Function() Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = className AndAlso f.Visible AndAlso Not f.IsDisposed))
+    End Function
+
+    ''' <summary>A control or component of the form by its field name (the designer's WithEvents name).</summary>
+    Public Shared Function Part(ByVal frm As Form, ByVal name As String) As Object
+        Const flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase
+        Dim t As Type = frm.GetType()
+        Do While t IsNot Nothing
+            Dim p As PropertyInfo = t.GetProperty(name, flags Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return p.GetValue(frm, Nothing)
+            Dim fi As FieldInfo = t.GetField("_" & name, flags Or BindingFlags.DeclaredOnly)
+            If fi Is Nothing Then fi = t.GetField(name, flags Or BindingFlags.DeclaredOnly)
+            If fi IsNot Nothing Then Return fi.GetValue(frm)
+            t = t.BaseType
+        Loop
+        Throw New MissingMemberException(frm.GetType().Name, name)
+    End Function
+
+    ''' <summary>
+    ''' A mouse click on a grid row (run on the screen's thread): the row becomes the active and
+    ''' selected one, then the grid raises MouseDown and Click as the grid does for a real click.
+    ''' </summary>
+    Public Shared Sub ClickRow(ByVal grid As Object, ByVal row As Object, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        grid.ActiveRow = row
+        row.Selected = True
+        Const flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim t As Type = CObj(grid).GetType()
+        t.GetMethod("OnMouseDown", flags).Invoke(grid, New Object() {New MouseEventArgs(button, 1, 10, 10, 0)})
+        t.GetMethod("OnClick", flags).Invoke(grid, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Raises an event of a control as the user's action does (e.g. "OnDoubleClick"), on the screen's thread.</summary>
+    Public Shared Sub Raise(ByVal ctl As Object, ByVal raiser As String, ByVal e As EventArgs)
+        CObj(ctl).GetType().GetMethod(raiser, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing).Invoke(ctl, New Object() {e})
+    End Sub
+
+    ''' <summary>
+    ''' Picks value from a grid cell's drop-down list (run on the screen's thread): the cell becomes
+    ''' the active one, takes the value, and the grid raises CellListSelect as it does for a pick.
+    ''' </summary>
+    Public Shared Sub PickFromList(ByVal grid As Object, ByVal cell As Object, ByVal value As Object)
+        grid.ActiveCell = cell
+        cell.Value = value
+        RaiseGridEvent(grid, "CellListSelect", cell)
+    End Sub
+
+    ''' <summary>A double click on a grid row (run on the screen's thread): the row becomes active and selected, then DoubleClickRow.</summary>
+    Public Shared Sub DoubleClickRow(ByVal grid As Object, ByVal row As Object)
+        grid.ActiveRow = row
+        row.Selected = True
+        RaiseGridEvent(grid, "DoubleClickRow", row)
+    End Sub
+
+    ''' <summary>Raises a grid event with the event's own argument type made from arg, as the grid does.</summary>
+    Private Shared Sub RaiseGridEvent(ByVal grid As Object, ByVal eventName As String, ByVal arg As Object)
+        Dim handlers As [Delegate] = CType(CObj(grid).GetType().GetField(eventName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(grid), [Delegate])
+        If handlers IsNot Nothing Then handlers.DynamicInvoke(grid, Activator.CreateInstance(handlers.GetType().GetMethod("Invoke").GetParameters()(1).ParameterType, arg))
+    End Sub
+
+    ''' <summary>The names of the open windows, for a failure's message.</summary>
+    Public Function OpenForms() As String
+        Return OnUi(Function() String.Join(", ", Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).Select(Function(f) f.GetType().Name)))
+    End Function
+
+    ''' <summary>Closes every dialog and then the hub window, ending the screen's thread.</summary>
+    Private Sub CloseAll()
+        If Mdi Is Nothing OrElse Mdi.IsDisposed Then Return
+        For attempt As Integer = 1 To 20
+            Try
+                Dim left As Integer = OnUi(Function()
+                                               Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot Mdi AndAlso f.Modal).ToList()
+                                               If open.Count > 0 Then open.Last().Close()
+                                               Return open.Count
+                                           End Function)
+                If left = 0 Then Exit For
+            Catch
+                Exit For
+            End Try
+            Thread.Sleep(200)
+        Next
+        Try
+            Post(Sub()
+                     For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Mdi).ToList()
+                         f.Close()
+                     Next
+                     Mdi.Close()
+                 End Sub)
+        Catch
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,112 @@
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinGrid
+Imports Xunit
+
+''' <summary>
+''' The rate sheet screens as the hub opens them: clsSpecialRate.Show(mdiParent) for the list,
+''' clsSpecialRate.edit() for one sheet.
+''' </summary>
+Public Class RateSheetTests
+
+    Private Shared Function Master(ByVal hub As Form) As Form
+        Assert.True(Ui.WaitFor(Function() hub.MdiChildren.Length > 0), "no list window")
+        Ui.WaitFor(Function() False, 1)
+        Return hub.MdiChildren(0)
+    End Function
+
+    ''' <summary>Selects the row of the sheet and clicks it, as a user does.</summary>
+    Private Shared Sub SelectSheet(ByVal master As Form, ByVal id As Integer)
+        Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(master, "ugMasterGrid")
+        For Each row As UltraGridRow In grid.Rows
+            If CInt(row.Cells(0).Value) = id Then
+                grid.Selected.Rows.Clear()
+                row.Selected = True
+                grid.ActiveRow = row
+                GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, New Object() {EventArgs.Empty})
+                Exit Sub
+            End If
+        Next
+        Throw New Exception("sheet " & id & " is not listed")
+    End Sub
+
+    Private Shared Function Listed(ByVal master As Form) As List(Of Integer)
+        Dim ids As New List(Of Integer)
+        For Each row As UltraGridRow In Ui.Find(Of UltraGrid)(master, "ugMasterGrid").Rows
+            ids.Add(CInt(row.Cells(0).Value))
+        Next
+        Return ids
+    End Function
+
+    <Fact>
+    Public Sub ListLocksDeleteOfVerifiedSheet()
+        Seed.Reference()
+        Seed.Sheet(9201, "TI-LOCK-A", False)
+        Seed.Sheet(9202, "TI-LOCK-B", True)
+        Seed.Sheet(9203, "TI-SPECIAL", False, sprate:=1)
+        Dim enabled As New List(Of Boolean)
+        Dim ids As List(Of Integer) = Nothing
+        Dim ui As New Ui
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Dim m As Form = Master(hub)
+                   ids = Listed(m)
+                   SelectSheet(m, 9202)
+                   enabled.Add(Ui.Find(Of Button)(m, "CmdDelete").Enabled)
+                   SelectSheet(m, 9201)
+                   enabled.Add(Ui.Find(Of Button)(m, "CmdDelete").Enabled)
+               End Sub)
+        Assert.Empty(ui.Messages)
+        Assert.Contains(9201, ids)
+        Assert.Contains(9202, ids)
+        Assert.DoesNotContain(9203, ids)
+        Assert.Equal(New Boolean() {False, True}, enabled.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesSheetAndItsDetails()
+        Seed.Reference()
+        Seed.Sheet(9211, "TI-DEL", False)
+        Dim ui As New Ui
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Dim m As Form = Master(hub)
+                   SelectSheet(m, 9211)
+                   Ui.Find(Of Button)(m, "CmdDelete").PerformClick()
+               End Sub)
+        Assert.Equal(1, ui.Messages.Count)
+        Assert.Contains("TI-DEL", ui.Messages(0))
+        Assert.Equal(0, Seed.Count("ratesheetheader", 9211))
+        Assert.Equal(0, Seed.Count("ratesheetdetail", 9211))
+    End Sub
+
+    <Fact>
+    Public Sub EditLocksVerifiedSheet()
+        Seed.Reference()
+        Seed.Sheet(9221, "TI-OPEN", False)
+        Seed.Sheet(9222, "TI-DONE", True)
+        Dim okEnabled As New List(Of Boolean)
+        Dim descLocked As New List(Of Boolean)
+        Dim ui As New Ui With {.Answer = "No"}
+        ui.OnForm("frmRates", Sub(f)
+                                  okEnabled.Add(Ui.Find(Of Button)(f, "cmdOk").Enabled)
+                                  descLocked.Add(Ui.Find(Of TextBox)(f, "txtDesc").ReadOnly)
+                                  f.Close()
+                              End Sub)
+        ui.Run(Sub(hub)
+                   For Each id As Integer In {9222, 9221}
+                       Dim launcher As SpecialRate.clsSpecialRate = Ui.Launcher(0)
+                       launcher.editMaster = id
+                       launcher.strType = "edit"
+                       launcher.edit()
+                       If id = 9222 Then ui.OnForm("frmRates", Sub(f)
+                                                                  okEnabled.Add(Ui.Find(Of Button)(f, "cmdOk").Enabled)
+                                                                  descLocked.Add(Ui.Find(Of TextBox)(f, "txtDesc").ReadOnly)
+                                                                  f.Close()
+                                                              End Sub)
+                   Next
+               End Sub)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.Equal(New Boolean() {False, True}, okEnabled.ToArray())
+        Assert.Equal(New Boolean() {True, False}, descLocked.ToArray())
+    End Sub
+End Class

@@ -1,0 +1,169 @@
+Imports System.Configuration
+Imports System.Data.SqlClient
+Imports System.Threading
+
+''' <summary>
+''' Runs the hub stand-in (an MDI parent form) on its own STA thread. While it runs, a timer answers
+''' the message boxes the screens raise (noting their texts) and runs each step once, when the form
+''' it names is shown (modal dialogs included).
+''' </summary>
+Public Class Ui
+    Private ReadOnly steps As New List(Of KeyValuePair(Of String, Action(Of Form)))
+    Private ReadOnly started As New HashSet(Of Integer)
+    Public ReadOnly Messages As New List(Of String)
+    Public Answer As String = "Yes"
+    Private failure As Exception
+
+    ''' <summary>When a visible form named formName appears, runs action on it (once per step).</summary>
+    Public Sub OnForm(ByVal formName As String, ByVal action As Action(Of Form))
+        SyncLock steps
+            steps.Add(New KeyValuePair(Of String, Action(Of Form))(formName, action))
+        End SyncLock
+    End Sub
+
+    Public Sub Run(ByVal body As Action(Of Form))
+        Dim worker As New Thread(
+            Sub()
+                Try
+                    Dim hub As New Form With {.IsMdiContainer = True, .Text = "Hub", .Size = New Size(1100, 800)}
+                    Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
+                    AddHandler timer.Tick, Sub() Tick(hub)
+                    AddHandler hub.Shown,
+                        Sub()
+                            Try
+                                body(hub)
+                                WaitFor(Function() False, 1)
+                            Catch ex As Exception
+                                failure = ex
+                            Finally
+                                timer.Stop()
+                                hub.Close()
+                            End Try
+                        End Sub
+                    timer.Start()
+                    Application.Run(hub)
+                    timer.Dispose()
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub)
+        worker.SetApartmentState(ApartmentState.STA)
+        worker.Start()
+        If Not worker.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("the screens did not close")
+        If failure IsNot Nothing Then Throw New Exception("screen failed; messages: " & String.Join(" | ", Messages), failure)
+    End Sub
+
+    Private Sub Tick(ByVal hub As Form)
+        Dim forms As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            forms.Add(f)
+        Next
+        For Each f As Form In forms
+            If f Is hub OrElse Not f.Visible OrElse f.IsDisposed Then Continue For
+            If f.Name = "frmCYMessage" OrElse f.Name = "frmException" OrElse f.GetType().Name.Contains("MessageBox") Then
+                Messages.Add(Texts(f).Trim())
+                Dim target As Control() = f.Controls.Find("btn" & Answer, True)
+                If target.Length = 1 Then
+                    CType(target(0), Button).PerformClick()
+                ElseIf f.Name = "frmException" Then
+                    f.Hide() ' VelraLia shows this one form again for the next error
+                Else
+                    f.Close()
+                End If
+                Continue For
+            End If
+            For i As Integer = 0 To steps.Count - 1
+                If steps(i).Key = f.Name AndAlso Not started.Contains(i) Then
+                    started.Add(i)
+                    Try
+                        steps(i).Value.Invoke(f)
+                    Catch ex As Exception
+                        If failure Is Nothing Then failure = ex
+                        f.Close()
+                    End Try
+                    Exit For
+                End If
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Waits (pumping messages) until the condition holds or the time runs out.</summary>
+    Public Shared Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim limit As Date = Date.Now.AddSeconds(seconds)
+        Do Until condition()
+            If Date.Now > limit Then Return False
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    Private Shared Function Texts(ByVal c As Control) As String
+        Dim s As String = ""
+        For Each child As Control In c.Controls
+            If TypeOf child Is Label OrElse TypeOf child Is TextBox Then s &= child.Text & " "
+            s &= Texts(child)
+        Next
+        Return s
+    End Function
+
+    Public Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
+        Return CType(form.Controls.Find(name, True)(0), T)
+    End Function
+
+    Public Shared Function Setting(ByVal part As String) As String
+        For Each p As String In ConfigurationManager.AppSettings("conres").Split(";"c)
+            If p.StartsWith(part & "=") Then Return p.Substring(part.Length + 1)
+        Next
+        Return ""
+    End Function
+
+    Public Shared Function Open() As SqlConnection
+        Dim con As New SqlConnection("server=" & Setting("server") & ";database=" & Setting("database") & ";user id=" & Setting("user") & ";password=" & Setting("pwd"))
+        con.Open()
+        Return con
+    End Function
+
+    Public Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
+        Using con As SqlConnection = Open(), cmd As New SqlCommand(sql, con)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Public Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+        Using con As SqlConnection = Open(), cmd As New SqlCommand(sql, con)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>The launcher as the hub fills it (frmmain.TS_rates / TS_Specialoffer).</summary>
+    Public Shared Function Launcher(ByVal mode As Integer) As SpecialRate.clsSpecialRate
+        Dim obj As New SpecialRate.clsSpecialRate
+        With obj
+            .Reportpath = "rptRates.rpt"
+            .Dsnlogin = Setting("user")
+            .DsnPassword = Setting("pwd")
+            .DsnServer = Setting("server")
+            .DsnDatabase = Setting("database")
+            .Server = Setting("server")
+            .database = Setting("database")
+            .userid = Setting("user")
+            .password = Setting("pwd")
+            .dtProcessDate = New Date(2030, 1, 1)
+            .intCompanyID = 1
+            .intUserID = 1
+            .intFinancialID = 1
+            .intinterfaceID = CShort(If(mode = 0, 1508, 1509))
+            .strMsgBoxCaption = "Rates test"
+            .intmode = mode
+            .strProjectKey = "CALDANIX/VB/PROJ/002"
+        End With
+        Return obj
+    End Function
+End Class
