@@ -123,5 +123,8 @@ exe=$(find "$APP" -iname "$name.exe" -print -quit)
 [ -n "$exe" ] || { echo "$name.exe not found under $APP" >&2; exit 1; }
 cd "$(dirname "$exe")"
 export MONO_IOMAP=all LANG=en_GB.UTF-8
+# a program started by another through a backslash path (Admin\Admin.exe) finds its libraries through MONO_PATH
+MONO_PATH=$(find "$APP" -iname '*.exe' -printf '%h\n' | sort -u | paste -sd:)
+export MONO_PATH
 if [ -n "${DISPLAY:-}" ]; then exec mono "$exe" "$@"; fi
 exec xvfb-run -a mono "$exe" "$@"
