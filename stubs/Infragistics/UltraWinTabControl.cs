@@ -146,6 +146,8 @@ namespace Infragistics.Win.UltraWinTabControl
             Tabs = new UltraTabsCollection(this);
             header.Height = 24;
             header.Paint += (s, e) => ShowImages();
+            // a click on the tab row is a mouse event of the control (the code opens its tab menu on MouseUp)
+            header.MouseUp += (s, e) => OnMouseUp(new MouseEventArgs(e.Button, e.Clicks, e.X + header.Left, e.Y + header.Top, e.Delta));
             Controls.Add(header);
         }
 

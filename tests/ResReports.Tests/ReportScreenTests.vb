@@ -12,17 +12,17 @@ Imports TestData
 Public Class ReportScreenTests
 
     ''' <summary>Gives ResReports the argument that 021 starts it with (My.Application.CommandLineArgs).</summary>
-    Private Shared Sub StartArgument(ByVal arg As String)
+    Friend Shared Sub StartArgument(ByVal arg As String)
         Dim asm As Assembly = GetType(Resreports.frmReport).Assembly
         Dim app As Object = asm.GetType("Resreports.My.MyProject").GetProperty("Application", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing, Nothing)
         GetType(Microsoft.VisualBasic.ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(app, New ReadOnlyCollection(Of String)(New String() {arg}), Nothing)
     End Sub
 
-    Private Shared Sub Click(ByVal c As Control)
+    Friend Shared Sub Click(ByVal c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
 
-    Private Shared Function FindLink(ByVal parent As Control, ByVal text As String) As LinkLabel
+    Friend Shared Function FindLink(ByVal parent As Control, ByVal text As String) As LinkLabel
         For Each c As Control In parent.Controls
             If TypeOf c Is LinkLabel AndAlso c.Text = text Then Return CType(c, LinkLabel)
             Dim inner As LinkLabel = FindLink(c, text)
