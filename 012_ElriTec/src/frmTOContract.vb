@@ -733,7 +733,7 @@ Friend Class frmTOContract
                     strModeOfPayment = "D"
                 End If
 
-                dr = objclsComnRes.TransactionfnReturnRecordset("Select Prefix from Resort where resortid =" & CboTOList.SelectedItem.row(1) & "", Restrans, Res)
+                dr = objclsComnRes.TransactionfnReturnRecordset("Select Prefix from TourOperator where TOID =" & CboTOList.SelectedItem.row(1) & "", Restrans, Res)
                 StrContractno = " "
                 If dr.HasRows Then
                     StrContractno = dr.Item("Prefix")

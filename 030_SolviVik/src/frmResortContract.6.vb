@@ -160,7 +160,7 @@ Partial Friend Class frmResortContract
                             Todate = VB.Format(ugPeriodDetails.Rows(intcount).Cells(ColIndex.Todate).Value, "yyyy/MM/dd")
                         End If
 
-                        objclsComnRes.TransactionfnInsertRecord("Insert into ResortcontractDetail (CompanyID,ResContractID,ResortContractDetailID,ReleasePeriod, MinBedNights,FromDate,ToDate) values (" & GintCompanyID & "," & intContractId & "," & intResContractDetailID & ",'" & Replace(ugPeriodDetails.Rows(intcount).Cells(ColIndex.MinimumBedNights).Value & "", "'", "''") & "','" & Replace(ugPeriodDetails.Rows(intcount).Cells(ColIndex.ReleasePeriod).Value & "", "'", "''") & "','" & VB.Format(FromDate, "yyyyMMdd") & "','" & VB.Format(Todate, "yyyyMMdd") & "')", Restrans, Res)
+                        objclsComnRes.TransactionfnInsertRecord("Insert into ResortcontractDetail (CompanyID,ResContractID,ResortContractDetailID,ReleasePeriod, MinBedNights,FromDate,ToDate) values (" & GintCompanyID & "," & intContractId & "," & intResContractDetailID & ",'" & Replace(ugPeriodDetails.Rows(intcount).Cells(ColIndex.ReleasePeriod).Value & "", "'", "''") & "','" & Replace(ugPeriodDetails.Rows(intcount).Cells(ColIndex.MinimumBedNights).Value & "", "'", "''") & "','" & VB.Format(FromDate, "yyyyMMdd") & "','" & VB.Format(Todate, "yyyyMMdd") & "')", Restrans, Res)
 
                     Else
                         If ugPeriodDetails.Rows(intcount).Cells(ColIndex.ID).Value <> ugPeriodDetails.Rows(intcount - 1).Cells(ColIndex.ID).Value Then
@@ -172,7 +172,7 @@ Partial Friend Class frmResortContract
                                 Todate = VB.Format(ugPeriodDetails.Rows(intcount).Cells(ColIndex.Todate).Value, "yyyy/MM/dd")
                             End If
 
-                            objclsComnRes.TransactionfnInsertRecord("Insert into ResortcontractDetail (CompanyID,ResContractID,ResortContractDetailID,ReleasePeriod, MinBedNights,FromDate,ToDate) values (" & GintCompanyID & "," & intContractId & "," & intResContractDetailID & ",'" & Replace(ugPeriodDetails.Rows(intcount).Cells(ColIndex.MinimumBedNights).Value & "", "'", "''") & "','" & Replace(ugPeriodDetails.Rows(intcount).Cells(ColIndex.ReleasePeriod).Value & "", "'", "''") & "','" & VB.Format(FromDate, "yyyyMMdd") & "','" & VB.Format(Todate, "yyyyMMdd") & "')", Restrans, Res)
+                            objclsComnRes.TransactionfnInsertRecord("Insert into ResortcontractDetail (CompanyID,ResContractID,ResortContractDetailID,ReleasePeriod, MinBedNights,FromDate,ToDate) values (" & GintCompanyID & "," & intContractId & "," & intResContractDetailID & ",'" & Replace(ugPeriodDetails.Rows(intcount).Cells(ColIndex.ReleasePeriod).Value & "", "'", "''") & "','" & Replace(ugPeriodDetails.Rows(intcount).Cells(ColIndex.MinimumBedNights).Value & "", "'", "''") & "','" & VB.Format(FromDate, "yyyyMMdd") & "','" & VB.Format(Todate, "yyyyMMdd") & "')", Restrans, Res)
 
                         End If
 

@@ -116,6 +116,7 @@ sealed class Rewriter(Func<string, Hint> columnHint, IReadOnlyDictionary<string,
                 while (i < n && s[i] == '.')
                 {
                     i++;
+                    while (i < n && s[i] is ' ' or '\t') i++; // T-SQL allows "alias. column"
                     if (i < n && s[i] == '.') { parts.Add(("", false)); continue; }
                     if (i < n && s[i] == '*') { parts.Add(("*", false)); i++; break; }
                     if (PartStart(i)) parts.Add(Part()); else break;

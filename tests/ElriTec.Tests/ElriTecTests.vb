@@ -129,4 +129,115 @@ Public Class ElriTecTests
             Cleanup()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' New from the list: the operator's contracts (FrmTO), Add, a resort contract picked, its period
+    ''' changed in the period editor, then one save that writes the header, period, allotment and
+    ''' terms rows.
+    ''' </summary>
+    <Fact>
+    Public Sub NewContractFromAResortContractSavesItsPeriod()
+        Const T As Integer = 9412, R As Integer = 9413
+        Dim clean As Action = Sub()
+                                  Exec("delete from tocontractallotmentdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
+                                  Exec("delete from tocontractdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
+                                  Exec("delete from tocontracttandc where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
+                                  Exec("delete from tocontractheader where toid = @p0", T)
+                                  Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", T)
+                                  Exec("delete from resortcontractdetail where rescontractid = @p0", T)
+                                  Exec("delete from resortcontractheader where rescontractid = @p0", T)
+                                  Exec("delete from roomcategory where roomcategoryid = @p0", T)
+                                  Exec("delete from touroperator where toid = @p0", T)
+                                  Exec("delete from resort where resortid = @p0", R)
+                                  Exec("delete from userrightsdetails where userid = @p0", T)
+                              End Sub
+        clean()
+        Exec("insert into resort (resortid, companyid, resortcode, name, prefix) values (@p0, 1, 'NCR', 'New Contract Resort', 'NR')", R)
+        Exec("insert into touroperator (toid, companyid, tocode, toname, prefix, creditlimit) values (@p0, 1, 'NCT', 'New Contract Tours', 'NT', 2500)", T)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'NCRC', 'New contract room')", T)
+        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby) values (1, @p0, 'RC-9412', '2024-01-05', @p1, 0, 'Resort manager')", T, R)
+        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-03-01', '2024-06-30', 14, 2)", T)
+        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 6)", T)
+        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1502, 'NEDP')", T)
+        Try
+            Dim c As ElriTec.Clstoc = Launcher()
+            c.intUserID = T
+            Dim hub As Form = Nothing
+            Dim master As Form = Nothing
+            Dim lst As Form = Nothing
+            Dim entry As Form = Nothing
+            Run(Sub()
+                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                    hub.Show()
+                    c.show(hub)
+                End Sub,
+                Function()
+                    master = VisibleForm("FrmMaster")
+                    If master Is Nothing Then Return False
+                    Return Click(Ctl(master, "cmdnew"))
+                End Function,
+                Function()
+                    lst = VisibleForm("FrmTO")
+                    If lst Is Nothing Then Return False
+                    CType(Ctl(lst, "CboTOList"), ComboBox).SelectedValue = T
+                    Assert.Equal("New Contract Tours", Ctl(lst, "CboTOList").Text)
+                    Return Click(Ctl(lst, "cmdadd"))
+                End Function,
+                Function()
+                    Dim cbo As ComboBox = CType(Ctl(lst, "cboResortList"), ComboBox)
+                    If Not cbo.Visible Then Return False
+                    For i As Integer = 0 To cbo.Items.Count - 1
+                        If CInt(cbo.Items(i).Row(0)) = T Then cbo.SelectedIndex = i
+                    Next
+                    Assert.Contains("New Contract Resort", cbo.Text)
+                    Return Raise(cbo, "OnSelectionChangeCommitted")
+                End Function,
+                Function()
+                    entry = VisibleForm("frmTOContract")
+                    If entry Is Nothing Then Return False
+                    Assert.Equal("New Contract Tours", Ctl(entry, "CboTOList").Text)
+                    Dim grid As Object = Ctl(entry, "Ugperiod")
+                    Assert.Equal(1, CInt(grid.Rows.Count))
+                    Assert.Equal("NCRC", grid.Rows(0).Cells(9).Text)
+                    Return DoubleClickRow(CType(grid, Control), grid.Rows(0))
+                End Function,
+                Function()
+                    Dim p As Form = VisibleForm("frmPeriods")
+                    If p Is Nothing Then Return False
+                    Assert.Equal("6", Ctl(p, "txtRooms").Text)
+                    CType(Ctl(p, "dtpEndDate"), DateTimePicker).Value = New Date(2024, 5, 31)
+                    Ctl(p, "txtRP").Text = "10"
+                    Ctl(p, "txtBN").Text = "3"
+                    Ctl(p, "txtRooms").Text = "4"
+                    Return Click(Ctl(p, "cmdOk"))
+                End Function,
+                Function()
+                    If VisibleForm("frmPeriods") IsNot Nothing Then Return False
+                    Ctl(entry, "txtSignedBy").Text = "Sales head"
+                    Ctl(entry, "txtGeneralremarks").Text = "allotment terms"
+                    Ctl(entry, "txtRem").Text = "first season"
+                    CType(Ctl(entry, "optInvoice"), RadioButton).Checked = True
+                    Return Click(Ctl(entry, "CmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("frmTOContract") IsNot Nothing Then Return False
+                    lst.Close()
+                    Return True
+                End Function,
+                Function()
+                    If VisibleForm("FrmTO") IsNot Nothing Then Return False
+                    master.Close()
+                    hub.Close()
+                    Return True
+                End Function)
+            Dim id As Integer = CInt(Scalar("select tocontractid from tocontractheader where companyid = 1 and toid = @p0", T))
+            Assert.Equal("NT" & id, CStr(Scalar("select contractno from tocontractheader where tocontractid = @p0", id)))
+            Assert.Equal("Sales head|first season|I|0", RowText("select signedby, remarks, modeofpayment, cancelled from tocontractheader where tocontractid = @p0", id))
+            Assert.Equal("1|" & R & "|2024-03-01|2024-05-31|10|3", RowText("select count(*), max(resortid), max(fromdate), max(todate), max(releaseperiod), max(minbednights) from tocontractdetail where tocontractid = @p0", id))
+            Assert.Equal("1|1|" & T & "|4", RowText("select count(*), max(tocontractdetailid), max(roomcategoryid), max(noofrooms) from tocontractallotmentdetail where tocontractid = @p0", id))
+            Assert.Equal("allotment terms", CStr(Scalar("select details from tocontracttandc where tocontractid = @p0", id)))
+        Finally
+            clean()
+        End Try
+    End Sub
 End Class

@@ -79,4 +79,116 @@ Public Class EvraRixTests
             Cleanup()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Applying rates: the booking's market is picked in FrmRateView and OK runs spReservationRates,
+    ''' which writes the selling and billing rates of the stay; the booking then leaves the list.
+    ''' </summary>
+    <Fact>
+    Public Sub RatesOfTheMarketAreAppliedToTheBooking()
+        Const B As Integer = 9417
+        Dim clean As Action = Sub()
+                                  Exec("delete from reservationaccomodationrates where reservationid = @p0", B)
+                                  Exec("delete from reservationaccomodationbillrates where reservationid = @p0", B)
+                                  Exec("delete from reservationtransferrates where reservationid = @p0", B)
+                                  Exec("delete from reservationaccomodationdetails where reservationid = @p0", B)
+                                  Exec("delete from reservationpaxdetails where reservationid = @p0", B)
+                                  Exec("delete from reservationheader where reservationid = @p0", B)
+                                  Exec("delete from ratesheetaccodetail where ratesheetid in (@p0, @p1)", B, B + 1)
+                                  Exec("delete from ratesheetdetail where ratesheetid in (@p0, @p1)", B, B + 1)
+                                  Exec("delete from ratesheetheader where ratesheetid in (@p0, @p1)", B, B + 1)
+                                  Exec("delete from market where marketid = @p0", B)
+                                  Exec("delete from roomcategory where roomcategoryid = @p0", B)
+                                  Exec("delete from touroperator where toid = @p0", B)
+                                  Exec("delete from resort where resortid = @p0", B)
+                                  Exec("delete from userrightsdetails where userid = @p0", B)
+                              End Sub
+        clean()
+        Exec("insert into resort (resortid, companyid, resortcode, name, ratesonperroom) values (@p0, 1, 'RAR', 'Rated Resort', 0)", B)
+        Exec("insert into touroperator (toid, companyid, tocode, toname) values (@p0, 1, 'RAT', 'Rated Tours')", B)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'RARC', 'Rated room')", B)
+        Exec("insert into market (companyid, marketid, marketcode, marketname) values (1, @p0, 'RM', 'Rated Market')", B)
+        ' the operator's selling sheet (100 a night per adult) and the resort's billing sheet (80)
+        Exec("insert into ratesheetheader (companyid, ratesheetid, resortid, toid, marketid, sprate, verified, ratesheetcode, ratesheetdesc) values (1, @p0, @p0, @p0, @p0, 0, 1, 'RS-SELL', 'Selling rates')", B)
+        Exec("insert into ratesheetheader (companyid, ratesheetid, resortid, toid, marketid, sprate, verified, ratesheetcode, ratesheetdesc) values (1, @p1, @p0, null, @p0, 0, 1, 'RS-BILL', 'Billing rates')", B, B + 1)
+        For Each sheet As Integer In New Integer() {B, B + 1}
+            Exec("insert into ratesheetdetail (companyid, ratesheetid, ratecodeperiodid, startdate, enddate) values (1, @p0, 1, '2024-02-01', '2024-02-29')", sheet)
+            Exec("insert into ratesheetaccodetail (companyid, ratesheetid, ratesheetperiodid, rateaccid, roomcategoryid, roomtypeid, mealplanid, rate, childrate) values (1, @p0, 1, 1, @p1, 1, 1, @p2, 0)", sheet, B, If(sheet = B, 100, 80))
+        Next
+        Exec("insert into reservationheader (reservationid, companyid, reservationno, resortid, toid, reservationdate, cancelledbit, rejectchk, confirmchk, reservationstatus, resortrequestno, toreqno) values (@p0, 1, 'RA-9417', @p0, @p0, '2024-01-15', 0, 0, 1, 'Confirmed', 'RR2', 'TR2')", B)
+        Exec("insert into reservationpaxdetails (reservationid, companyid, paxid, paxname) values (@p0, 1, 1, 'Rated Guest')", B)
+        Exec("insert into reservationaccomodationdetails (reservationid, companyid, resaccid, roomcategoryid, roomtypeid, mealplanid, arrdate, depdate, noofrooms, noofadults, noofchild, noofinfants, offdays) values (@p0, 1, 1, @p0, 1, 1, '2024-02-10', '2024-02-17', 1, 2, 0, 0, 0)", B)
+        Exec("insert into reservationaccomodationrates (reservationid, companyid, adultrate, fromdate, todate) values (@p0, 1, 0, '2024-02-10', '2024-02-17')", B)
+        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1505, 'NEDP')", B)
+        Try
+            Dim c As New EvraRix.clsUpdateRate
+            c.server = Setting("conres", "server")
+            c.resdatabase = Setting("conres", "database")
+            c.accdatabase = "accounts"
+            c.resuserid = Setting("conres", "user")
+            c.accuserid = c.resuserid
+            c.respassword = Setting("conres", "pwd")
+            c.accpassword = c.respassword
+            c.dtmProductDate = New Date(2024, 1, 31)
+            c.intCompanyID = 1
+            c.intUserID = B
+            c.strMsgCaption = "Rates test"
+            c.strProjectKey = "CALDANIX/VB/PROJ/002"
+            c.intInterfaceId = 1505
+            Dim hub As Form = Nothing
+            Dim list As Form = Nothing
+            Dim view As Form = Nothing
+            Dim listed As Func(Of Boolean) = Function()
+                                                 Dim grid As Object = Ctl(list, "Ugreservationdetails")
+                                                 For i As Integer = 0 To grid.Rows.Count - 1
+                                                     If CInt(grid.Rows(i).Cells(0).Value) = B Then
+                                                         grid.Rows(i).Activated = True
+                                                         grid.Rows(i).Selected = True
+                                                         Return True
+                                                     End If
+                                                 Next
+                                                 Return False
+                                             End Function
+            Run(Sub()
+                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                    hub.Show()
+                    c.Show(hub)
+                End Sub,
+                Function()
+                    list = VisibleForm("frmnorateres")
+                    If list Is Nothing Then Return False
+                    Assert.True(listed())
+                    Assert.Equal(B, CInt(CObj(Ctl(list, "Ugreservationdetails")).Selected.Rows(0).Cells(0).Value))
+                    Return Click(Ctl(list, "cmdrate"))
+                End Function,
+                Function()
+                    view = VisibleForm("FrmRateView")
+                    If view Is Nothing Then Return False
+                    Dim markets As ListView = CType(Ctl(view, "lstMarket"), ListView)
+                    Assert.Equal(1, markets.Items.Count)
+                    Assert.Equal("Rated Market", markets.Items(0).Text)
+                    markets.Items(0).Selected = True
+                    CType(Ctl(view, "chkSpecialRate"), CheckBox).Checked = False
+                    Return Raise(markets, "OnClick")
+                End Function,
+                Function()
+                    Dim rates As Object = Ctl(view, "ugRate")
+                    If CInt(rates.Rows.Count) = 0 Then Return False
+                    Assert.Equal("RS-SELL", rates.Rows(0).Cells(2).Text)
+                    Return Click(Ctl(view, "cmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("FrmRateView") IsNot Nothing Then Return False
+                    Assert.False(listed())
+                    list.Close()
+                    hub.Close()
+                    Return True
+                End Function)
+            ' 7 nights for 2 adults: 100 a night sold, 80 a night billed
+            Assert.Equal("1|2024-02-10|2024-02-17|1|1400.0000|0.0000|1400.0000", RowText("select count(*), max(fromdate), max(todate), max(noofrooms), max(adultrate), max(childrate), max(amount) from reservationaccomodationrates where companyid = 1 and reservationid = @p0", B))
+            Assert.Equal("1|1120.0000|1120.0000", RowText("select count(*), max(adultbillrate), max(amount) from reservationaccomodationbillrates where companyid = 1 and reservationid = @p0", B))
+        Finally
+            clean()
+        End Try
+    End Sub
 End Class

@@ -135,4 +135,71 @@ Public Class SolviVikTests
             Cleanup()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Direct edit (Edit) of a contract: its period changed in the period editor, then one save that
+    ''' rewrites the header, period, allotment and terms rows.
+    ''' </summary>
+    <Fact>
+    Public Sub EditedPeriodIsSavedWithTheContract()
+        Const K As Integer = 9423
+        Dim clean As Action = Sub()
+                                  Exec("delete from resortcontracttandc where rescontractid = @p0", K)
+                                  Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", K)
+                                  Exec("delete from resortcontractdetail where rescontractid = @p0", K)
+                                  Exec("delete from resortcontractheader where rescontractid = @p0", K)
+                                  Exec("delete from resortroomcategory where resortid = @p0", K)
+                                  Exec("delete from roomcategory where roomcategoryid = @p0", K)
+                                  Exec("delete from resort where resortid = @p0", K)
+                                  Exec("delete from userrightsdetails where userid = @p0", K)
+                              End Sub
+        clean()
+        Exec("insert into resort (resortid, companyid, resortcode, name, blockresort, noofrooms, prefix) values (@p0, 1, 'ERC', 'Edited Resort', 0, 20, 'ER')", K)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'ERRC', 'Edited room')", K)
+        Exec("insert into resortroomcategory (companyid, rrcid, resortid, roomcategoryid, dorder, active, noofrooms) values (1, @p0, @p0, @p0, 1, 1, 20)", K)
+        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby, remarks, creditlimit, modeofpayment) values (1, @p0, 'ER9423', '2024-01-12', @p0, 0, 'Manager', 'net rates', 1500, 'A')", K)
+        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-02-01', '2024-05-31', 14, 2)", K)
+        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 6)", K)
+        Exec("insert into resortcontracttandc (companyid, rescontractid, details) values (1, @p0, 'general terms')", K)
+        Try
+            Dim c As SolviVik.clsResortContract = Launcher()
+            c.intUserID = K
+            c.ResortConID = K
+            c.intDirEdit = 1
+            c.strCan = "No"
+            Dim entry As Form = Nothing
+            Run(Sub() c.Edit(),
+                Function()
+                    entry = VisibleForm("frmResortContract")
+                    If entry Is Nothing Then Return False
+                    Dim grid As Object = Ctl(entry, "ugPeriodDetails")
+                    Assert.Equal(1, CInt(grid.Rows.Count))
+                    Return DoubleClickRow(CType(grid, Control), grid.Rows(0))
+                End Function,
+                Function()
+                    Dim p As Form = VisibleForm("frmPeriods")
+                    If p Is Nothing Then Return False
+                    Assert.Equal("6", Ctl(p, "txtRooms").Text)
+                    Assert.Equal("ERRC", Ctl(p, "cboRoomCategory").Text)
+                    CType(Ctl(p, "dtpEndDate"), DateTimePicker).Value = New Date(2024, 5, 15)
+                    Ctl(p, "txtRP").Text = "21"
+                    Ctl(p, "txtBN").Text = "3"
+                    Ctl(p, "txtRooms").Text = "9"
+                    Return Click(Ctl(p, "cmdOk"))
+                End Function,
+                Function()
+                    If VisibleForm("frmPeriods") IsNot Nothing Then Return False
+                    Ctl(entry, "txtRem").Text = "revised rates"
+                    Ctl(entry, "txtGeneralremarks").Text = "revised terms"
+                    Return Click(Ctl(entry, "CmdOK"))
+                End Function,
+                Function() VisibleForm("frmResortContract") Is Nothing)
+            Assert.Equal("ER9423|Manager|revised rates|A|0", RowText("select contractno, signedby, remarks, modeofpayment, cancelled from resortcontractheader where companyid = 1 and rescontractid = @p0", K))
+            Assert.Equal("1|1|2024-02-01|2024-05-15|21|3", RowText("select count(*), max(resortcontractdetailid), max(fromdate), max(todate), max(releaseperiod), max(minbednights) from resortcontractdetail where rescontractid = @p0", K))
+            Assert.Equal("1|1|" & K & "|9", RowText("select count(*), max(rescontractdetailid), max(roomcategoryid), max(noofrooms) from resortcontractallotmentdetail where rescontractid = @p0", K))
+            Assert.Equal("revised terms", CStr(Scalar("select details from resortcontracttandc where rescontractid = @p0", K)))
+        Finally
+            clean()
+        End Try
+    End Sub
 End Class

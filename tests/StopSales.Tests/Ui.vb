@@ -1,6 +1,7 @@
 Imports System.Configuration
 Imports System.Data.SqlClient
 Imports System.Threading
+Imports System.Reflection
 
 ''' <summary>
 ''' Drives the parts' windows the way a user does. Every window runs on one long-lived STA thread
@@ -138,6 +139,29 @@ Public Module Ui
         Return True
     End Function
 
+    ''' <summary>
+    ''' Raises a control's event through its On... method (OnClick, OnSelectionChangeCommitted, ...)
+    ''' once the current step has returned, as the user's action does.
+    ''' </summary>
+    Public Function Raise(ByVal c As Control, ByVal method As String) As Boolean
+        Dim m As MethodInfo = c.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, New Type() {GetType(EventArgs)}, Nothing)
+        host.BeginInvoke(New Action(Sub() m.Invoke(c, New Object() {EventArgs.Empty})))
+        Return True
+    End Function
+
+    ''' <summary>Raises the grid's DoubleClickRow for the row once the current step has returned.</summary>
+    Public Function DoubleClickRow(ByVal grid As Control, ByVal row As Object) As Boolean
+        Dim t As Type = grid.GetType()
+        Dim fld As FieldInfo = Nothing
+        While fld Is Nothing AndAlso t IsNot Nothing
+            fld = t.GetField("DoubleClickRow", BindingFlags.Instance Or BindingFlags.NonPublic)
+            t = t.BaseType
+        End While
+        Dim argsType As Type = grid.GetType().Assembly.GetType("Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs")
+        host.BeginInvoke(New Action(Sub() CType(fld.GetValue(grid), [Delegate]).DynamicInvoke(grid, Activator.CreateInstance(argsType, row))))
+        Return True
+    End Function
+
     Public Function Texts(ByVal c As Control) As String
         Dim s As String = ""
         For Each child As Control In c.Controls
@@ -181,6 +205,36 @@ Public Module Ui
                 cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
             Next
             Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The first row of a query, its values joined with "|" (dates as yyyy-MM-dd, numbers as written
+    ''' invariantly, booleans as 0/1); Nothing when there is no row.
+    ''' </summary>
+    Public Function RowText(ByVal sql As String, ByVal ParamArray values() As Object) As String
+        Using con As SqlConnection = Open()
+            Dim cmd As New SqlCommand(sql, con)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+            Next
+            Using rd As SqlDataReader = cmd.ExecuteReader()
+                If Not rd.Read() Then Return Nothing
+                Dim parts As New List(Of String)
+                For i As Integer = 0 To rd.FieldCount - 1
+                    Dim v As Object = rd.GetValue(i)
+                    If TypeOf v Is Date Then
+                        parts.Add(CDate(v).ToString("yyyy-MM-dd"))
+                    ElseIf TypeOf v Is Boolean Then
+                        parts.Add(If(CBool(v), "1", "0"))
+                    ElseIf TypeOf v Is IFormattable Then
+                        parts.Add(CType(v, IFormattable).ToString(Nothing, Globalization.CultureInfo.InvariantCulture))
+                    Else
+                        parts.Add(Convert.ToString(v).Trim())
+                    End If
+                Next
+                Return String.Join("|", parts)
+            End Using
         End Using
     End Function
 End Module
