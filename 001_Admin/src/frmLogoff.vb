@@ -12,10 +12,11 @@ Friend Class frmLogoff
         Dim strFilePath As String = ""
         Try
             strFilePath = StrReverse(My.Application.Info.DirectoryPath)
-            ' The last "\" in DirectoryPath, found via the reversed string, gives the parent
-            ' folder without a trailing slash. For example, "C:\App\Bin" (10 chars, "\" 4th from
-            ' end) keeps Left 6 = "C:\App". So strExe must begin with "\".
-            strFilePath = Strings.Left(My.Application.Info.DirectoryPath, Len(strFilePath) - InStr(1, strFilePath, "\"))
+            ' The last folder separator in DirectoryPath ("\" on Windows, "/" under Mono on
+            ' Linux), found via the reversed string, gives the parent folder without a trailing
+            ' slash. For example, "C:\App\Bin" (10 chars, "\" 4th from end) keeps Left 6 =
+            ' "C:\App". So strExe must begin with "\".
+            strFilePath = Strings.Left(My.Application.Info.DirectoryPath, Len(strFilePath) - InStr(1, strFilePath, IO.Path.DirectorySeparatorChar))
             strFilePath = strFilePath & strExe
             Return strFilePath
         Catch ex As Exception

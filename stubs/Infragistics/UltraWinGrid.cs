@@ -252,6 +252,8 @@ namespace Infragistics.Win.UltraWinGrid
             rowsDirty = true; layoutDirty = true;
             if (InitializeLayout != null) InitializeLayout(this, new InitializeLayoutEventArgs(layout));
             Sync();
+            // bound to rows, the grid makes the first row the active one
+            if (activeRow == null && visibleRows.Count > 0) activeRow = visibleRows[0];
             RefreshDisplay();
         }
 
