@@ -235,7 +235,7 @@ sealed class Session(TcpClient client, Settings settings, ushort spid)
             return Simple(w, done, () => { if (transaction == 0) Begin(w, 2); });
         if (first.IsKw("commit", "rollback"))
             return Simple(w, done, () => { if (transaction != 0) End(w, first.IsKw("commit")); else Exec(first.IsKw("commit") ? "COMMIT" : "ROLLBACK"); });
-        if (first.IsKw("backup")) return Backup(stmt, w, done);
+        if (first.IsKw("backup")) return Backup(stmt, w, ps, done);
         if (first.IsKw("exec", "execute")) return ProcedureText(stmt.Skip(1).ToList(), w, ps, done);
         if (first.Kind == NodeKind.Name && !StatementWords.Contains(first.Parts[0].Text)) return ProcedureText(stmt, w, ps, done);
         if (fmtOnly && !first.IsKw("select")) { w.Done(done, 0, 0, 0); return true; }
@@ -394,11 +394,13 @@ sealed class Session(TcpClient client, Settings settings, ushort spid)
         return true;
     }
 
-    bool Backup(List<Node> stmt, TokenWriter w, byte done)
+    bool Backup(List<Node> stmt, TokenWriter w, IReadOnlyDictionary<string, RpcParam> ps, byte done)
     {
-        // BACKUP DATABASE name TO DISK = 'file' [WITH ...]: a mysqldump of that database into the file
-        string database = stmt.Count > 2 ? Rewriter.Render(stmt[2]).Trim('`') : db.Database;
-        string file = stmt.FirstOrDefault(n => n.Kind == NodeKind.Str)?.Text;
+        // BACKUP DATABASE name TO DISK = 'file' [WITH ...]: a mysqldump of that database into the file;
+        // the name and the file may also be given as parameters (BACKUP DATABASE @db TO DISK = @file)
+        string Param(Node n) => n.Kind == NodeKind.Var && ps != null && ps.TryGetValue(n.Text, out var p) ? TokenWriter.AsString(p.Value) : null;
+        string database = stmt.Count > 2 ? Param(stmt[2]) ?? Rewriter.Render(stmt[2]).Trim('`') : db.Database;
+        string file = stmt.FirstOrDefault(n => n.Kind == NodeKind.Str)?.Text ?? stmt.Skip(3).Select(Param).LastOrDefault(v => v != null);
         if (file == null) { w.Error(102, "Incorrect syntax near 'BACKUP'."); w.Done(done, TokenWriter.DoneError, 0, 0); return false; }
         string path = file.Replace('\\', '/');
         if (Regex.IsMatch(path, "^[A-Za-z]:")) path = path[2..];
