@@ -8,7 +8,9 @@ create table aaccountmaster (
 );
 create table accountmaster (
   companyid int,
-  groupid int
+  groupid int,
+  accountid int,
+  accountdesc varchar(255)
 );
 create table accountsinvoiceheader (
   companyid int,
@@ -22,7 +24,7 @@ create table companymaster (
   Address1 varchar(1000),
   Address2 varchar(1000),
   Address3 varchar(1000),
-  Reservation bit,
+  Reservation tinyint(1),
   Payroll bit,
   EmailID varchar(255),
   Active bit,
@@ -58,7 +60,7 @@ create table customermaster (
   customercode varchar(255),
   customerid int,
   customername varchar(255),
-  emailid int,
+  emailid varchar(255),
   faxno varchar(255),
   phoneno varchar(255),
   toid int
@@ -124,7 +126,8 @@ create table resaccomodationbillrates (
   rate decimal(18,4),
   reservationid int,
   todate datetime,
-  tourleaderrate decimal(18,4)
+  tourleaderrate decimal(18,4),
+  marketid int
 );
 create table resaccomodationrates (
   altered int,
@@ -138,7 +141,8 @@ create table resaccomodationrates (
   rate decimal(18,4),
   reservationid int,
   todate datetime,
-  tourleaderrate decimal(18,4)
+  tourleaderrate decimal(18,4),
+  marketid int
 );
 create table resaccountsbill (
   billid int,
@@ -228,7 +232,7 @@ create table vendormaster (
   companyid int,
   contactname varchar(255),
   currencyid int,
-  emailid int,
+  emailid varchar(255),
   faxno varchar(255),
   phoneno varchar(255),
   resortid int,

@@ -150,7 +150,7 @@ create table paymentmode (
   CompanyID int,
   ModeID int,
   PaymentMode varchar(255),
-  ShowinVoucher bit
+  ShowinVoucher tinyint(1)
 );
 create table persontype (
   companyid int,
@@ -193,6 +193,14 @@ create table ratesheetfacilitydetail (
   rate decimal(18,4),
   ratecodeperiodid int,
   ratesheetid int
+);
+create table occupancydetail (
+  companyid int,
+  tocontractid int
+);
+create table occupancyheader (
+  companyid int,
+  tocontractid int
 );
 create table ratesheetheader (
   companyid int,
@@ -450,7 +458,7 @@ create table resort (
   companyid int,
   contactperson varchar(255),
   discountaccid int,
-  emailid int,
+  emailid varchar(255),
   facdiscountaccid int,
   facilityaccid int,
   faxno varchar(255),
@@ -561,6 +569,10 @@ create table resortdayuserate (
   ratepercentbill decimal(18,4),
   resortid int
 );
+create table resortfacilities (
+  companyid int,
+  resortid int
+);
 create table resortmealplans (
   companyid int,
   mealid int,
@@ -602,6 +614,10 @@ create table roomcategory (
   roomcategorydescription varchar(1000),
   roomcategoryid int,
   roomcatid int
+);
+create table roomtypecharacteristics (
+  companyid int,
+  resortid int
 );
 create table roomtype (
   companyid int,
@@ -646,7 +662,9 @@ create table settings (
   stopsaleschk int,
   updatechdepdate datetime,
   voucherpath varchar(255),
-  voucherprefix varchar(255)
+  voucherprefix varchar(255),
+  fixedassetgroupid int default 0,
+  bankgroupid int default 0
 );
 create table specialrequest (
   CompanyID int,
@@ -754,11 +772,16 @@ create table tocontractheader (
 );
 create table tocontractratesheet (
   companyid int,
-  ratesheetid int
+  ratesheetid int,
+  tocontractid int
 );
 create table tocontracttandc (
   companyid int,
   details varchar(1000),
+  tocontractid int
+);
+create table touroperatorresortdetail (
+  companyid int,
   tocontractid int
 );
 create table touroperator (
@@ -768,7 +791,7 @@ create table touroperator (
   contactperson varchar(255),
   countryid int,
   creditlimit decimal(18,4),
-  emailid int,
+  emailid varchar(255),
   faxno varchar(255),
   handlingrate decimal(18,4),
   invlastnumber int,
