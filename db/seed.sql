@@ -36,7 +36,7 @@ insert into interfaces (InterfaceID, InterfaceName, InterfaceCaption, ModuleCode
  (1817,'Flights','Flights','resR',0),(1819,'Graph Arrivals','Graph Arrivals','resR',0),(1820,'Graph Departures','Graph Departures','resR',0),
  (1821,'Resort Occupancy','Resort Occupancy','resR',0),(1822,'T/O Occupancy','T/O Occupancy','resR',0),
  (1823,'Graph Bookings','Graph Bookings','resR',0),(1824,'Graph Resorts','Graph Resorts','resR',0),
- (1825,'Graph Tour Operators','Graph Tour Operators','resR',0),(1826,'Graph Profit','Graph Profit','resR',0),
+ (1825,'Graph Tour Operators','Graph Tour Operators','resR',0),(1826,'Graph Profit','Graph Profit','resR',0),(1827,'Room Allocation Chart','Room Allocation Chart','resR',0),
  (1900,'Ticketing','Ticketing','resR',0);
 
 insert into userrightsdetails (UserID, CompanyID, ModuleCode, InterfaceID, FunctionRights)

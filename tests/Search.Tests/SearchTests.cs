@@ -1,4 +1,8 @@
 using System;
+using System.Collections.Generic;
+using System.Reflection;
+using System.Windows.Forms;
+using Infragistics.Win.UltraWinGrid;
 using System.Data;
 using System.Data.SqlClient;
 using Xunit;
@@ -85,6 +89,59 @@ namespace Search.Tests
                     Ui.Exec(res, "delete from userrightsdetails where userid=9301");
                 }
             }
+        }
+
+        /// <summary>
+        /// A found flight schedule, double-clicked in the result grid, opens in the flight schedule
+        /// editor (016's launcher) for that schedule, when the user may edit flight schedules.
+        /// </summary>
+        [Fact]
+        public void DoubleClickedFlightOpensInItsEditor()
+        {
+            using (var res = Ui.Open("conres"))
+            {
+                FlightCleanup(res);
+                Ui.Exec(res, "insert into flightschedules (CompanyID, FlightSheduleID, ValidFrom, ValidTo, ArrFltNo, ArrFltDay, ArrFrom, DepFltNo, DepFltDay, DepTo, ArrTime, DepTime, Date, FlightSheduleNo) values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13)", 1, 9303, new DateTime(2030, 1, 1), new DateTime(2030, 12, 31), "ZQ9303", "Monday", "Quillport", "ZQ9304", "Friday", "Quillport", new DateTime(1900, 1, 1, 10, 30, 0), new DateTime(1900, 1, 1, 18, 45, 0), 0, "FS-9303");
+                Ui.Exec(res, "insert into flightschedules (CompanyID, FlightSheduleID, ValidFrom, ValidTo, ArrFltNo, ArrFltDay, ArrFrom, DepFltNo, DepFltDay, DepTo, ArrTime, DepTime, Date, FlightSheduleNo) values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13)", 1, 9304, new DateTime(2030, 1, 1), new DateTime(2030, 12, 31), "ZQ9305", "Tuesday", "Quillport", "ZQ9306", "Saturday", "Quillport", new DateTime(1900, 1, 1, 11, 30, 0), new DateTime(1900, 1, 1, 19, 45, 0), 0, "FS-9304");
+                Ui.Exec(res, "insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (@p0, @p1, @p2, @p3)", 1, 9303, 1506, "NEDP");
+                try
+                {
+                    var opened = new List<string>();
+                    var messages = Ui.Run(() => new search.FrmSearching { companyid = 1, userid = 9303, intrefaceid = 1827, mesagecaption = "Search test", ProjectKey = "CALDANIX/VB/PROJ/002", prosdate = new DateTime(2030, 3, 1) }, form =>
+                    {
+                        var tree = Ui.Find<TreeView>(form, "treeViewTrans");
+                        tree.Nodes[0].Nodes[0].Checked = true;
+                        Ui.Find<RadioButton>(form, "optContains").Checked = true;
+                        Ui.Find<ComboBox>(form, "cboSearchText").Text = "Quillport";
+                        Ui.Find<Button>(form, "cmdfindNow").PerformClick();
+                        var grid = Ui.Find<UltraGrid>(form, "ultraGridSercch");
+                        UltraGridRow found = null;
+                        for (int i = 0; i < grid.Rows.Count; i++)
+                            if (grid.Rows[i].Cells[1].Text == "9304") found = grid.Rows[i];
+                        Assert.NotNull(found);
+                        Assert.Equal("1506", found.Cells[0].Text);
+                        var handler = (Delegate)typeof(UltraGrid).GetField("DoubleClickRow", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(grid);
+                        handler.DynamicInvoke(grid, new DoubleClickRowEventArgs(found));
+                    }, other =>
+                    {
+                        var arr = other.Controls.Find("txtArrFlt", true);
+                        opened.Add(other.Name + "|" + (arr.Length > 0 ? arr[0].Text : ""));
+                    });
+                    Assert.True(messages.Count == 1, string.Join(" | ", messages));
+                    Assert.Equal(new[] { "frmFlightShedule|ZQ9305" }, opened);
+                }
+                finally
+                {
+                    FlightCleanup(res);
+                }
+            }
+        }
+
+        static void FlightCleanup(SqlConnection res)
+        {
+            Ui.Exec(res, "delete from flightsheduledetails where companyid=1 and flightsheduleid in (9303, 9304)");
+            Ui.Exec(res, "delete from flightschedules where companyid=1 and flightsheduleid in (9303, 9304)");
+            Ui.Exec(res, "delete from userrightsdetails where userid=9303");
         }
     }
 }

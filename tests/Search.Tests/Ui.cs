@@ -7,10 +7,13 @@ using System.Windows.Forms;
 
 namespace Search.Tests
 {
-    /// <summary>Runs a window on its own STA thread and closes the message boxes it raises, noting their texts.</summary>
+    /// <summary>
+    /// Runs a window on its own STA thread and closes the windows and message boxes it raises, noting
+    /// their texts; onOther, when given, sees each of them before it closes.
+    /// </summary>
     static class Ui
     {
-        public static List<string> Run(Func<Form> create, Action<Form> onShown)
+        public static List<string> Run(Func<Form> create, Action<Form> onShown, Action<Form> onOther = null)
         {
             var messages = new List<string>();
             Exception failure = null;
@@ -26,6 +29,11 @@ namespace Search.Tests
                         {
                             if (f == main || !f.Visible) continue;
                             messages.Add(f.Text + ": " + Texts(f));
+                            if (onOther != null)
+                            {
+                                try { onOther(f); }
+                                catch (Exception ex) { failure = failure ?? ex; }
+                            }
                             f.Close();
                         }
                     };
