@@ -56,7 +56,7 @@ Partial Public Class frmmain
         Call MnuReport_Click(MnuReport, New System.EventArgs)
     End Sub
 
-    Private Sub MnuGraph_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuGraph.Click
+    Private Sub MnuGraph_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuGraph.Click, GraphToolStripMenuItem.Click
         Me.Cursor = Cursors.WaitCursor
         Dim objreportgraph As New ReportGraphSelection.ClassDatabase
         With objreportgraph

@@ -440,7 +440,7 @@ Partial Public Class frmResort
     ''' <summary>
     ''' Close runs first. The reset below still runs in the same call when blnCloseFlag is set.
     ''' </summary>
-    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Try
             Me.Close()
             If blnCloseFlag Then

@@ -203,14 +203,12 @@ Partial Public Class frmmain
     End Sub
 
     Private Sub CMS_Setting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_Setting.Click
-        ' The settings, alert, password, status and about dialogs are shared instances. They must
-        ' be assigned before their menu is clicked. A form closed after ShowDialog is hidden, not
-        ' disposed, so the same instance can be shown again.
-        objFrmSetting.ShowDialog()
+        ' The tray's settings and alert items open their screens as the menu items do.
+        mnuSetting_Click(mnuSetting, e)
     End Sub
 
     Private Sub CMS_Alert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_Alert.Click
-        objfrmAlert.ShowDialog()
+        mnuAlert_Click(mnuAlert, e)
     End Sub
 
     Private Sub CMS_ChangePassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_ChangePassword.Click
@@ -421,7 +419,7 @@ Partial Public Class frmmain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub mnuRes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRes.Click
+    Private Sub mnuRes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRes.Click, CMS_Reservation.Click
         Me.Cursor = Cursors.WaitCursor
         ' This is the only launch that also fills Dsnlogin and DsnPassword, both from the
         ' reservation credentials.
@@ -492,7 +490,7 @@ Partial Public Class frmmain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MnuReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuReport.Click
+    Private Sub MnuReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuReport.Click, CMS_Report.Click
         Me.Cursor = Cursors.WaitCursor
 
         ' DirectoryPath has no trailing separator, so the relative path must start with a

@@ -207,6 +207,70 @@ Public Class ClientServiceTests
         End Try
     End Sub
 
+    ''' <summary>Makes the service's row the one chosen in the list, then clicks the grid as a user does.</summary>
+    Private Shared Sub ChooseRow(ByVal frm As Form, ByVal headerId As Integer)
+        Dim ug = Grid(frm)
+        Dim row = RowWith(ug, 0, CStr(headerId))
+        ug.ActiveRow = row
+        ug.Selected.Rows.Clear()
+        row.Selected = True
+        Click(ug)
+    End Sub
+
+    ''' <summary>
+    ''' Chooses the service in the list, presses the button and answers Yes to its question (the only
+    ''' message box); once the Cancelled cell shows the new value, returns the row colour and whether
+    ''' Delete and ReInstate are on.
+    ''' </summary>
+    Private Shared Function AnswerYes(ByVal headerId As Integer, ByVal button As String, ByVal question As String, ByVal cancelledAfter As String) As Object()
+        Dim stage As Integer = 0, after As Object() = Nothing
+        Dim boxes As List(Of String) = RunUi(
+            Sub() InHost(Function() stage = 2, 60),
+            Sub(frm)
+                If frm.Name <> "FrmMaster" Then Exit Sub
+                If stage = 0 Then
+                    ChooseRow(frm, headerId)
+                    Assert.True(Find(frm, button).Enabled, button & " is off for the chosen row")
+                    stage = 1
+                    ClickLater(Find(frm, button))
+                ElseIf stage = 1 AndAlso RowWith(Grid(frm), 0, CStr(headerId)).Cells(6).Text = cancelledAfter Then
+                    after = New Object() {RowWith(Grid(frm), 0, CStr(headerId)).Appearance.ForeColor.ToArgb(), Find(frm, "CmdDelete").Enabled, Find(frm, "CmdReInstate").Enabled}
+                    stage = 2
+                End If
+            End Sub, 60, Function(text) If(text.Contains(question), DialogResult.Yes, DialogResult.None))
+        Assert.Equal(1, boxes.Count)
+        Assert.Contains(question & " CS" & headerId & "/26 ?", boxes(0))
+        Return after
+    End Function
+
+    <Fact>
+    Public Sub DeleteAfterYesCancelsTheService()
+        Seed()
+        Try
+            Dim after As Object() = AnswerYes(Id, "CmdDelete", "Are you sure you want to delete entry", "Yes")
+            Assert.True(CBool(Scalar("select cancelled from clientheader where companyid = @p0 and clientheaderid = @p1", CompanyId, Id)))
+            Assert.Equal(Color.Red.ToArgb(), CInt(after(0)))
+            Assert.False(CBool(after(1)), "Delete stays on")
+            Assert.True(CBool(after(2)), "ReInstate stays off")
+        Finally
+            Remove()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReInstateAfterYesRestoresTheService()
+        Seed()
+        Try
+            Dim after As Object() = AnswerYes(CancelledId, "CmdReInstate", "Are you sure you want to Re-Instate entry", "No")
+            Assert.False(CBool(Scalar("select cancelled from clientheader where companyid = @p0 and clientheaderid = @p1", CompanyId, CancelledId)))
+            Assert.Equal(Color.Black.ToArgb(), CInt(after(0)))
+            Assert.True(CBool(after(1)), "Delete stays off")
+            Assert.False(CBool(after(2)), "ReInstate stays on")
+        Finally
+            Remove()
+        End Try
+    End Sub
+
     ''' <summary>Generate Request, then the letter screen named by the button; returns what the report viewer shows.</summary>
     Private Shared Function Letter(ByVal button As String, ByVal fill As Action(Of Form), ByVal letterForm As String) As String
         Dim stage As Integer = 0, shown As String = Nothing

@@ -83,17 +83,22 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
-    ''' Runs the body on the UI thread. While it runs, a timer hands every visible form to the watcher
-    ''' (which may fill it and press its buttons) and closes the message boxes and error windows that
-    ''' appear, noting their text. Returns those texts.
+    ''' Runs the body on the UI thread. Windows left open by an earlier test are closed first. While it
+    ''' runs, a timer hands every visible form to the watcher (which may fill it and press its buttons)
+    ''' and closes the message boxes and error windows that appear, noting their text. When answer is
+    ''' given, it picks the button to press in a message box from the box's text (None: close the box).
+    ''' Returns those texts.
     ''' </summary>
-    Public Function RunUi(ByVal body As Action, ByVal watch As Action(Of Form), ByVal seconds As Integer) As List(Of String)
+    Public Function RunUi(ByVal body As Action, ByVal watch As Action(Of Form), ByVal seconds As Integer, Optional ByVal answer As Func(Of String, DialogResult) = Nothing) As List(Of String)
         EnsureUiThread()
         Dim boxes As New List(Of String)
         Dim failure As Exception = Nothing
         Dim done As New ManualResetEvent(False)
         uiForm.BeginInvoke(New Action(
             Sub()
+                For Each frm As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                    If frm IsNot uiForm AndAlso Not frm.IsDisposed AndAlso frm.Visible Then frm.Close()
+                Next
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
                 Try
                     Dim busy As Boolean = False
@@ -106,8 +111,15 @@ Friend Module Ui
                                     If frm.IsDisposed OrElse Not frm.Visible Then Continue For
                                     Dim asm As String = frm.GetType().Assembly.GetName().Name
                                     If asm.EndsWith("MessageBox") OrElse asm = "VelraLia" Then
-                                        boxes.Add(frm.GetType().Name & ": " & AllText(frm))
-                                        frm.Close()
+                                        Dim text As String = AllText(frm)
+                                        boxes.Add(frm.GetType().Name & ": " & text)
+                                        Dim result As DialogResult = If(answer Is Nothing, DialogResult.None, answer(text))
+                                        Dim button() As Control = frm.Controls.Find("btn" & result.ToString(), True)
+                                        If result <> DialogResult.None AndAlso button.Length > 0 Then
+                                            CType(button(0), Button).PerformClick()
+                                        Else
+                                            frm.Close()
+                                        End If
                                     ElseIf watch IsNot Nothing Then
                                         watch(frm)
                                     End If

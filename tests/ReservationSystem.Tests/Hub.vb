@@ -50,4 +50,24 @@ Public Module Hub
         Next
         Return False
     End Function
+
+    ''' <summary>
+    ''' Clicks the tab of an unpinned dock pane of frmmain (the search pane sits there), which a
+    ''' user clicks to slide the pane out. False while no tab has that text.
+    ''' </summary>
+    Public Function OpenPane(ByVal text As String) As Boolean
+        Dim tab As Control = FindTab(MainForm, text)
+        If tab Is Nothing Then Return False
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tab, New Object() {EventArgs.Empty})
+        Return True
+    End Function
+
+    Private Function FindTab(ByVal parent As Control, ByVal text As String) As Control
+        For Each c As Control In parent.Controls
+            If c.GetType().Name = "PaneTab" AndAlso c.Text = text Then Return c
+            Dim found As Control = FindTab(c, text)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
 End Module

@@ -83,7 +83,7 @@ Public Module Ui
     Private Function OpenWindows() As String
         Dim s As New List(Of String)
         For Each f As Form In Application.OpenForms
-            If f.Visible Then s.Add(f.Name & " [" & Texts(f) & "]")
+            If f.Visible Then s.Add(f.Name & " [" & If(f.GetType().Name = "MessageBoxForm", BoxText(f), Texts(f)) & "]")
         Next
         Return String.Join(", ", s)
     End Function
@@ -146,6 +146,50 @@ Public Module Ui
     Public Function Click(ByVal c As Control) As Boolean
         host.BeginInvoke(New Action(Sub() CType(c, Button).PerformClick()))
         Return True
+    End Function
+
+    ''' <summary>Runs the action once the current step has returned (a dialog it opens runs its own loop).</summary>
+    Public Function Later(ByVal action As Action) As Boolean
+        host.BeginInvoke(action)
+        Return True
+    End Function
+
+    ''' <summary>A key typed into a control: KeyDown, then KeyPress, as the keyboard raises them.</summary>
+    Public Function Press(ByVal c As Control, ByVal key As Keys) As Boolean
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        host.BeginInvoke(New Action(Sub()
+                                        GetType(Control).GetMethod("OnKeyDown", flags).Invoke(c, New Object() {New KeyEventArgs(key)})
+                                        GetType(Control).GetMethod("OnKeyPress", flags).Invoke(c, New Object() {New KeyPressEventArgs(ChrW(key))})
+                                    End Sub))
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Presses a button (by its text) of an open plain message box (MsgBox / MessageBox) and notes
+    ''' its text. False while none is open.
+    ''' </summary>
+    Public Function AnswerBox(ByVal button As String) As Boolean
+        For Each f As Form In Application.OpenForms
+            If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(BoxText(f))
+                Dim fb As Reflection.FieldInfo = f.GetType().GetField("buttons", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim all As IEnumerable = If(fb IsNot Nothing, CType(fb.GetValue(f), IEnumerable), f.Controls)
+                For Each b As Control In all
+                    If TypeOf b Is Button AndAlso b.Text.Replace("&", "") = button Then
+                        Click(b)
+                        Return True
+                    End If
+                Next
+                Throw New Exception("no button " & button & " on message box: " & BoxText(f))
+            End If
+        Next
+        Return False
+    End Function
+
+    Private Function BoxText(ByVal f As Form) As String
+        Dim fi As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If fi IsNot Nothing Then Return CStr(fi.GetValue(f))
+        Return f.Text
     End Function
 
     Public Function Texts(ByVal c As Control) As String

@@ -2,9 +2,9 @@ Imports Xunit
 Imports Ui
 
 ''' <summary>
-''' The booking view as the hub's search pane opens it (clsReservationMain.edit() on a booking) and its
-''' report button; the booking search as the menu opens it (Show(mdiParent)). Against the SQL Server
-''' stand-in, with one booking written by Seed and removed by Remove.
+''' The booking view as the hub's search pane opens it (clsReservationMain.edit() on a booking) with its
+''' report and e-mail buttons; the booking search as the menu opens it (Show(mdiParent)). Against the SQL
+''' Server stand-in and the SMTP stand-in, with bookings written by Seed and removed by Remove.
 ''' </summary>
 <Collection("database")>
 Public Class BookingViewTests
@@ -13,23 +13,31 @@ Public Class BookingViewTests
     Private Const ReservationNo As String = "R9851"
 
     Private Shared Sub Remove()
-        For Each t As String In New String() {"reservationpaxdetails", "reservationaccomodationdetails", "reservationheader"}
-            Exec("delete from " & t & " where companyid = @p0 and reservationid = @p1", CompanyId, Id)
+        For Each r As Integer In New Integer() {Id, Id + 1, Id + 2}
+            For Each t As String In New String() {"reservationpaxdetails", "reservationaccomodationdetails", "reservationheader"}
+                Exec("delete from " & t & " where companyid = @p0 and reservationid = @p1", CompanyId, r)
+            Next
         Next
         Exec("delete from touroperator where companyid = @p0 and toid = @p1", CompanyId, Id)
         Exec("delete from resort where companyid = @p0 and resortid = @p1", CompanyId, Id)
     End Sub
 
+    ''' <summary>
+    ''' The booking, and two more of the same resort and operator that the search filters must leave
+    ''' out: another guest on the same day, and the same guest a day later.
+    ''' </summary>
     Private Shared Sub Seed()
         Remove()
-        Dim arr As Date = ProcessDate, dep As Date = ProcessDate.AddDays(3)
         Exec("insert into resort (companyid, resortid, name, resortcode, noofrooms) values (@p0, @p1, 'Test Lagoon View', 'TLV', 5)", CompanyId, Id)
         Exec("insert into touroperator (companyid, touroperatorid, toid, toname, tocode, stopsales) values (@p0, @p1, @p1, 'Test View Tours', 'TVT', 0)", CompanyId, Id)
-        Exec("insert into reservationheader (companyid, reservationid, reservationno, resortid, toid, userid, reservationdate, confirmchk, cancelledbit, rejectchk, voucherchkbit, amend, groupchk, resortremarks, arrtransfercompany, deptransfercompany) " &
-             "values (@p0, @p1, @p2, @p1, @p1, 1, @p3, 1, 0, 0, 0, 0, 0, 'sea view', 0, 2)", CompanyId, Id, ReservationNo, arr)
-        Exec("insert into reservationaccomodationdetails (companyid, reservationid, resaccid, arrdate, depdate, noofrooms, noofadults, noofchild, noofinfants, totalpax, offdays) " &
-             "values (@p0, @p1, 1, @p2, @p3, 1, 2, 0, 0, 2, 0)", CompanyId, Id, arr, dep)
-        Exec("insert into reservationpaxdetails (companyid, reservationid, paxid, resaccid, paxname) values (@p0, @p1, 1, 1, 'Test Viewguest')", CompanyId, Id)
+        For i As Integer = 0 To 2
+            Dim arr As Date = ProcessDate.AddDays(If(i = 2, 1, 0)), dep As Date = arr.AddDays(3)
+            Exec("insert into reservationheader (companyid, reservationid, reservationno, resortid, toid, userid, reservationdate, confirmchk, reservationstatus, cancelledbit, rejectchk, voucherchkbit, amend, groupchk, resortremarks, arrtransfercompany, deptransfercompany) " &
+                 "values (@p0, @p1, @p2, @p3, @p3, 1, @p4, 1, 'Confirmed', 0, 0, 0, 0, 0, 'sea view', 0, 2)", CompanyId, Id + i, "R" & (Id + i), Id, arr)
+            Exec("insert into reservationaccomodationdetails (companyid, reservationid, resaccid, arrdate, depdate, noofrooms, noofadults, noofchild, noofinfants, totalpax, offdays) " &
+                 "values (@p0, @p1, 1, @p2, @p3, 1, 2, 0, 0, 2, 0)", CompanyId, Id + i, arr, dep)
+            Exec("insert into reservationpaxdetails (companyid, reservationid, paxid, resaccid, paxname) values (@p0, @p1, 1, 1, @p2)", CompanyId, Id + i, If(i = 1, "Test Otherguest", "Test Viewguest"))
+        Next
     End Sub
 
     Private Shared Function Launcher() As viewReservation.clsReservationMain
@@ -39,6 +47,88 @@ Public Class BookingViewTests
             .intInterfaceId = 1505, .strProjectKey = ProjectKey, .Reportpath = "Report\Reports\rptViewBooking.rpt",
             .Dsnlogin = "sa", .DsnPassword = "sa", .DsnServer = Server, .DsnDatabase = "reservation", .editMaster = Id}
     End Function
+
+    <Fact>
+    Public Sub SearchFiltersFindTheBooking()
+        Seed()
+        Try
+            Dim stage As Integer = 0, viewed As String = Nothing, rows As Integer = -1
+            Dim boxes As List(Of String) = RunUi(
+                Sub()
+                    Dim host As New Form With {.IsMdiContainer = True}
+                    host.Show()
+                    Launcher().Show(host)
+                    Dim finished As Boolean = PumpUntil(Function() stage = 3, 60)
+                    host.Close()
+                    Assert.True(finished, "the search did not finish")
+                End Sub,
+                Sub(frm)
+                    If frm.Name = "frmReservationSearch" AndAlso stage = 0 Then
+                        Find(frm, "txtResortName").Text = "Lagoon"
+                        Find(frm, "txtAgentName").Text = "View Tours"
+                        Find(frm, "txtPAXName").Text = "Viewguest"
+                        Find(frm, "MskArrDate").Text = "14122026"
+                        CType(Find(frm, "optConfirm"), RadioButton).Checked = True
+                        stage = 1
+                        ClickLater(Find(frm, "cmdOK"))
+                    ElseIf frm.Name = "frmView" AndAlso stage = 1 Then
+                        viewed = Find(frm, "txtreservationno").Text & " " & Find(frm, "txtPax").Text & " " & Find(frm, "txtArrDate").Text
+                        stage = 2
+                        ClickLater(Find(frm, "cmdClose"))
+                    ElseIf frm.Name = "frmReservationSearch" AndAlso (stage = 1 OrElse stage = 2) AndAlso Find(frm, "txtPAXName").Text = "" Then
+                        ' the search has ended (it clears its fields), with or without opening the one booking
+                        rows = CType(Find(frm, "ugMasterGrid"), Infragistics.Win.UltraWinGrid.UltraGrid).Rows.Count
+                        stage = 3
+                    End If
+                End Sub, 90)
+            Assert.True(boxes.Count = 0, String.Join(" | ", boxes))
+            Assert.Equal(ReservationNo & " Test Viewguest 14/12/2026", viewed)
+            Assert.Equal(1, rows)
+        Finally
+            Remove()
+        End Try
+    End Sub
+
+    ''' <summary>The folder where the SMTP stand-in that tests/run.sh starts keeps the messages (build/mail).</summary>
+    Private Shared Function MailFolder() As IO.DirectoryInfo
+        Return New IO.DirectoryInfo(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "mail"))
+    End Function
+
+    <Fact>
+    Public Sub EmailSendsTheBookingToTheMailServer()
+        Seed()
+        Try
+            Dim since As Date = Date.Now.AddSeconds(-1), filled As String = Nothing, stage As Integer = 0
+            Dim boxes As List(Of String) = RunUi(
+                Sub() Launcher().edit(),
+                Sub(frm)
+                    If frm.Name = "frmView" AndAlso stage = 0 Then
+                        stage = 1
+                        ClickLater(Find(frm, "cmdEmail"))
+                    ElseIf frm.Name = "frmEmailClient" AndAlso stage = 1 Then
+                        filled = Find(frm, "txtFrom").Text & "|" & Find(frm, "txtSubject").Text & "|" & Find(frm, "txtBody").Text.Trim()
+                        Find(frm, "txtTo").Text = "tours@localhost"
+                        stage = 2
+                        ClickLater(Find(frm, "cmdSend"))
+                    ElseIf frm.Name = "frmView" AndAlso stage = 2 AndAlso
+                            Not Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Name = "frmEmailClient" AndAlso f.Visible) Then
+                        stage = 3
+                        ClickLater(Find(frm, "cmdClose"))
+                    End If
+                End Sub, 60)
+            Assert.Equal(3, stage)
+            Assert.Equal("demo@localhost|Reservation " & ReservationNo & "|Date: 14/12/2026", filled)
+            Assert.Equal(1, boxes.Count)
+            Assert.Contains("Email sent successfully.", boxes(0))
+            Dim sent = MailFolder().GetFiles("*.eml").Where(Function(f) f.LastWriteTime >= since).Select(Function(f) IO.File.ReadAllText(f.FullName)).ToList()
+            Assert.Equal(1, sent.Count)
+            Assert.Contains("X-Envelope-To: <tours@localhost>", sent(0))
+            Assert.Contains("Subject: Reservation " & ReservationNo, sent(0))
+            Assert.Contains(vbCrLf & vbCrLf & "Date: 14/12/2026", sent(0))
+        Finally
+            Remove()
+        End Try
+    End Sub
 
     <Fact>
     Public Sub ViewShowsTheBookingAndItsReport()

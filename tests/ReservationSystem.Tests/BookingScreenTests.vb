@@ -1,0 +1,177 @@
+Imports Xunit
+
+''' <summary>The hub's screens that show a booking: room status, alerts, the search pane and the tray menu's letters.</summary>
+Public Class BookingScreenTests
+
+    Private Shared Function Pick(ByVal f As Form, ByVal combo As String, ByVal text As String) As Boolean
+        Dim cbo As ComboBox = CType(Ctl(f, combo), ComboBox)
+        Dim i As Integer = cbo.FindStringExact(text)
+        If i < 0 Then Return False
+        cbo.SelectedIndex = i
+        Return True
+    End Function
+
+    ''' <summary>Room Status: the resort's chart for the process date shows the booked room against the allotment.</summary>
+    <Fact>
+    Public Sub RoomStatusChartCountsTheBookedRoomAgainstTheAllotment()
+        Booking.Seed()
+        Try
+            Dim grid As Object = Nothing
+            OpenTool("Room Status",
+                Function()
+                    Dim f As Form = VisibleForm("frmRoomAllocationChart")
+                    If f Is Nothing Then Return False
+                    Assert.True(Pick(f, "cboResort", "Zeta Bay Resort"))
+                    Dim lst As ListView = CType(Ctl(f, "lstRoomcategory"), ListView)
+                    Assert.Equal(1, lst.Items.Count)
+                    Assert.Equal("Zeta Bay Villa", lst.Items(0).Text)
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmRoomAllocationChart")
+                    grid = Ctl(f, "ugResortStatus")
+                    If grid.Rows.Count = 0 Then Return False
+                    Dim dump As String = ""
+                    For Each row As Object In grid.Rows
+                        For Each c As Object In row.Cells
+                            dump &= CStr(c.Text) & ";"
+                        Next
+                        dump &= " / "
+                    Next
+                    Assert.True(CInt(grid.Rows.Count) = 2, dump)
+                    Assert.Equal("TOTAL", CStr(grid.Rows(1).Cells(0).Value))
+                    Dim r As Object = grid.Rows(0)
+                    Assert.Equal("14/12/2026", CStr(r.Cells(0).Value))
+                    Assert.Equal(4, CInt(r.Cells(1).Value))
+                    Assert.Equal(1, CInt(r.Cells(2).Value))
+                    Assert.Equal(3, CInt(r.Cells(3).Value))
+                    Assert.Equal("25.00", CStr(r.Cells(4).Value))
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function() VisibleForm("frmRoomAllocationChart") Is Nothing)
+        Finally
+            Booking.Remove()
+        End Try
+    End Sub
+
+    ''' <summary>Alerts: today's arrivals and tomorrow's departures list the tour operator's pax.</summary>
+    <Fact>
+    Public Sub AlertListsTodaysArrivalsAndTomorrowsDepartures()
+        Booking.Seed()
+        Try
+            OpenTool("Alert",
+                Function()
+                    Dim f As Form = VisibleForm("frmAlert")
+                    If f Is Nothing Then Return False
+                    Dim arr As Object = Ctl(f, "ugResArrToday")
+                    Dim found As Boolean = False
+                    For Each r As Object In arr.Rows
+                        If CStr(r.Cells(0).Value) = "Zeta Bay Tours" Then
+                            Assert.Equal(2, CInt(r.Cells(1).Value))
+                            found = True
+                        End If
+                    Next
+                    Assert.True(found, "no arrival row for Zeta Bay Tours")
+                    found = False
+                    For Each r As Object In CObj(Ctl(f, "ugResDepTommorow")).Rows
+                        If CStr(r.Cells(0).Value) = "Zeta Bay Tours" Then found = True
+                    Next
+                    Assert.True(found, "no departure row for Zeta Bay Tours")
+                    For Each r As Object In CObj(Ctl(f, "ugResDepToday")).Rows
+                        Assert.NotEqual("Zeta Bay Tours", CStr(r.Cells(0).Value))
+                    Next
+                    Assert.True(CInt(Ctl(f, "LblStatusvalue").Text) >= 1)
+                    f.Close()
+                    Return True
+                End Function,
+                Function() VisibleForm("frmAlert") Is Nothing)
+        Finally
+            Booking.Remove()
+        End Try
+    End Sub
+
+    ''' <summary>The search pane: a search of reservations for the pax name lists the booking.</summary>
+    <Fact>
+    Public Sub SearchPaneFindsTheBookingByPaxName()
+        Booking.Seed()
+        Try
+            Run(Sub() StartHub(),
+                Function() OpenPane("Search"))
+            Run(Sub()
+                    Dim tree As TreeView = CType(Ctl(MainForm, "treeViewTrans"), TreeView)
+                    For Each n As TreeNode In tree.Nodes(0).Nodes
+                        n.Checked = (n.Index = 6)
+                    Next
+                    CType(Ctl(MainForm, "optContains"), RadioButton).Checked = True
+                    Ctl(MainForm, "cboSearchText").Text = "Zora"
+                    Click(Ctl(MainForm, "cmdfindNow"))
+                End Sub,
+                Function()
+                    Dim f As Form = VisibleForm("FormSearchResult")
+                    If f Is Nothing Then Return False
+                    Dim grid As Object = Ctl(f, "ultraGridSercch")
+                    Assert.Equal(1, CInt(grid.Rows.Count))
+                    Assert.Equal(Booking.Id, CInt(grid.Rows(0).Cells(1).Value))
+                    Assert.Equal("Reservation", CStr(grid.Rows(0).Cells(3).Value))
+                    Assert.Equal("--Pax Name--", CStr(grid.Rows(0).Cells(4).Value))
+                    Assert.Equal("--Zora Quill--", CStr(grid.Rows(0).Cells(5).Value))
+                    f.Close()
+                    Return True
+                End Function,
+                Function() VisibleForm("FormSearchResult") Is Nothing)
+        Finally
+            Booking.Remove()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tray menu, resort request: an amendment request for the booking found by its number is
+    ''' stored with its comment and previewed as the resort request letter for that booking.
+    ''' </summary>
+    <Fact>
+    Public Sub TrayResortRequestStoresTheAmendmentAndPreviewsTheLetter()
+        Booking.Seed()
+        Exec("delete from reservationamendments where companyid = 1 and reservationid = @p0", Booking.Id)
+        Try
+            Dim letter As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
+            Run(Sub() StartHub())
+            Run(Sub() MainForm.CMS_ResortRequest.PerformClick(),
+                Function()
+                    Dim f As Form = VisibleForm("frmResortConfirmRequest")
+                    If f Is Nothing Then Return False
+                    CType(Ctl(f, "OptAmend"), RadioButton).Checked = True
+                    Ctl(f, "txtResNo").Text = Booking.ReservationNo
+                    Return Press(Ctl(f, "txtResNo"), Keys.Enter)
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmResortConfirmRequest")
+                    Dim lst As ListView = CType(Ctl(f, "lvwresDetails"), ListView)
+                    If lst.Items.Count = 0 Then Return False
+                    Assert.Equal(1, lst.Items.Count)
+                    Assert.Equal("14-12-2026", lst.Items(0).SubItems(1).Text)
+                    Assert.Equal("Zora Quill---1", lst.Items(0).SubItems(6).Text)
+                    lst.Items(0).Checked = True
+                    Ctl(f, "txtComment").Text = "Late check-out please"
+                    Return Click(Ctl(f, "cmdPreview"))
+                End Function,
+                Function()
+                    Dim v As Form = VisibleForm("frmReportVoucher")
+                    If v Is Nothing Then Return False
+                    letter = CType(CType(Ctl(v, "CrystalReportViewer1"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+                    v.Close()
+                    Return True
+                End Function,
+                Function()
+                    If VisibleForm("frmReportVoucher") IsNot Nothing Then Return False
+                    Return Click(Ctl(VisibleForm("frmResortConfirmRequest"), "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmResortConfirmRequest") Is Nothing)
+            Assert.Equal("{vwResortReq.ReservationID} in [ 9701  ] and {vwResortReq.CompanyID} =1", letter.RecordSelectionFormula)
+            Assert.Equal(" '* Booking  Amendments * '", letter.DataDefinition.FormulaFields("ReportHeading").Text)
+            Assert.Equal("Late check-out please", Scalar("select resortamendmentdetail from reservationamendments where companyid = 1 and reservationid = @p0 and resortstatus = 'Request'", Booking.Id))
+        Finally
+            Exec("delete from reservationamendments where companyid = 1 and reservationid = @p0", Booking.Id)
+            Booking.Remove()
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,192 @@
+Imports Xunit
+
+''' <summary>Resort: the resort list's entry form with its room, meal plan and transfer tree, rates and account heads.</summary>
+Public Class ResortTests
+    Const Cat As Integer = 9711
+    Const RoomType As Integer = 9711
+    Const Meal As Integer = 9711
+    Const Transfer As Integer = 9711
+    Const Account As Integer = 9711
+    Const Group As Integer = 9711
+    Const UsedResort As Integer = 9712
+
+    Private Shared Sub SeedMasters()
+        Cleanup()
+        Exec("insert into roomcategory (companyid, roomcategoryid, roomcategorycode, roomcategorydescription) values (1, @p0, 'ZRV', 'Zeta Reef Villa')", Cat)
+        Exec("insert into roomtype (companyid, roomtypeid, roomtypecode, roomdescription, dorder, noofadult, noofpax) values (1, @p0, 'ZRD', 'Zeta Reef Double', 1, 2, 2)", RoomType)
+        Exec("insert into mealplans (companyid, mealid, mealcode, mealdescription, dorder) values (1, @p0, 'ZHB', 'Zeta Half Board', 1)", Meal)
+        Exec("insert into transfertype (companyid, transfertypeid, transfertypecode, transferdescription, dorder) values (1, @p0, 'ZSP', 'Zeta Speedboat', 1)", Transfer)
+        Exec("insert into accounts.dbo.groupmaster (companyid, groupid, accounttype) values (1, @p0, 'I')", Group)
+        Exec("insert into accounts.dbo.accountmaster (companyid, groupid, accountid, accountdesc) values (1, @p0, @p1, 'Zeta Room Sales')", Group, Account)
+    End Sub
+
+    Private Shared Sub Cleanup()
+        Dim ids As DataTable = Table("select resortid from resort where companyid = 1 and (resortcode in ('ZRS', 'ZRU') or resortid = @p0)", UsedResort)
+        For Each r As DataRow In ids.Rows
+            For Each t As String In New String() {"resortroomcategory", "resortroomtype", "resortmealplans", "resorttransfertypes", "resortdayuserate", "resortcontactperson", "resort"}
+                Exec("delete from " & t & " where companyid = 1 and resortid = @p0", r(0))
+            Next
+            Exec("delete from accounts.dbo.vendormaster where companyid = 1 and resortid = @p0", r(0))
+        Next
+        Exec("delete from reservationaccomodationdetails where companyid = 1 and reservationid = @p0", UsedResort)
+        Exec("delete from reservationheader where companyid = 1 and reservationid = @p0", UsedResort)
+        Exec("delete from roomcategory where companyid = 1 and roomcategoryid = @p0", Cat)
+        Exec("delete from roomtype where companyid = 1 and roomtypeid = @p0", RoomType)
+        Exec("delete from mealplans where companyid = 1 and mealid = @p0", Meal)
+        Exec("delete from transfertype where companyid = 1 and transfertypeid = @p0", Transfer)
+        Exec("delete from accounts.dbo.accountmaster where companyid = 1 and groupid = @p0", Group)
+        Exec("delete from accounts.dbo.groupmaster where companyid = 1 and groupid = @p0", Group)
+    End Sub
+
+    Private Shared Function CheckItem(ByVal f As Form, ByVal list As String, ByVal text As String, ByVal value As Boolean) As Boolean
+        Dim lst As ListView = CType(Ctl(f, list), ListView)
+        For Each it As ListViewItem In lst.Items
+            If it.Text = text Then
+                Return Later(Sub() it.Checked = value)
+            End If
+        Next
+        Return False
+    End Function
+
+    ''' <summary>A new resort is saved with its tree, a day-use rate and its vendor in accounts.</summary>
+    <Fact>
+    Public Sub NewResortIsSavedWithItsTreeRatesAndVendor()
+        SeedMasters()
+        Dim accSettings As Object = Scalar("select resortaccsettings from settings where companyid = 1")
+        Exec("update settings set resortaccsettings = 1 where companyid = 1")
+        Try
+            Dim list As Form = Nothing
+            Dim resort As Form = Nothing
+            OpenTool("Resort",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
+                    Return Click(Ctl(list, "cmdNew"))
+                End Function,
+                Function()
+                    resort = VisibleForm("frmResort")
+                    If resort Is Nothing OrElse CType(Ctl(resort, "cboCurrency"), ComboBox).Items.Count = 0 Then Return False
+                    Ctl(resort, "txtCode").Text = "ZRS"
+                    Ctl(resort, "txtName").Text = "Zeta Reef Resort"
+                    Dim cur As ComboBox = CType(Ctl(resort, "cboCurrency"), ComboBox)
+                    cur.SelectedIndex = cur.FindStringExact("US Dollar")
+                    Ctl(resort, "txtContactPerson").Text = "Rhea"
+                    Assert.True(Ctl(resort, "cboAccAcHead").Parent.Enabled)
+                    Dim acc As ComboBox = CType(Ctl(resort, "cboAccAcHead"), ComboBox)
+                    acc.SelectedIndex = acc.FindStringExact("Zeta Room Sales")
+                    CObj(Ctl(resort, "ugMasterTab")).Tabs(1).Selected = True
+                    CType(Ctl(resort, "OptRoomType"), RadioButton).Checked = True
+                    Return CheckItem(resort, "lstRoomcategory", "Zeta Reef Villa", True)
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmRoomTypeCharaterstic")
+                    If f Is Nothing Then Return False
+                    Dim lst As ListView = CType(Ctl(f, "lstRoomType"), ListView)
+                    For Each it As ListViewItem In lst.Items
+                        If it.Text = "Zeta Reef Double" Then it.Checked = True
+                    Next
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("frmRoomTypeCharaterstic") IsNot Nothing Then Return False
+                    CType(Ctl(resort, "OptMealPlan"), RadioButton).Checked = True
+                    Return CheckItem(resort, "lstRoomcategory", "ZHB-Zeta Half Board", True)
+                End Function,
+                Function()
+                    CType(Ctl(resort, "OptTransferType"), RadioButton).Checked = True
+                    Return CheckItem(resort, "lstRoomcategory", "ZSP-Zeta Speedboat", True)
+                End Function,
+                Function()
+                    Dim tree As TreeView = CType(Ctl(resort, "TreDetails"), TreeView)
+                    If tree.Nodes(2).Nodes.Count = 0 Then Return False
+                    Assert.Equal("Zeta Reef Double", tree.Nodes(0).Nodes(0).Nodes(0).Nodes(0).Text)
+                    Assert.Equal("ZHB-Zeta Half Board", tree.Nodes(1).Nodes(0).Text)
+                    Dim use As Object = Ctl(resort, "UltraGridResortUse")
+                    use.Rows(0).Cells(1).Value = "Day Use"
+                    use.Rows(0).Cells(3).Value = 50
+                    CObj(Ctl(resort, "UltraGridViewOrder")).Rows(0).Cells(3).Value = 1
+                    Return Click(Ctl(resort, "cmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("frmResort") IsNot Nothing Then Return False
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+            Dim id As Object = Scalar("select resortid from resort where companyid = 1 and resortcode = 'ZRS' and name = 'Zeta Reef Resort' and contactperson = 'Rhea'")
+            Assert.NotNull(id)
+            Assert.Equal("Zeta Reef Resort", Scalar("select vendorname from accounts.dbo.vendormaster where companyid = 1 and resortid = @p0 and vendorcode = 'ZRS' and currencyid = 1", id))
+            Assert.Equal(1, CInt(Scalar("select dorder from resortroomcategory where companyid = 1 and resortid = @p0 and roomcategoryid = @p1 and rrcid = 1", id, Cat)))
+            Assert.Equal(RoomType, CInt(Scalar("select roomtypeid from resortroomtype where companyid = 1 and resortid = @p0 and rrcid = 1 and rrtid = 1", id)))
+            Assert.Equal(Meal, CInt(Scalar("select mealid from resortmealplans where companyid = 1 and resortid = @p0", id)))
+            Assert.Equal(Transfer, CInt(Scalar("select transfertypeid from resorttransfertypes where companyid = 1 and resortid = @p0", id)))
+            Assert.Equal(50D, CDec(Scalar("select ratepercent from resortdayuserate where companyid = 1 and resortid = @p0 and criteria = 'Day Use' and dayuseid = 1", id)))
+            Assert.Equal("Rhea", Scalar("select name from resortcontactperson where companyid = 1 and resortid = @p0 and personid = 1", id))
+            Assert.Equal(Account, CInt(Scalar("select accomodationaccid from resort where companyid = 1 and resortid = @p0", id)))
+            Assert.True(IsDBNull(Scalar("select facilityaccid from resort where companyid = 1 and resortid = @p0", id)))
+        Finally
+            Exec("update settings set resortaccsettings = @p0 where companyid = 1", accSettings)
+            Cleanup()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A room category that a booking of the resort uses cannot be unticked: spCheckRoomCategoryUsed
+    ''' reports it in use and the category stays in the resort's tree.
+    ''' </summary>
+    <Fact>
+    Public Sub RoomCategoryInUseCannotBeRemovedFromTheResort()
+        SeedMasters()
+        Exec("insert into resort (companyid, resortid, resortcode, name, address1, atoll, phoneno, faxno, emailid, website, contactperson, comments, noofrooms, prefix, prelastnumber, validatepax, blockresort) " &
+             "values (1, @p0, 'ZRU', 'Zeta Used Resort', '', '', '', '', '', '', 'Uma', '', 5, '', 0, 0, 0)", UsedResort)
+        Exec("insert into accounts.dbo.vendormaster (vendorid, companyid, vendorname, address1, address2, contactname, resortid, currencyid, vendorcode) values (@p0, 1, 'Zeta Used Resort', '', '', 'Uma', @p0, 1, 'ZRU')", UsedResort)
+        Exec("insert into resortroomcategory (companyid, resortid, roomcategoryid, rrcid, dorder, active, noofrooms) values (1, @p0, @p1, 1, 1, 1, 5)", UsedResort, Cat)
+        Exec("insert into resortroomtype (companyid, resortid, rrcid, rrtid, roomtypeid) values (1, @p0, 1, 1, @p1)", UsedResort, RoomType)
+        Exec("insert into reservationheader (companyid, reservationid, reservationno, resortid, cancelledbit) values (1, @p0, 'ZU/1', @p0, 0)", UsedResort)
+        Exec("insert into reservationaccomodationdetails (companyid, reservationid, resaccid, roomcategoryid, noofrooms, arrdate, depdate) values (1, @p0, 1, @p1, 1, '2026-12-20', '2026-12-22')", UsedResort, Cat)
+        Try
+            Dim list As Form = Nothing
+            Dim resort As Form = Nothing
+            OpenTool("Resort",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
+                    Assert.True(SelectRow(Ctl(list, "ugMasterGrid"), 1, "ZRU"))
+                    Return Click(Ctl(list, "cmdEdit"))
+                End Function,
+                Function()
+                    resort = VisibleForm("frmResort")
+                    If resort Is Nothing OrElse Ctl(resort, "txtCode").Text <> "ZRU" Then Return False
+                    CObj(Ctl(resort, "ugMasterTab")).Tabs(1).Selected = True
+                    CType(Ctl(resort, "OptRoomType"), RadioButton).Checked = True
+                    Dim lst As ListView = CType(Ctl(resort, "lstRoomcategory"), ListView)
+                    Assert.True(lst.Items.Cast(Of ListViewItem)().Single(Function(it) it.Text = "Zeta Reef Villa").Checked)
+                    Return CheckItem(resort, "lstRoomcategory", "Zeta Reef Villa", False)
+                End Function,
+                Function() Answer("Yes"),
+                Function() Answer("OK"),
+                Function()
+                    Dim f As Form = VisibleForm("frmRoomTypeCharaterstic")
+                    If f Is Nothing Then Return False
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function()
+                    If VisibleForm("frmRoomTypeCharaterstic") IsNot Nothing Then Return False
+                    Dim tree As TreeView = CType(Ctl(resort, "TreDetails"), TreeView)
+                    Assert.Equal(1, tree.Nodes(0).Nodes.Count)
+                    Assert.Equal("Zeta Reef Villa", tree.Nodes(0).Nodes(0).Text)
+                    Dim lst As ListView = CType(Ctl(resort, "lstRoomcategory"), ListView)
+                    Assert.True(lst.Items.Cast(Of ListViewItem)().Single(Function(it) it.Text = "Zeta Reef Villa").Checked)
+                    Return Click(Ctl(resort, "cmdCancel"))
+                End Function,
+                Function()
+                    If VisibleForm("frmResort") IsNot Nothing Then Return False
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+            Assert.Equal("Are you sure you want to remove the selected record?", Messages(0).Trim())
+            Assert.Equal("Data in use. Can't uncheck.", Messages(1).Trim())
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+End Class
