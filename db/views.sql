@@ -62,7 +62,8 @@ create or replace view vwbookings as
          t.TOName, rpd.PaxName,
          (select min(rad.ArrDate) from reservationaccomodationdetails rad where rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID) as ArrDate,
          (select max(rad.DepDate) from reservationaccomodationdetails rad where rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID) as DepDate,
-         rh.ReservationStatus, rh.TOID
+         rh.ReservationStatus, rh.TOID, rh.ResortID, rh.ResortAgentID, rh.ConfirmChk, rh.CancelledBit, rh.CancellationDate,
+         rh.BillChk, rh.InvoiceChk
   from reservationheader rh
   left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
   left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
@@ -257,3 +258,113 @@ create or replace view vwreservationprofit as
   group by l.CompanyID, l.ReservationID, rh.TOID, rh.ResortID;
 
 use reservation;
+
+use reservation;
+
+-- 007/010 meal-plan-wise arrival and departure lists: one row per room line with its meal plan.
+create or replace view vwbookingsmpwise as
+  select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortID, r.Name as ResortName, rh.TOID, t.TOName,
+         rpd.PaxName, rad.ResAccID, rad.MealPlanID, mp.MealCode, mp.MealDescription, rc.RoomCategoryCode, rt.RoomTypeCode,
+         rad.NoOfRooms, rad.NoOfAdults, rad.NoOfChild, rad.NoOfInfants, rad.ArrDate, rad.DepDate, rh.ConfirmChk, rh.CancelledBit
+  from reservationheader rh
+  join reservationaccomodationdetails rad on rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID
+  left join mealplans mp on mp.CompanyID = rad.CompanyID and mp.MealID = rad.MealPlanID
+  left join roomcategory rc on rc.CompanyID = rad.CompanyID and rc.RoomCategoryID = rad.RoomCategoryID
+  left join roomtype rt on rt.CompanyID = rad.CompanyID and rt.RoomTypeID = rad.RoomTypeID
+  left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
+  left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  left join reservationpaxdetails rpd on rpd.CompanyID = rh.CompanyID and rpd.ReservationID = rh.ReservationID and rpd.PaxID = 1;
+
+-- 007/010 ticket handling departure list: the tickets of reservations (ClientHeaderID null) and of client
+-- handlings (ReservationID null), with their resort, T/O and departure flight, as 021's ticket list joins them.
+create or replace view vwtickethandling as
+  select th.CompanyID, th.THID, th.ReservationID, th.ClientHeaderID, th.ClientDetailID, rh.ReservationNo,
+         coalesce(th.ContactPerson, rpd.PaxName) as PaxName, th.ContactNo, rh.ResortID, r.Name as ResortName, rh.TOID, t.TOName,
+         th.DepFltID, f.DepFltNo, f.DepTime, th.TicketConfirmDate, th.TicketConfirmNo, th.Status, th.Remarks
+  from reservationtickethandling th
+  join reservationheader rh on rh.CompanyID = th.CompanyID and rh.ReservationID = th.ReservationID
+  left join reservationpaxdetails rpd on rpd.CompanyID = th.CompanyID and rpd.ReservationID = th.ReservationID and rpd.PaxID = th.PaxID
+  left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
+  left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  left join flightschedules f on f.CompanyID = th.CompanyID and f.FlightSheduleID = th.DepFltID
+  where th.ClientHeaderID is null
+  union all
+  select th.CompanyID, th.THID, th.ReservationID, th.ClientHeaderID, th.ClientDetailID, ch.ClientHandlingNo,
+         coalesce(th.ContactPerson, cd.PaxName), th.ContactNo, cd.ResortID, r.Name, ch.TOID, t.TOName,
+         th.DepFltID, f.DepFltNo, f.DepTime, th.TicketConfirmDate, th.TicketConfirmNo, th.Status, th.Remarks
+  from reservationtickethandling th
+  join clientheader ch on ch.CompanyID = th.CompanyID and ch.ClientHeaderID = th.ClientHeaderID
+  left join clientdetails cd on cd.CompanyID = ch.CompanyID and cd.ClientHeaderID = ch.ClientHeaderID and cd.ClientDetailID = 1
+  left join resort r on r.CompanyID = cd.CompanyID and r.ResortID = cd.ResortID
+  left join touroperator t on t.CompanyID = ch.CompanyID and t.TOID = ch.TOID
+  left join flightschedules f on f.CompanyID = th.CompanyID and f.FlightSheduleID = th.DepFltID
+  where th.ReservationID is null;
+
+-- 007/010 reservations not invoiced: the reservations that no uncancelled accounts invoice carries.
+create or replace view vwbookingnotinvoiced as
+  select rh.CompanyID, rh.ReservationID, rh.ReservationNo
+  from reservationheader rh
+  where not exists (
+    select 1
+    from (select CompanyID, InvoiceID, ReservationID from accounts.resaccomodationrates
+          union all select CompanyID, InvoiceID, ReservationID from accounts.restransferrates
+          union all select CompanyID, InvoiceID, ReservationID from accounts.ressuprates
+          union all select CompanyID, InvoiceID, ReservationID from accounts.resfacilityrates) x
+    join accounts.resaccountsinvoice i on i.CompanyID = x.CompanyID and i.InvoiceID = x.InvoiceID
+    where x.CompanyID = rh.CompanyID and x.ReservationID = rh.ReservationID and coalesce(i.Cancelled, 0) = 0);
+
+-- 007/010 rooming list: one row per guest of each room line of a reservation.
+create or replace view vwarrivals as
+  select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortID, r.Name as ResortName, rh.TOID, t.TOName, rh.ToReqNo,
+         rh.ResortConfirmRefNo, rad.ResAccID, rc.RoomCategoryCode, rc.RoomCategoryDescription, rt.RoomTypeCode, rt.RoomDescription,
+         mp.MealCode, rad.NoOfRooms, rad.NoOfAdults, rad.NoOfChild, rad.NoOfInfants, rad.ArrDate, rad.DepDate,
+         rpd.PaxID, rpd.PaxName, rpd.RoomSlNo, c.CountryName, c.Nationality, af.ArrFltNo as ArrFlightNo, df.DepFltNo as DepFlightNo,
+         rpd.PaxRemarks, rh.SpecialRequest, rh.ConfirmChk, rh.CancelledBit
+  from reservationheader rh
+  join reservationaccomodationdetails rad on rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID
+  left join reservationpaxdetails rpd on rpd.CompanyID = rad.CompanyID and rpd.ReservationID = rad.ReservationID and rpd.ResAccID = rad.ResAccID
+  left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
+  left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  left join roomcategory rc on rc.CompanyID = rad.CompanyID and rc.RoomCategoryID = rad.RoomCategoryID
+  left join roomtype rt on rt.CompanyID = rad.CompanyID and rt.RoomTypeID = rad.RoomTypeID
+  left join mealplans mp on mp.CompanyID = rad.CompanyID and mp.MealID = rad.MealPlanID
+  left join country c on c.CompanyID = rpd.CompanyID and c.CountryID = rpd.CountryID
+  left join flightschedules af on af.CompanyID = rpd.CompanyID and af.FlightSheduleID = rpd.ArrFlightNo
+  left join flightschedules df on df.CompanyID = rpd.CompanyID and df.FlightSheduleID = rpd.DepFlightNo;
+
+-- 007 nationality-wise arrivals: one row per guest of the live (uncancelled) bookings, with the guest's country.
+create or replace view vwarrivalforecastnationalitywise as
+  select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortID, r.Name as ResortName, rh.TOID, t.TOName,
+         rad.ResAccID, rad.ArrDate, rad.DepDate, rpd.PaxID, rpd.PaxName, rpd.CountryID, c.CountryName, c.Nationality,
+         rh.ConfirmChk, rh.CancelledBit
+  from reservationheader rh
+  join reservationaccomodationdetails rad on rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID
+  join reservationpaxdetails rpd on rpd.CompanyID = rad.CompanyID and rpd.ReservationID = rad.ReservationID and rpd.ResAccID = rad.ResAccID
+  left join country c on c.CompanyID = rpd.CompanyID and c.CountryID = rpd.CountryID
+  left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
+  left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  where coalesce(rh.CancelledBit, 0) = 0;
+
+-- 007/010 T/O rate list: each rate sheet with the whole span of its periods (one row per sheet).
+create or replace view vwratesheetperiod as
+  select rh.CompanyID, rh.RateSheetID, rh.RateSheetCode, rh.RateSheetDesc, rh.TOID, rh.ResortID,
+         min(rd.StartDate) as StartDate, max(rd.EndDate) as EndDate
+  from ratesheetheader rh
+  join ratesheetdetail rd on rd.CompanyID = rh.CompanyID and rd.RateSheetID = rh.RateSheetID
+  group by rh.CompanyID, rh.RateSheetID, rh.RateSheetCode, rh.RateSheetDesc, rh.TOID, rh.ResortID;
+
+-- 007 report heading subreport (selected on the company alone): the company's name, address and logo.
+create or replace view vwresheader as
+  select CompanyID, CompanyName, CompanyAddress1, CompanyAddress2, CompanyAddress3, Email, CompanyLogo
+  from company;
+
+-- 007 accounts and airport remarks of chosen reservations.
+create or replace view vwresaccountsremarks as
+  select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortID, r.Name as ResortName, rh.TOID, t.TOName, rpd.PaxName,
+         (select min(rad.ArrDate) from reservationaccomodationdetails rad where rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID) as ArrDate,
+         (select max(rad.DepDate) from reservationaccomodationdetails rad where rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID) as DepDate,
+         rh.AccountsRemarks, rh.Airportremaks
+  from reservationheader rh
+  left join resort r on r.CompanyID = rh.CompanyID and r.ResortID = rh.ResortID
+  left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
+  left join reservationpaxdetails rpd on rpd.CompanyID = rh.CompanyID and rpd.ReservationID = rh.ReservationID and rpd.PaxID = 1;
