@@ -10,11 +10,6 @@ Public Module Seed
     Public Sub Reference()
         Ui.Exec("delete from resort where resortid=@p0 and companyid=1", Resort)
         Ui.Exec("insert into resort(companyid,resortid,name,resortcode) values(1,@p0,'Test Island','TI')", Resort)
-        Ui.Exec("update resort set blockresort=0 where resortid=@p0 and companyid=1", Resort)
-        Ui.Exec("delete from resortroomcategory where resortid=@p0 and companyid=1", Resort)
-        Ui.Exec("insert into resortroomcategory(companyid,resortid,roomcategoryid,dorder,active) values(1,@p0,9201,1,1)", Resort)
-        Ui.Exec("delete from resortroomtype where resortid=@p0 and companyid=1", Resort)
-        Ui.Exec("insert into resortroomtype(companyid,resortid,roomtypeid) values(1,@p0,9201)", Resort)
         Ui.Exec("delete from market where marketid=@p0 and companyid=1", Market)
         Ui.Exec("insert into market(companyid,marketid,marketcode,marketname) values(1,@p0,'EU','Europe')", Market)
         Ui.Exec("delete from touroperator where toid=@p0 and companyid=1", TourOp)
@@ -25,10 +20,6 @@ Public Module Seed
         Ui.Exec("insert into resortmealplans(companyid,mealid,resortid) values(1,9201,@p0)", Resort)
         Ui.Exec("delete from roomcategory where roomcategoryid=9201 and companyid=1")
         Ui.Exec("insert into roomcategory(companyid,roomcategoryid,roomcategorycode,roomcategorydescription) values(1,9201,'VIL','Villa')")
-        Ui.Exec("delete from transfertype where transfertypeid=9201 and companyid=1")
-        Ui.Exec("insert into transfertype(companyid,transfertypeid,transfertypecode,transferdescription,dorder,noinvoice) values(1,9201,'AP','Airport',1,0)")
-        Ui.Exec("delete from resorttransfertypes where resortid=@p0 and companyid=1", Resort)
-        Ui.Exec("insert into resorttransfertypes(companyid,resortid,transfertypeid) values(1,@p0,9201)", Resort)
         Ui.Exec("delete from roomtype where roomtypeid=9201 and companyid=1")
         Ui.Exec("insert into roomtype(companyid,roomtypeid,roomtypecode,roomdescription,noofadult,noofpax,dorder) values(1,9201,'DBL','Double',2,2,1)")
     End Sub
@@ -48,46 +39,6 @@ Public Module Seed
             Ui.Exec("delete from " & t & " where companyid=1 and ratesheetid=@p0", id)
         Next
     End Sub
-
-    ''' <summary>Removes every sheet of the test resort (a new period must not overlap another sheet's).</summary>
-    Public Sub ClearResort()
-        Using con = Ui.Open(), cmd As New System.Data.SqlClient.SqlCommand("select ratesheetid from ratesheetheader where companyid=1 and resortid=@p0", con)
-            cmd.Parameters.AddWithValue("@p0", Resort)
-            Dim ids As New List(Of Integer)
-            Using r = cmd.ExecuteReader()
-                While r.Read()
-                    ids.Add(CInt(r(0)))
-                End While
-            End Using
-            For Each id As Integer In ids
-                Clear(id)
-            Next
-        End Using
-    End Sub
-
-    ''' <summary>The id of the sheet with this code (0 when there is none).</summary>
-    Public Function IdOf(ByVal code As String) As Integer
-        Dim v As Object = Ui.Scalar("select max(ratesheetid) from ratesheetheader where companyid=1 and ratesheetcode=@p0", code)
-        Return If(v Is Nothing OrElse IsDBNull(v), 0, CInt(v))
-    End Function
-
-    ''' <summary>The rows of a query, fields joined by | and rows by ;.</summary>
-    Public Function Row(ByVal sql As String, ByVal id As Integer) As String
-        Dim rows As New List(Of String)
-        Using con = Ui.Open(), cmd As New System.Data.SqlClient.SqlCommand(sql, con)
-            cmd.Parameters.AddWithValue("@p0", id)
-            Using r = cmd.ExecuteReader()
-                While r.Read()
-                    Dim fields As New List(Of String)
-                    For i As Integer = 0 To r.FieldCount - 1
-                        fields.Add(If(r.IsDBNull(i), "null", Convert.ToString(r(i), Globalization.CultureInfo.InvariantCulture)))
-                    Next
-                    rows.Add(String.Join("|", fields))
-                End While
-            End Using
-        End Using
-        Return String.Join(";", rows)
-    End Function
 
     Public Function Count(ByVal table As String, ByVal id As Integer) As Integer
         Return CInt(Ui.Scalar("select count(*) from " & table & " where companyid=1 and ratesheetid=@p0", id))

@@ -47,10 +47,9 @@ Public Class Ui
                     failure = ex
                 End Try
             End Sub)
-        worker.IsBackground = True
         worker.SetApartmentState(ApartmentState.STA)
         worker.Start()
-        If Not worker.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("the screens did not close; messages: " & String.Join(" | ", Messages))
+        If Not worker.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("the screens did not close")
         If failure IsNot Nothing Then Throw New Exception("screen failed; messages: " & String.Join(" | ", Messages), failure)
     End Sub
 
@@ -76,23 +75,16 @@ Public Class Ui
             For i As Integer = 0 To steps.Count - 1
                 If steps(i).Key = f.Name AndAlso Not started.Contains(i) Then
                     started.Add(i)
-                    ' posted, not run here: a step that opens a modal dialog must not hold up the ticks
-                    Dim action As Action(Of Form) = steps(i).Value
-                    Dim target As Form = f
-                    f.BeginInvoke(New MethodInvoker(Sub() RunStep(action, target)))
+                    Try
+                        steps(i).Value.Invoke(f)
+                    Catch ex As Exception
+                        If failure Is Nothing Then failure = ex
+                        f.Close()
+                    End Try
                     Exit For
                 End If
             Next
         Next
-    End Sub
-
-    Private Sub RunStep(ByVal action As Action(Of Form), ByVal f As Form)
-        Try
-            action.Invoke(f)
-        Catch ex As Exception
-            If failure Is Nothing Then failure = ex
-            f.Close()
-        End Try
     End Sub
 
     ''' <summary>Waits (pumping messages) until the condition holds or the time runs out.</summary>
@@ -114,17 +106,6 @@ Public Class Ui
         Next
         Return s
     End Function
-
-    ''' <summary>Enters a value into a grid cell as a user does: activate the cell, edit it, leave it.</summary>
-    Public Shared Sub Type(ByVal grid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal cell As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal text As String)
-        grid.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
-        grid.ActiveCell = cell
-        grid.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.EnterEditMode)
-        cell.SelStart = 0
-        cell.SelLength = cell.Text.Length
-        cell.SelText = text
-        grid.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
-    End Sub
 
     Public Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)
