@@ -99,7 +99,7 @@ Public Class frmviewmail
                     FiesMessageBox.FiesMsgBox.Show("Email sent successfully.", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Error)
                     If emailtype = "Resort" Then
                         objclscommRes.fnUpdateSelectedRecord("update reservationheader set ResortMail= 1  where ReservationID=" & reservationid)
-                    ElseIf emailtype = "To" Then
+                    ElseIf emailtype = "TO" Then
                         objclscommRes.fnUpdateSelectedRecord("update reservationheader set ToMail= 1  where ReservationID=" & reservationid)
                     End If
                 End If
