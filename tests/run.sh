@@ -17,7 +17,7 @@ done
 runner=build/test-runner/xunit.console.exe
 rm -rf build/test-runner; cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472 build/test-runner
 for d in build/bin/*/Debug/Confirm; do [ -d "$d" ] && cp -r "$d" build/test-runner/; done
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "${dlls[@]}" -xml "$out/results.xml" -noshadow -parallel none
+timeout 2400 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "${dlls[@]}" -xml "$out/results.xml" -noshadow -parallel none
 python3 - "$out/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
 try:
