@@ -339,7 +339,8 @@ end//
 -- id (rsheetidnew), with markups. opmode 1 adds incr percent, otherwise incr as an amount
 -- (for adult room rates times the room type's adults when Perpax = 1); Round = 1 rounds to whole
 -- numbers; a rate of 0 or none stays as it is. The ...Splitted forms copy one rate period only.
--- The new header refers to its source sheet through RefNo, as the rates form looks it up.
+-- The new header refers to the resort sheet through RefNo, as the rates form looks it up: the source
+-- itself, or the source's own RefNo when the source is already a tour operator's sheet (duplicate).
 -- ---------------------------------------------------------------------------------------------
 create or replace function markup_rate(pRate decimal(18,4), pMode int, pIncr double, pTimes int, pRound int) returns decimal(18,4) deterministic
 begin
@@ -354,7 +355,7 @@ begin
   insert into ratesheetheader (companyid, ratesheetid, resortid, toid, marketid, ratesheetcode, ratesheetdesc, infantbedrate, tobit,
                                refno, edittobit, togen, sprate, verified, rtype, notes, lastmodified, currencyid, tariffdate, reviseddate)
     select h.companyid, pNew, h.resortid, pTour, h.marketid, h.ratesheetcode, h.ratesheetdesc, h.infantbedrate, 1,
-           pSheet, 0, 1, coalesce(pSpRate, h.sprate), coalesce(pVerified, h.verified), h.rtype, h.notes, now(), h.currencyid, h.tariffdate, h.reviseddate
+           coalesce(h.refno, pSheet), 0, 1, coalesce(pSpRate, h.sprate), coalesce(pVerified, h.verified), h.rtype, h.notes, now(), h.currencyid, h.tariffdate, h.reviseddate
     from ratesheetheader h where h.companyid = pCompany and h.ratesheetid = pSheet;
   insert into ratesheetdetail (companyid, ratesheetid, ratecodeperiodid, startdate, enddate, tourleaderrate, childtransdiscount)
     select d.companyid, pNew, d.ratecodeperiodid, d.startdate, d.enddate, d.tourleaderrate, d.childtransdiscount
@@ -458,8 +459,9 @@ begin
       and c.companyid in (select h.companyid from ratesheetheader h where h.ratesheetid = TORateSheetId);
 end//
 
--- frmMarkup "duplicate": the whole resort sheet copied unchanged to the tour operator under the company's
--- next RateSheetID (the caller takes that id back as the highest one).
+-- frmMarkup "duplicate": the selected tour operator's sheet (frmMaster's selling list) copied unchanged to
+-- another tour operator under the company's next RateSheetID (the caller takes that id back as the
+-- highest one); the copy keeps the resort sheet as its RefNo.
 create or replace procedure spDuplicateTorate(intToid int, intRatesheetid int, intCompanyid int)
 begin
   declare vNew int;

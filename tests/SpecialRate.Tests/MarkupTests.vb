@@ -1,0 +1,156 @@
+Imports Infragistics.Win.UltraWinGrid
+Imports Xunit
+
+''' <summary>
+''' The selling markup as a user gives it: the rate sheet list on Selling Rate, then New (the resort
+''' and its verified buying sheet on the rates form, then frmMarkup) or Duplicate (frmMarkup alone).
+''' Each step works in a posted call, so a modal dialog it opens does not hold up the next steps.
+''' </summary>
+Public Class MarkupTests
+    Private Const Buying As Integer = 9291
+
+    ''' <summary>Transfer, facility, supplement and cancellation rows on the buying sheet, ids 9291.</summary>
+    Private Shared Sub SeedExtras()
+        Ui.Exec("update resort set blockresort=0 where companyid=1 and resortid=@p0", Seed.Resort)
+        Ui.Exec("delete from transfertype where companyid=1 and transfertypeid=9291")
+        Ui.Exec("insert into transfertype(companyid,transfertypeid,transfertypecode,transferdescription,dorder) values(1,9291,'SPD','Speedboat',1)")
+        Ui.Exec("delete from facilities where companyid=1 and fsid=9291")
+        Ui.Exec("insert into facilities(companyid,fsid,fscode,fsdescription) values(1,9291,'SPA','Spa')")
+        Ui.Exec("delete from supplements where companyid=1 and supplementid=9291")
+        Ui.Exec("insert into supplements(companyid,supplementid,supplementcode,supplementdetails) values(1,9291,'GAL','Gala dinner')")
+        Ui.Exec("insert into ratesheettransferdetail(companyid,ratesheetid,ratesheetperiodid,transferid,rate,childrate,infantrate) values(1,@p0,1,9291,60,30,10)", Buying)
+        Ui.Exec("insert into ratesheetfacilitydetail(companyid,ratesheetid,ratecodeperiodid,facilityid,rate) values(1,@p0,1,9291,20)", Buying)
+        Ui.Exec("insert into ratesheetsuppdetail(companyid,ratesheetid,ratesheetperiodid,supplementid,rate,childsupplement) values(1,@p0,1,9291,80,0)", Buying)
+        Ui.Exec("insert into cancellationpolicytype(cancellationid,companyid,ratesheetid,periodid,fromday,today,accommodation,policytype) values(9291,1,@p0,1,0,7,100,1)", Buying)
+    End Sub
+
+    ''' <summary>Removes the selling sheets made from the buying sheet by an earlier run.</summary>
+    Private Shared Sub ClearSelling(ByVal buyingId As Integer)
+        Do
+            Dim id As Object = Ui.Scalar("select min(ratesheetid) from ratesheetheader where companyid=1 and refno=@p0", buyingId)
+            If id Is Nothing OrElse IsDBNull(id) Then Exit Do
+            Seed.Clear(CInt(id))
+        Loop
+    End Sub
+
+    ''' <summary>On frmMarkup: notes the operators offered, ticks toid alone, types the markups, OK.</summary>
+    Private Shared Sub OnMarkup(ByVal ui As Ui, ByVal toid As Integer, ByVal offered As List(Of String), ByVal errors As List(Of Exception), ByVal markups As Action(Of Form))
+        ui.OnForm("frmMarkup", Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    For Each item As ListViewItem In Ui.Find(Of ListView)(f, "lvwTourOp").Items
+                        offered.Add(item.SubItems(1).Text)
+                        item.Checked = (item.SubItems(1).Text = CStr(toid))
+                    Next
+                    markups(f)
+                    Ui.Find(Of Button)(f, "cmdOk").PerformClick()
+                Catch ex As Exception
+                    errors.Add(ex)
+                    f.Close()
+                End Try
+            End Sub)))
+    End Sub
+
+    ''' <summary>Opens the list on Selling Rate, selects sheet id (0: none) and clicks the button.</summary>
+    Private Shared Sub RunList(ByVal ui As Ui, ByVal id As Integer, ByVal button As String)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Assert.True(Ui.WaitFor(Function() hub.MdiChildren.Length > 0), "no list window")
+                   Dim m As Form = hub.MdiChildren(0)
+                   Ui.Find(Of RadioButton)(m, "optTo").Checked = True
+                   Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(m, "ugMasterGrid")
+                   For Each row As UltraGridRow In grid.Rows
+                       row.Selected = (CInt(row.Cells(0).Value) = id)
+                       If row.Selected Then grid.ActiveRow = row
+                   Next
+                   Ui.Find(Of Button)(m, button).PerformClick()
+               End Sub)
+    End Sub
+
+    Private Shared Function Value(ByVal sql As String, ByVal id As Integer) As Decimal
+        Return CDec(Ui.Scalar(sql & " where companyid=1 and ratesheetid=@p0", id))
+    End Function
+
+    <Fact>
+    Public Sub MarkupWritesSellingSheetForTheOperator()
+        Seed.Reference()
+        ClearSelling(Buying)
+        Seed.Sheet(Buying, "TI-MARKUP", True)
+        SeedExtras()
+        Dim errors As New List(Of Exception)
+        Dim offered As New List(Of String)
+        Dim ui As New Ui With {.Answer = "No"}
+        ui.OnForm("frmRates", Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    Ui.Find(Of ComboBox)(f, "cboToResort").SelectedValue = Seed.Resort
+                    Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourOprator")
+                    For Each row As UltraGridRow In grid.Rows
+                        row.Selected = (CInt(row.Cells(0).Value) = Buying)
+                        If row.Selected Then grid.ActiveRow = row
+                    Next
+                    Ui.Find(Of Button)(f, "cmdToOk").PerformClick()
+                Catch ex As Exception
+                    errors.Add(ex)
+                Finally
+                    f.Close()
+                End Try
+            End Sub)))
+        OnMarkup(ui, Seed.TourOp, offered, errors,
+                 Sub(f)
+                     For Each c As Object() In {New Object() {"ugTourRoomRate", 3, "25"}, New Object() {"ugTourRoomRateChild", 2, "10"},
+                                                New Object() {"ugTourTransRate", 2, "5"}, New Object() {"ugTourTransChildRate", 2, "2"},
+                                                New Object() {"ugTourTransChildRate", 3, "1"}, New Object() {"ugTourFacilityRate", 2, "3"},
+                                                New Object() {"ugTourSuppRate", 2, "4"}}
+                         Ui.Find(Of UltraGrid)(f, CStr(c(0))).Rows(0).Cells(CInt(c(1))).Value = c(2)
+                     Next
+                 End Sub)
+        RunList(ui, 0, "cmdnew")
+        Assert.Empty(errors)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.Contains(CStr(Seed.TourOp), offered)
+
+        Assert.Equal(1, CInt(Ui.Scalar("select count(*) from ratesheetheader where companyid=1 and refno=@p0", Buying)))
+        Dim sheet As Object = Ui.Scalar("select ratesheetid from ratesheetheader where companyid=1 and refno=@p0 and toid=@p1 and tobit=1 and sprate=0 and resortid=@p2 and marketid=@p3", Buying, Seed.TourOp, Seed.Resort, Seed.Market)
+        Assert.NotNull(sheet)
+        Dim id As Integer = CInt(sheet)
+        Assert.Equal(New Date(2030, 12, 31), CDate(Ui.Scalar("select enddate from ratesheetdetail where companyid=1 and ratecodeperiodid=1 and ratesheetid=@p0", id)))
+        Assert.Equal(175D, Value("select rate from ratesheetaccodetail", id))
+        Assert.Equal(50D, Value("select childrate from ratesheetaccodetail", id))
+        Assert.Equal(65D, Value("select rate from ratesheettransferdetail", id))
+        Assert.Equal(32D, Value("select childrate from ratesheettransferdetail", id))
+        Assert.Equal(11D, Value("select infantrate from ratesheettransferdetail", id))
+        Assert.Equal(23D, Value("select rate from ratesheetfacilitydetail", id))
+        Assert.Equal(84D, Value("select rate from ratesheetsuppdetail", id))
+        Assert.Equal(100D, Value("select accommodation from cancellationpolicytype", id))
+    End Sub
+
+    ''' <summary>
+    ''' Duplicate on the selling list copies the selected operator's sheet to another operator; the
+    ''' copy still refers to the resort sheet, so the operators that have one are not offered again.
+    ''' </summary>
+    <Fact>
+    Public Sub DuplicateCopiesSellingSheetUnderTheResortSheet()
+        Const ResortSheet As Integer = 9293, Selling As Integer = 9294, Other As Integer = 9292
+        Dim errors As New List(Of Exception)
+        Dim offered As New List(Of String)
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Ui.Exec("delete from touroperator where companyid=1 and toid=@p0", Other)
+        Ui.Exec("insert into touroperator(companyid,toid,toname,tocode) values(1,@p0,'Other Tours','OT')", Other)
+        ClearSelling(ResortSheet)
+        ClearSelling(Selling)
+        Seed.Sheet(ResortSheet, "TI-DUP", True)
+        Seed.Sheet(Selling, "TI-DUP", True, refno:=ResortSheet, toid:=Seed.TourOp)
+        OnMarkup(ui, Other, offered, errors, Sub(f)
+                                             End Sub)
+        RunList(ui, Selling, "cmdDuplicate")
+        Assert.Empty(errors)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.Contains(CStr(Other), offered)
+        Assert.DoesNotContain(CStr(Seed.TourOp), offered)
+        Dim copy As Object = Ui.Scalar("select ratesheetid from ratesheetheader where companyid=1 and refno=@p0 and toid=@p1 and tobit=1", ResortSheet, Other)
+        Assert.NotNull(copy)
+        Assert.Equal(150D, Value("select rate from ratesheetaccodetail", CInt(copy)))
+    End Sub
+End Class
