@@ -3,9 +3,10 @@ Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
-''' Database and screen helpers for the client service and booking view tests (also compiled into
-''' ViewClientHandling.Tests and viewReservation.Tests). The database is reached through the SQL Server
-''' stand-in that tests/run.sh starts; rows go in with parameters and come out again after each test.
+''' Database and screen helpers for the client service, booking view and report tests (also compiled
+''' into ViewClientHandling.Tests, viewReservation.Tests and ResReports.Tests). The database is reached
+''' through the SQL Server stand-in that tests/run.sh starts; rows go in with parameters and come out
+''' again after each test.
 ''' </summary>
 Friend Module Ui
 

@@ -19,6 +19,24 @@ Public Class EvraRixTests
         Exec("delete from userrightsdetails where userid = @p0", Id)
     End Sub
 
+    Private Shared Function Launcher(ByVal user As Integer) As EvraRix.clsUpdateRate
+        Dim c As New EvraRix.clsUpdateRate
+        c.server = Setting("conres", "server")
+        c.resdatabase = Setting("conres", "database")
+        c.accdatabase = "accounts"
+        c.resuserid = Setting("conres", "user")
+        c.accuserid = c.resuserid
+        c.respassword = Setting("conres", "pwd")
+        c.accpassword = c.respassword
+        c.dtmProductDate = New Date(2024, 1, 31)
+        c.intCompanyID = 1
+        c.intUserID = user
+        c.strMsgCaption = "Rates test"
+        c.strProjectKey = "CALDANIX/VB/PROJ/002"
+        c.intInterfaceId = 1505
+        Return c
+    End Function
+
     <Fact>
     Public Sub BookingWithoutRatesIsListedAndNeedsARateSheet()
         Cleanup()
@@ -31,20 +49,7 @@ Public Class EvraRixTests
         Exec("insert into reservationaccomodationrates (reservationid, companyid, adultrate, fromdate, todate) values (@p0, 1, 0, '2024-02-10', '2024-02-17')", Id)
         Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1505, 'NEDP')", Id)
         Try
-            Dim c As New EvraRix.clsUpdateRate
-            c.server = Setting("conres", "server")
-            c.resdatabase = Setting("conres", "database")
-            c.accdatabase = "accounts"
-            c.resuserid = Setting("conres", "user")
-            c.accuserid = c.resuserid
-            c.respassword = Setting("conres", "pwd")
-            c.accpassword = c.respassword
-            c.dtmProductDate = New Date(2024, 1, 31)
-            c.intCompanyID = 1
-            c.intUserID = Id
-            c.strMsgCaption = "Rates test"
-            c.strProjectKey = "CALDANIX/VB/PROJ/002"
-            c.intInterfaceId = 1505
+            Dim c As EvraRix.clsUpdateRate = Launcher(Id)
             Dim hub As Form = Nothing
             Dim list As Form = Nothing
             Run(Sub()
@@ -121,34 +126,11 @@ Public Class EvraRixTests
         Exec("insert into reservationaccomodationrates (reservationid, companyid, adultrate, fromdate, todate) values (@p0, 1, 0, '2024-02-10', '2024-02-17')", B)
         Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1505, 'NEDP')", B)
         Try
-            Dim c As New EvraRix.clsUpdateRate
-            c.server = Setting("conres", "server")
-            c.resdatabase = Setting("conres", "database")
-            c.accdatabase = "accounts"
-            c.resuserid = Setting("conres", "user")
-            c.accuserid = c.resuserid
-            c.respassword = Setting("conres", "pwd")
-            c.accpassword = c.respassword
-            c.dtmProductDate = New Date(2024, 1, 31)
-            c.intCompanyID = 1
-            c.intUserID = B
-            c.strMsgCaption = "Rates test"
-            c.strProjectKey = "CALDANIX/VB/PROJ/002"
-            c.intInterfaceId = 1505
+            Dim c As EvraRix.clsUpdateRate = Launcher(B)
             Dim hub As Form = Nothing
             Dim list As Form = Nothing
             Dim view As Form = Nothing
-            Dim listed As Func(Of Boolean) = Function()
-                                                 Dim grid As Object = Ctl(list, "Ugreservationdetails")
-                                                 For i As Integer = 0 To grid.Rows.Count - 1
-                                                     If CInt(grid.Rows(i).Cells(0).Value) = B Then
-                                                         grid.Rows(i).Activated = True
-                                                         grid.Rows(i).Selected = True
-                                                         Return True
-                                                     End If
-                                                 Next
-                                                 Return False
-                                             End Function
+            Dim listed As Func(Of Boolean) = Function() PickRow(Ctl(list, "Ugreservationdetails"), 0, B)
             Run(Sub()
                     hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
                     hub.Show()

@@ -70,17 +70,7 @@ Public Class FlightScheduleTests
             Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1506, 'NED')", InUse)
             Dim hub As Form = Nothing
             Dim master As Form = Nothing
-            Dim pick = Function(id As Integer) As Boolean
-                           Dim grid As Object = Ctl(master, "ugMasterGrid")
-                           For i As Integer = 0 To grid.Rows.Count - 1
-                               If CInt(grid.Rows(i).Cells(0).Value) = id Then
-                                   grid.Rows(i).Activated = True
-                                   grid.Rows(i).Selected = True
-                                   Return True
-                               End If
-                           Next
-                           Return False
-                       End Function
+            Dim pick = Function(id As Integer) PickRow(Ctl(master, "ugMasterGrid"), 0, id)
             Run(Sub()
                     hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
                     hub.Show()

@@ -9,18 +9,24 @@ Imports Main
 <Collection("Main")>
 Public Class CompanyEntryTests
 
-    Private Shared Sub SignInAsAdmin()
-        Dim password As String = CStr(Scalar("conacc", "select userpwd from users where userid = 1 and companyid = 1"))
-        OnUi(Sub()
-                 mdlReservation.strMsgCaption = CStr(Scalar("conres", "select Version from Build where BuildId = (select MAX(BuildId) from Build)"))
-                 mdlReservation.ConnectionForAccounts()
-                 mdlReservation.ConnectionForReservation()
-                 mdlReservation.intCompanyid = 1
-                 mdlReservation.intUserid = 1
-                 mdlReservation.strUserName = "admin"
-                 mdlReservation.strUserPassword = password
-                 mdlReservation.gprossdate = Date.Today
-             End Sub)
+    ''' <summary>Fills the company entry (the company's name and code, market, country, currency, financial year) and saves.</summary>
+    Friend Shared Sub FillAndSave(ByVal w As Form, ByVal name As String, ByVal code As String)
+        Dim entry = TryCast(w, frmCompanyEntry)
+        If entry Is Nothing Then Return
+        entry.txtComName.Text = name
+        entry.txtCompanycode.Text = code
+        entry.chkReservation.Checked = True
+        entry.txtMarketMasterCode.Text = "EU"
+        entry.txtMarketMasterDescription.Text = "Europe"
+        entry.txtCountryCode.Text = "GB"
+        entry.txtCountryName.Text = "United Kingdom"
+        entry.txtNationality.Text = "British"
+        entry.txtCurrencySymbol.Text = "GBP"
+        entry.txtCurrencyName.Text = "Pound"
+        entry.cboStartMonth.SelectedIndex = 3
+        entry.cboStartYear.SelectedIndex = 3
+        entry.txtfinyearperiod.Text = "12"
+        entry.cmdOk.PerformClick()
     End Sub
 
     <Fact>
@@ -30,24 +36,7 @@ Public Class CompanyEntryTests
         Dim outcome = Run(Function() mdlReservation.objfrmcompany,
                           Sub(f) CType(f, frmcompany1).cmdNew.PerformClick(),
                           Function(text) "OK",
-                          Sub(w)
-                              Dim entry = TryCast(w, frmCompanyEntry)
-                              If entry Is Nothing Then Return
-                              entry.txtComName.Text = name
-                              entry.txtCompanycode.Text = "TC"
-                              entry.chkReservation.Checked = True
-                              entry.txtMarketMasterCode.Text = "EU"
-                              entry.txtMarketMasterDescription.Text = "Europe"
-                              entry.txtCountryCode.Text = "GB"
-                              entry.txtCountryName.Text = "United Kingdom"
-                              entry.txtNationality.Text = "British"
-                              entry.txtCurrencySymbol.Text = "GBP"
-                              entry.txtCurrencyName.Text = "Pound"
-                              entry.cboStartMonth.SelectedIndex = 3
-                              entry.cboStartYear.SelectedIndex = 3
-                              entry.txtfinyearperiod.Text = "12"
-                              entry.cmdOk.PerformClick()
-                          End Sub)
+                          Sub(w) FillAndSave(w, name, "TC"))
         Assert.Contains(outcome.Windows, Function(w) w.StartsWith("frmCompanyEntry:New:"))
         Dim id As Object = Scalar("conacc", "select companyid from companymaster where name = @p0", name)
         Assert.NotNull(id)
@@ -91,24 +80,7 @@ Public Class FirstRunTests
             For Each s In saved : Exec(s.Key, "delete from " & s.Value.TableName) : Next
             Dim name As String = "First Company " & DateTime.Now.ToString("HHmmss")
             Dim outcome = Run(Function() New frmLogin(), Sub(f) Return, Function(text) "OK",
-                              Sub(w)
-                                  Dim entry = TryCast(w, frmCompanyEntry)
-                                  If entry Is Nothing Then Return
-                                  entry.txtComName.Text = name
-                                  entry.txtCompanycode.Text = "FC"
-                                  entry.chkReservation.Checked = True
-                                  entry.txtMarketMasterCode.Text = "EU"
-                                  entry.txtMarketMasterDescription.Text = "Europe"
-                                  entry.txtCountryCode.Text = "GB"
-                                  entry.txtCountryName.Text = "United Kingdom"
-                                  entry.txtNationality.Text = "British"
-                                  entry.txtCurrencySymbol.Text = "GBP"
-                                  entry.txtCurrencyName.Text = "Pound"
-                                  entry.cboStartMonth.SelectedIndex = 3
-                                  entry.cboStartYear.SelectedIndex = 3
-                                  entry.txtfinyearperiod.Text = "12"
-                                  entry.cmdOk.PerformClick()
-                              End Sub)
+                              Sub(w) CompanyEntryTests.FillAndSave(w, name, "FC"))
             Assert.Contains(outcome.Windows, Function(w) w.StartsWith("frmCompanyEntry:New:"))
             Assert.Equal(1, CInt(Scalar("conacc", "select companyid from companymaster where name = @p0", name)))
             Assert.Equal(name, CStr(Scalar("conres", "select companyname from company where companyid = 1")))

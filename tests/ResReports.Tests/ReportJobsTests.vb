@@ -71,7 +71,7 @@ Public Class ReportJobsTests
                       Next
                   End If
                   CType(Find(frm, "dtpTo"), DateTimePicker).Value = ProcessDate.AddDays(2)
-                  ReportScreenTests.Click(Find(frm, "btnOK"))
+                  Click(Find(frm, "btnOK"))
                   Pump()
                   cells = TakeSheet(rows, cols)
                   frm.Close()
@@ -119,7 +119,7 @@ Public Class ReportJobsTests
         For Each it As ListViewItem In CType(Find(frm, "lstOperators"), ListView).Items
             If it.SubItems(1).Text = CStr(Id) Then it.Checked = True
         Next
-        ReportScreenTests.Click(Find(frm, "btnOK"))
+        Click(Find(frm, "btnOK"))
         Pump()
     End Sub
 

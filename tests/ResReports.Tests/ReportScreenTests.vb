@@ -18,10 +18,6 @@ Public Class ReportScreenTests
         GetType(Microsoft.VisualBasic.ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(app, New ReadOnlyCollection(Of String)(New String() {arg}), Nothing)
     End Sub
 
-    Friend Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
     Friend Shared Function FindLink(ByVal parent As Control, ByVal text As String) As LinkLabel
         For Each c As Control In parent.Controls
             If TypeOf c Is LinkLabel AndAlso c.Text = text Then Return CType(c, LinkLabel)
@@ -118,8 +114,8 @@ Public Class ReportScreenTests
                           .dtmProductDate = ProcessDate}
                       chart.Show()
                   End Sub,
-                  Function(frm As Form) As Boolean
-                      If frm.Name <> "frmChart" Then Return False
+                  Sub(frm As Form)
+                      If frm.Name <> "frmChart" Then Return
                       CType(Find(frm, "dtpFromDate"), DateTimePicker).Value = ProcessDate
                       CType(Find(frm, "dtpToDate"), DateTimePicker).Value = ProcessDate.AddDays(1)
                       CType(Find(frm, "cboResort"), ComboBox).SelectedValue = Id
@@ -131,8 +127,7 @@ Public Class ReportScreenTests
                       resort = g1.DataSource
                       tour = g2.DataSource
                       frm.Close()
-                      Return True
-                  End Function, 60)
+                  End Sub, 60)
             Assert.NotNull(resort)
             Assert.NotNull(tour)
             Assert.Equal(New String() {"Date", CategoryCode, "Total Pax", "Alloted", "Occupancy", "InsideAvailable", "OutSideAvailable", "Occupied %"},

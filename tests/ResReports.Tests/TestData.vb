@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Threading
 
 ''' <summary>
 ''' One booked room for the report and chart tests: resort, room category (3 rooms), tour operator,
@@ -9,37 +8,11 @@ Imports System.Threading
 ''' </summary>
 Friend Module TestData
 
-    Public Const CompanyId As Integer = 1
     Public Const Id As Integer = 9731
     Public Const ResortName As String = "Test Lagoon Resort"
     Public Const CategoryCode As String = "TDLX"
     Public Const ReservationNo As String = "R9731"
-    Public ReadOnly ProcessDate As Date = New Date(2026, 12, 14)
     Public Const LaunchArgument As String = "1:1:2026/12/14:CALDANIX/VB/PROJ/002"
-
-    ''' <summary>The stand-in's address: 127.0.0.1, or 127.0.0.1,TDS_PORT when another port is set.</summary>
-    Public ReadOnly Property Server As String
-        Get
-            Dim port As String = Environment.GetEnvironmentVariable("TDS_PORT")
-            If String.IsNullOrEmpty(port) OrElse port = "1433" Then Return "127.0.0.1"
-            Return "127.0.0.1," & port
-        End Get
-    End Property
-
-    Public Function Connect() As SqlConnection
-        Dim con As New SqlConnection("Data Source=" & Server & ";Initial Catalog=reservation;User ID=sa;Password=sa")
-        con.Open()
-        Return con
-    End Function
-
-    Public Function Scalar(ByVal sql As String, ParamArray values() As Object) As Object
-        Using con As SqlConnection = Connect(), cmd As New SqlCommand(sql, con)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     Private Sub Exec(ByVal con As SqlConnection, ByVal sql As String, ParamArray values() As Object)
         Using cmd As New SqlCommand(sql, con)
@@ -92,79 +65,4 @@ Friend Module TestData
             Exec(con, "insert into reservationpaxdetails (companyid, reservationid, paxid, resaccid, paxname) values (@p0, @p1, 1, 1, @p2)", CompanyId, Id, "Test Guest")
         End Using
     End Sub
-
-    ''' <summary>
-    ''' Runs the body on an STA thread with a message loop; while it runs, a timer hands every open form
-    ''' to the watcher (which may press its buttons) and closes any message box that appears, noting its text.
-    ''' </summary>
-    Public Function RunUi(ByVal body As Action, ByVal watch As Func(Of Form, Boolean), ByVal seconds As Integer) As List(Of String)
-        Dim boxes As New List(Of String)
-        Dim failure As Exception = Nothing
-        Dim worker As New Thread(
-            Sub()
-                Try
-                    Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
-                    Dim busy As Boolean = False
-                    AddHandler timer.Tick,
-                        Sub()
-                            If busy Then Exit Sub
-                            busy = True
-                            Try
-                                For Each frm As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-                                    If Not frm.Visible Then Continue For
-                                    If frm.GetType().Assembly.GetName().Name.EndsWith("MessageBox") Then
-                                        boxes.Add(frm.Text & ": " & AllText(frm))
-                                        frm.Close()
-                                    ElseIf watch IsNot Nothing AndAlso watch(frm) Then
-                                        timer.Stop()
-                                    End If
-                                Next
-                            Catch ex As Exception
-                                failure = ex
-                                timer.Stop()
-                                For Each frm As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-                                    frm.Close()
-                                Next
-                            Finally
-                                busy = False
-                            End Try
-                        End Sub
-                    timer.Start()
-                    body()
-                    timer.Dispose()
-                Catch ex As Exception
-                    If failure Is Nothing Then failure = ex
-                End Try
-            End Sub)
-        worker.SetApartmentState(ApartmentState.STA)
-        worker.Start()
-        If Not worker.Join(TimeSpan.FromSeconds(seconds)) Then Throw New TimeoutException("the screen did not finish; message boxes: " & String.Join(" | ", boxes))
-        If failure IsNot Nothing Then Throw New Exception("failed; message boxes: " & String.Join(" | ", boxes), failure)
-        Return boxes
-    End Function
-
-    Public Function AllText(ByVal c As Control) As String
-        Dim s As String = ""
-        For Each x As Control In c.Controls
-            If TypeOf x Is Label OrElse TypeOf x Is TextBox Then s &= x.Text & " "
-            s &= AllText(x)
-        Next
-        Return s
-    End Function
-
-    Public Function Find(ByVal parent As Control, ByVal name As String) As Control
-        Dim found As Control() = parent.Controls.Find(name, True)
-        If found.Length = 0 Then Throw New InvalidOperationException(name & " not found on " & parent.Name)
-        Return found(0)
-    End Function
-
-    ''' <summary>Pumps the message loop for a moment so that shown forms load and lay out.</summary>
-    Public Sub Pump(Optional ByVal ms As Integer = 300)
-        Dim until As Date = Date.Now.AddMilliseconds(ms)
-        While Date.Now < until
-            Application.DoEvents()
-            Thread.Sleep(10)
-        End While
-    End Sub
-
 End Module

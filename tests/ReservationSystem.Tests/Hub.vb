@@ -18,6 +18,7 @@ Public Module Hub
         Dim cmd As PropertyInfo = GetType(Microsoft.VisualBasic.ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance)
         cmd.SetValue(app, New System.Collections.ObjectModel.ReadOnlyCollection(Of String)(New String() {Argument}))
         MainForm = ReservationSystem.My.MyProject.Forms.frmmain
+        KeepOpen = MainForm
         MainForm.Show()
     End Sub
 

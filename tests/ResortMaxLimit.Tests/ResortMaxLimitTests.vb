@@ -38,17 +38,7 @@ Public Class ResortMaxLimitTests
             c.intUserID = 1
             c.strProjectKey = "CALDANIX/VB/PROJ/002"
             Dim master As Form = Nothing
-            Dim pick = Function() As Boolean
-                           Dim grid As Object = Ctl(master, "ugMasterGrid")
-                           For i As Integer = 0 To grid.Rows.Count - 1
-                               If CInt(grid.Rows(i).Cells(5).Value) = Id Then
-                                   grid.Rows(i).Activated = True
-                                   grid.Rows(i).Selected = True
-                                   Return True
-                               End If
-                           Next
-                           Return False
-                       End Function
+            Dim pick = Function() PickRow(Ctl(master, "ugMasterGrid"), 5, Id)
             Run(Sub() c.show(),
                 Function()
                     ' show() first raises a plain message box of its own.

@@ -7,7 +7,8 @@ Imports System.Reflection
 ''' Drives the parts' windows the way a user does. Every window runs on one long-lived STA thread
 ''' (the parts keep forms in module variables and reuse them); a timer on that thread runs the
 ''' test's steps one after another while the launcher's dialogs are open, answers message boxes
-''' and notes their texts.
+''' and notes their texts. Also compiled into the ReservationSystem, ElriTec, SolviVik,
+''' FlightSchedule, EvraRix and ResortMaxLimit tests.
 ''' </summary>
 Public Module Ui
     Private host As Control
@@ -49,6 +50,7 @@ Public Module Ui
                                                                    Try
                                                                        If threadFailure IsNot Nothing Then Throw New Exception("unhandled on the window thread", threadFailure)
                                                                        Dim errForm As Form = VisibleForm("frmException")
+                                                                       If errForm Is Nothing Then errForm = EventLogBox()
                                                                        If errForm IsNot Nothing Then
                                                                            Throw New Exception("error window: " & Texts(errForm))
                                                                        End If
@@ -83,12 +85,15 @@ Public Module Ui
     Private Function OpenWindows() As String
         Dim s As New List(Of String)
         For Each f As Form In Application.OpenForms
-            If f.Visible Then s.Add(f.Name & " [" & Texts(f) & "]")
+            If f.Visible Then s.Add(f.Name & " [" & If(f.GetType().Name = "MessageBoxForm", BoxText(f), Texts(f)) & "]")
         Next
         Return String.Join(", ", s)
     End Function
 
-    ''' <summary>Closes every open window but the host, dialogs first.</summary>
+    ''' <summary>A window that stays open for all tests (CloseAll leaves it).</summary>
+    Public KeepOpen As Form
+
+    ''' <summary>Closes every open window but the host and KeepOpen, dialogs first.</summary>
     Public Sub CloseAll()
         Dim forms As New List(Of Form)
         For Each f As Form In Application.OpenForms
@@ -96,6 +101,7 @@ Public Module Ui
         Next
         forms.Reverse()
         For Each f As Form In forms
+            If f Is KeepOpen Then Continue For
             Try
                 If f.Visible Then f.Close()
             Catch
@@ -110,6 +116,14 @@ Public Module Ui
             If f.Visible AndAlso (String.Equals(f.Name, name, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(f.GetType().Name, name, StringComparison.OrdinalIgnoreCase)) Then found = f
         Next
         Return found
+    End Function
+
+    ''' <summary>The message box that the parts' logger shows before its error window.</summary>
+    Private Function EventLogBox() As Form
+        For Each f As Form In Application.OpenForms
+            If f.Visible AndAlso f.Text.StartsWith("FI-ESEvent Log") Then Return f
+        Next
+        Return Nothing
     End Function
 
     Public Function Ctl(ByVal f As Form, ByVal name As String) As Control
@@ -139,6 +153,12 @@ Public Module Ui
         Return True
     End Function
 
+    ''' <summary>Runs the action once the current step has returned (a dialog it opens runs its own loop).</summary>
+    Public Function Later(ByVal action As Action) As Boolean
+        host.BeginInvoke(action)
+        Return True
+    End Function
+
     ''' <summary>
     ''' Raises a control's event through its On... method (OnClick, OnSelectionChangeCommitted, ...)
     ''' once the current step has returned, as the user's action does.
@@ -160,6 +180,56 @@ Public Module Ui
         Dim argsType As Type = grid.GetType().Assembly.GetType("Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs")
         host.BeginInvoke(New Action(Sub() CType(fld.GetValue(grid), [Delegate]).DynamicInvoke(grid, Activator.CreateInstance(argsType, row))))
         Return True
+    End Function
+
+    ''' <summary>A key typed into a control: KeyDown, then KeyPress, as the keyboard raises them.</summary>
+    Public Function Press(ByVal c As Control, ByVal key As Keys) As Boolean
+        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        host.BeginInvoke(New Action(Sub()
+                                        GetType(Control).GetMethod("OnKeyDown", flags).Invoke(c, New Object() {New KeyEventArgs(key)})
+                                        GetType(Control).GetMethod("OnKeyPress", flags).Invoke(c, New Object() {New KeyPressEventArgs(ChrW(key))})
+                                    End Sub))
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Presses a button (by its text) of an open plain message box (MsgBox / MessageBox) and notes
+    ''' its text. False while none is open.
+    ''' </summary>
+    Public Function AnswerBox(ByVal button As String) As Boolean
+        For Each f As Form In Application.OpenForms
+            If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(BoxText(f))
+                Dim fb As FieldInfo = f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Dim all As IEnumerable = If(fb IsNot Nothing, CType(fb.GetValue(f), IEnumerable), f.Controls)
+                For Each b As Control In all
+                    If TypeOf b Is Button AndAlso b.Text.Replace("&", "") = button Then
+                        Click(b)
+                        Return True
+                    End If
+                Next
+                Throw New Exception("no button " & button & " on message box: " & BoxText(f))
+            End If
+        Next
+        Return False
+    End Function
+
+    Private Function BoxText(ByVal f As Form) As String
+        Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If fi IsNot Nothing Then Return CStr(fi.GetValue(f))
+        Return f.Text
+    End Function
+
+    ''' <summary>Activates and selects the first grid row whose cell in the column holds the id; False when none does.</summary>
+    Public Function PickRow(ByVal grid As Object, ByVal column As Integer, ByVal id As Integer) As Boolean
+        For i As Integer = 0 To grid.Rows.Count - 1
+            If CInt(grid.Rows(i).Cells(column).Value) = id Then
+                grid.Rows(i).Activated = True
+                grid.Rows(i).Selected = True
+                Return True
+            End If
+        Next
+        Return False
     End Function
 
     Public Function Texts(ByVal c As Control) As String
@@ -188,23 +258,33 @@ Public Module Ui
         Return con
     End Function
 
+    Private Function Command(ByVal con As SqlConnection, ByVal sql As String, ByVal values() As Object) As SqlCommand
+        Dim cmd As New SqlCommand(sql, con)
+        For i As Integer = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+        Next
+        Return cmd
+    End Function
+
     Public Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
         Using con As SqlConnection = Open()
-            Dim cmd As New SqlCommand(sql, con)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-            Next
-            cmd.ExecuteNonQuery()
+            Command(con, sql, values).ExecuteNonQuery()
         End Using
     End Sub
 
+    Public Function Table(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Using con As SqlConnection = Open()
+            Dim dt As New DataTable
+            Using rd As SqlDataReader = Command(con, sql, values).ExecuteReader()
+                dt.Load(rd)
+            End Using
+            Return dt
+        End Using
+    End Function
+
     Public Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
         Using con As SqlConnection = Open()
-            Dim cmd As New SqlCommand(sql, con)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-            Next
-            Return cmd.ExecuteScalar()
+            Return Command(con, sql, values).ExecuteScalar()
         End Using
     End Function
 
@@ -214,11 +294,7 @@ Public Module Ui
     ''' </summary>
     Public Function RowText(ByVal sql As String, ByVal ParamArray values() As Object) As String
         Using con As SqlConnection = Open()
-            Dim cmd As New SqlCommand(sql, con)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-            Next
-            Using rd As SqlDataReader = cmd.ExecuteReader()
+            Using rd As SqlDataReader = Command(con, sql, values).ExecuteReader()
                 If Not rd.Read() Then Return Nothing
                 Dim parts As New List(Of String)
                 For i As Integer = 0 To rd.FieldCount - 1
