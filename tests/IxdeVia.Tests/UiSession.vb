@@ -14,6 +14,9 @@ Public Class UiSession
     Private ReadOnly answers As New Queue(Of String)
     Private ReadOnly ready As New ManualResetEventSlim(False)
     Private uiFailure As Exception
+    Private closing As Boolean
+    Private closeTicks As Integer
+    Private finished As Boolean
 
     ''' <summary>The next message box is answered with this button (OK, Yes, No, Cancel).</summary>
     Public Sub Answer(ByVal ParamArray buttons() As String)
@@ -24,44 +27,106 @@ Public Class UiSession
         End SyncLock
     End Sub
 
-    Public Shared Sub Run(ByVal start As Action(Of Form), ByVal script As Action(Of UiSession), Optional ByVal timeoutSeconds As Integer = 120)
+    ''' <summary>
+    ''' Opens the hub window on a new STA thread, calls start in it and runs script from the test
+    ''' thread. Afterwards every window the thread opened is closed and disposed and the thread is
+    ''' joined, so nothing of this session is left when the next test starts.
+    ''' </summary>
+    Public Shared Sub Run(ByVal start As Action(Of Form), ByVal script As Action(Of UiSession))
         Dim s As New UiSession
         Dim ui As New Thread(Sub() s.UiThread(start))
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        If Not s.ready.Wait(TimeSpan.FromSeconds(30)) Then Throw New TimeoutException("the window did not open")
         Dim scriptFailure As Exception = Nothing
         Try
-            script(s)
+            If Not s.ready.Wait(TimeSpan.FromSeconds(30)) Then Throw New TimeoutException("the window did not open")
+            If s.uiFailure Is Nothing Then script(s)
         Catch ex As Exception
             scriptFailure = ex
-        Finally
-            s.CloseAll()
-            ui.Join(TimeSpan.FromSeconds(timeoutSeconds))
         End Try
+        s.closing = True
+        If Not ui.Join(TimeSpan.FromSeconds(60)) Then
+            Dim open As String = String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.GetType().Name))
+            ui.Abort()
+            ui.Join(TimeSpan.FromSeconds(10))
+            Throw New TimeoutException("the window thread did not end; open: " & open & " | messages shown: " & String.Join(" / ", s.Messages), scriptFailure)
+        End If
+        If s.uiFailure IsNot Nothing Then Throw New Exception("the screen failed | messages shown: " & String.Join(" / ", s.Messages), s.uiFailure)
         If scriptFailure IsNot Nothing Then
             Throw New Exception(scriptFailure.Message & " | messages shown: " & String.Join(" / ", s.Messages), scriptFailure)
         End If
-        If s.uiFailure IsNot Nothing Then Throw New Exception("the screen failed", s.uiFailure)
     End Sub
 
+    ''' <summary>
+    ''' The screen's thread: the hub window and a message loop that runs until the closing is done
+    ''' (its own loop, so its end does not hang on a quit message that the windowing layer may lose).
+    ''' </summary>
     Private Sub UiThread(ByVal start As Action(Of Form))
+        Dim onError As ThreadExceptionEventHandler = Sub(sender, e)
+                                                         If uiFailure Is Nothing Then uiFailure = e.Exception
+                                                         closing = True
+                                                     End Sub
+        AddHandler Application.ThreadException, onError
+        Dim watcher As New System.Windows.Forms.Timer With {.Interval = 100}
         Try
             Mdi = New Form With {.IsMdiContainer = True, .Text = "Hub", .Size = New Size(1270, 990), .StartPosition = FormStartPosition.Manual, .Location = New Point(0, 0)}
-            Dim watcher As New System.Windows.Forms.Timer With {.Interval = 100}
-            AddHandler watcher.Tick, Sub() AnswerBoxes()
+            AddHandler watcher.Tick, Sub()
+                                         AnswerBoxes()
+                                         If closing Then CloseStep()
+                                     End Sub
             AddHandler Mdi.Shown, Sub()
                                       watcher.Start()
                                       ready.Set()
                                       Mdi.BeginInvoke(Sub() start(Mdi))
                                   End Sub
-            Application.Run(Mdi)
-            watcher.Stop()
+            Mdi.Show()
+            Do Until finished
+                Application.DoEvents()
+                Thread.Sleep(10)
+            Loop
         Catch ex As Exception
-            uiFailure = ex
+            If uiFailure Is Nothing Then uiFailure = ex
+        Finally
+            watcher.Dispose()
+            For Each f As Form In ThreadForms()
+                f.Dispose()
+            Next
+            If Mdi IsNot Nothing Then Mdi.Dispose()
+            RemoveHandler Application.ThreadException, onError
             ready.Set()
         End Try
+    End Sub
+
+    ''' <summary>The windows of this session's thread that are not yet disposed.</summary>
+    Private Function ThreadForms() As List(Of Form)
+        Return Application.OpenForms.Cast(Of Form)().Where(Function(f) Not f.IsDisposed AndAlso (f Is Mdi OrElse Not f.InvokeRequired)).ToList()
+    End Function
+
+    ''' <summary>
+    ''' One step of the closing, on each watcher tick once the script is over: the top dialog is
+    ''' closed first (it runs its own loop), then the other windows and the hub, which ends the
+    ''' thread's loop. A window that will not close is disposed.
+    ''' </summary>
+    Private Sub CloseStep()
+        closeTicks += 1
+        If closeTicks = 1 Then
+            SyncLock answers
+                answers.Clear()
+            End SyncLock
+        End If
+        Dim open As List(Of Form) = ThreadForms().Where(Function(f) f IsNot Mdi).ToList()
+        Dim dialogs As List(Of Form) = open.Where(Function(f) f.Modal AndAlso f.Visible).ToList()
+        If dialogs.Count > 0 Then
+            Dim top As Form = dialogs.Last()
+            If closeTicks > 30 Then top.Dispose() Else top.Close()
+            Return
+        End If
+        For Each f As Form In open
+            If closeTicks > 30 Then f.Dispose() Else f.Close()
+        Next
+        If Not Mdi.IsDisposed Then Mdi.Close()
+        finished = (open.Count = 0 AndAlso Mdi.IsDisposed) OrElse closeTicks > 40
     End Sub
 
     ''' <summary>Finds open message boxes (the vendor's frmCYMessage or a plain MsgBox) and answers them.</summary>
@@ -114,12 +179,18 @@ Public Class UiSession
 
     ''' <summary>Runs f on the screen's thread and returns its result.</summary>
     Public Function OnUi(Of T)(ByVal f As Func(Of T)) As T
-        Return CType(Mdi.Invoke(f), T)
+        Return CType(Await(Mdi.BeginInvoke(f)), T)
     End Function
 
     Public Sub OnUi(ByVal a As Action)
-        Mdi.Invoke(a)
+        Await(Mdi.BeginInvoke(a))
     End Sub
+
+    ''' <summary>Waits for a call on the screen's thread; a thread that takes no call fails the step instead of hanging the run.</summary>
+    Private Function Await(ByVal pending As IAsyncResult) As Object
+        If Not pending.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(60)) Then Throw New TimeoutException("the screen did not answer")
+        Return Mdi.EndInvoke(pending)
+    End Function
 
     ''' <summary>Starts a on the screen's thread without waiting (for steps that open a dialog).</summary>
     Public Sub Post(ByVal a As Action)
@@ -140,14 +211,14 @@ Public Class UiSession
     Public Function WaitForm(ByVal className As String, Optional ByVal seconds As Integer = 30) As Form
         Dim found As Form = Nothing
         WaitUntil(className & " to open", Function()
-                                                 found = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = className AndAlso f.Visible AndAlso Not f.IsDisposed)
+                                                 found = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = className AndAlso f.Visible AndAlso Not f.IsDisposed AndAlso Not f.InvokeRequired)
                                                  Return found IsNot Nothing
                                              End Function, seconds)
         Return found
     End Function
 
     Public Function IsOpen(ByVal className As String) As Boolean
-        Return OnUi(Function() Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = className AndAlso f.Visible AndAlso Not f.IsDisposed))
+        Return OnUi(Function() Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = className AndAlso f.Visible AndAlso Not f.IsDisposed AndAlso Not f.InvokeRequired))
     End Function
 
     ''' <summary>A control or component of the form by its field name (the designer's WithEvents name).</summary>
@@ -210,32 +281,5 @@ Public Class UiSession
     Public Function OpenForms() As String
         Return OnUi(Function() String.Join(", ", Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).Select(Function(f) f.GetType().Name)))
     End Function
-
-    ''' <summary>Closes every dialog and then the hub window, ending the screen's thread.</summary>
-    Private Sub CloseAll()
-        If Mdi Is Nothing OrElse Mdi.IsDisposed Then Return
-        For attempt As Integer = 1 To 20
-            Try
-                Dim left As Integer = OnUi(Function()
-                                               Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot Mdi AndAlso f.Modal).ToList()
-                                               If open.Count > 0 Then open.Last().Close()
-                                               Return open.Count
-                                           End Function)
-                If left = 0 Then Exit For
-            Catch
-                Exit For
-            End Try
-            Thread.Sleep(200)
-        Next
-        Try
-            Post(Sub()
-                     For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Mdi).ToList()
-                         f.Close()
-                     Next
-                     Mdi.Close()
-                 End Sub)
-        Catch
-        End Try
-    End Sub
 
 End Class
