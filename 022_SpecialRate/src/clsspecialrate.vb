@@ -191,6 +191,7 @@ Public Class clsSpecialRate
         GintInterfaceid = intinterfaceID
         GintMode = intmode
         Strmode = strType
+        strClick = "edit"
         ' The edit flag is on and the duplicate flag is off before the rates form is constructed.
         intEditFlag = 1
         intDuplicateFlag = 0

@@ -405,14 +405,14 @@ Partial Friend Class frmRates
             If intSpRate = 0 Then
                 If Strmode = "new period" Or Strmode = "duplicate" Then
                     strFunctionRights = objclsComnRes.fnReturnField("Select FunctionRights from userrightsdetails where companyid = " & GintCompanyID & " and userid = " & GintUserID & " and interfaceid =" & GintInterfaceid)
-                    If InStr(1, strRights, "V") Then
+                    If InStr(1, strFunctionRights, "V") Then
                     Else
                         chkVerified.Enabled = False
                     End If
                 End If
                 If Strmode = "edit" Then
                     strFunctionRights = objclsComnRes.fnReturnField("Select FunctionRights from userrightsdetails where companyid = " & GintCompanyID & " and userid = " & GintUserID & " and interfaceid =" & GintInterfaceid)
-                    If InStr(1, strRights, "A") Then
+                    If InStr(1, strFunctionRights, "A") Then
                     Else
                         chkVerified.Enabled = False
                     End If

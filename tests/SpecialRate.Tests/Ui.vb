@@ -1,11 +1,14 @@
 Imports System.Configuration
 Imports System.Data.SqlClient
 Imports System.Threading
+Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>
 ''' Runs the hub stand-in (an MDI parent form) on its own STA thread. While it runs, a timer answers
-''' the message boxes the screens raise (noting their texts) and runs each step once, when the form
-''' it names is shown (modal dialogs included).
+''' the message boxes the screens raise (noting their texts) and posts each step once, when the form
+''' it names is shown (modal dialogs included). When the body returns, a step fails or the time runs
+''' out, every window of the thread is closed (prompts answered No) and the thread is joined, so
+''' nothing of one test is left for the next.
 ''' </summary>
 Public Class Ui
     Private ReadOnly steps As New List(Of KeyValuePair(Of String, Action(Of Form)))
@@ -13,6 +16,7 @@ Public Class Ui
     Public ReadOnly Messages As New List(Of String)
     Public Answer As String = "Yes"
     Private failure As Exception
+    Private stopping As Boolean
 
     ''' <summary>When a visible form named formName appears, runs action on it (once per step).</summary>
     Public Sub OnForm(ByVal formName As String, ByVal action As Action(Of Form))
@@ -21,70 +25,119 @@ Public Class Ui
         End SyncLock
     End Sub
 
-    Public Sub Run(ByVal body As Action(Of Form))
+    Public Sub Run(ByVal body As Action(Of Form), Optional ByVal seconds As Integer = 120)
         Dim worker As New Thread(
             Sub()
                 Try
                     Dim hub As New Form With {.IsMdiContainer = True, .Text = "Hub", .Size = New Size(1100, 800)}
                     Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
-                    AddHandler timer.Tick, Sub() Tick(hub)
+                    AddHandler timer.Tick, Sub()
+                                               Try
+                                                   Tick(hub)
+                                               Catch ex As Exception
+                                                   If failure Is Nothing Then failure = ex
+                                               End Try
+                                           End Sub
                     AddHandler hub.Shown,
                         Sub()
+                            timer.Start() ' not before Application.Run: Mono may drop a timer started on a thread that has no window yet
                             Try
                                 body(hub)
                                 WaitFor(Function() False, 1)
                             Catch ex As Exception
-                                failure = ex
+                                If failure Is Nothing Then failure = ex
                             Finally
+                                stopping = True
+                                If Not WaitFor(Function() Windows(hub).Count = 0, 30) AndAlso failure Is Nothing Then
+                                    failure = New Exception("windows left open: " & String.Join(", ", Windows(hub).Select(Function(w) w.Name)))
+                                End If
                                 timer.Stop()
                                 hub.Close()
                             End Try
                         End Sub
-                    timer.Start()
                     Application.Run(hub)
                     timer.Dispose()
                 Catch ex As Exception
-                    failure = ex
+                    If failure Is Nothing Then failure = ex
                 End Try
             End Sub)
+        worker.IsBackground = True
         worker.SetApartmentState(ApartmentState.STA)
         worker.Start()
-        If Not worker.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("the screens did not close")
+        If Not worker.Join(TimeSpan.FromSeconds(seconds)) Then
+            stopping = True ' the timer closes the windows the body waits on
+            Dim joined As Boolean = worker.Join(TimeSpan.FromSeconds(60))
+            Throw New TimeoutException("the screens did not close" & If(joined, "", " (the window thread is still running)") & "; messages: " & String.Join(" | ", Messages))
+        End If
         If failure IsNot Nothing Then Throw New Exception("screen failed; messages: " & String.Join(" | ", Messages), failure)
     End Sub
 
-    Private Sub Tick(ByVal hub As Form)
+    ''' <summary>The visible windows of this thread but the hub, in the order they were opened.</summary>
+    Private Shared Function Windows(ByVal hub As Form) As List(Of Form)
         Dim forms As New List(Of Form)
         For Each f As Form In Application.OpenForms
-            forms.Add(f)
+            If f IsNot hub AndAlso Not f.IsDisposed AndAlso f.Visible AndAlso Not f.InvokeRequired Then forms.Add(f)
         Next
+        Return forms
+    End Function
+
+    Private Sub Tick(ByVal hub As Form)
+        If failure IsNot Nothing Then stopping = True
+        Dim forms As List(Of Form) = Windows(hub)
         For Each f As Form In forms
-            If f Is hub OrElse Not f.Visible OrElse f.IsDisposed Then Continue For
+            If f.IsDisposed OrElse Not f.Visible Then Continue For
             If f.Name = "frmCYMessage" OrElse f.Name = "frmException" OrElse f.GetType().Name.Contains("MessageBox") Then
                 Messages.Add(Texts(f).Trim())
-                Dim target As Control() = f.Controls.Find("btn" & Answer, True)
+                Dim target As Control() = f.Controls.Find("btn" & If(stopping, "No", Answer), True)
+                If target.Length = 0 AndAlso stopping Then target = f.Controls.Find("btnOK", True)
                 If target.Length = 1 Then
                     CType(target(0), Button).PerformClick()
                 ElseIf f.Name = "frmException" Then
                     f.Hide() ' VelraLia shows this one form again for the next error
                 Else
-                    f.Close()
+                    Later(f)
                 End If
-                Continue For
+                Exit Sub
             End If
-            For i As Integer = 0 To steps.Count - 1
-                If steps(i).Key = f.Name AndAlso Not started.Contains(i) Then
-                    started.Add(i)
-                    Try
-                        steps(i).Value.Invoke(f)
-                    Catch ex As Exception
-                        If failure Is Nothing Then failure = ex
-                        f.Close()
-                    End Try
-                    Exit For
-                End If
-            Next
         Next
+        If stopping Then
+            ' the last window opened first: a dialog ends its loop before its owner closes
+            If forms.Count > 0 Then Later(forms(forms.Count - 1))
+            Exit Sub
+        End If
+        For Each f As Form In forms
+            SyncLock steps
+                For i As Integer = 0 To steps.Count - 1
+                    If steps(i).Key = f.Name AndAlso Not started.Contains(i) Then
+                        started.Add(i)
+                        ' posted, not run here: a step that opens a modal dialog must not hold up the ticks
+                        Dim action As Action(Of Form) = steps(i).Value
+                        Dim target As Form = f
+                        f.BeginInvoke(New MethodInvoker(Sub() RunStep(action, target)))
+                        Exit For
+                    End If
+                Next
+            End SyncLock
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Closes the form once this tick has returned: Mono fires no tick while one runs, so a prompt
+    ''' that the closing raises is answered by the next tick.
+    ''' </summary>
+    Private Shared Sub Later(ByVal f As Form)
+        f.BeginInvoke(New MethodInvoker(Sub()
+                                            If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                        End Sub))
+    End Sub
+
+    Private Sub RunStep(ByVal action As Action(Of Form), ByVal f As Form)
+        Try
+            action.Invoke(f)
+        Catch ex As Exception
+            If failure Is Nothing Then failure = ex
+            stopping = True
+        End Try
     End Sub
 
     ''' <summary>Waits (pumping messages) until the condition holds or the time runs out.</summary>
@@ -106,6 +159,17 @@ Public Class Ui
         Next
         Return s
     End Function
+
+    ''' <summary>Enters a value into a grid cell as a user does: activate the cell, edit it, leave it.</summary>
+    Public Shared Sub Type(ByVal grid As UltraGrid, ByVal cell As UltraGridCell, ByVal text As String)
+        grid.PerformAction(UltraGridAction.ExitEditMode)
+        grid.ActiveCell = cell
+        grid.PerformAction(UltraGridAction.EnterEditMode)
+        cell.SelStart = 0
+        cell.SelLength = cell.Text.Length
+        cell.SelText = text
+        grid.PerformAction(UltraGridAction.ExitEditMode)
+    End Sub
 
     Public Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)

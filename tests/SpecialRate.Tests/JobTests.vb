@@ -1,0 +1,145 @@
+Imports Infragistics.Win.UltraWinGrid
+Imports Xunit
+
+''' <summary>
+''' The jobs that write buying rate sheets, run as a user runs them from the hub: from the list
+''' (clsSpecialRate.Show(mdiParent)) a new sheet (periods 2032) and a duplicated period (2033), from
+''' the search pane (clsSpecialRate.edit()) an edited sheet (2034).
+''' </summary>
+Public Class JobTests
+
+    Private Shared Function Master(ByVal hub As Form) As Form
+        Assert.True(Ui.WaitFor(Function() hub.MdiChildren.Length > 0), "no list window")
+        Ui.WaitFor(Function() False, 1)
+        Return hub.MdiChildren(0)
+    End Function
+
+    ''' <summary>Clicks OK on the rates form; a form still open afterwards did not save.</summary>
+    Private Shared Sub Save(ByVal f As Form)
+        Ui.Find(Of Button)(f, "cmdOk").PerformClick()
+        Assert.False(f.Visible, "the rates form stayed open")
+    End Sub
+
+    <Fact>
+    Public Sub NewBuyingSheetIsSavedWithThePopupChoices()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2032)
+        ui.OnForm("frmRates", Sub(f)
+                                  Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Seed.Resort
+                                  Ui.Find(Of ComboBox)(f, "cbomarket").SelectedValue = Seed.Market
+                                  Ui.Find(Of ComboBox)(f, "cboCrrency").SelectedValue = 1
+                                  Ui.Find(Of TextBox)(f, "txtRateCode").Text = "RT-NEW"
+                                  Ui.Find(Of TextBox)(f, "txtDesc").Text = "New villa sheet"
+                                  Ui.Find(Of TextBox)(f, "txtInfentRate").Text = "5"
+                                  Ui.Find(Of DateTimePicker)(f, "dtpFrmDt").Value = New Date(2032, 3, 1)
+                                  Ui.Find(Of DateTimePicker)(f, "dtpToDt").Value = New Date(2032, 3, 31)
+                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
+                              End Sub)
+        ui.OnForm("frmRateSheetPopup", Sub(p)
+                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
+                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
+                                           Next
+                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
+                                           ui.OnForm("frmRates", Sub(f)
+                                                                     Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                                                     Assert.Equal(1, rooms.Rows.Count)
+                                                                     Ui.Type(rooms, rooms.Rows(0).Cells(5), "120")
+                                                                     Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
+                                                                     Ui.Type(children, children.Rows(0).Cells(3), "30")
+                                                                     Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
+                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(2)
+                                                                     transfers.Rows(0).Cells(2).Value = 9201
+                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
+                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
+                                                                     Save(f)
+                                                                 End Sub)
+                                       End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Ui.Find(Of Button)(Master(hub), "cmdnew").PerformClick()
+               End Sub)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Dim id As Integer = CInt(Ui.Scalar("select max(ratesheetid) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-NEW"))
+        Assert.Equal("New villa sheet|9201|9201|5.0000|False|0.0000|False|1", Seed.Rows("select ratesheetdesc,resortid,marketid,infantbedrate,tobit,sprate,verified,currencyid from ratesheetheader where companyid=1 and ratesheetid=@p0", id))
+        Assert.Equal("1|2032-03-01|2032-03-31", Seed.Rows("select ratecodeperiodid,date_format(startdate,'%Y-%m-%d'),date_format(enddate,'%Y-%m-%d') from ratesheetdetail where companyid=1 and ratesheetid=@p0", id))
+        Assert.Equal("1|9201|9201|9201|120.0000|30.0000", Seed.Rows("select ratesheetperiodid,roomcategoryid,roomtypeid,mealplanid,rate,childrate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0", id))
+        Assert.Equal("1|9201|25.0000|10.0000", Seed.Rows("select ratesheetperiodid,transferid,rate,childrate from ratesheettransferdetail where companyid=1 and ratesheetid=@p0", id))
+    End Sub
+
+    <Fact>
+    Public Sub DuplicatedPeriodIsSavedWithTheSameRates()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2033)
+        Seed.Sheet(9231, "RT-DUP", False, fromDate:="2033-01-01", toDate:="2033-06-30")
+        Ui.Exec("insert into ratesheettransferdetail(companyid,ratesheetid,ratesheetperiodid,transferid,rate,childrate,infantrate) values(1,9231,1,9201,25,10,0)")
+        ui.OnForm("frmRates", Sub(f)
+                                  Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                  rooms.ActiveCell = rooms.Rows(0).Cells(5)
+                                  CType(f.GetType().GetProperty("DuplicateGridPeriod", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), ToolStripMenuItem).PerformClick()
+                              End Sub)
+        ui.OnForm("frmDuplicateRate", Sub(d)
+                                          Ui.Find(Of DateTimePicker)(d, "dtpFrmDt").Value = New Date(2033, 7, 1)
+                                          Ui.Find(Of DateTimePicker)(d, "dtpToDt").Value = New Date(2033, 12, 31)
+                                          Ui.Find(Of Button)(d, "cmdOk").PerformClick()
+                                          ui.OnForm("frmRates", AddressOf Save)
+                                      End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Dim m As Form = Master(hub)
+                   Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(m, "ugMasterGrid")
+                   For Each row As UltraGridRow In grid.Rows
+                       If CInt(row.Cells(0).Value) = 9231 Then
+                           grid.Selected.Rows.Clear()
+                           row.Selected = True
+                           grid.ActiveRow = row
+                       End If
+                   Next
+                   Ui.Find(Of Button)(m, "CmdEdit").PerformClick()
+               End Sub)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.Equal("1|2033-01-01|2033-06-30;2|2033-07-01|2033-12-31", Seed.Rows("select ratecodeperiodid,date_format(startdate,'%Y-%m-%d'),date_format(enddate,'%Y-%m-%d') from ratesheetdetail where companyid=1 and ratesheetid=@p0 order by ratecodeperiodid", 9231))
+        Assert.Equal("1|9201|9201|150.0000|40.0000;2|9201|9201|150.0000|40.0000", Seed.Rows("select ratesheetperiodid,roomcategoryid,mealplanid,rate,childrate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0 order by ratesheetperiodid", 9231))
+        Assert.Equal("1|9201|25.0000;2|9201|25.0000", Seed.Rows("select ratesheetperiodid,transferid,rate from ratesheettransferdetail where companyid=1 and ratesheetid=@p0 order by ratesheetperiodid", 9231))
+    End Sub
+
+    ''' <summary>
+    ''' The search pane opens a sheet after the user has started (and dropped) a new special offer
+    ''' in its list: the sheet saves (its own period is no overlap) and the user's Rate Sheet
+    ''' rights, not the special offer ones, decide whether it may be verified.
+    ''' </summary>
+    <Fact>
+    Public Sub SheetEditedFromTheSearchPaneIsSaved()
+        Const User As Integer = 9272
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2034)
+        Seed.Sheet(9241, "RT-EDIT", False, fromDate:="2034-01-01", toDate:="2034-12-31")
+        Ui.Exec("insert into ratesheettransferdetail(companyid,ratesheetid,ratesheetperiodid,transferid,rate,childrate,infantrate) values(1,9241,1,9201,25,10,0)")
+        Ui.Exec("delete from userrightsdetails where companyid=1 and userid=@p0", User)
+        Ui.Exec("insert into userrightsdetails(userid,companyid,modulecode,interfaceid,functionrights) values(@p0,1,'res',1508,'NEDCPVAU'),(@p0,1,'res',1509,'NE')", User)
+        Dim mayVerify As Boolean
+        ui.OnForm("frmRates", Sub(f) f.Close())
+        ui.Run(Sub(hub)
+                   Dim offers As SpecialRate.clsSpecialRate = Ui.Launcher(1)
+                   offers.intUserID = User
+                   offers.Show(hub)
+                   Ui.Find(Of Button)(Master(hub), "cmdnew").PerformClick()
+                   ui.OnForm("frmRates", Sub(f)
+                                             mayVerify = Ui.Find(Of CheckBox)(f, "chkVerified").Enabled
+                                             Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                             Ui.Type(rooms, rooms.Rows(0).Cells(5), "170")
+                                             Save(f)
+                                         End Sub)
+                   Dim sheet As SpecialRate.clsSpecialRate = Ui.Launcher(0)
+                   sheet.intUserID = User
+                   sheet.editMaster = 9241
+                   sheet.strType = "edit"
+                   sheet.edit()
+               End Sub)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.True(mayVerify, "the verify box is locked")
+        Assert.Equal("170.0000", Seed.Rows("select rate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0", 9241))
+    End Sub
+End Class
