@@ -63,18 +63,24 @@ Public Class RateSheetTests
     End Sub
 
     <Fact>
-    Public Sub DeleteRemovesSheetAndItsDetails()
+    Public Sub DeleteRemovesUnusedSheetAndItsDetails()
         Seed.Reference()
         Seed.Sheet(9211, "TI-DEL", False)
+        Seed.Sheet(9212, "TI-USED", False)
+        Seed.Sheet(9213, "TI-USED", False, refno:=9212, toid:=Seed.TourOp)
         Dim ui As New Ui
         ui.Run(Sub(hub)
                    Ui.Launcher(0).Show(hub)
                    Dim m As Form = Master(hub)
-                   SelectSheet(m, 9211)
-                   Ui.Find(Of Button)(m, "CmdDelete").PerformClick()
+                   For Each id As Integer In {9212, 9211}
+                       SelectSheet(m, id)
+                       Ui.Find(Of Button)(m, "CmdDelete").PerformClick()
+                   Next
                End Sub)
-        Assert.Equal(1, ui.Messages.Count)
-        Assert.Contains("TI-DEL", ui.Messages(0))
+        Assert.Equal(2, ui.Messages.Count)
+        Assert.Contains("Cannot delete related data", ui.Messages(0))
+        Assert.Contains("TI-DEL", ui.Messages(1))
+        Assert.Equal(1, Seed.Count("ratesheetheader", 9212))
         Assert.Equal(0, Seed.Count("ratesheetheader", 9211))
         Assert.Equal(0, Seed.Count("ratesheetdetail", 9211))
     End Sub
