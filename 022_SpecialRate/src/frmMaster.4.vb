@@ -180,6 +180,7 @@ Partial Friend Class frmMaster
         blnConfig = objclsComnRes.fnReturnField("select isnull(PrintRatesheetinCrystal,1) from settings where companyid=" & GintCompanyID)
         If blnConfig = True Then
             Me.Cursor = Cursors.WaitCursor
+            findRateSheetID()
             objfrmReport.ShowDialog()
             Me.Cursor = Cursors.Default
             Exit Sub
