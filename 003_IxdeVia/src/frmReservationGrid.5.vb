@@ -203,7 +203,7 @@ Partial Friend Class frmReservationGrid
             If objdreader.HasRows Then
                 rowcount = 1
                 If Not IsDBNull(objdreader.Item("marketid").ToString) Then
-                    objfrmmultipleresort.cboMarket.SelectedValue = Val(objdreader.Item("marketid").ToString)
+                    objfrmmultipleresort.cboMarket.SelectedValue = CInt(Val(objdreader.Item("marketid").ToString))
                 End If
                 objfrmmultipleresort.ResevationPrexix = saReservationNo
                 If objdreader.Item("clienthandlingonly") Then
@@ -211,7 +211,7 @@ Partial Friend Class frmReservationGrid
                 End If
                 objfrmmultipleresort.cboMarket.Enabled = False
                 objfrmmultipleresort.cboTo.Enabled = False
-                objfrmmultipleresort.cboTo.SelectedValue = Val(objdreader.Item("toid").ToString)
+                objfrmmultipleresort.cboTo.SelectedValue = CInt(Val(objdreader.Item("toid").ToString))
                 rowcount = 0
                 objfrmmultipleresort.cboTo.Enabled = False
                 If objfrmmultipleresort.cboMarket.SelectedValue = Nothing Then
