@@ -8,12 +8,6 @@ Imports Xunit
 ''' </summary>
 Public Class JobTests
 
-    Private Shared Function Master(ByVal hub As Form) As Form
-        Assert.True(Ui.WaitFor(Function() hub.MdiChildren.Length > 0), "no list window")
-        Ui.WaitFor(Function() False, 1)
-        Return hub.MdiChildren(0)
-    End Function
-
     ''' <summary>Clicks OK on the rates form; a form still open afterwards did not save.</summary>
     Private Shared Sub Save(ByVal f As Form)
         Ui.Find(Of Button)(f, "cmdOk").PerformClick()
@@ -57,7 +51,7 @@ Public Class JobTests
                                        End Sub)
         ui.Run(Sub(hub)
                    Ui.Launcher(0).Show(hub)
-                   Ui.Find(Of Button)(Master(hub), "cmdnew").PerformClick()
+                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
                End Sub)
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
         Dim id As Integer = CInt(Ui.Scalar("select max(ratesheetid) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-NEW"))
@@ -87,7 +81,7 @@ Public Class JobTests
                                       End Sub)
         ui.Run(Sub(hub)
                    Ui.Launcher(0).Show(hub)
-                   Dim m As Form = Master(hub)
+                   Dim m As Form = Ui.Master(hub)
                    Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(m, "ugMasterGrid")
                    For Each row As UltraGridRow In grid.Rows
                        If CInt(row.Cells(0).Value) = 9231 Then
@@ -125,7 +119,7 @@ Public Class JobTests
                    Dim offers As SpecialRate.clsSpecialRate = Ui.Launcher(1)
                    offers.intUserID = User
                    offers.Show(hub)
-                   Ui.Find(Of Button)(Master(hub), "cmdnew").PerformClick()
+                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
                    ui.OnForm("frmRates", Sub(f)
                                              mayVerify = Ui.Find(Of CheckBox)(f, "chkVerified").Enabled
                                              Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")

@@ -11,7 +11,6 @@ Public Class MarkupTests
 
     ''' <summary>Transfer, facility, supplement and cancellation rows on the buying sheet, ids 9291.</summary>
     Private Shared Sub SeedExtras()
-        Ui.Exec("update resort set blockresort=0 where companyid=1 and resortid=@p0", Seed.Resort)
         Ui.Exec("delete from transfertype where companyid=1 and transfertypeid=9291")
         Ui.Exec("insert into transfertype(companyid,transfertypeid,transfertypecode,transferdescription,dorder) values(1,9291,'SPD','Speedboat',1)")
         Ui.Exec("delete from facilities where companyid=1 and fsid=9291")
@@ -55,14 +54,9 @@ Public Class MarkupTests
     Private Shared Sub RunList(ByVal ui As Ui, ByVal id As Integer, ByVal button As String)
         ui.Run(Sub(hub)
                    Ui.Launcher(0).Show(hub)
-                   Assert.True(Ui.WaitFor(Function() hub.MdiChildren.Length > 0), "no list window")
-                   Dim m As Form = hub.MdiChildren(0)
+                   Dim m As Form = Ui.Master(hub)
                    Ui.Find(Of RadioButton)(m, "optTo").Checked = True
-                   Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(m, "ugMasterGrid")
-                   For Each row As UltraGridRow In grid.Rows
-                       row.Selected = (CInt(row.Cells(0).Value) = id)
-                       If row.Selected Then grid.ActiveRow = row
-                   Next
+                   Ui.Pick(Ui.Find(Of UltraGrid)(m, "ugMasterGrid"), 0, id)
                    Ui.Find(Of Button)(m, button).PerformClick()
                End Sub)
     End Sub

@@ -8,13 +8,6 @@ Imports Xunit
 ''' </summary>
 Public Class PreviewAndLimitTests
 
-    Private Shared Function Master(ByVal hub As Form) As Form
-        Ui.Launcher(0).Show(hub)
-        Assert.True(Ui.WaitFor(Function() hub.MdiChildren.Length > 0), "no list window")
-        Ui.WaitFor(Function() False, 1)
-        Return hub.MdiChildren(0)
-    End Function
-
     ''' <summary>Runs body with the company's setting (a column of settings) at 1, then puts it back.</summary>
     Private Shared Sub WithSetting(ByVal column As String, ByVal body As Action)
         Dim saved As Object = Ui.Scalar("select " & column & " from settings where companyid=1")
@@ -24,15 +17,6 @@ Public Class PreviewAndLimitTests
         Finally
             Ui.Exec("update settings set " & column & "=@p0 where companyid=1", saved)
         End Try
-    End Sub
-
-    ''' <summary>Makes the row whose cell holds value the selected and active one.</summary>
-    Private Shared Sub Pick(ByVal grid As UltraGrid, ByVal cell As Integer, ByVal value As Integer)
-        For Each row As UltraGridRow In grid.Rows
-            row.Selected = (CInt(row.Cells(cell).Value) = value)
-            If row.Selected Then grid.ActiveRow = row
-        Next
-        Assert.Equal(value, CInt(grid.ActiveRow.Cells(cell).Value))
     End Sub
 
     ''' <summary>Preview on two sheets in turn: each time the report names the sheet selected then.</summary>
@@ -53,12 +37,13 @@ Public Class PreviewAndLimitTests
         Next
         WithSetting("printratesheetincrystal",
                     Sub() screens.Run(Sub(hub)
-                                          Dim m As Form = Master(hub)
+                                          Ui.Launcher(0).Show(hub)
+                                          Dim m As Form = Ui.Master(hub)
                                           Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(m, "ugMasterGrid")
-                                          Pick(grid, 0, 9251)
+                                          Assert.True(Ui.Pick(grid, 0, 9251))
                                           GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, New Object() {EventArgs.Empty})
                                           Ui.Find(Of Button)(m, "cmdPreview").PerformClick()
-                                          Pick(grid, 0, 9252) ' as the arrow keys select it: no click
+                                          Assert.True(Ui.Pick(grid, 0, 9252)) ' as the arrow keys select it: no click
                                           Ui.Find(Of Button)(m, "cmdPreview").PerformClick()
                                       End Sub))
         Assert.True(screens.Messages.Count = 0, String.Join(" | ", screens.Messages))
@@ -115,11 +100,11 @@ Public Class PreviewAndLimitTests
                     onValue(True, "300")
                     Ui.Find(Of Button)(f, "cmdnew").PerformClick()
                     rates.Add(rate())
-                    Pick(Ui.Find(Of UltraGrid)(f, "ugMasterGrid"), 5, Id)
+                    Assert.True(Ui.Pick(Ui.Find(Of UltraGrid)(f, "ugMasterGrid"), 5, Id))
                     onValue(False, "275")
                     Ui.Find(Of Button)(f, "CmdEdit").PerformClick()
                     rates.Add(rate())
-                    Pick(Ui.Find(Of UltraGrid)(f, "ugMasterGrid"), 5, Id)
+                    Assert.True(Ui.Pick(Ui.Find(Of UltraGrid)(f, "ugMasterGrid"), 5, Id))
                     screens.Answer = "Yes"
                     Ui.Find(Of Button)(f, "CmdDelete").PerformClick()
                     rates.Add(rate())
@@ -129,7 +114,10 @@ Public Class PreviewAndLimitTests
                     f.Close()
                 End Try
             End Sub)))
-        WithSetting("detailedratesheet", Sub() screens.Run(Sub(hub) Ui.Find(Of Button)(Master(hub), "cmdMaxLimit").PerformClick()))
+        WithSetting("detailedratesheet", Sub() screens.Run(Sub(hub)
+                                                                Ui.Launcher(0).Show(hub)
+                                                                Ui.Find(Of Button)(Ui.Master(hub), "cmdMaxLimit").PerformClick()
+                                                            End Sub))
         Assert.Empty(errors)
         Assert.Equal(New String() {"Continue with same Resort ?", "Do you want to delete ?"}, screens.Messages.ToArray())
         Assert.Equal(300D, CDec(rates(0)))

@@ -8,25 +8,11 @@ Imports Xunit
 ''' </summary>
 Public Class RateSheetTests
 
-    Private Shared Function Master(ByVal hub As Form) As Form
-        Assert.True(Ui.WaitFor(Function() hub.MdiChildren.Length > 0), "no list window")
-        Ui.WaitFor(Function() False, 1)
-        Return hub.MdiChildren(0)
-    End Function
-
     ''' <summary>Selects the row of the sheet and clicks it, as a user does.</summary>
     Private Shared Sub SelectSheet(ByVal master As Form, ByVal id As Integer)
         Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(master, "ugMasterGrid")
-        For Each row As UltraGridRow In grid.Rows
-            If CInt(row.Cells(0).Value) = id Then
-                grid.Selected.Rows.Clear()
-                row.Selected = True
-                grid.ActiveRow = row
-                GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, New Object() {EventArgs.Empty})
-                Exit Sub
-            End If
-        Next
-        Throw New Exception("sheet " & id & " is not listed")
+        If Not Ui.Pick(grid, 0, id) Then Throw New Exception("sheet " & id & " is not listed")
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, New Object() {EventArgs.Empty})
     End Sub
 
     Private Shared Function Listed(ByVal master As Form) As List(Of Integer)
@@ -48,7 +34,7 @@ Public Class RateSheetTests
         Dim ui As New Ui
         ui.Run(Sub(hub)
                    Ui.Launcher(0).Show(hub)
-                   Dim m As Form = Master(hub)
+                   Dim m As Form = Ui.Master(hub)
                    ids = Listed(m)
                    SelectSheet(m, 9202)
                    enabled.Add(Ui.Find(Of Button)(m, "CmdDelete").Enabled)
@@ -71,7 +57,7 @@ Public Class RateSheetTests
         Dim ui As New Ui
         ui.Run(Sub(hub)
                    Ui.Launcher(0).Show(hub)
-                   Dim m As Form = Master(hub)
+                   Dim m As Form = Ui.Master(hub)
                    For Each id As Integer In {9212, 9211}
                        SelectSheet(m, id)
                        Ui.Find(Of Button)(m, "CmdDelete").PerformClick()

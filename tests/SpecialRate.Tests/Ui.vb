@@ -171,6 +171,22 @@ Public Class Ui
         grid.PerformAction(UltraGridAction.ExitEditMode)
     End Sub
 
+    ''' <summary>The rate sheet list the launcher opened in the hub.</summary>
+    Public Shared Function Master(ByVal hub As Form) As Form
+        If Not WaitFor(Function() hub.MdiChildren.Length > 0) Then Throw New Exception("no list window")
+        WaitFor(Function() False, 1)
+        Return hub.MdiChildren(0)
+    End Function
+
+    ''' <summary>Makes the row whose cell holds value the selected and active one (0: no row); False when none does.</summary>
+    Public Shared Function Pick(ByVal grid As UltraGrid, ByVal cell As Integer, ByVal value As Integer) As Boolean
+        Pick = False
+        For Each row As UltraGridRow In grid.Rows
+            row.Selected = (CInt(row.Cells(cell).Value) = value)
+            If row.Selected Then grid.ActiveRow = row : Pick = True
+        Next
+    End Function
+
     Public Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)
     End Function
