@@ -3,13 +3,6 @@ Imports Xunit
 ''' <summary>The booking editor (frmReservationDetails) opened from the booking list as the hub's Reservation menu opens it.</summary>
 Public Class BookingEditorTests
 
-    Private Shared Function RowOf(ByVal grid As Object, ByVal reservationID As Integer) As Object
-        For i As Integer = 0 To grid.Rows.Count - 1
-            If Val(grid.Rows(i).Cells(0).Value) = reservationID Then Return grid.Rows(i)
-        Next
-        Return Nothing
-    End Function
-
     <Fact>
     Public Sub Amending_a_booking_stores_the_change_with_its_history_and_marks_it_amended()
         Bookings.Create(880031, "TT/880031", "Confirmed", ProductDate.AddDays(20), 5, "Mr Lister")
@@ -17,9 +10,9 @@ Public Class BookingEditorTests
             Sub(s)
                 Dim list As Form = s.WaitForm("frmReservationGrid")
                 Dim grid As Object = UiSession.Part(list, "ugMasterGrid")
-                s.WaitUntil("the booking in the list", Function() RowOf(grid, 880031) IsNot Nothing)
+                s.WaitUntil("the booking in the list", Function() UiSession.RowOf(grid, 880031) IsNot Nothing)
                 ' Amend is on the menu a right click on the booking opens.
-                s.OnUi(Sub() UiSession.ClickRow(grid, RowOf(grid, 880031), MouseButtons.Right))
+                s.OnUi(Sub() UiSession.ClickRow(grid, UiSession.RowOf(grid, 880031), MouseButtons.Right))
                 s.Post(Sub() UiSession.Part(list, "ToolStripMenuItemAmend").PerformClick())
                 Dim frm As Form = s.WaitForm("frmReservationDetails")
                 Dim shown As String() = s.OnUi(Function() New String() {CStr(UiSession.Part(frm, "lblRes").Text), CStr(UiSession.Part(frm, "cmbTOName").Text),

@@ -7,13 +7,6 @@ Imports Xunit
 ''' </summary>
 Public Class EditorJobsTests
 
-    Private Shared Function RowOf(ByVal grid As Object, ByVal reservationID As Integer) As Object
-        For i As Integer = 0 To grid.Rows.Count - 1
-            If Val(grid.Rows(i).Cells(0).Value) = reservationID Then Return grid.Rows(i)
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>The first item of the form's tool strips whose text reads text (a toolbar button as the user sees it).</summary>
     Private Shared Function ToolItem(ByVal parent As Control, ByVal text As String) As ToolStripItem
         For Each c As Control In parent.Controls
@@ -26,16 +19,6 @@ Public Class EditorJobsTests
             If found IsNot Nothing Then Return found
         Next
         Return Nothing
-    End Function
-
-    ''' <summary>Opens the list, right-clicks the booking and picks Amend; returns the editor.</summary>
-    Private Shared Function Amend(ByVal s As UiSession, ByVal reservationID As Integer) As Form
-        Dim list As Form = s.WaitForm("frmReservationGrid")
-        Dim grid As Object = UiSession.Part(list, "ugMasterGrid")
-        s.WaitUntil("the booking in the list", Function() RowOf(grid, reservationID) IsNot Nothing)
-        s.OnUi(Sub() UiSession.ClickRow(grid, RowOf(grid, reservationID), MouseButtons.Right))
-        s.Post(Sub() UiSession.Part(list, "ToolStripMenuItemAmend").PerformClick())
-        Return s.WaitForm("frmReservationDetails")
     End Function
 
     ''' <summary>The folder where the SMTP stand-in that tests/run.sh starts keeps the messages (build/mail).</summary>
@@ -53,7 +36,7 @@ Public Class EditorJobsTests
         Try
             UiSession.Run(Sub(mdi) Launcher().Show(mdi),
                 Sub(s)
-                    Dim frm As Form = Amend(s, 880071)
+                    Dim frm As Form = s.Amend(880071)
                     s.OnUi(Sub() UiSession.Part(frm, "TxtTORemarks").Text = "Honeymoon couple")
                     ' The store's questions Yes; then "send Tour Operator Confirmation again ?" Yes.
                     s.Answer("Yes", "Yes", "Yes", "Yes")
@@ -97,8 +80,8 @@ Public Class EditorJobsTests
                 Sub(s)
                     Dim list As Form = s.WaitForm("frmReservationGrid")
                     Dim grid As Object = UiSession.Part(list, "ugMasterGrid")
-                    s.WaitUntil("the booking in the list", Function() RowOf(grid, 880081) IsNot Nothing)
-                    s.OnUi(Sub() UiSession.ClickRow(grid, RowOf(grid, 880081), MouseButtons.Right))
+                    s.WaitUntil("the booking in the list", Function() UiSession.RowOf(grid, 880081) IsNot Nothing)
+                    s.OnUi(Sub() UiSession.ClickRow(grid, UiSession.RowOf(grid, 880081), MouseButtons.Right))
                     s.Post(Sub() UiSession.Part(list, "ToolStripMenuItemAmend").PerformClick())
                     Dim multi As Form = s.WaitForm("frmmultipleresort")
                     Dim stays As Object = UiSession.Part(multi, "ugItemDetails")
@@ -143,7 +126,7 @@ Public Class EditorJobsTests
         Try
             UiSession.Run(Sub(mdi) Launcher().Show(mdi),
                 Sub(s)
-                    Dim frm As Form = Amend(s, 880091)
+                    Dim frm As Form = s.Amend(880091)
                     Dim supplements As Object = UiSession.Part(frm, "UltraSupplmtts")
                     ' A double click on the supplements' blank row opens the supplement entry.
                     s.Post(Sub() UiSession.DoubleClickRow(supplements, supplements.Rows(supplements.Rows.Count - 1)))
@@ -184,7 +167,7 @@ Public Class EditorJobsTests
         Try
             UiSession.Run(Sub(mdi) Launcher().Show(mdi),
                 Sub(s)
-                    Dim frm As Form = Amend(s, 880092)
+                    Dim frm As Form = s.Amend(880092)
                     Dim facilities As Object = UiSession.Part(frm, "ultraFecilites")
                     ' A double click on the facilities' blank row opens the facility entry.
                     s.Post(Sub() UiSession.DoubleClickRow(facilities, facilities.Rows(facilities.Rows.Count - 1)))

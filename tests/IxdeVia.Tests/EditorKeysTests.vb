@@ -7,23 +7,6 @@ Imports Xunit
 ''' </summary>
 Public Class EditorKeysTests
 
-    Private Shared Function RowOf(ByVal grid As Object, ByVal reservationID As Integer) As Object
-        For i As Integer = 0 To grid.Rows.Count - 1
-            If Val(grid.Rows(i).Cells(0).Value) = reservationID Then Return grid.Rows(i)
-        Next
-        Return Nothing
-    End Function
-
-    ''' <summary>Opens the list, right-clicks the booking and picks Amend; returns the editor.</summary>
-    Private Shared Function Amend(ByVal s As UiSession, ByVal reservationID As Integer) As Form
-        Dim list As Form = s.WaitForm("frmReservationGrid")
-        Dim grid As Object = UiSession.Part(list, "ugMasterGrid")
-        s.WaitUntil("the booking in the list", Function() RowOf(grid, reservationID) IsNot Nothing)
-        s.OnUi(Sub() UiSession.ClickRow(grid, RowOf(grid, reservationID), MouseButtons.Right))
-        s.Post(Sub() UiSession.Part(list, "ToolStripMenuItemAmend").PerformClick())
-        Return s.WaitForm("frmReservationDetails")
-    End Function
-
     ''' <summary>The key pressed on the editor (its KeyPreview hands it to the form's KeyDown).</summary>
     Private Shared Sub Press(ByVal s As UiSession, ByVal frm As Form, ByVal key As Keys)
         s.Post(Sub() UiSession.Raise(frm, "OnKeyDown", New KeyEventArgs(key)))
@@ -41,7 +24,7 @@ Public Class EditorKeysTests
         Bookings.Create(880101, "TT/880101", "Confirmed", ProductDate.AddDays(80), 4, "Mr Lister")
         UiSession.Run(Sub(mdi) Launcher().Show(mdi),
             Sub(s)
-                Dim frm As Form = Amend(s, 880101)
+                Dim frm As Form = s.Amend(880101)
                 Press(s, frm, Keys.F12)
                 Dim pax As Form = s.WaitForm("frmTotalPax")
                 s.OnUi(Sub()
@@ -74,7 +57,7 @@ Public Class EditorKeysTests
         Try
             UiSession.Run(Sub(mdi) Launcher().Show(mdi),
                 Sub(s)
-                    Dim frm As Form = Amend(s, 880102)
+                    Dim frm As Form = s.Amend(880102)
                     Press(s, frm, Keys.F5)
                     Dim rates As Form = s.WaitForm("FrmRateView")
                     Dim sheets As Object = UiSession.Part(rates, "ugItemDetails")
@@ -119,7 +102,7 @@ Public Class EditorKeysTests
         Try
             UiSession.Run(Sub(mdi) Launcher().Show(mdi),
                 Sub(s)
-                    Dim frm As Form = Amend(s, 880103)
+                    Dim frm As Form = s.Amend(880103)
                     Press(s, frm, Keys.F3)
                     Dim chart As Form = s.WaitForm("frmAlotmentChart")
                     Dim grid As Object = UiSession.Part(chart, "mfgress")

@@ -3,13 +3,6 @@ Imports Xunit
 ''' <summary>The booking list's Search (frmReservationSearch) and History (frmRemarks), as the hub's Reservation menu opens the list.</summary>
 Public Class ListJobsTests
 
-    Private Shared Function RowOf(ByVal grid As Object, ByVal reservationID As Integer) As Object
-        For i As Integer = 0 To grid.Rows.Count - 1
-            If Val(grid.Rows(i).Cells(0).Value) = reservationID Then Return grid.Rows(i)
-        Next
-        Return Nothing
-    End Function
-
     Private Shared Function ListedIDs(ByVal grid As Object) As Integer()
         Dim ids As New List(Of Integer)
         For i As Integer = 0 To grid.Rows.Count - 1
@@ -27,7 +20,7 @@ Public Class ListJobsTests
             Sub(s)
                 Dim list As Form = s.WaitForm("frmReservationGrid")
                 Dim grid As Object = UiSession.Part(list, "ugMasterGrid")
-                s.WaitUntil("the bookings in the list", Function() RowOf(grid, 880063) IsNot Nothing)
+                s.WaitUntil("the bookings in the list", Function() UiSession.RowOf(grid, 880063) IsNot Nothing)
                 s.Post(Sub() CType(UiSession.Part(list, "cmdSearch"), Button).PerformClick())
                 Dim search As Form = s.WaitForm("frmReservationSearch")
                 s.OnUi(Sub() UiSession.Part(search, "txtPAXName").Text = "Quixotic")
@@ -46,8 +39,8 @@ Public Class ListJobsTests
             Sub(s)
                 Dim list As Form = s.WaitForm("frmReservationGrid")
                 Dim grid As Object = UiSession.Part(list, "ugMasterGrid")
-                s.WaitUntil("the booking in the list", Function() RowOf(grid, 880064) IsNot Nothing)
-                s.OnUi(Sub() UiSession.ClickRow(grid, RowOf(grid, 880064)))
+                s.WaitUntil("the booking in the list", Function() UiSession.RowOf(grid, 880064) IsNot Nothing)
+                s.OnUi(Sub() UiSession.ClickRow(grid, UiSession.RowOf(grid, 880064)))
                 s.Post(Sub() CType(UiSession.Part(list, "cmdRemarks"), Button).PerformClick())
                 Dim history As Form = s.WaitForm("frmRemarks")
                 Dim booking As Object = UiSession.Part(history, "mfgReservationDetails")

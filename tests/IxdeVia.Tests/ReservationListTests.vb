@@ -3,13 +3,6 @@ Imports Xunit
 ''' <summary>The booking list (frmReservationGrid) as the hub's Reservation menu opens it.</summary>
 Public Class ReservationListTests
 
-    Private Shared Function RowOf(ByVal grid As Object, ByVal reservationID As Integer) As Object
-        For i As Integer = 0 To grid.Rows.Count - 1
-            If Val(grid.Rows(i).Cells(0).Value) = reservationID Then Return grid.Rows(i)
-        Next
-        Return Nothing
-    End Function
-
     <Fact>
     Public Sub The_list_shows_each_booking_with_number_resort_operator_pax_and_status()
         Bookings.Create(880001, "TT/880001", "Booking  Request", ProductDate.AddDays(3), 4, "Mr Lister")
@@ -17,9 +10,9 @@ Public Class ReservationListTests
             Sub(s)
                 Dim frm As Form = s.WaitForm("frmReservationGrid")
                 Dim grid As Object = UiSession.Part(frm, "ugMasterGrid")
-                s.WaitUntil("the booking in the list", Function() RowOf(grid, 880001) IsNot Nothing)
+                s.WaitUntil("the booking in the list", Function() UiSession.RowOf(grid, 880001) IsNot Nothing)
                 Dim cells As String() = s.OnUi(Function()
-                                                    Dim r As Object = RowOf(grid, 880001)
+                                                    Dim r As Object = UiSession.RowOf(grid, 880001)
                                                     Return {CStr(r.Cells(2).Value), CStr(r.Cells(6).Value), CStr(r.Cells(7).Value), CStr(r.Cells(8).Value), CStr(r.Cells(11).Value)}
                                                 End Function)
                 Assert.Equal({"TT/880001", "Test Island Resort", "Test Travel", "Mr Lister", "Booking  Request"}, cells)
@@ -33,9 +26,9 @@ Public Class ReservationListTests
             Sub(s)
                 Dim frm As Form = s.WaitForm("frmReservationGrid")
                 Dim grid As Object = UiSession.Part(frm, "ugMasterGrid")
-                s.WaitUntil("the booking in the list", Function() RowOf(grid, 880002) IsNot Nothing)
+                s.WaitUntil("the booking in the list", Function() UiSession.RowOf(grid, 880002) IsNot Nothing)
                 ' A right click on the booking opens the list's menu; Cancel Booking is on it.
-                s.OnUi(Sub() UiSession.ClickRow(grid, RowOf(grid, 880002), MouseButtons.Right))
+                s.OnUi(Sub() UiSession.ClickRow(grid, UiSession.RowOf(grid, 880002), MouseButtons.Right))
                 Assert.True(s.OnUi(Function() CBool(UiSession.Part(frm, "TCancel").Enabled)), "Cancel Booking is offered for the booking")
                 ' "Do you want to cancel this Reservation" Yes, "... to be Invoiced ?" No.
                 s.Answer("Yes", "No")
@@ -76,8 +69,8 @@ Public Class ReservationListTests
             Sub(s)
                 Dim frm As Form = s.WaitForm("frmReservationGrid")
                 Dim grid As Object = UiSession.Part(frm, "ugMasterGrid")
-                s.WaitUntil("the booking in the list", Function() RowOf(grid, 880003) IsNot Nothing)
-                s.OnUi(Sub() UiSession.ClickRow(grid, RowOf(grid, 880003)))
+                s.WaitUntil("the booking in the list", Function() UiSession.RowOf(grid, 880003) IsNot Nothing)
+                s.OnUi(Sub() UiSession.ClickRow(grid, UiSession.RowOf(grid, 880003)))
                 s.Answer("OK")
                 s.Post(Sub() CType(UiSession.Part(frm, "cmdReInstate"), Button).PerformClick())
                 s.WaitUntil("the refusal", Function() s.Messages.Any(Function(m) m.Contains("cannot reinstate")))

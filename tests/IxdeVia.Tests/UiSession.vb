@@ -221,6 +221,24 @@ Public Class UiSession
         Return OnUi(Function() Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = className AndAlso f.Visible AndAlso Not f.IsDisposed AndAlso Not f.InvokeRequired))
     End Function
 
+    ''' <summary>The row of the booking list's grid that holds the booking (Nothing when it is not listed).</summary>
+    Public Shared Function RowOf(ByVal grid As Object, ByVal reservationID As Integer) As Object
+        For i As Integer = 0 To grid.Rows.Count - 1
+            If Val(grid.Rows(i).Cells(0).Value) = reservationID Then Return grid.Rows(i)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Opens the list, right-clicks the booking and picks Amend; returns the editor.</summary>
+    Public Function Amend(ByVal reservationID As Integer) As Form
+        Dim list As Form = WaitForm("frmReservationGrid")
+        Dim grid As Object = UiSession.Part(list, "ugMasterGrid")
+        WaitUntil("the booking in the list", Function() RowOf(grid, reservationID) IsNot Nothing)
+        OnUi(Sub() UiSession.ClickRow(grid, RowOf(grid, reservationID), MouseButtons.Right))
+        Post(Sub() UiSession.Part(list, "ToolStripMenuItemAmend").PerformClick())
+        Return WaitForm("frmReservationDetails")
+    End Function
+
     ''' <summary>A control or component of the form by its field name (the designer's WithEvents name).</summary>
     Public Shared Function Part(ByVal frm As Form, ByVal name As String) As Object
         Const flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase
