@@ -5,6 +5,7 @@
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
+using System.Configuration;
 using System.Globalization;
 using System.IO;
 using System.Linq;
@@ -93,7 +94,7 @@ namespace CrystalDecisions.CrystalReports.Engine
             return (f.CurrentValues[f.CurrentValues.Count - 1] as ParameterDiscreteValue)?.Value;
         }
 
-        /// <summary>The last log-on given (SetDatabaseLogon; user and password from a later SetLogon).</summary>
+        /// <summary>The last log-on given (SetDatabaseLogon; user and password from a later SetLogon), its server resolved.</summary>
         internal string ConnectionString()
         {
             string user = "", password = "", server = "", database = "";
@@ -105,7 +106,31 @@ namespace CrystalDecisions.CrystalReports.Engine
                 if (c.DatabaseName != "") database = c.DatabaseName;
             }
             if (_parent != null && server == "") return _parent.ConnectionString();
-            return new System.Data.SqlClient.SqlConnectionStringBuilder { DataSource = server, InitialCatalog = database, UserID = user, Password = password, ConnectTimeout = 5 }.ConnectionString;
+            return new System.Data.SqlClient.SqlConnectionStringBuilder { DataSource = ResolveServer(server, database), InitialCatalog = database, UserID = user, Password = password, ConnectTimeout = 5 }.ConnectionString;
+        }
+
+        /// <summary>
+        /// A report's server is a data-source name (an ODBC name such as "reservation", or a host) that the
+        /// machine's settings resolve. Here the setting beside the program does: the server of its conres or
+        /// conacc setting (appSettings, "user=..;database=..;pwd=..;server=..") whose database is the report's,
+        /// else of conres. The name is used as it stands only when the program has neither setting.
+        /// </summary>
+        internal static string ResolveServer(string server, string database)
+        {
+            string fallback = null;
+            foreach (string key in new[] { "conres", "conacc" })
+            {
+                string s = "", db = "";
+                foreach (var part in (ConfigurationManager.AppSettings[key] ?? "").Split(';').Select(p => p.Split(new[] { '=' }, 2)).Where(p => p.Length == 2))
+                {
+                    if (part[0].Trim().Equals("server", StringComparison.OrdinalIgnoreCase)) s = part[1].Trim();
+                    if (part[0].Trim().Equals("database", StringComparison.OrdinalIgnoreCase)) db = part[1].Trim();
+                }
+                if (s == "") continue;
+                if (string.Equals(db, database, StringComparison.OrdinalIgnoreCase)) return s;
+                if (fallback == null) fallback = s;
+            }
+            return fallback ?? server;
         }
 
         public void Close()

@@ -1,7 +1,8 @@
 // Stand-in for the Crystal Reports .NET runtime, which cannot be had here: as the .rpt files are absent, the
 // rows of a report are the rows its record selection formula names. The formula ({table.field} comparisons,
 // and/or/not, in [..], date(y,m,d), True/False, strings, numbers, {?parameter}) is turned into one SQL query
-// over the tables it names and run with the report's log-on (SetDatabaseLogon / SetLogon) through SqlClient.
+// over the tables it names and run with the report's log-on (SetDatabaseLogon / SetLogon) through SqlClient,
+// the log-on's server name resolved through the program's own conres/conacc setting (ReportDocument.ResolveServer).
 using System;
 using System.Collections.Generic;
 using System.Data;
