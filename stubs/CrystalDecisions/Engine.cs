@@ -70,13 +70,16 @@ namespace CrystalDecisions.CrystalReports.Engine
 
         public void SetDatabaseLogon(string user, string password) => Logons.Add(new[] { user, password, "", "" });
 
-        /// <summary>The records the record selection names (read from the database each time they are asked for).</summary>
+        /// <summary>
+        /// The records the record selection names (read from the database each time they are asked for). With no
+        /// record selection the report's records are those its own file selects, which is absent: they are not read.
+        /// </summary>
         public Rows Rows
         {
             get
             {
                 string sql = SelectionSql();
-                return new Rows(sql == null ? new System.Data.DataTable("Rows") : Selection.Run(sql, ConnectionString()));
+                return new Rows(sql == null ? null : Selection.Run(sql, ConnectionString()));
             }
         }
 

@@ -13,12 +13,13 @@ using System.Text;
 
 namespace CrystalDecisions.CrystalReports.Engine
 {
-    /// <summary>The records of a report, as its record selection names them.</summary>
+    /// <summary>The records of a report, as its record selection names them; Table is null when they were not read.</summary>
     public class Rows
     {
         internal Rows(DataTable table) { Table = table; }
         internal DataTable Table { get; }
-        public int Count => Table.Rows.Count;
+        /// <summary>The records read; a report whose records were not read (no record selection) is not taken for empty: 1.</summary>
+        public int Count => Table == null ? 1 : Table.Rows.Count;
     }
 
     internal static class Selection

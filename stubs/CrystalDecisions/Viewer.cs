@@ -71,6 +71,7 @@ namespace CrystalDecisions.Windows.Forms
                         _rows.DataSource = rows.Table;
                         text += "Rows: " + rows.Count + "\r\n";
                     }
+                    else text += "Rows: not read (no record selection; the report file's own is not available)\r\n";
                 }
                 catch (System.Exception ex)
                 {
