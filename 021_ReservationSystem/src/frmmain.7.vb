@@ -281,6 +281,10 @@ Partial Public Class frmmain
         Me.Cursor = Cursors.WaitCursor
         Dim obj As New SolviVik.clsResortContract
         With obj
+            .Dsnlogin = resuserid
+            .DsnPassword = respassword
+            .DsnServer = server
+            .DsnDatabase = resdatabase
             .Server = server
             .database = resdatabase
             .password = respassword
