@@ -17,19 +17,27 @@ create or replace view vwnofpax as
 create or replace view vwreservationaccomodationdetails as
   select * from reservationaccomodationdetails;
 
+-- one row per room line; the flights are those of the line's first guest (007/010 select by them).
 create or replace view vwtoreplay as
-  select rh.CompanyID, rh.ReservationID, t.TOName, rad.NoOfAdults, rad.ArrDate, rad.DepDate, rh.ConfirmChk, rh.CancelledBit
+  select rh.CompanyID, rh.ReservationID, t.TOName, rad.NoOfAdults, rad.ArrDate, rad.DepDate, rh.ConfirmChk, rh.CancelledBit,
+         rh.TOID, rh.ResortID, rad.ResAccID, rh.PaxBit, rad.RoomCategoryID, rh.ModeOfPayments,
+         (select af.ArrFltNo from reservationpaxdetails rpd join flightschedules af on af.CompanyID = rpd.CompanyID and af.FlightSheduleID = rpd.ArrFlightNo
+          where rpd.CompanyID = rad.CompanyID and rpd.ReservationID = rad.ReservationID and rpd.ResAccID = rad.ResAccID order by rpd.PaxID limit 1) as ArrFlightNo,
+         (select df.DepFltNo from reservationpaxdetails rpd join flightschedules df on df.CompanyID = rpd.CompanyID and df.FlightSheduleID = rpd.DepFlightNo
+          where rpd.CompanyID = rad.CompanyID and rpd.ReservationID = rad.ReservationID and rpd.ResAccID = rad.ResAccID order by rpd.PaxID limit 1) as DepFlightNo
   from reservationheader rh
   join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
   join reservationaccomodationdetails rad on rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID;
 
 create or replace view vwclienthandling as
   select ch.CompanyID, ch.ClientHeaderID, cd.ClientDetailID, r.Name as ResortName, ch.TOID, t.TOName, cd.PaxNo,
-         cd.ArrivalDate, cd.DepDate, ch.Cancelled, ch.TicketHandling
+         cd.ArrivalDate, cd.DepDate, ch.Cancelled, ch.TicketHandling, cd.ResortID, af.ArrFltNo, df.DepFltNo
   from clientheader ch
   join clientdetails cd on cd.CompanyID = ch.CompanyID and cd.ClientHeaderID = ch.ClientHeaderID
   left join resort r on r.CompanyID = cd.CompanyID and r.ResortID = cd.ResortID
-  left join touroperator t on t.CompanyID = ch.CompanyID and t.TOID = ch.TOID;
+  left join touroperator t on t.CompanyID = ch.CompanyID and t.TOID = ch.TOID
+  left join flightschedules af on af.CompanyID = cd.CompanyID and af.FlightSheduleID = cd.ArrivalFlightID
+  left join flightschedules df on df.CompanyID = cd.CompanyID and df.FlightSheduleID = cd.DepFlightID;
 
 create or replace view vwhandlingclient as
   -- 025's frmView reads this view by position as well as by name: 2 BookingDate, 4 UserID, 5 Remarks,

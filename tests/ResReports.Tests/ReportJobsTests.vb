@@ -151,6 +151,30 @@ Public Class ReportJobsTests
         End Try
     End Sub
 
+    ''' <summary>Arrival Forecast, T/O-wise, the seeded operator chosen: the selection names the operator and the viewer reads its booking.</summary>
+    <Fact>
+    Public Sub ArrivalForecastByOperatorReadsTheOperatorsBooking()
+        Seed()
+        Try
+            Dim viewerText As String = Nothing
+            RunUi(Sub()
+                      Dim frm As Resreports.frmReport = OpenReports(LaunchArgument)
+                      OpenItem(frm, "Arrival Forecast")
+                      Click(Find(frm, "optTO"))
+                      CType(Find(frm, "cboTouroperator"), ComboBox).SelectedValue = Id
+                      CType(Find(frm, "dtpTo"), DateTimePicker).Value = ProcessDate.AddDays(1)
+                      Click(Find(frm, "btnOK"))
+                      Pump()
+                      viewerText = AllText(CType(Find(frm, "UtabReportViewer"), Object).SelectedTab.TabPage)
+                      frm.Close()
+                  End Sub, Nothing, 90)
+            Assert.Contains("{vwToReplay.toid}= " & Id, viewerText)
+            Assert.Contains("Rows: 1" & vbCrLf, viewerText)
+        Finally
+            Remove()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TabMenuClosesOtherTabsAndTheSelectedOne()
         Seed()
