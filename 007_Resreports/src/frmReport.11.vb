@@ -85,7 +85,7 @@ Partial Public Class frmReport
         Me.UDockManager.ControlPanes(1).Closed = True
     End Sub
 
-    Private Sub dtptoratefrom_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtptoratefrom.TextChanged
+    Private Sub dtptoratefrom_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtptoratefrom.TextChanged, dtptoratefrom.ValueChanged
         ' Date changes trigger recalculation only while BlnNew is set.
         If BlnNew = True Then
             dtptorateto_Change()
@@ -94,7 +94,7 @@ Partial Public Class frmReport
         End If
     End Sub
 
-    Private Sub dtptorateto_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtptorateto.TextChanged
+    Private Sub dtptorateto_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtptorateto.TextChanged, dtptorateto.ValueChanged
         If BlnNew = True Then
             dtptorateto_Change()
         Else

@@ -132,7 +132,7 @@ Partial Public Class frmReport
 
     End Sub
 
-    Private Sub dtpTo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpTo.TextChanged
+    Private Sub dtpTo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpTo.TextChanged, dtpTo.ValueChanged
 
         If ((strselectedtext = "Accounts & Airport Remarks")) Then
             If dtpFrom.Value > dtpTo.Value Then

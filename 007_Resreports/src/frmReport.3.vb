@@ -207,7 +207,7 @@ Partial Public Class frmReport
                            Format(Me.dtptorateto.Value, "yyyy/MM/dd") & "')) order by vw.startdate asc", 2)
 
     End Sub
-    Private Sub dtpFromdate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFromdate.TextChanged
+    Private Sub dtpFromdate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFromdate.TextChanged, dtpFromdate.ValueChanged
     End Sub
 
     Private Sub lstoratesheets_ItemChecked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemCheckedEventArgs) Handles lstoratesheets.ItemChecked

@@ -6,7 +6,7 @@ Partial Public Class frmReport
 #Region " Private Variables "
 #End Region
 
-    Private Sub dtpFrom_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFrom.TextChanged
+    Private Sub dtpFrom_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFrom.TextChanged, dtpFrom.ValueChanged
         ' Set before any query runs, so the To picker cannot be moved earlier than the From date.
         dtpTo.MinDate = dtpFrom.Value
         ' The Case labels must match strselectedtext exactly, including the trailing space on all

@@ -7,7 +7,7 @@ Partial Public Class frmReport
     ''' Runs when the shown From date changes. It moves To to fit the checked range mode, then
     ''' reloads the list for the chosen report.
     ''' </summary>
-    Private Sub dtpGfrom_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpGfrom.TextChanged
+    Private Sub dtpGfrom_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpGfrom.TextChanged, dtpGfrom.ValueChanged
         Dim ty As TimeSpan
         ' Length of the month-wise range. Starting on the 1st of a 31-day month, one month later
         ' minus one day later is 30 days, so To lands on the 31st. A 30-day month gives 29 and
@@ -222,7 +222,7 @@ Partial Public Class frmReport
     ''' For the Room Nights reports and Accounts &amp; Airport Remarks, the operator list is only
     ''' cleared.
     ''' </summary>
-    Private Sub dtpGTO_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpGTO.TextChanged
+    Private Sub dtpGTO_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpGTO.TextChanged, dtpGTO.ValueChanged
         lstOperators.Items.Clear()
 
         Select Case strselectedtext
