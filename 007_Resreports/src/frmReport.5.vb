@@ -525,6 +525,7 @@ Partial Public Class frmReport
                 cboresortname.Location = New Point(82, 78)
                 lstRoomcategory.Height = 125
                 txtMessage.Location = New Point(7, 130)
+                txtMessage.Height = 55
                 lstRoomcategory.Location = New Point(7, 195)
                 lstRoomcategory.Visible = True
                 lstRoomcategory.Items.Clear()
