@@ -69,6 +69,31 @@ namespace Search.Tests
             }
         }
 
+        /// <summary>Rates finds the standard sheets, resort- and T/O-wise, by the pattern of the match mode; a special offer is not a rate sheet.</summary>
+        [Fact]
+        public void RatesFindsStandardSheetsByPattern()
+        {
+            using (var res = Ui.Open("conres"))
+            {
+                Seed(res);
+                try
+                {
+                    foreach (var sheet in new[] { new object[] { 9305, 0, false }, new object[] { 9306, 0, true }, new object[] { 9307, 1, true } })
+                        Ui.Exec(res, "insert into ratesheetheader (companyid, ratesheetid, ratesheetcode, ratesheetdesc, notes, resortid, toid, sprate, tobit) values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)", 1, sheet[0], "QRS-" + sheet[0], "", "", 9301, 9301, sheet[1], sheet[2]);
+                    var merged = new DataSet();
+                    merged.Merge(new search.Clsdatabase().searchdb("Rates", "RS-930", 4, 1508, 1));
+                    var ids = new List<int>();
+                    foreach (DataRow row in merged.Tables[0].Select("Tranid >= 9305 and Tranid <= 9307", "Tranid")) ids.Add(Convert.ToInt32(row["Tranid"]));
+                    Assert.Equal(new[] { 9305, 9306 }, ids);
+                }
+                finally
+                {
+                    Ui.Exec(res, "delete from ratesheetheader where companyid=1 and ratesheetid in (9305, 9306, 9307)");
+                    Cleanup(res);
+                }
+            }
+        }
+
         [Fact]
         public void SecurityCheckNeedsEditRight()
         {
