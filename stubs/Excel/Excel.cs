@@ -227,8 +227,12 @@ namespace Microsoft.Office.Interop.Excel
                     var gc = grid.Rows[i].Cells[c - 1];
                     gc.Value = Text(r, c);
                     if (cell.Bold || cell.FontSize.HasValue)
+                    {
                         gc.Style.Font = new System.Drawing.Font(grid.Font.FontFamily, (float)(cell.FontSize ?? grid.Font.Size),
                             cell.Bold ? System.Drawing.FontStyle.Bold : System.Drawing.FontStyle.Regular);
+                        // as Excel does, the row grows to its largest font
+                        grid.Rows[i].Height = Math.Max(grid.Rows[i].Height, gc.Style.Font.Height + 6);
+                    }
                     if (cell.HAlign != null)
                     {
                         int h = Convert.ToInt32(cell.HAlign);
