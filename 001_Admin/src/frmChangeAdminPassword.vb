@@ -93,10 +93,10 @@ Friend Class frmChangeAdminPassword
                 ' checked at all.
                 If StrOldPass <> ("") Then
                     ' The check compares ciphertext. The typed old password is trimmed and
-                    ' encrypted with the project key plus the upper-cased username, e.g.
-                    ' strprojkey & "ADMIN". Renaming a user without re-encrypting the password
+                    ' encrypted with the log-in's key plus the upper-cased username, as
+                    ' Main's log-in checks it. Renaming a user without re-encrypting the password
                     ' makes this check fail.
-                    If StrOldPass <> (objcryt.EnCrypt(Trim(txtOldPassword.Text), strprojkey & UCase("Admin"))) Then
+                    If StrOldPass <> (objcryt.EnCrypt(Trim(txtOldPassword.Text), "<ENCRYPTION-KEY>" & UCase("Admin"))) Then
                         CaldanixMessageBox.CaldanixMsgBox.Show(("The Password Entered is Not Valid"), strMsgCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CYOK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.CYInformation)
                         txtOldPassword.SelectionStart = 0
                         txtOldPassword.SelectionLength = Len(txtOldPassword.Text)
@@ -113,7 +113,7 @@ Friend Class frmChangeAdminPassword
 
                 ' From here on the textboxes hold ciphertext. MaxLength does not limit text set
                 ' from code, and clearfields wipes the boxes before close.
-                txtNewPassword.Text = objcryt.EnCrypt(Trim(txtNewPassword.Text), strprojkey & UCase("Admin"))
+                txtNewPassword.Text = objcryt.EnCrypt(Trim(txtNewPassword.Text), "<ENCRYPTION-KEY>" & UCase("Admin"))
                 txtConfirmPassword.Text = txtNewPassword.Text
 
                 ' Doubling single quotes stops a quote in the ciphertext from ending the SQL
@@ -135,7 +135,7 @@ Friend Class frmChangeAdminPassword
                 StrOldPass = objclsAcc.fnReturnField("select userPwd from users where username='" & Replace(objMaster.ugMaster.Selected.Rows(0).Cells(1).Text, "'", "''") & "'")
 
                 If StrOldPass <> ("") Then
-                    If StrOldPass <> (objcryt.EnCrypt(Trim(txtOldPassword.Text), strprojkey & UCase(objMaster.ugMaster.Selected.Rows(0).Cells(1).Text))) Then
+                    If StrOldPass <> (objcryt.EnCrypt(Trim(txtOldPassword.Text), "<ENCRYPTION-KEY>" & UCase(objMaster.ugMaster.Selected.Rows(0).Cells(1).Text))) Then
                         CaldanixMessageBox.CaldanixMsgBox.Show(("The Password Entered is Not Valid"), strMsgCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CYOK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.CYInformation)
                         txtOldPassword.SelectionStart = 0
                         txtOldPassword.SelectionLength = Len(txtOldPassword.Text)
@@ -148,7 +148,7 @@ Friend Class frmChangeAdminPassword
                     Exit Sub
                 End If
 
-                txtNewPassword.Text = objcryt.EnCrypt(Trim(txtNewPassword.Text), strprojkey & UCase(objMaster.ugMaster.Selected.Rows(0).Cells(1).Text))
+                txtNewPassword.Text = objcryt.EnCrypt(Trim(txtNewPassword.Text), "<ENCRYPTION-KEY>" & UCase(objMaster.ugMaster.Selected.Rows(0).Cells(1).Text))
                 txtConfirmPassword.Text = txtNewPassword.Text
 
                 ' The company id is joined into the SQL without quotes, so Cells(2) must hold a

@@ -76,10 +76,10 @@ Partial Friend Class frmUser
                 If dr.HasRows Then
                     txtUserName.Text = dr.GetValue(0)
                     intUserid = Val(dr.GetValue(1))
-                    ' The decryption key is strprojkey followed by the upper-cased user name.
+                    ' The decryption key is the log-in's key followed by the upper-cased user name.
                     ' txtUserName must therefore be set first, as on the line above. The same name
                     ' gives the same key whatever its case.
-                    txtPassword.Text = objcryt.DeCrypt(Trim(dr.GetValue(2)), strprojkey & UCase(txtUserName.Text))
+                    txtPassword.Text = objcryt.DeCrypt(Trim(dr.GetValue(2)), "<ENCRYPTION-KEY>" & UCase(txtUserName.Text))
                     ' The confirm box gets the same text so an unchanged password still matches
                     ' when the form is saved.
                     txtConfirmPwd.Text = txtPassword.Text
@@ -144,7 +144,7 @@ Partial Friend Class frmUser
                 If dr.HasRows Then
                     txtUserName.Text = dr.GetValue(0)
                     intUserid = Val(dr.GetValue(1))
-                    txtPassword.Text = objcryt.DeCrypt(Trim(dr.GetValue(2)), strprojkey & UCase(txtUserName.Text))
+                    txtPassword.Text = objcryt.DeCrypt(Trim(dr.GetValue(2)), "<ENCRYPTION-KEY>" & UCase(txtUserName.Text))
                     txtConfirmPwd.Text = txtPassword.Text
 
                     txtDesignation.Text = dr.GetValue(5).ToString
@@ -187,7 +187,7 @@ Partial Friend Class frmUser
                     txtUserName.Text = dr.GetValue(0)
                     intUserid = Val(dr.GetValue(1))
 
-                    txtPassword.Text = objcryt.DeCrypt(Trim(dr.GetValue(2)), strprojkey & UCase(txtUserName.Text))
+                    txtPassword.Text = objcryt.DeCrypt(Trim(dr.GetValue(2)), "<ENCRYPTION-KEY>" & UCase(txtUserName.Text))
                     txtConfirmPwd.Text = txtPassword.Text
 
                     txtDesignation.Text = dr.GetValue(5).ToString
@@ -213,7 +213,7 @@ Partial Friend Class frmUser
                 If dr.HasRows Then
                     txtUserName.Text = dr.GetValue(0)
                     intUserid = Val(dr.GetValue(1))
-                    txtPassword.Text = objcryt.DeCrypt(Trim(dr.GetValue(2)), strprojkey & UCase(txtUserName.Text))
+                    txtPassword.Text = objcryt.DeCrypt(Trim(dr.GetValue(2)), "<ENCRYPTION-KEY>" & UCase(txtUserName.Text))
                     txtConfirmPwd.Text = txtPassword.Text
 
                     txtDesignation.Text = dr.GetValue(5).ToString
@@ -245,7 +245,7 @@ Partial Friend Class frmUser
                 If dr.HasRows Then
                     txtUserName.Text = dr.GetValue(0)
                     intUserid = Val(dr.GetValue(1))
-                    txtPassword.Text = objcryt.DeCrypt(Trim(dr.GetValue(2)), strprojkey & UCase(txtUserName.Text))
+                    txtPassword.Text = objcryt.DeCrypt(Trim(dr.GetValue(2)), "<ENCRYPTION-KEY>" & UCase(txtUserName.Text))
                     txtConfirmPwd.Text = txtPassword.Text
                     Do
                         If Not (IsDBNull(dr.GetValue(3))) Then

@@ -55,10 +55,10 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
 
         ElseIf Me.Tag = "Edit" Then
             ' In Edit mode, the typed password is encrypted and compared with the stored value in
-            ' grid column 3. The key is built from the project key and the upper-cased name in
+            ' grid column 3. The key is built from the log-in's key and the upper-cased name in
             ' grid column 1. The save below builds its key from the name in the text box, so
             ' renaming a user always rewrites the stored password.
-            If objcryt.EnCrypt(Trim(Me.txtPassword.Text), strprojkey & UCase(objMaster.ugMaster.ActiveRow.Cells(1).Text)) <> objMaster.ugMaster.ActiveRow.Cells(3).Text Then
+            If objcryt.EnCrypt(Trim(Me.txtPassword.Text), "<ENCRYPTION-KEY>" & UCase(objMaster.ugMaster.ActiveRow.Cells(1).Text)) <> objMaster.ugMaster.ActiveRow.Cells(3).Text Then
                 ' Answering anything but Yes closes the form without saving any field.
                 If CaldanixMessageBox.CaldanixMsgBox.Show("Password changed.Want to make it in effect ?", strMsgCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.BYesNo, CaldanixMessageBox.CaldanixMsgBox.CYIcon.IYQuestion) <> System.Windows.Forms.DialogResult.Yes Then
                     Me.Close()
@@ -272,10 +272,10 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
 
             ' Names and text fields have single quotes doubled. The password key upper-cases the
             ' user name, so the key does not depend on the name's letter case.
-            sqlforAcc.CommandText = "update  users set UserName='" & Trim(Me.txtUserName.Text.Replace("'", "''")) & "',UserPwd='" & objcryt.EnCrypt(Trim(Me.txtPassword.Text), strprojkey & UCase(Me.txtUserName.Text)) & "',Designation='" & Trim(txtDesignation.Text.Replace("'", "''")) & "',firstname='" & Trim(txtFname.Text.Replace("'", "''")) & "',Lastname='" & Trim(txtLname.Text.Replace("'", "''")) & "',active=" & intActiveUser & " where userid=" & intUserid & " and companyid=" & intCompanyid & ""
+            sqlforAcc.CommandText = "update  users set UserName='" & Trim(Me.txtUserName.Text.Replace("'", "''")) & "',UserPwd='" & objcryt.EnCrypt(Trim(Me.txtPassword.Text), "<ENCRYPTION-KEY>" & UCase(Me.txtUserName.Text)) & "',Designation='" & Trim(txtDesignation.Text.Replace("'", "''")) & "',firstname='" & Trim(txtFname.Text.Replace("'", "''")) & "',Lastname='" & Trim(txtLname.Text.Replace("'", "''")) & "',active=" & intActiveUser & " where userid=" & intUserid & " and companyid=" & intCompanyid & ""
             ' The userheader row gets the same values as users. The two tables must be kept in
             ' step.
-            sqlforRes.CommandText = "update  userheader set UserName='" & Trim(Me.txtUserName.Text.Replace("'", "''")) & "',UserPwd='" & objcryt.EnCrypt(Trim(Me.txtPassword.Text), strprojkey & UCase(Me.txtUserName.Text)) & "',Designation='" & Trim(txtDesignation.Text.Replace("'", "''")) & "',firstname='" & Trim(txtFname.Text.Replace("'", "''")) & "',Lastname='" & Trim(txtLname.Text.Replace("'", "''")) & "',active=" & intActiveUser & " where userid=" & intUserid & " and companyid=" & intCompanyid & ""
+            sqlforRes.CommandText = "update  userheader set UserName='" & Trim(Me.txtUserName.Text.Replace("'", "''")) & "',UserPwd='" & objcryt.EnCrypt(Trim(Me.txtPassword.Text), "<ENCRYPTION-KEY>" & UCase(Me.txtUserName.Text)) & "',Designation='" & Trim(txtDesignation.Text.Replace("'", "''")) & "',firstname='" & Trim(txtFname.Text.Replace("'", "''")) & "',Lastname='" & Trim(txtLname.Text.Replace("'", "''")) & "',active=" & intActiveUser & " where userid=" & intUserid & " and companyid=" & intCompanyid & ""
             sqlforAcc.ExecuteNonQuery()
             sqlforRes.ExecuteNonQuery()
 

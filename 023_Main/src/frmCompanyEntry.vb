@@ -525,9 +525,9 @@ Public Class frmCompanyEntry
                                     "('" & tempval & "', '" & objencode.EnCrypt(Format(0, "00"), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "', '" & _
                                      objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "' , '" & objencode.EnCrypt(CStr(Now), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "'," & intCompanyid & ")"
                         sqlforAcc.ExecuteNonQuery()
-                        sqlforAcc.CommandText = "insert into accounts.dbo.Users values (1,1,'admin','" & objcryt.EnCrypt(Trim("admin"), "<encryption-key>" & UCase("admin")) & "','','','',1)"
+                        sqlforAcc.CommandText = "insert into accounts.dbo.Users values (1,1,'admin','" & objcryt.EnCrypt(Trim("admin"), "<ENCRYPTION-KEY>" & UCase("admin")) & "','','','',1)"
                         sqlforAcc.ExecuteNonQuery()
-                        sqlforRes.CommandText = "insert into reservation.dbo.UserHeader values (1,'admin','" & objcryt.EnCrypt(Trim("admin"), "<encryption-key>" & UCase("admin")) & "'," & intCompanyid & ",GETDATE(),'','','',1)"
+                        sqlforRes.CommandText = "insert into reservation.dbo.UserHeader values (1,'admin','" & objcryt.EnCrypt(Trim("admin"), "<ENCRYPTION-KEY>" & UCase("admin")) & "'," & intCompanyid & ",GETDATE(),'','','',1)"
                         sqlforRes.ExecuteNonQuery()
                         sqlforAcc.CommandText = "update companymaster set tempchar='" & tempval & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddYears(10)), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "' where companyid=" & intCompanyid & ""
                         sqlforAcc.ExecuteNonQuery()

@@ -19,9 +19,9 @@ Public Class UserTests
              End Sub)
     End Sub
 
-    ''' <summary>The password as Admin stores it: DotnetEncoding, project key and upper-cased user name.</summary>
+    ''' <summary>The password as Admin stores it and Main's log-in checks it: DotnetEncoding, key and upper-cased user name.</summary>
     Private Shared Function Stored(ByVal password As String, ByVal user As String) As String
-        Return New DotnetEncoding.clscryptor().EnCrypt(password, ProjectKey & UCase(user))
+        Return New DotnetEncoding.clscryptor().EnCrypt(password, "<ENCRYPTION-KEY>" & UCase(user))
     End Function
 
     ''' <summary>Selects the row of the named user in the users list, as a click on it does.</summary>

@@ -91,4 +91,42 @@ Public Class LoginTests
         Assert.Null(userName)
         Assert.DoesNotContain(outcome.Windows, Function(w) w.StartsWith("frmSwitch"))
     End Sub
+
+    ''' <summary>
+    ''' A user saved in Admin's users list (New, name, password, a right, OK) signs in here and reaches
+    ''' the lock-date check. Past the lock date the log-in offers the register screen to user id 1 and
+    ''' ends the program for any other, so the user is the first of a company that has no users yet.
+    ''' </summary>
+    <Fact>
+    Public Sub UserSavedInAdmin_StopsAtTheLockDateCheck()
+        Dim company As Integer = CInt(Scalar("conacc", "select max(companyid) from companymaster")) + 50
+        Dim name As String = "adminmade" & DateTime.Now.ToString("HHmmssfff")
+        Try
+            OnUi(Sub()
+                     Global.Admin.mdlAdmin.intCompanyid = company
+                     Global.Admin.mdlAdmin.intUserid = 1
+                     Global.Admin.mdlAdmin.DatabaseConnection()
+                 End Sub)
+            Run(Function() Global.Admin.mdlAdmin.objMaster, Sub(f) CType(f, Global.Admin.FrmMaster).cmdnew.PerformClick(), Function(text) "OK",
+                Sub(w)
+                    Dim user = TryCast(w, Global.Admin.frmUser)
+                    If user Is Nothing Then Return
+                    user.txtUserName.Text = name
+                    user.txtPassword.Text = "pw5"
+                    user.txtConfirmPwd.Text = "pw5"
+                    user.tabInterfaceRights.Tabs(0).Selected = True
+                    user.chkNew.Checked = True
+                    Raise(user, "chkNew_Click", EventArgs.Empty)
+                    user.cmdOK.PerformClick()
+                End Sub)
+            Assert.Equal(1, CInt(Scalar("conacc", "select userid from users where username = @p0 and companyid = @p1", name, company)))
+            Dim outcome = Run(Function() New frmLogin(), Sub(f) LogIn(CType(f, frmLogin), name, "pw5"),
+                              Function(text) If(text = RegisterPrompt, "Yes", "OK"))
+            Assert.Contains(RegisterPrompt, outcome.Messages)
+            Assert.StartsWith("frmcompany1:Register:", outcome.Windows.Single())
+        Finally
+            For Each t In {"users", "userrights"} : Exec("conacc", "delete from " & t & " where companyid = @p0", company) : Next
+            For Each t In {"userheader", "userrightsdetails", "specialrights"} : Exec("conres", "delete from " & t & " where companyid = @p0", company) : Next
+        End Try
+    End Sub
 End Class
