@@ -30,7 +30,7 @@ Public Class frmLogoffSystem
                 ' The key uses the first four characters of the upper-cased company name; a name
                 ' shorter than four characters makes Remove throw, which the handler below
                 ' catches.
-                If strLockDate <> "" Then dtLockDate = Format(CDate(objencode.DeCrypt(strLockDate, "LOCK-KEY-PLACEHOLDER" & UCase(strCompName).Remove(4))), "dd/MM/yyyy")
+                If strLockDate <> "" Then dtLockDate = Format(CDate(objencode.DeCrypt(strLockDate, "<ENCRYPTION-KEY>" & UCase(strCompName).Remove(4))), "dd/MM/yyyy")
                 ' Days from the chosen date to the lock date; a negative value means the date is
                 ' past expiry. With no stored lock date, dtLockDate keeps its default Date value,
                 ' so every date is refused.

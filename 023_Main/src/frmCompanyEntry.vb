@@ -510,26 +510,26 @@ Public Class frmCompanyEntry
                         sqlforRes.ExecuteNonQuery()
                     End If
                     If chkMastercompany.Checked = True And blnSetMastercompany = True Then
-                        tempval = objencode.EnCrypt(Format(GetRandomCode(), "000000"), "<encryption-key>" & UCase(txtComName.Text).Remove(4))
-                        tempval = objencode.EnCrypt(tempval, "<encryption-key>" & UCase(txtComName.Text.Remove(4)))
-                        sqlforSettingLog.CommandText = "update accounts.dbo.settinglog set tempchar='" & tempval & "',extensionno='" & objencode.EnCrypt(Format(0, "00"), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "',instdate='" & objencode.EnCrypt(CStr(Now), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "',companyid=" & intCompanyid & ""
+                        tempval = objencode.EnCrypt(Format(GetRandomCode(), "000000"), "<ENCRYPTION-KEY>" & UCase(txtComName.Text).Remove(4))
+                        tempval = objencode.EnCrypt(tempval, "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4)))
+                        sqlforSettingLog.CommandText = "update accounts.dbo.settinglog set tempchar='" & tempval & "',extensionno='" & objencode.EnCrypt(Format(0, "00"), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "',instdate='" & objencode.EnCrypt(CStr(Now), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "',companyid=" & intCompanyid & ""
                         sqlforSettingLog.ExecuteNonQuery()
 
                     End If
                     If blnDirectCompanyMaster = True Then
-                        tempval = objencode.EnCrypt(Format(GetRandomCode(), "000000"), "<encryption-key>" & UCase(txtComName.Text).Remove(4))
-                        tempval = objencode.EnCrypt(tempval, "<encryption-key>" & UCase(txtComName.Text.Remove(4)))
+                        tempval = objencode.EnCrypt(Format(GetRandomCode(), "000000"), "<ENCRYPTION-KEY>" & UCase(txtComName.Text).Remove(4))
+                        tempval = objencode.EnCrypt(tempval, "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4)))
                         sqlforAcc.CommandText = "insert into settinglog  " & _
                                     "(tempchar ," & _
                                     "extensionno ,lockdate  ,instdate,companyid ) values " & _
-                                    "('" & tempval & "', '" & objencode.EnCrypt(Format(0, "00"), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "', '" & _
-                                     objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "' , '" & objencode.EnCrypt(CStr(Now), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "'," & intCompanyid & ")"
+                                    "('" & tempval & "', '" & objencode.EnCrypt(Format(0, "00"), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "', '" & _
+                                     objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "' , '" & objencode.EnCrypt(CStr(Now), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "'," & intCompanyid & ")"
                         sqlforAcc.ExecuteNonQuery()
                         sqlforAcc.CommandText = "insert into accounts.dbo.Users values (1,1,'admin','" & objcryt.EnCrypt(Trim("admin"), "<ENCRYPTION-KEY>" & UCase("admin")) & "','','','',1)"
                         sqlforAcc.ExecuteNonQuery()
                         sqlforRes.CommandText = "insert into reservation.dbo.UserHeader values (1,'admin','" & objcryt.EnCrypt(Trim("admin"), "<ENCRYPTION-KEY>" & UCase("admin")) & "'," & intCompanyid & ",GETDATE(),'','','',1)"
                         sqlforRes.ExecuteNonQuery()
-                        sqlforAcc.CommandText = "update companymaster set tempchar='" & tempval & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddYears(10)), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "' where companyid=" & intCompanyid & ""
+                        sqlforAcc.CommandText = "update companymaster set tempchar='" & tempval & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddYears(10)), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "' where companyid=" & intCompanyid & ""
                         sqlforAcc.ExecuteNonQuery()
                         intExpiryCompanyid = 1
                     End If
@@ -551,9 +551,9 @@ Public Class frmCompanyEntry
                     sqlforAcc.CommandText = "insert into accounts.dbo.FinancialYear values (" & marketid & "," & intCompanyid & "," & cboStartMonth.SelectedIndex + 1 & "," & cboStartYear.SelectedItem & ", '" & txtfinyearperiod.Text.Replace("'", "''") & "',1)"
                     sqlforAcc.ExecuteNonQuery()
                     If blnDirectCompanyMaster = False Then
-                        tempval = objencode.EnCrypt(Format(GetRandomCode(), "000000"), "<encryption-key>" & UCase(txtComName.Text).Remove(4))
-                        tempval = objencode.EnCrypt(tempval, "<encryption-key>" & UCase(txtComName.Text.Remove(4)))
-                        sqlforAcc.CommandText = "update companymaster set tempchar='" & tempval & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "' where companyid=" & intCompanyid & ""
+                        tempval = objencode.EnCrypt(Format(GetRandomCode(), "000000"), "<ENCRYPTION-KEY>" & UCase(txtComName.Text).Remove(4))
+                        tempval = objencode.EnCrypt(tempval, "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4)))
+                        sqlforAcc.CommandText = "update companymaster set tempchar='" & tempval & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "' where companyid=" & intCompanyid & ""
                         sqlforAcc.ExecuteNonQuery()
                     End If
                     sqlforAcc.CommandText = "spInsertAccountsDefaultValues " & intCompanyid & " , 1 ,1," & Val(txtfinyearperiod.Text.Replace("'", "''")) & " ,'" & txtCompanycode.Text.Replace("'", "''") & "',1"
@@ -710,17 +710,17 @@ Public Class frmCompanyEntry
 
                     If intCompanyid = intExpCompanyid Then
                         If strSavedCompanyname <> txtComName.Text And chkMastercompany.Checked = True Then
-                            tempval = objencode.EnCrypt(Format(GetRandomCode(), "000000"), "<encryption-key>" & UCase(txtComName.Text).Remove(4))
-                            tempval = objencode.EnCrypt(tempval, "<encryption-key>" & UCase(txtComName.Text.Remove(4)))
-                            sqlforSettingLog.CommandText = "update accounts.dbo.settinglog set tempchar='" & tempval & "',extensionno='" & objencode.EnCrypt(Format(0, "00"), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "',instdate='" & objencode.EnCrypt(CStr(Now), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "',companyid=" & intCompanyid & ""
+                            tempval = objencode.EnCrypt(Format(GetRandomCode(), "000000"), "<ENCRYPTION-KEY>" & UCase(txtComName.Text).Remove(4))
+                            tempval = objencode.EnCrypt(tempval, "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4)))
+                            sqlforSettingLog.CommandText = "update accounts.dbo.settinglog set tempchar='" & tempval & "',extensionno='" & objencode.EnCrypt(Format(0, "00"), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "',instdate='" & objencode.EnCrypt(CStr(Now), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "',companyid=" & intCompanyid & ""
                             sqlforSettingLog.ExecuteNonQuery()
 
                         End If
                     Else
                         If chkMastercompany.Checked = True Then
-                            tempval = objencode.EnCrypt(Format(GetRandomCode(), "000000"), "<encryption-key>" & UCase(txtComName.Text).Remove(4))
-                            tempval = objencode.EnCrypt(tempval, "<encryption-key>" & UCase(txtComName.Text.Remove(4)))
-                            sqlforSettingLog.CommandText = "update accounts.dbo.settinglog set tempchar='" & tempval & "',extensionno='" & objencode.EnCrypt(Format(0, "00"), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "',instdate='" & objencode.EnCrypt(CStr(Now), "<encryption-key>" & UCase(txtComName.Text.Remove(4))) & "',companyid=" & intCompanyid & ""
+                            tempval = objencode.EnCrypt(Format(GetRandomCode(), "000000"), "<ENCRYPTION-KEY>" & UCase(txtComName.Text).Remove(4))
+                            tempval = objencode.EnCrypt(tempval, "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4)))
+                            sqlforSettingLog.CommandText = "update accounts.dbo.settinglog set tempchar='" & tempval & "',extensionno='" & objencode.EnCrypt(Format(0, "00"), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "',lockdate='" & objencode.EnCrypt(CStr(Now.Date.AddDays(-1)), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "',instdate='" & objencode.EnCrypt(CStr(Now), "<ENCRYPTION-KEY>" & UCase(txtComName.Text.Remove(4))) & "',companyid=" & intCompanyid & ""
                             sqlforSettingLog.ExecuteNonQuery()
 
                         End If
@@ -1290,7 +1290,7 @@ Public Class frmCompanyEntry
         Ugexp.Rows(3).Cells(2).Value = dr("Address3")
         Ugexp.Rows(5).Cells(2).Value = dr("tempchar")
         Ugexp.Rows(5).Cells(2).Appearance.ForeColor = Color.Red
-        Ugexp.Rows(8).Cells(2).Value = Format(CDate(objencode.DeCrypt(dr("lockdate"), "<encryption-key>" & UCase(strComName).Remove(4))), "dd-MMM-yy")
+        Ugexp.Rows(8).Cells(2).Value = Format(CDate(objencode.DeCrypt(dr("lockdate"), "<ENCRYPTION-KEY>" & UCase(strComName).Remove(4))), "dd-MMM-yy")
         Dim xlSave As New SaveFileDialog
         xlSave.Filter = "Excel (*.xls)|*.xls "
         xlSave.InitialDirectory = "C:\"

@@ -255,7 +255,7 @@ Public Class frmcompany1
                 CaldanixMsgBox.Show("This is not an authorised company.Please send the company registration form to Fi-es and register the company.", strMsgCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.xCCritical)
                 Exit Sub
             End If
-            dtlock = (Format(CDate(objencode.DeCrypt(strLock, "CALDANIX/VB/PROJ/002" & UCase(strCompanyName1).Remove(4))), "dd/MM/yyyy"))
+            dtlock = (Format(CDate(objencode.DeCrypt(strLock, "<ENCRYPTION-KEY>" & UCase(strCompanyName1).Remove(4))), "dd/MM/yyyy"))
             dtproc = Format(dtlock, "dd/MM/yyyy")
             lngdatediff = DateDiff(DateInterval.Day, GdtLockdate, dtlock)
             If lngdatediff < 0 Then
@@ -408,9 +408,9 @@ Public Class frmcompany1
             strtempcmpname = UCase(strCompanyName.Remove(4))
             dr = objclsAcc.fnReturnRecordset("select tempchar from settinglog ")
             If IsDBNull(dr("tempchar")) = True Or dr("tempchar") = "" Then
-                lngrandomno = objencode.EnCrypt(Format(NewChallengeNumber(), "000000"), "CALDANIX/VB/PROJ/002" & UCase(strCompanyName).Remove(4))
-                lngrandomno = objencode.EnCrypt(lngrandomno, "CALDANIX/VB/PROJ/002" & UCase(strCompanyName.Remove(4)))
-                objclsAcc.fnInsertRecord("insert into settinglog " & " (tempchar ,extensionno ,lockdate  ,instdate,companyid ) values ('" & lngrandomno & "', '" & objencode.EnCrypt(Format(0, "00"), "CALDANIX/VB/PROJ/002" & UCase(strComName.Remove(4))) & "', '" & objencode.EnCrypt(CStr(Date.Now.Date.AddDays(-1)), "CALDANIX/VB/PROJ/002" & UCase(strComName.Remove(4))) & "' , '" & objencode.EnCrypt(CStr(Date.Now), "CALDANIX/VB/PROJ/002" & UCase(strComName.Remove(4))) & "'," & intExpiryCompanyid & ")")
+                lngrandomno = objencode.EnCrypt(Format(NewChallengeNumber(), "000000"), "<ENCRYPTION-KEY>" & UCase(strCompanyName).Remove(4))
+                lngrandomno = objencode.EnCrypt(lngrandomno, "<ENCRYPTION-KEY>" & UCase(strCompanyName.Remove(4)))
+                objclsAcc.fnInsertRecord("insert into settinglog " & " (tempchar ,extensionno ,lockdate  ,instdate,companyid ) values ('" & lngrandomno & "', '" & objencode.EnCrypt(Format(0, "00"), "<ENCRYPTION-KEY>" & UCase(strComName.Remove(4))) & "', '" & objencode.EnCrypt(CStr(Date.Now.Date.AddDays(-1)), "<ENCRYPTION-KEY>" & UCase(strComName.Remove(4))) & "' , '" & objencode.EnCrypt(CStr(Date.Now), "<ENCRYPTION-KEY>" & UCase(strComName.Remove(4))) & "'," & intExpiryCompanyid & ")")
                 objclsAcc.fnDeleteSelectedRecord("settinglog", "tempchar=''")
                 CaldanixMsgBox.Show("This is only a temporary registeration.Please contact Fi-es support with the renewal key excel sheet for the Product Key.", strMsgCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.xCCritical)
                 Exit Sub
@@ -430,8 +430,8 @@ Public Class frmcompany1
                         Me.txtkey1.Focus()
                         Exit Sub
                     End If
-                    Dim str1 As String = objencode.DeCrypt(objclsAcc.fnReturnField("select tempchar from settinglog"), "CALDANIX/VB/PROJ/002" & strtempcmpname)
-                    str1 = objencode.DeCrypt(str1, "CALDANIX/VB/PROJ/002" & strtempcmpname)
+                    Dim str1 As String = objencode.DeCrypt(objclsAcc.fnReturnField("select tempchar from settinglog"), "<ENCRYPTION-KEY>" & strtempcmpname)
+                    str1 = objencode.DeCrypt(str1, "<ENCRYPTION-KEY>" & strtempcmpname)
                     If Val(str1) = Val(strrandomkey) Then
                         Dim dtlockdate As Date
                         Dim dtpdate As Date
@@ -442,7 +442,7 @@ Public Class frmcompany1
                         strCompanyName = strComName
                         strOnlyDate1 = objclsAcc.fnReturnField("select lockdate from settinglog")
                         If strOnlyDate1 <> "" Then
-                            dtlockdate = (Format(CDate(objencode.DeCrypt(strOnlyDate1, "CALDANIX/VB/PROJ/002" & UCase(strCompanyName).Remove(4))), "dd/MM/yyyy"))
+                            dtlockdate = (Format(CDate(objencode.DeCrypt(strOnlyDate1, "<ENCRYPTION-KEY>" & UCase(strCompanyName).Remove(4))), "dd/MM/yyyy"))
                             dtproc = Format(dtlockdate, "dd/MM/yyyy")
                             lngdatediff1 = DateDiff(DateInterval.Day, dtlockdate, dtpdate)
                         End If
@@ -456,12 +456,12 @@ Public Class frmcompany1
                             End If
                         End If
                         Dim encstrextno, encstrdate As String
-                        encstrextno = objencode.EnCrypt(strextno, "CALDANIX/VB/PROJ/002" & strtempcmpname)
-                        encstrdate = objencode.EnCrypt(CStr(CDate(strdateext)), "CALDANIX/VB/PROJ/002" & strtempcmpname)
-                        objclsAcc.fnUpdateSelectedRecord("update settinglog set extensionno = '" & objencode.EnCrypt(strextno, "CALDANIX/VB/PROJ/002" & UCase(strtempcmpname)) & "'")
-                        objclsAcc.fnUpdateSelectedRecord("update settinglog set lockdate = '" & objencode.EnCrypt(CStr(CDate(strdateext)), "CALDANIX/VB/PROJ/002" & UCase(strtempcmpname)) & "'")
-                        lngrandomno = objencode.EnCrypt(Format(NewChallengeNumber(), "000000"), "CALDANIX/VB/PROJ/002" & UCase(strComName.Remove(4)))
-                        lngrandomno = objencode.EnCrypt(lngrandomno, "CALDANIX/VB/PROJ/002" & UCase(strComName.Remove(4)))
+                        encstrextno = objencode.EnCrypt(strextno, "<ENCRYPTION-KEY>" & strtempcmpname)
+                        encstrdate = objencode.EnCrypt(CStr(CDate(strdateext)), "<ENCRYPTION-KEY>" & strtempcmpname)
+                        objclsAcc.fnUpdateSelectedRecord("update settinglog set extensionno = '" & objencode.EnCrypt(strextno, "<ENCRYPTION-KEY>" & UCase(strtempcmpname)) & "'")
+                        objclsAcc.fnUpdateSelectedRecord("update settinglog set lockdate = '" & objencode.EnCrypt(CStr(CDate(strdateext)), "<ENCRYPTION-KEY>" & UCase(strtempcmpname)) & "'")
+                        lngrandomno = objencode.EnCrypt(Format(NewChallengeNumber(), "000000"), "<ENCRYPTION-KEY>" & UCase(strComName.Remove(4)))
+                        lngrandomno = objencode.EnCrypt(lngrandomno, "<ENCRYPTION-KEY>" & UCase(strComName.Remove(4)))
                         objclsAcc.fnUpdateSelectedRecord("update settinglog set tempchar = '" & lngrandomno & "'")
                         objclsAcc.fnUpdateSelectedRecord("update settinglog set companyid = " & intExpiryCompanyid & "")
                         CaldanixMsgBox.Show("Thank you for registering the Product", strMsgCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.xCCritical)
@@ -508,8 +508,8 @@ Public Class frmcompany1
                         Me.txtkey1.Focus()
                         Exit Sub
                     End If
-                    Dim str11 As String = objencode.DeCrypt(objclsAcc.fnReturnField("select tempchar from companymaster where companyid=" & intcompanyid & ""), "CALDANIX/VB/PROJ/002" & strtempcmpname)
-                    str11 = objencode.DeCrypt(str11, "CALDANIX/VB/PROJ/002" & strtempcmpname)
+                    Dim str11 As String = objencode.DeCrypt(objclsAcc.fnReturnField("select tempchar from companymaster where companyid=" & intcompanyid & ""), "<ENCRYPTION-KEY>" & strtempcmpname)
+                    str11 = objencode.DeCrypt(str11, "<ENCRYPTION-KEY>" & strtempcmpname)
                     If Val(str11) = Val(strrandomkey) Then
                         Dim dtlockdate1 As Date
                         Dim dtpdate As Date
@@ -520,7 +520,7 @@ Public Class frmcompany1
                         strCompanyName = strComName
                         strOnlyDate = objclsAcc.fnReturnField("select lockdate from companymaster where companyid=" & intcompanyid & "")
                         If strOnlyDate <> "" Then
-                            dtlockdate1 = (Format(CDate(objencode.DeCrypt(strOnlyDate, "CALDANIX/VB/PROJ/002" & UCase(strCompanyName).Remove(4))), "dd/MM/yyyy"))
+                            dtlockdate1 = (Format(CDate(objencode.DeCrypt(strOnlyDate, "<ENCRYPTION-KEY>" & UCase(strCompanyName).Remove(4))), "dd/MM/yyyy"))
                             dtproc1 = Format(dtlockdate1, "dd/MM/yyyy")
                             lngdatediff1 = DateDiff(DateInterval.Day, dtlockdate1, dtpdate)
                         End If
@@ -536,11 +536,11 @@ Public Class frmcompany1
                         End If
 
                         Dim encstrextno, encstrdate As String
-                        encstrextno = objencode.EnCrypt(strextno, "CALDANIX/VB/PROJ/002" & strtempcmpname)
-                        encstrdate = objencode.EnCrypt(CStr(CDate(strdateext)), "CALDANIX/VB/PROJ/002" & strtempcmpname)
-                        lngrandomno = objencode.EnCrypt(Format(NewChallengeNumber(), "000000"), "CALDANIX/VB/PROJ/002" & UCase(strComName.Remove(4)))
-                        lngrandomno = objencode.EnCrypt(lngrandomno, "CALDANIX/VB/PROJ/002" & UCase(strComName.Remove(4)))
-                        objclsAcc.fnUpdateSelectedRecord("update companymaster set tempchar = '" & lngrandomno & "',lockdate = '" & objencode.EnCrypt(CStr(CDate(strdateext)), "CALDANIX/VB/PROJ/002" & UCase(strtempcmpname)) & "' where companyid=" & intcompanyid & "")
+                        encstrextno = objencode.EnCrypt(strextno, "<ENCRYPTION-KEY>" & strtempcmpname)
+                        encstrdate = objencode.EnCrypt(CStr(CDate(strdateext)), "<ENCRYPTION-KEY>" & strtempcmpname)
+                        lngrandomno = objencode.EnCrypt(Format(NewChallengeNumber(), "000000"), "<ENCRYPTION-KEY>" & UCase(strComName.Remove(4)))
+                        lngrandomno = objencode.EnCrypt(lngrandomno, "<ENCRYPTION-KEY>" & UCase(strComName.Remove(4)))
+                        objclsAcc.fnUpdateSelectedRecord("update companymaster set tempchar = '" & lngrandomno & "',lockdate = '" & objencode.EnCrypt(CStr(CDate(strdateext)), "<ENCRYPTION-KEY>" & UCase(strtempcmpname)) & "' where companyid=" & intcompanyid & "")
                         CaldanixMsgBox.Show("Thank you for registering the company :" & strCompanyName, strMsgCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.xCCritical)
                         chkRegisterCompany.Checked = False
                     Else
@@ -649,9 +649,9 @@ Public Class frmcompany1
             strlockdate = objclsAcc.fnReturnField("select tempchar from companymaster where companyid=" & Val(ugcompany.Selected.Rows(0).Cells(0).Text) & "")
             If strlockdate = Nothing Or strlockdate = "" Then
                 strlockdate = ""
-                strlockdate = objencode.EnCrypt(Format(NewChallengeNumber(), "000000"), "CALDANIX/VB/PROJ/002" & UCase(strCompanyName).Remove(4))
-                strlockdate = objencode.EnCrypt(strlockdate, "CALDANIX/VB/PROJ/002" & UCase(strCompanyName.Remove(4)))
-                strupdatelockdate = "update companymaster set tempchar='" & strlockdate & "',lockdate='" & objencode.EnCrypt(CStr(Date.Now.Date.AddDays(-1)), "CALDANIX/VB/PROJ/002" & UCase(strCompanyName.Remove(4))) & "' where companyid=" & Val(ugcompany.Selected.Rows(0).Cells(0).Text) & ""
+                strlockdate = objencode.EnCrypt(Format(NewChallengeNumber(), "000000"), "<ENCRYPTION-KEY>" & UCase(strCompanyName).Remove(4))
+                strlockdate = objencode.EnCrypt(strlockdate, "<ENCRYPTION-KEY>" & UCase(strCompanyName.Remove(4)))
+                strupdatelockdate = "update companymaster set tempchar='" & strlockdate & "',lockdate='" & objencode.EnCrypt(CStr(Date.Now.Date.AddDays(-1)), "<ENCRYPTION-KEY>" & UCase(strCompanyName.Remove(4))) & "' where companyid=" & Val(ugcompany.Selected.Rows(0).Cells(0).Text) & ""
                 objclsAcc.fnUpdateSelectedRecord(strupdatelockdate)
 
             End If
@@ -692,9 +692,9 @@ Public Class frmcompany1
         Ugexp.Rows(3).Cells(2).Value = dr("Address3")
         Ugexp.Rows(5).Cells(2).Value = dr("tempchar")
         Ugexp.Rows(5).Cells(2).Appearance.ForeColor = Color.Red
-        Ugexp.Rows(7).Cells(2).Value = Format(CDate(objencode.DeCrypt(dr("instdate"), "CALDANIX/VB/PROJ/002" & UCase(strCompanyName).Remove(4))), "dd-MMM-yy")
-        If Val(objencode.DeCrypt(dr("extensionno"), "CALDANIX/VB/PROJ/002" & UCase(strCompanyName).Remove(4))) > 0 Then
-            Ugexp.Rows(8).Cells(2).Value = Format(CDate(objencode.DeCrypt(dr("lockdate"), "CALDANIX/VB/PROJ/002" & UCase(strCompanyName).Remove(4))), "dd-MMM-yy")
+        Ugexp.Rows(7).Cells(2).Value = Format(CDate(objencode.DeCrypt(dr("instdate"), "<ENCRYPTION-KEY>" & UCase(strCompanyName).Remove(4))), "dd-MMM-yy")
+        If Val(objencode.DeCrypt(dr("extensionno"), "<ENCRYPTION-KEY>" & UCase(strCompanyName).Remove(4))) > 0 Then
+            Ugexp.Rows(8).Cells(2).Value = Format(CDate(objencode.DeCrypt(dr("lockdate"), "<ENCRYPTION-KEY>" & UCase(strCompanyName).Remove(4))), "dd-MMM-yy")
         End If
         Dim saveFileDialog1 As New SaveFileDialog()
         saveFileDialog1.Filter = "Excel (*.xls)|*.xls "

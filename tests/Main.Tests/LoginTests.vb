@@ -129,4 +129,42 @@ Public Class LoginTests
             For Each t In {"userheader", "userrightsdetails", "specialrights"} : Exec("conres", "delete from " & t & " where companyid = @p0", company) : Next
         End Try
     End Sub
+
+    ''' <summary>Types the file name into the Save As dialog and presses Save.</summary>
+    Private Shared Sub SaveAs(ByVal dialog As Form, ByVal file As String)
+        If dialog.Text <> "Save As" Then Return
+        dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' On the register screen the log-in offers, Renew Product and Print Product Renewal Form save the
+    ''' renewal form with the installation's company, code and date read back from its registration.
+    ''' </summary>
+    <Fact>
+    Public Sub RegisterScreen_PrintsTheProductRenewalForm()
+        SetAdminPassword("admin")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "renewal-" & Guid.NewGuid().ToString("N") & ".xls")
+        Try
+            Dim outcome = Run(Function() New frmLogin(), Sub(f) LogIn(CType(f, frmLogin), "admin", "admin"),
+                              Function(text) If(text = RegisterPrompt, "Yes", "OK"),
+                              Sub(w)
+                                  Dim register = TryCast(w, frmcompany1)
+                                  If register Is Nothing Then SaveAs(w, file) : Return
+                                  register.chkregister.Checked = True
+                                  register.cmdprint.PerformClick()
+                              End Sub)
+            Assert.Contains(outcome.Windows, Function(w) w.StartsWith("frmcompany1:Register:"))
+            Dim sheet As String = IO.File.ReadAllText(file)
+            Assert.Contains(CStr(Scalar("conacc", "select tempchar from settinglog")), sheet)
+            Assert.Contains(UCase(CStr(Scalar("conacc", "select name from companymaster c, settinglog s where c.companyid = s.companyid"))), sheet)
+            Assert.Contains(Date.Today.ToString("dd-MMM-yy"), sheet)
+        Finally
+            IO.File.Delete(file)
+            OnUi(Sub()
+                     mdlReservation.objfrmcompany.Tag = Nothing
+                     mdlReservation.strRegisterType = ""
+                 End Sub)
+        End Try
+    End Sub
 End Class
