@@ -734,8 +734,7 @@ Public Class frmcompany1
         Next
     End Sub
     Private Sub cmdConfigServer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConfigServer.Click
-        Dim strExactPath As String = "\ConfigUpdation.exe"
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + strExactPath)
+        frmConfig.ShowDialog()
     End Sub
 
     Private Sub chkRegisterCompany_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRegisterCompany.CheckedChanged
