@@ -55,13 +55,9 @@ Public Class frmLogoffSystem
         End Try
     End Sub
     Function fnExePath(ByRef strExe As String) As String
-        Dim strExePath As String
-        strExePath = StrReverse(My.Application.Info.DirectoryPath)
-        ' Parent folder of the application directory; e.g. "C:\App\Bin" reversed puts the last "\"
-        ' at position 4, so Left keeps 10 - 4 = 6 characters, "C:\App", and strExe is appended.
-        strExePath = Microsoft.VisualBasic.Left(My.Application.Info.DirectoryPath, Len(strExePath) - InStr(1, strExePath, "\", CompareMethod.Binary))
-        strExePath &= strExe
-        fnExePath = strExePath
+        ' strExe ("\Main.exe") in the parent folder of the application directory; e.g. "C:\App\Bin"
+        ' gives "C:\App\Main.exe".
+        fnExePath = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(My.Application.Info.DirectoryPath), strExe.TrimStart("\"c))
     End Function
     Private Sub frmLogoffSystem_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try

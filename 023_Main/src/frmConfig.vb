@@ -19,9 +19,8 @@ Public Class frmConfig
 
             For Each strItem As String In arrFileList
                 UpdateAppSettings(strItem.ToString)
-                ' Shows only the file name after the last backslash, e.g. "C:\App\Main.exe.config"
-                ' gives "Main.exe.config".
-                lblStatus.Text = "Status : " & strItem.ToString.Substring(strItem.ToString.LastIndexOf("\")).Remove(0, 1)
+                ' Shows only the file name, e.g. "C:\App\Main.exe.config" gives "Main.exe.config".
+                lblStatus.Text = "Status : " & Path.GetFileName(strItem.ToString)
                 ' Repaints so the status label updates while the loop blocks the UI thread.
                 Me.Refresh()
             Next
@@ -29,7 +28,7 @@ Public Class frmConfig
             lblStatus.Text = "Status : Completed Successfully..."
             ' End stops this process at once, right after Main.exe is launched, without running
             ' Close.
-            Shell(Application.StartupPath & "\Main.exe", AppWinStyle.NormalFocus)
+            Shell(Path.Combine(Application.StartupPath, "Main.exe"), AppWinStyle.NormalFocus)
             End
         Catch ex As Exception
             ' A failure stops at that file: files before it stay rewritten, and Main.exe is not
