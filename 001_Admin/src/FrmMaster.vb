@@ -156,15 +156,20 @@ Friend Class FrmMaster
                 Dim msgvalue As DialogResult
                 strmsg = "Are you sure you want to delete the User : " & ugMaster.Selected.Rows(0).Cells(1).Text & " ?"
                 msgvalue = CaldanixMsgBox.Show(strmsg, strMsgCaption, 4, 7)
-                ' Any answer other than Yes leaves all four tables and the grid untouched.
+                ' Any answer other than Yes leaves all five tables and the grid untouched.
                 If msgvalue = DialogResult.Yes Then
                     ' Rights rows go before the users row, and every delete is keyed on both
                     ' userid and intCompanyid. userrights and users go through objclsAcc, while
-                    ' userrightsdetails and userheader go through objclsRes.
+                    ' userrightsdetails, userheader and specialrights go through objclsRes.
                     objclsAcc.fnDeleteSelectedRecord("userrights", "userid=" & ugMaster.Selected.Rows(0).Cells(0).Value & " and companyid=" & intCompanyid & "")
                     objclsAcc.fnDeleteSelectedRecord("users", "userid=" & ugMaster.Selected.Rows(0).Cells(0).Value & " and companyid=" & intCompanyid & "")
                     objclsRes.fnDeleteSelectedRecord("userrightsdetails", "userid=" & ugMaster.Selected.Rows(0).Cells(0).Value & " and companyid=" & intCompanyid & "")
                     objclsRes.fnDeleteSelectedRecord("userheader", "userid=" & ugMaster.Selected.Rows(0).Cells(0).Value & " and companyid=" & intCompanyid & "")
+                    Using cmdSpecialRights As New SqlClient.SqlCommand("delete from specialrights where userid=@UserID and companyid=@CompanyID", objclsRes.ConString)
+                        cmdSpecialRights.Parameters.AddWithValue("@UserID", ugMaster.Selected.Rows(0).Cells(0).Value)
+                        cmdSpecialRights.Parameters.AddWithValue("@CompanyID", intCompanyid)
+                        cmdSpecialRights.ExecuteNonQuery()
+                    End Using
 
                     ugMaster.DataSource = objclsAcc.fnReturnDataTable(strsql)
 

@@ -140,6 +140,7 @@ Public Class UserTests
         Dim name As String = "leaver" & DateTime.Now.ToString("HHmmssfff")
         AddUser(name, "pw1")
         Dim id = UserId(name)
+        Assert.True(CInt(Scalar("conres", "select count(*) from specialrights where userid = @p0 and companyid = 1", id)) > 0)
         Dim refused = Run(Function() mdlAdmin.objMaster,
                           Sub(f)
                               SelectUser(CType(f, FrmMaster), "admin")
@@ -159,6 +160,7 @@ Public Class UserTests
         Assert.Equal(0, CInt(Scalar("conacc", "select count(*) from users where userid = @p0 and companyid = 1", id)))
         Assert.Equal(0, CInt(Scalar("conres", "select count(*) from userheader where userid = @p0 and companyid = 1", id)))
         Assert.Equal(0, CInt(Scalar("conres", "select count(*) from userrightsdetails where userid = @p0 and companyid = 1", id)))
+        Assert.Equal(0, CInt(Scalar("conres", "select count(*) from specialrights where userid = @p0 and companyid = 1", id)))
     End Sub
 
     <Fact>
