@@ -449,6 +449,8 @@ Partial Class FrmMaster
         Me.TS_search.MaxLength = 20
         Me.TS_search.Name = "TS_search"
         Me.TS_search.Size = New System.Drawing.Size(100, 25)
+        'Mono lays a tool strip text box out at its text's width (none while empty), not at its Size
+        Me.TS_search.TextBox.MinimumSize = New System.Drawing.Size(100, 0)
         '
         'UltraDataSource1
         '
