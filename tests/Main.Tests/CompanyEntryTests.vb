@@ -89,6 +89,10 @@ Public Class FirstRunTests
             Assert.Equal("admin", CStr(Scalar("conres", "select username from userheader where userid = 1 and companyid = 1")))
             Assert.Equal("Europe", CStr(Scalar("conres", "select marketname from market where companyid = 1")))
             Assert.Equal(2, CInt(Scalar("conacc", "select count(*) from financialyear where companyid = 1")))
+            ' the admin it saved signs in with its password at the next start and stops at the lock-date check
+            Dim login = Run(Function() New frmLogin(), Sub(f) LoginTests.LogIn(CType(f, frmLogin), "admin", "admin"),
+                            Function(text) If(text = LoginTests.RegisterPrompt, "Yes", "OK"))
+            Assert.Contains(LoginTests.RegisterPrompt, login.Messages)
         Finally
             For Each s In saved : Restore(s.Key, s.Value) : Next
         End Try

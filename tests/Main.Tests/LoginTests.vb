@@ -15,7 +15,7 @@ Public Class LoginTests
         Exec("conacc", "delete from settinglog")
     End Sub
 
-    Private Const RegisterPrompt As String = "Please Register/Renewal this Installation , Do you want to register now? "
+    Friend Const RegisterPrompt As String = "Please Register/Renewal this Installation , Do you want to register now? "
 
     ''' <summary>The admin's password stored as the log-in compares it (DotnetEncoding, key and upper-cased user name).</summary>
     Private Shared Sub SetAdminPassword(ByVal password As String)
@@ -31,7 +31,7 @@ Public Class LoginTests
     End Sub
 
     ''' <summary>Types the user name and password and presses Enter on the process date.</summary>
-    Private Shared Sub LogIn(ByVal login As frmLogin, ByVal user As String, ByVal password As String)
+    Friend Shared Sub LogIn(ByVal login As frmLogin, ByVal user As String, ByVal password As String)
         If Val(CStr(Scalar("conacc", "select count(*) from settinglog"))) = 0 Then SetCompany(login)
         login.txtUserName.Text = user
         login.txtPassword.Text = password
