@@ -30,7 +30,7 @@ Public Class frmLogoffSystem
                 ' The key uses the first four characters of the upper-cased company name; a name
                 ' shorter than four characters makes Remove throw, which the handler below
                 ' catches.
-                If strLockDate <> "" Then dtLockDate = Format(CDate(objencode.DeCrypt(strLockDate, "LOCK-KEY-PLACEHOLDER" & UCase(strCompName).Remove(4))), "dd/MM/yyyy")
+                If strLockDate <> "" Then dtLockDate = Format(CDate(objencode.DeCrypt(strLockDate, "<ENCRYPTION-KEY>" & UCase(strCompName).Remove(4))), "dd/MM/yyyy")
                 ' Days from the chosen date to the lock date; a negative value means the date is
                 ' past expiry. With no stored lock date, dtLockDate keeps its default Date value,
                 ' so every date is refused.
@@ -55,13 +55,9 @@ Public Class frmLogoffSystem
         End Try
     End Sub
     Function fnExePath(ByRef strExe As String) As String
-        Dim strExePath As String
-        strExePath = StrReverse(My.Application.Info.DirectoryPath)
-        ' Parent folder of the application directory; e.g. "C:\App\Bin" reversed puts the last "\"
-        ' at position 4, so Left keeps 10 - 4 = 6 characters, "C:\App", and strExe is appended.
-        strExePath = Microsoft.VisualBasic.Left(My.Application.Info.DirectoryPath, Len(strExePath) - InStr(1, strExePath, "\", CompareMethod.Binary))
-        strExePath &= strExe
-        fnExePath = strExePath
+        ' strExe ("\Main.exe") in the parent folder of the application directory; e.g. "C:\App\Bin"
+        ' gives "C:\App\Main.exe".
+        fnExePath = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(My.Application.Info.DirectoryPath), strExe.TrimStart("\"c))
     End Function
     Private Sub frmLogoffSystem_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try

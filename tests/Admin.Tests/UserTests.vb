@@ -19,9 +19,9 @@ Public Class UserTests
              End Sub)
     End Sub
 
-    ''' <summary>The password as Admin stores it: DotnetEncoding, project key and upper-cased user name.</summary>
+    ''' <summary>The password as Admin stores it and Main's log-in checks it: DotnetEncoding, key and upper-cased user name.</summary>
     Private Shared Function Stored(ByVal password As String, ByVal user As String) As String
-        Return New DotnetEncoding.clscryptor().EnCrypt(password, ProjectKey & UCase(user))
+        Return New DotnetEncoding.clscryptor().EnCrypt(password, "<ENCRYPTION-KEY>" & UCase(user))
     End Function
 
     ''' <summary>Selects the row of the named user in the users list, as a click on it does.</summary>
@@ -140,6 +140,7 @@ Public Class UserTests
         Dim name As String = "leaver" & DateTime.Now.ToString("HHmmssfff")
         AddUser(name, "pw1")
         Dim id = UserId(name)
+        Assert.True(CInt(Scalar("conres", "select count(*) from specialrights where userid = @p0 and companyid = 1", id)) > 0)
         Dim refused = Run(Function() mdlAdmin.objMaster,
                           Sub(f)
                               SelectUser(CType(f, FrmMaster), "admin")
@@ -159,6 +160,7 @@ Public Class UserTests
         Assert.Equal(0, CInt(Scalar("conacc", "select count(*) from users where userid = @p0 and companyid = 1", id)))
         Assert.Equal(0, CInt(Scalar("conres", "select count(*) from userheader where userid = @p0 and companyid = 1", id)))
         Assert.Equal(0, CInt(Scalar("conres", "select count(*) from userrightsdetails where userid = @p0 and companyid = 1", id)))
+        Assert.Equal(0, CInt(Scalar("conres", "select count(*) from specialrights where userid = @p0 and companyid = 1", id)))
     End Sub
 
     <Fact>

@@ -15,7 +15,7 @@ Public Class LoginTests
         Exec("conacc", "delete from settinglog")
     End Sub
 
-    Private Const RegisterPrompt As String = "Please Register/Renewal this Installation , Do you want to register now? "
+    Friend Const RegisterPrompt As String = "Please Register/Renewal this Installation , Do you want to register now? "
 
     ''' <summary>The admin's password stored as the log-in compares it (DotnetEncoding, key and upper-cased user name).</summary>
     Private Shared Sub SetAdminPassword(ByVal password As String)
@@ -31,7 +31,7 @@ Public Class LoginTests
     End Sub
 
     ''' <summary>Types the user name and password and presses Enter on the process date.</summary>
-    Private Shared Sub LogIn(ByVal login As frmLogin, ByVal user As String, ByVal password As String)
+    Friend Shared Sub LogIn(ByVal login As frmLogin, ByVal user As String, ByVal password As String)
         If Val(CStr(Scalar("conacc", "select count(*) from settinglog"))) = 0 Then SetCompany(login)
         login.txtUserName.Text = user
         login.txtPassword.Text = password
@@ -90,5 +90,81 @@ Public Class LoginTests
         ' the log-in went no further: no user was signed in and no switch screen opened
         Assert.Null(userName)
         Assert.DoesNotContain(outcome.Windows, Function(w) w.StartsWith("frmSwitch"))
+    End Sub
+
+    ''' <summary>
+    ''' A user saved in Admin's users list (New, name, password, a right, OK) signs in here and reaches
+    ''' the lock-date check. Past the lock date the log-in offers the register screen to user id 1 and
+    ''' ends the program for any other, so the user is the first of a company that has no users yet.
+    ''' </summary>
+    <Fact>
+    Public Sub UserSavedInAdmin_StopsAtTheLockDateCheck()
+        Dim company As Integer = CInt(Scalar("conacc", "select max(companyid) from companymaster")) + 50
+        Dim name As String = "adminmade" & DateTime.Now.ToString("HHmmssfff")
+        Try
+            OnUi(Sub()
+                     Global.Admin.mdlAdmin.intCompanyid = company
+                     Global.Admin.mdlAdmin.intUserid = 1
+                     Global.Admin.mdlAdmin.DatabaseConnection()
+                 End Sub)
+            Run(Function() Global.Admin.mdlAdmin.objMaster, Sub(f) CType(f, Global.Admin.FrmMaster).cmdnew.PerformClick(), Function(text) "OK",
+                Sub(w)
+                    Dim user = TryCast(w, Global.Admin.frmUser)
+                    If user Is Nothing Then Return
+                    user.txtUserName.Text = name
+                    user.txtPassword.Text = "pw5"
+                    user.txtConfirmPwd.Text = "pw5"
+                    user.tabInterfaceRights.Tabs(0).Selected = True
+                    user.chkNew.Checked = True
+                    Raise(user, "chkNew_Click", EventArgs.Empty)
+                    user.cmdOK.PerformClick()
+                End Sub)
+            Assert.Equal(1, CInt(Scalar("conacc", "select userid from users where username = @p0 and companyid = @p1", name, company)))
+            Dim outcome = Run(Function() New frmLogin(), Sub(f) LogIn(CType(f, frmLogin), name, "pw5"),
+                              Function(text) If(text = RegisterPrompt, "Yes", "OK"))
+            Assert.Contains(RegisterPrompt, outcome.Messages)
+            Assert.StartsWith("frmcompany1:Register:", outcome.Windows.Single())
+        Finally
+            For Each t In {"users", "userrights"} : Exec("conacc", "delete from " & t & " where companyid = @p0", company) : Next
+            For Each t In {"userheader", "userrightsdetails", "specialrights"} : Exec("conres", "delete from " & t & " where companyid = @p0", company) : Next
+        End Try
+    End Sub
+
+    ''' <summary>Types the file name into the Save As dialog and presses Save.</summary>
+    Private Shared Sub SaveAs(ByVal dialog As Form, ByVal file As String)
+        If dialog.Text <> "Save As" Then Return
+        dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' On the register screen the log-in offers, Renew Product and Print Product Renewal Form save the
+    ''' renewal form with the installation's company, code and date read back from its registration.
+    ''' </summary>
+    <Fact>
+    Public Sub RegisterScreen_PrintsTheProductRenewalForm()
+        SetAdminPassword("admin")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "renewal-" & Guid.NewGuid().ToString("N") & ".xls")
+        Try
+            Dim outcome = Run(Function() New frmLogin(), Sub(f) LogIn(CType(f, frmLogin), "admin", "admin"),
+                              Function(text) If(text = RegisterPrompt, "Yes", "OK"),
+                              Sub(w)
+                                  Dim register = TryCast(w, frmcompany1)
+                                  If register Is Nothing Then SaveAs(w, file) : Return
+                                  register.chkregister.Checked = True
+                                  register.cmdprint.PerformClick()
+                              End Sub)
+            Assert.Contains(outcome.Windows, Function(w) w.StartsWith("frmcompany1:Register:"))
+            Dim sheet As String = IO.File.ReadAllText(file)
+            Assert.Contains(CStr(Scalar("conacc", "select tempchar from settinglog")), sheet)
+            Assert.Contains(UCase(CStr(Scalar("conacc", "select name from companymaster c, settinglog s where c.companyid = s.companyid"))), sheet)
+            Assert.Contains(Date.Today.ToString("dd-MMM-yy"), sheet)
+        Finally
+            IO.File.Delete(file)
+            OnUi(Sub()
+                     mdlReservation.objfrmcompany.Tag = Nothing
+                     mdlReservation.strRegisterType = ""
+                 End Sub)
+        End Try
     End Sub
 End Class
