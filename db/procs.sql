@@ -355,7 +355,7 @@ begin
   insert into ratesheetheader (companyid, ratesheetid, resortid, toid, marketid, ratesheetcode, ratesheetdesc, infantbedrate, tobit,
                                refno, edittobit, togen, sprate, verified, rtype, notes, lastmodified, currencyid, tariffdate, reviseddate)
     select h.companyid, pNew, h.resortid, pTour, h.marketid, h.ratesheetcode, h.ratesheetdesc, h.infantbedrate, 1,
-           coalesce(h.refno, pSheet), 0, 1, coalesce(pSpRate, h.sprate), coalesce(pVerified, h.verified), h.rtype, h.notes, now(), h.currencyid, h.tariffdate, h.reviseddate
+           coalesce(h.refno, pSheet), 0, 1, coalesce(pSpRate, h.sprate), coalesce(pVerified, h.verified), h.rtype, h.notes, h.lastmodified, h.currencyid, h.tariffdate, h.reviseddate
     from ratesheetheader h where h.companyid = pCompany and h.ratesheetid = pSheet;
   insert into ratesheetdetail (companyid, ratesheetid, ratecodeperiodid, startdate, enddate, tourleaderrate, childtransdiscount)
     select d.companyid, pNew, d.ratecodeperiodid, d.startdate, d.enddate, d.tourleaderrate, d.childtransdiscount

@@ -64,11 +64,11 @@ create table clientdetails (
 create table clientheader (
   bookingdate datetime,
   bookingrefno varchar(255),
-  cancelled bit,
+  cancelled bit default 0,
   clienthandlingno varchar(255),
   clientheaderid int,
   companyid int,
-  invoicechk bit,
+  invoicechk bit default 0,
   remarks varchar(1000),
   tickethandling int,
   toid int,
@@ -207,7 +207,7 @@ create table ratesheetheader (
   currencyid int,
   edittobit bit,
   infantbedrate decimal(18,4),
-  lastmodified datetime,
+  lastmodified varchar(255),
   marketid int,
   notes varchar(1000),
   ratesheetcode varchar(255),
@@ -319,7 +319,7 @@ create table reservationfacdetails (
 create table reservationheader (
   accountsremarks varchar(1000),
   airportremaks varchar(255),
-  amend int,
+  amend int default 0,
   arrtransfercompany int,
   billchk bit default 0,
   bookingreqbit bit,
@@ -384,9 +384,9 @@ create table reservationheader (
   touroperator varchar(255),
   userid int,
   userremarks varchar(1000),
-  voucherchkbit bit,
+  voucherchkbit bit default 0,
   voucherno varchar(255),
-  vouchershowarrangement int,
+  vouchershowarrangement bit default 0,
   waitdate datetime
 );
 create table reservationpaxdetails (
@@ -453,7 +453,7 @@ create table resort (
   agentid int,
   atoll varchar(255),
   billlastnumber int,
-  blockresort int,
+  blockresort bit,
   comments varchar(1000),
   companyid int,
   contactperson varchar(255),
@@ -476,7 +476,7 @@ create table resort (
   supplementaccid int,
   transdiscountaccid int,
   transferaccid int,
-  validatepax varchar(255),
+  validatepax bit,
   website varchar(255)
 );
 create table resortagent (
@@ -559,15 +559,15 @@ create table resortcontracttandc (
   rescontractid int
 );
 create table resortdayuserate (
-  active bit,
+  dayuseid int,
+  resortid int,
   companyid int,
   criteria varchar(255),
-  dayuseid int,
-  percentage decimal(18,4),
-  percentagebill decimal(18,4),
   ratepercent decimal(18,4),
-  ratepercentbill decimal(18,4),
-  resortid int
+  percentage bit,
+  active bit,
+  percentagebill bit,
+  ratepercentbill decimal(18,4)
 );
 create table resortfacilities (
   companyid int,
