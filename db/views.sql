@@ -103,10 +103,12 @@ create or replace view vwratesheetrep as
   left join roomtype rt on rt.CompanyID = ra.CompanyID and rt.RoomTypeID = ra.RoomTypeID
   left join mealplans mp on mp.CompanyID = ra.CompanyID and mp.MealID = ra.MealPlanID;
 
--- Contract periods (012 T/O contracts list, 030 resort contracts list): one row per contract detail line.
+-- Contract periods. 012's T/O contracts list: one row per contract, its whole period (first from, last to).
+-- 030's resort contracts list: one row per contract detail line.
 create or replace view vwtocontractsubperiod as
-  select cd.CompanyID, cd.TOContractID, cd.TOContractDetailID, cd.ResortID, cd.FromDate, cd.ToDate, cd.ReleasePeriod, cd.MinBedNights
-  from tocontractdetail cd;
+  select cd.CompanyID, cd.TOContractID, min(cd.ResortID) as ResortID, min(cd.FromDate) as FromDate, max(cd.ToDate) as ToDate
+  from tocontractdetail cd
+  group by cd.CompanyID, cd.TOContractID;
 
 create or replace view vwresortcontractsubperiod as
   select cd.CompanyID, cd.ResContractID, cd.ResortContractDetailID, cd.FromDate, cd.ToDate, cd.ReleasePeriod, cd.MinBedNights
