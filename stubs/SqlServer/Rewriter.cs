@@ -488,9 +488,21 @@ sealed class Rewriter(Func<string, Hint> columnHint, IReadOnlyDictionary<string,
     static readonly Regex NamedDate = new(@"^\s*(\d{1,2})[\s/-]*([A-Za-z]{3,9})[\s/,-]*(\d{2}|\d{4})(?:\s+(\d{1,2}):(\d{2})(?::(\d{2})(?:[.:](\d{1,3}))?)?\s*([AaPp][Mm])?)?\s*$");
     static readonly Regex MonthFirstDate = new(@"^\s*([A-Za-z]{3,9})\s+(\d{1,2}),?\s+(\d{4})(?:\s+(\d{1,2}):(\d{2})(?::(\d{2})(?:[.:](\d{1,3}))?)?\s*([AaPp][Mm])?)?\s*$");
 
-    /// <summary>A date the code wrote as dd/MM/yyyy (SET DATEFORMAT dmy, en-GB), dd/MMM/yyyy or 'Mon dd yyyy', as ISO text; other text unchanged.</summary>
+    static readonly Regex TimeOnly = new(@"^\s*(\d{1,2}):(\d{2})(?::(\d{2})(?:\.(\d{1,3}))?)?\s*([AaPp][Mm])?\s*$");
+
+    /// <summary>
+    /// A date the code wrote as dd/MM/yyyy (SET DATEFORMAT dmy, en-GB), dd/MMM/yyyy or 'Mon dd yyyy', as ISO text; a time
+    /// alone ('10:00:00') as the datetime SQL Server makes of it (1900-01-01 10:00:00); other text unchanged.
+    /// </summary>
     string DateLiteral(string s)
     {
+        if (TimeOnly.Match(s) is { Success: true } tm)
+        {
+            int h = int.Parse(tm.Groups[1].Value), mi = int.Parse(tm.Groups[2].Value), sec = tm.Groups[3].Success ? int.Parse(tm.Groups[3].Value) : 0;
+            if (tm.Groups[5].Success) { if (h == 0 || h > 12) return s; if (h == 12) h = 0; if (char.ToUpperInvariant(tm.Groups[5].Value[0]) == 'P') h += 12; }
+            if (h > 23 || mi > 59 || sec > 59) return s;
+            return $"1900-01-01 {h:00}:{mi:00}:{sec:00}" + (tm.Groups[4].Success ? "." + tm.Groups[4].Value.PadRight(3, '0') : "");
+        }
         if (s.Length < 6 || s.Length > 32 || !char.IsLetterOrDigit(s.TrimStart().FirstOrDefault())) return s;
         Match m; int day, month, year; int t = 4;
         if ((m = NumericDate.Match(s)).Success)
