@@ -109,10 +109,10 @@ create table interface (
   ModuleCode varchar(20)
 );
 create table miscsettings (
-  blockproformaediting varchar(255),
+  blockproformaediting bit default 0,
   companycode varchar(255),
   companyid int,
-  invoicebr varchar(255)
+  invoicebr bit default 0
 );
 create table resaccomodationbillrates (
   altered int,

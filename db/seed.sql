@@ -4,7 +4,7 @@
 use reservation;
 insert into build (BuildID, Version) values (1, 'Albatross 2008');
 insert into company (CompanyID, CompanyName, CompanyAddress1, CompanyAddress2, CompanyAddress3, Email)
-  values (1, 'Demo Travel', 'Address 1', '', '', 'demo@localhost');
+  values (1, 'Demo Travel', 'Address 1', '', '', 'demo@example.com');
 insert into userheader (UserID, UserName, UserPwd, CompanyID, CreatedDay, Designation, FirstName, LastName, Active)
   values (1, 'admin', '', 1, now(), '', '', '', 1);
 insert into settings (CompanyID, SettingID, noofpreviousdays, noofvouchers, msgvoucher, SpecialRateOnly, multipleclientEntry,
@@ -12,13 +12,14 @@ insert into settings (CompanyID, SettingID, noofpreviousdays, noofvouchers, msgv
   detailedRatesheet, ResortAccSettings, splresno, onewayTransRate, ReportTemplate, MaxResNo, nextresno, seperateMealPlanMarkup,
   editVerifiedRatesheet, sepPaxEntry, showCancellationPolicy, showUserDefinedCaption, EditRateCode, BlockResEditing,
   ShowSingleCategory, SeperateVoucherNo, UpdateChDepdate, VoucherPath, InvoicePath)
-  values (1, 1, 30, 1, '', 0, 0, 0, 'V', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, '', 1, 1, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, '', '');
+  values (1, 1, 30, 1, '', 0, 0, 0, 'V', 1, 0, 0, 0, 0, 0, 0, 0, 0, 0, '', 1, 1, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, '', '');
 insert into market (CompanyID, MarketID, MarketCode, MarketName) values (1, 1, 'GEN', 'General');
 
 insert into interfaces (InterfaceID, InterfaceName, InterfaceCaption, ModuleCode, PrefixNeeded) values
  (1000,'Settings','Settings','res',0),(1001,'Resort','Resort','res',0),(1002,'Tour Operator','Tour Operator','res',0),
  (1004,'Room Category','Room Category','res',0),(1005,'Room Type','Room Type','res',0),(1006,'Meal Plan','Meal Plan','res',0),
- (1007,'Transfer Type','Transfer Type','res',0),(1008,'Facilities','Facilities','res',0),(1010,'Person Type','Person Type','res',0),
+ (1007,'Transfer Type','Transfer Type','res',0),(1008,'Facilities','Facilities','res',0),
+ (1009,'Reservation Search','Reservation Search','res',0),(1010,'Person Type','Person Type','res',0),
  (1011,'City','City','res',0),(1012,'Country','Country','res',0),(1013,'Market','Market','res',0),(1014,'Supplements','Supplements','res',0),
  (1015,'Payment Mode','Payment Mode','res',0),(1016,'Sales Person','Sales Person','res',0),
  (1501,'Resort Contract','Resort Contract','res',0),(1502,'Tour Operator Contract','Tour Operator Contract','res',0),
@@ -26,7 +27,7 @@ insert into interfaces (InterfaceID, InterfaceName, InterfaceCaption, ModuleCode
  (1507,'Client Handling','Client Handling','res',0),(1508,'Rate Sheet','Rate Sheet','res',0),(1509,'Special Rate','Special Rate','res',0),
  (1510,'Ticket Handling','Ticket Handling','res',0),(1818,'Reservation View','Reservation View','res',0),
  (1828,'Graph Tool','Graph Tool','res',0),(1829,'Alert','Alert','res',0),(1830,'Contacts','Contacts','res',0),
- (1832,'Edit Settings','Edit Settings','res',0),(1833,'Customer Stop Sales','Customer Stop Sales','res',0),
+ (1831,'Audit Reports','Audit Reports','res',0),(1832,'Edit Settings','Edit Settings','res',0),(1833,'Customer Stop Sales','Customer Stop Sales','res',0),
  (1801,'Arrivals','Arrivals','resR',0),(1802,'Departures','Departures','resR',0),(1803,'Bookings','Bookings','resR',0),
  (1804,'Resort Request','Resort Request','resR',0),(1805,'T/O Confirmation','T/O Confirmation','resR',0),
  (1806,'Voucher','Voucher','resR',1),(1807,'Voucher Print','Voucher Print','resR',0),(1808,'Transfers','Transfers','resR',0),
@@ -39,8 +40,9 @@ insert into interfaces (InterfaceID, InterfaceName, InterfaceCaption, ModuleCode
  (1825,'Graph Tour Operators','Graph Tour Operators','resR',0),(1826,'Graph Profit','Graph Profit','resR',0),(1827,'Room Allocation Chart','Room Allocation Chart','resR',0),
  (1900,'Ticketing','Ticketing','resR',0);
 
+-- 001's user screen keeps the rights of 1831 (listed with 'res') under 'resR', where 007 reads them.
 insert into userrightsdetails (UserID, CompanyID, ModuleCode, InterfaceID, FunctionRights)
-  select 1, 1, ModuleCode, InterfaceID, 'NEDCPVAU' from interfaces where InterfaceID not in (1828, 1829, 1832, 1833);
+  select 1, 1, if(InterfaceID = 1831, 'resR', ModuleCode), InterfaceID, 'NEDCPVAU' from interfaces where InterfaceID not in (1828, 1829, 1832, 1833);
 insert into userrightsdetails (UserID, CompanyID, ModuleCode, InterfaceID, FunctionRights) values
  (1,1,'res',1828,'Y'),(1,1,'res',1829,'Y'),(1,1,'res',1832,'Y'),(1,1,'res',1833,'Y');
 insert into specialrights (UserID, CompanyID, ModuleCode, InterfaceID, FunctionRights) values
@@ -58,8 +60,11 @@ insert into tablecolumns (TableID, ColumnID, ColumnName, ColumnHeader) values
  (3,5,'RateSheetDesc','Rate Sheet Desc'),(3,6,'Marketname','Market'),(3,7,'minDate','Start Date'),(3,8,'maxDate','End Date');
 
 use accounts;
-insert into companymaster (CompanyID, Name, Address1, Address2, Address3, Reservation, Payroll, EmailID, Active)
-  values (1, 'Demo Travel', 'Address 1', '', '', 1, 0, 'demo@localhost', 1);
+-- CompanyLogo: a blank 1x1 PNG placeholder (the charts read the logo as image bytes).
+insert into companymaster (CompanyID, Name, Address1, Address2, Address3, Reservation, Payroll, EmailID, Active, CompanyLogo)
+  values (1, 'Demo Travel', 'Address 1', '', '', 1, 0, 'demo@example.com', 1,
+          unhex('89504E470D0A1A0A0000000D4948445200000001000000010802000000907753DE0000000C49444154789C63F8FFFF3F0005FE02FE0DEF46B80000000049454E44AE426082'));
+insert into miscsettings (CompanyID, CompanyCode, BlockProformaEditing, InvoiceBR) values (1, 'DEMO', 0, 0);
 insert into users (UserID, CompanyID, UserName, UserPwd, Designation, FirstName, LastName, Active)
   values (1, 1, 'admin', '', '', '', '', 1);
 insert into currencymaster (CurrencyID, CompanyID, CurrencyName, CurrencySymbol, CountryID, Active, Remarks) values (1, 1, 'US Dollar', 'USD', 1, 1, '');

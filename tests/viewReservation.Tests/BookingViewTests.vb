@@ -117,7 +117,7 @@ Public Class BookingViewTests
                     End If
                 End Sub, 60)
             Assert.Equal(3, stage)
-            Assert.Equal("demo@localhost|Reservation " & ReservationNo & "|Date: 14/12/2026", filled)
+            Assert.Equal("demo@example.com|Reservation " & ReservationNo & "|Date: 14/12/2026", filled)
             Assert.Equal(1, boxes.Count)
             Assert.Contains("Email sent successfully.", boxes(0))
             Dim sent = MailFolder().GetFiles("*.eml").Where(Function(f) f.LastWriteTime >= since).Select(Function(f) IO.File.ReadAllText(f.FullName)).ToList()
