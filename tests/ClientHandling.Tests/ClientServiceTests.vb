@@ -82,22 +82,33 @@ Public Class ClientServiceTests
         End Try
     End Sub
 
+    ''' <summary>A new service saved through the screen, then opened again with Edit from the list and saved.</summary>
     <Fact>
     Public Sub NewServiceSavesHeaderDetailsAndTickets()
         Seed()
         Try
             Dim stage As Integer = 0
             Dim boxes As List(Of String) = RunUi(
-                Sub() InHost(Function() stage = 4 AndAlso Not Showing("frmClientHandling"), 60),
+                Sub() InHost(Function() stage = 6 AndAlso Not Showing("frmClientHandling"), 90),
                 Sub(frm)
                     Select Case frm.Name
                         Case "FrmMaster"
                             If stage = 0 Then
                                 stage = 1
                                 ClickLater(Find(frm, "cmdnew"))
+                            ElseIf stage = 4 AndAlso Not Showing("frmClientHandling") Then
+                                Dim saved As Object = Scalar("select clientheaderid from clientheader where companyid = @p0 and bookingrefno = @p1", CompanyId, RefPrefix & "N1")
+                                If saved Is Nothing OrElse RowWith(Grid(frm), 0, CStr(saved)) Is Nothing Then Exit Sub
+                                ChooseRow(frm, CInt(saved))
+                                stage = 5
+                                ClickLater(Find(frm, "CmdEdit"))
                             End If
                         Case "frmClientHandling"
-                            If stage = 1 Then
+                            If stage = 5 AndAlso Grid(frm).Rows.Count = 1 Then
+                                Find(frm, "txtRemarks").Text = "new service edited"
+                                stage = 6
+                                ClickLater(Find(frm, "CmdOk"))
+                            ElseIf stage = 1 Then
                                 Choose(frm, "cmbTOName1", TOName)
                                 Find(frm, "txtNo").Text = RefPrefix & "N1"
                                 Find(frm, "txtRemarks").Text = "new service"
@@ -130,13 +141,14 @@ Public Class ClientServiceTests
                                 ClickLater(Find(frm, "cmdOK"))
                             End If
                     End Select
-                End Sub, 90)
+                End Sub, 120)
             Assert.Empty(boxes)
-            Dim header As DataTable = Table("select clientheaderid, toid, remarks, cancelled, tickethandling, clienthandlingno from clientheader where companyid = @p0 and bookingrefno = @p1", CompanyId, RefPrefix & "N1")
+            Dim header As DataTable = Table("select clientheaderid, toid, remarks, cancelled, invoicechk, tickethandling, clienthandlingno from clientheader where companyid = @p0 and bookingrefno = @p1", CompanyId, RefPrefix & "N1")
             Assert.Equal(1, header.Rows.Count)
             Dim hid As Integer = CInt(header.Rows(0)("clientheaderid"))
             Assert.Equal(Id, CInt(header.Rows(0)("toid")))
-            Assert.Equal("new service", CStr(header.Rows(0)("remarks")))
+            Assert.Equal("new service edited", CStr(header.Rows(0)("remarks")))
+            Assert.False(CBool(header.Rows(0)("invoicechk")))
             Assert.Equal(1, CInt(header.Rows(0)("tickethandling")))
             Assert.EndsWith("/26", CStr(header.Rows(0)("clienthandlingno")))
             Dim details As DataTable = Table("select paxname, arrivaldate, depdate, resortid, arrivalflightid, depflightid, arrivaltransferid, countryid, roomcategoryid, roomtypeid, mealplanid, noofrooms, noofadult, paxno, status from clientdetails where companyid = @p0 and clientheaderid = @p1", CompanyId, hid)
