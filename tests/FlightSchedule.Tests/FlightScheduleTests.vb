@@ -2,7 +2,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Flight schedules through FlightSchedule.clsFlightShedule as its callers use it: a new schedule
-''' from the pax entry (showNew) saved with its days and validity, and the hub's list (Show) that keeps
+''' from the pax entry (showNew) saved with its days, validity and time, then opened with edit() and
+''' saved again, and the hub's list (Show) that keeps
 ''' a flight a booking uses and deletes one nobody uses.
 ''' </summary>
 Public Class FlightScheduleTests
@@ -49,12 +50,27 @@ Public Class FlightScheduleTests
                     Ctl(f, "txtTo").Text = "IST"
                     CType(Ctl(f, "dtpValidFrom"), DateTimePicker).Value = New Date(2024, 2, 5)
                     CType(Ctl(f, "dtpValidTo"), DateTimePicker).Value = New Date(2024, 2, 26)
+                    CType(Ctl(f, "dtArrTime"), DateTimePicker).Value = New Date(2024, 2, 5, 10, 0, 0)
                     Return Click(Ctl(f, "cmdOk"))
                 End Function,
                 Function() VisibleForm("frmFlightShedule") Is Nothing)
             Assert.Equal(1, CInt(Scalar("select count(*) from flightschedules where companyid = 1 and arrfltno = 'TK9404' and depfltno = 'TK9405'")))
             Assert.Equal("Monday", Trim(CStr(Scalar("select arrfltday from flightschedules where companyid = 1 and arrfltno = 'TK9404'"))))
             Assert.Equal(New Date(2024, 2, 26), CDate(Scalar("select validto from flightschedules where companyid = 1 and arrfltno = 'TK9404'")).Date)
+            ' Edit (as the search pane opens it) shows the stored time and saves the change.
+            Dim edit As FlightSchedule.clsFlightShedule = Launcher()
+            edit.masterIdEdit = CInt(Scalar("select flightsheduleid from flightschedules where companyid = 1 and arrfltno = 'TK9404'"))
+            Run(Sub() edit.edit(),
+                Function()
+                    Dim f As Form = VisibleForm("frmFlightShedule")
+                    If f Is Nothing Then Return False
+                    Assert.Equal(New TimeSpan(10, 0, 0), CType(Ctl(f, "dtArrTime"), DateTimePicker).Value.TimeOfDay)
+                    Ctl(f, "txtRoute").Text = "IST-MLE"
+                    Return Click(Ctl(f, "cmdOk"))
+                End Function,
+                Function() VisibleForm("frmFlightShedule") Is Nothing)
+            Assert.Equal("IST-MLE", CStr(Scalar("select route from flightschedules where companyid = 1 and arrfltno = 'TK9404'")))
+            Assert.Equal(New Date(1900, 1, 1, 10, 0, 0), CDate(Scalar("select arrtime from flightschedules where companyid = 1 and arrfltno = 'TK9404'")))
         Finally
             Cleanup()
         End Try
