@@ -510,7 +510,7 @@ Partial Public Class frmResort
         End If
     End Sub
 
-    Public Sub fnCheckKeyPress(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub fnCheckKeyPress(ByVal sender As Object, ByVal e As System.EventArgs) Handles UltraGridViewOrder.TextChanged
         ' A change is recorded only while blnFirstKeyPress is False.
         If Not blnFirstKeyPress Then
             blnKeyPress = True
