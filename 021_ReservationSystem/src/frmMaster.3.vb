@@ -83,9 +83,10 @@ Partial Public Class frmMaster
         End If
     End Sub
     Private Sub selectrow()
-        ' This only guards against an empty grid. intIntialindex must still be below the row
-        ' count, or the row index is out of range.
+        ' After a delete the grid may hold fewer rows than the last edited row's index; the
+        ' last row is reselected then.
         If Me.ugMasterGrid.Rows.Count > 0 Then
+            intIntialindex = Math.Min(intIntialindex, ugMasterGrid.Rows.Count - 1)
             ugMasterGrid.Rows(intIntialindex).Selected = True
             ugMasterGrid.Rows(intIntialindex).Activated = True
         End If
