@@ -22,9 +22,9 @@ Public Class frmChangeCompany
 
             objcmd = objclscommAcc.fnReturnRecordset(strQuery)
             If objcmd.HasRows Then
-                Do While (objcmd.Read())
+                Do
                     strCompanyId = strCompanyId & objcmd("companyid") & ","
-                Loop
+                Loop While (objcmd.Read())
                 If Len(strCompanyId) > 0 Then
                     strCompanyId = strCompanyId.Remove(Len(strCompanyId) - 1, 1)
                 End If
