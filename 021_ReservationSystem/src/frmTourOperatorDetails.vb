@@ -125,7 +125,7 @@ Public Class frmTourOperatorDetails
                 If IsDBNull(dr("salespersonid")) Then
                     cbosalesPerson.SelectedIndex = -1
                 Else
-                    cbosalesPerson.SelectedValue = Val(dr("salespersonid"))
+                    cbosalesPerson.SelectedValue = CInt(Val(dr("salespersonid")))
                 End If
 
                 ' The city id is read before the country is set. Setting the country reloads and
@@ -147,7 +147,7 @@ Public Class frmTourOperatorDetails
                 If IsDBNull(dr("countryid")) Then
                     cbocountry.SelectedIndex = -1
                 Else
-                    cbocountry.SelectedValue = Val(dr("countryid"))
+                    cbocountry.SelectedValue = CInt(Val(dr("countryid")))
                 End If
                 If intCity <> 0 Then
                     cbocity.SelectedValue = intCity
@@ -169,8 +169,8 @@ Public Class frmTourOperatorDetails
                 ' When a customermaster row exists, its city, currency and contact name override
                 ' the values taken from TourOperator.
                 If dr.HasRows = True Then
-                    cbocity.SelectedValue = Val(dr("city").ToString)
-                    cboCurrency.SelectedValue = Val(dr("currencyid").ToString)
+                    cbocity.SelectedValue = CInt(Val(dr("city").ToString))
+                    cboCurrency.SelectedValue = CInt(Val(dr("currencyid").ToString))
                     txtcontactperson.Text = dr("Contactname")
 
                 End If
