@@ -65,15 +65,6 @@ Partial Friend Class frmResortContract
 
                         intContractId = resconid
 
-                        If optAdvance.Checked = True Then
-                            strModeOfPayment = "A"
-                        End If
-                        If optInvoice.Checked = True Then
-                            strModeOfPayment = "I"
-                        End If
-                        If optDirect.Checked = True Then
-                            strModeOfPayment = "D"
-                        End If
                         dr = objclsComnRes.TransactionfnReturnRecordset("Select Prefix from Resort where resortid =" & CboResortList.SelectedItem.row(1) & "", Restrans, Res)
                         If dr.HasRows = True Then
                             StrContractno = dr.Item("Prefix")
@@ -83,6 +74,15 @@ Partial Friend Class frmResortContract
                         End If
                         dr.Close()
                 End Select
+                If optAdvance.Checked = True Then
+                    strModeOfPayment = "A"
+                End If
+                If optInvoice.Checked = True Then
+                    strModeOfPayment = "I"
+                End If
+                If optDirect.Checked = True Then
+                    strModeOfPayment = "D"
+                End If
                 dr = objclsComnRes.TransactionfnReturnRecordset("Select Prefix from Resort where resortid =" & CboResortList.SelectedItem.row(1) & "", Restrans, Res)
                 If dr.HasRows = True Then
                     StrContractno = dr.Item("Prefix")
