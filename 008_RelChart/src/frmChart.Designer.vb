@@ -253,6 +253,7 @@ Partial Class frmChart
             '
             'dtpbkdate
             '
+            Me.dtpbkdate.CustomFormat = "dd/MM/yyyy"
             Me.dtpbkdate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
             Me.dtpbkdate.Location = New System.Drawing.Point(394, 49)
             Me.dtpbkdate.Name = "dtpbkdate"
@@ -282,6 +283,7 @@ Partial Class frmChart
             '
             'dtpFromDate
             '
+            Me.dtpFromDate.CustomFormat = "dd/MM/yyyy"
             Me.dtpFromDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
             Me.dtpFromDate.Location = New System.Drawing.Point(92, 15)
             Me.dtpFromDate.Name = "dtpFromDate"
@@ -291,6 +293,7 @@ Partial Class frmChart
             '
             'dtpToDate
             '
+            Me.dtpToDate.CustomFormat = "dd/MM/yyyy"
             Me.dtpToDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
             Me.dtpToDate.Location = New System.Drawing.Point(216, 16)
             Me.dtpToDate.Name = "dtpToDate"
