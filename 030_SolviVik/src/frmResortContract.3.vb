@@ -23,8 +23,10 @@ Partial Friend Class frmResortContract
             ' KeyData keeps the modifier keys in its high bits. Shifting them down gives 1 for
             ' Shift (&H10000), 2 for Ctrl and 4 for Alt.
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            ' Key code 13 is Enter.
+            ' Key code 13 is Enter. Its key press is not passed on to the list, which would drop the
+            ' pick there.
             If KeyCode = 13 Then
+                eventArgs.SuppressKeyPress = True
                 ' Both no selection and blank text are rejected, so Enter on an empty box never
                 ' looks up a prefix.
                 If CboResortList.SelectedIndex <= -1 Or Trim(CboResortList.Text) = "" Then
