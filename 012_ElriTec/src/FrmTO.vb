@@ -65,6 +65,8 @@ Friend Class FrmTO
 	Private Sub CboTOList_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CboTOList.KeyPress
 
 		Try
+			' Enter is not passed on to the list, which would drop the pick there.
+			If e.KeyChar = ChrW(13) Then e.Handled = True
 
         Catch ex As Exception
             objLog.WriteEventLog(CInt(GintCompanyID), CInt(GintUserID), CInt(GintInterfaceID), CStr(objfrmTOResLst.Tag), "Albatross 2008", ex, Err)
@@ -539,6 +541,7 @@ Friend Class FrmTO
 
 		Try
             objclscommGen.EnterKeyNavigate(e)
+            If e.KeyChar = ChrW(13) Then e.Handled = True
 
         Catch ex As Exception
             objLog.WriteEventLog(CInt(GintCompanyID), CInt(GintUserID), CInt(GintInterfaceID), CStr(objfrmTOResLst.Tag), "Albatross 2008", ex, Err)
