@@ -28,7 +28,7 @@ namespace Infragistics.Win.UltraWinGrid
         List<UltraGridRow> allRows = new List<UltraGridRow>();
         List<UltraGridRow> visibleRows = new List<UltraGridRow>();
         List<UltraGridColumn> shownColumns = new List<UltraGridColumn>();
-        bool rowsDirty = true, layoutDirty = true, pending, syncing, initializing, refreshing, selectionSyncing;
+        bool rowsDirty = true, layoutDirty = true, pending, syncing, initializing, refreshing, selectionSyncing, editorReady, fillingEditor;
         UltraGridRow activeRow;
         UltraGridColumn activeColumn;
         UltraGridCell updatingCell;
@@ -497,13 +497,14 @@ namespace Infragistics.Win.UltraWinGrid
         internal string GetCellText(UltraGridCell cell)
         {
             if (IsEditing(cell) && dgv.EditingControl != null) return dgv.EditingControl.Text;
-            return FormatValue(cell.Column, GetCellValue(cell.Row, cell.Column));
+            return FormatValue(cell, GetCellValue(cell.Row, cell.Column));
         }
 
-        internal static string FormatValue(UltraGridColumn col, object v)
+        internal static string FormatValue(UltraGridCell cell, object v)
         {
+            var col = cell.Column;
             if (v == null || v is DBNull) return col.NullText ?? "";
-            var vl = col.ValueListObject;
+            var vl = cell.ValueListObject;
             if (vl != null) return vl.GetText(v);
             if (!string.IsNullOrEmpty(col.Format) && v is IFormattable)
                 return ((IFormattable)v).ToString(col.Format, CultureInfo.CurrentCulture);
@@ -823,13 +824,8 @@ namespace Infragistics.Win.UltraWinGrid
                 var vl = c.ValueListObject;
                 if (IsCheckColumn(c)) gc = new DataGridViewCheckBoxColumn { ThreeState = c.Style == ColumnStyle.TriStateCheckBox };
                 else if (c.Style == ColumnStyle.Button || c.Style == ColumnStyle.EditButton) gc = new DataGridViewButtonColumn();
-                else if (vl != null && c.Style != ColumnStyle.Edit)
-                {
-                    var cb = new DataGridViewComboBoxColumn { DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle = FlatStyle.Flat };
-                    cb.Items.Add("");
-                    foreach (ValueListItem it in vl.ValueListItems) if (!cb.Items.Contains(it.DisplayText)) cb.Items.Add(it.DisplayText);
-                    gc = cb;
-                }
+                else if ((vl != null && c.Style != ColumnStyle.Edit) || c.Style == ColumnStyle.DropDown || c.Style == ColumnStyle.DropDownList || c.Style == ColumnStyle.DropDownValidate)
+                    gc = new DataGridViewComboBoxColumn { DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle = FlatStyle.Flat }; // the editor gets each cell's list
                 else
                 {
                     var tc = new DataGridViewTextBoxColumn();
@@ -913,7 +909,7 @@ namespace Infragistics.Win.UltraWinGrid
                 object v = GetCellValue(row, col);
                 var gc = dgv.Columns[e.ColumnIndex];
                 if (gc is DataGridViewCheckBoxColumn) e.Value = AsBool(v);
-                else if (gc is DataGridViewComboBoxColumn) e.Value = FormatValue(col, v);
+                else if (gc is DataGridViewComboBoxColumn) e.Value = FormatValue(row.Cells[col], v);
                 else e.Value = v;
             };
             dgv.CellValuePushed += (s, e) =>
@@ -926,7 +922,7 @@ namespace Infragistics.Win.UltraWinGrid
                 if (gc is DataGridViewComboBoxColumn)
                 {
                     string text = Convert.ToString(v);
-                    var it = cell.Column.ValueListObject == null ? null : cell.Column.ValueListObject.ValueListItems.Cast<ValueListItem>().FirstOrDefault(x => x.DisplayText == text);
+                    var it = cell.ValueListObject == null ? null : cell.ValueListObject.ValueListItems.Cast<ValueListItem>().FirstOrDefault(x => x.DisplayText == text);
                     v = it != null ? it.DataValue : (string.IsNullOrEmpty(text) ? (object)DBNull.Value : text);
                 }
                 SetCellValue(cell, v, true);
@@ -938,7 +934,7 @@ namespace Infragistics.Win.UltraWinGrid
                 var gc = dgv.Columns[e.ColumnIndex];
                 if (!(gc is DataGridViewCheckBoxColumn) && !(gc is DataGridViewComboBoxColumn))
                 {
-                    e.Value = FormatValue(col, GetCellValue(row, col));
+                    e.Value = FormatValue(row.Cells[col], GetCellValue(row, col));
                     e.FormattingApplied = true;
                 }
                 var o = layout.Override;
@@ -996,6 +992,17 @@ namespace Infragistics.Win.UltraWinGrid
                 var row = RowAt(e.RowIndex);
                 if (row != null && DoubleClickRow != null) DoubleClickRow(this, new DoubleClickRowEventArgs(row));
             };
+            dgv.CellMouseClick += (s, e) =>
+            {
+                // A click on a list cell's drop-down button opens its list (Mono's combo cell does so only while edited).
+                if (e.Button != MouseButtons.Left || e.RowIndex < 0 || e.ColumnIndex < 0 || !(dgv.Columns[e.ColumnIndex] is DataGridViewComboBoxColumn)) return;
+                var cur = dgv.CurrentCell;
+                if (cur == null || cur.RowIndex != e.RowIndex || cur.ColumnIndex != e.ColumnIndex) return;
+                if (e.X < dgv.Columns[e.ColumnIndex].Width - SystemInformation.VerticalScrollBarWidth) return;
+                if (!dgv.IsCurrentCellInEditMode && !dgv.BeginEdit(false)) return;
+                var combo = dgv.EditingControl as ComboBox;
+                if (combo != null && !combo.DroppedDown) combo.DroppedDown = true;
+            };
             dgv.CellContentClick += (s, e) =>
             {
                 var cell = CellAt(e.RowIndex, e.ColumnIndex);
@@ -1016,17 +1023,16 @@ namespace Infragistics.Win.UltraWinGrid
                 var cur = dgv.CurrentCell;
                 if (cur == null || !dgv.IsCurrentCellDirty) return;
                 var gc = dgv.Columns[cur.ColumnIndex];
-                if (gc is DataGridViewCheckBoxColumn || gc is DataGridViewComboBoxColumn)
+                if (gc is DataGridViewCheckBoxColumn)
                 {
                     var cell = CellAt(cur.RowIndex, cur.ColumnIndex);
                     dgv.CommitEdit(DataGridViewDataErrorContexts.Commit);
-                    if (cell == null) return;
-                    if (gc is DataGridViewComboBoxColumn && CellListSelect != null) CellListSelect(this, new CellEventArgs(cell));
-                    if (CellChange != null) CellChange(this, new CellEventArgs(cell));
+                    if (cell != null && CellChange != null) CellChange(this, new CellEventArgs(cell));
                 }
             };
             dgv.CellBeginEdit += (s, e) =>
             {
+                editorReady = false;
                 var bc = CellAt(e.RowIndex, e.ColumnIndex);
                 if (bc == null || !CanEdit(bc)) { e.Cancel = true; return; }
                 if (BeforeEnterEditMode != null)
@@ -1054,13 +1060,21 @@ namespace Infragistics.Win.UltraWinGrid
                     ctl.KeyUp += (s2, e2) => OnKeyUp(e2);
                     var combo = ctl as ComboBox;
                     if (combo != null)
+                    {
                         combo.DropDownClosed += (s2, e2) =>
                         {
                             var cur = dgv.CurrentCell;
                             var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
                             if (cell != null && AfterCellListCloseUp != null) AfterCellListCloseUp(this, new CellEventArgs(cell));
                         };
+                        // Mono's combo editor tells the DataGridView nothing of a pick (mouse or keyboard).
+                        combo.SelectedIndexChanged += (s2, e2) => ListPicked(combo);
+                    }
                 }
+                var editCur = dgv.CurrentCell;
+                var editCell = editCur == null ? null : CellAt(editCur.RowIndex, editCur.ColumnIndex);
+                if (ctl is ComboBox && editCell != null) FillListEditor((ComboBox)ctl, editCell);
+                editorReady = true;
                 var tb = ctl as TextBox;
                 if (tb != null && layout.Override.CellClickAction == CellClickAction.EditAndSelectText) tb.SelectAll();
                 if (AfterEnterEditMode != null) AfterEnterEditMode(this, EventArgs.Empty);
@@ -1072,7 +1086,7 @@ namespace Infragistics.Win.UltraWinGrid
                 BeforeExitEditMode(this, be);
                 if (be.Cancel) e.Cancel = true;
             };
-            dgv.CellEndEdit += (s, e) => { if (AfterExitEditMode != null) AfterExitEditMode(this, EventArgs.Empty); };
+            dgv.CellEndEdit += (s, e) => { editorReady = false; if (AfterExitEditMode != null) AfterExitEditMode(this, EventArgs.Empty); };
             dgv.ColumnHeaderMouseClick += (s, e) =>
             {
                 var o = layout.Override;
@@ -1111,6 +1125,39 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.MouseHover += (s, e) => OnMouseHover(e);
             dgv.GotFocus += (s, e) => OnGotFocus(e);
             dgv.LostFocus += (s, e) => OnLostFocus(e);
+        }
+
+        /// <summary>Gives the combo editor the cell's own list (else the column's) and selects the cell's text.</summary>
+        void FillListEditor(ComboBox combo, UltraGridCell cell)
+        {
+            bool was = fillingEditor;
+            fillingEditor = true;
+            try
+            {
+                combo.Items.Clear();
+                combo.Items.Add("");
+                var vl = cell.ValueListObject;
+                if (vl != null)
+                    foreach (ValueListItem it in vl.ValueListItems) if (!combo.Items.Contains(it.DisplayText)) combo.Items.Add(it.DisplayText);
+                if (cell.Column.Style == ColumnStyle.DropDown) combo.DropDownStyle = ComboBoxStyle.DropDown;
+                string text = FormatValue(cell, GetCellValue(cell.Row, cell.Column));
+                combo.SelectedIndex = combo.Items.IndexOf(text);
+                if (combo.SelectedIndex < 0 && combo.DropDownStyle == ComboBoxStyle.DropDown) combo.Text = text;
+            }
+            finally { fillingEditor = was; }
+        }
+
+        /// <summary>A pick in a cell's list commits it, makes the cell the active one and raises CellListSelect, then CellChange.</summary>
+        void ListPicked(ComboBox combo)
+        {
+            if (!editorReady || fillingEditor || dgv.EditingControl != combo || !dgv.IsCurrentCellInEditMode) return;
+            var cur = dgv.CurrentCell;
+            var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
+            if (cell == null) return;
+            activeRow = cell.Row; activeColumn = cell.Column;
+            dgv.CommitEdit(DataGridViewDataErrorContexts.Commit);
+            if (CellListSelect != null) CellListSelect(this, new CellEventArgs(cell));
+            if (CellChange != null) CellChange(this, new CellEventArgs(cell));
         }
 
         static Color Pick(Func<AppearanceBase, Color> get, params AppearanceBase[] list)

@@ -113,7 +113,7 @@ namespace Infragistics.Win.UltraWinGrid
         readonly UltraGridRow row;
         readonly UltraGridColumn column;
         Appearance appearance;
-        object originalValue;
+        object originalValue, valueList;
         internal UltraGridCell(UltraGridRow row, UltraGridColumn column) { this.row = row; this.column = column; }
 
         public UltraGridRow Row { get { return row; } }
@@ -124,7 +124,9 @@ namespace Infragistics.Win.UltraWinGrid
         public Activation Activation { get; set; }
         /// <summary>The cell's own Activation decides, whatever its row and column allow.</summary>
         public bool IgnoreRowColActivation { get; set; }
-        public object ValueList { get { return column.ValueList; } set { column.ValueList = value; } }
+        /// <summary>The cell's own list (the column's while it has none).</summary>
+        public object ValueList { get { return valueList ?? column.ValueList; } set { valueList = value; row.grid.InvalidateRow(row); } }
+        internal ValueList ValueListObject { get { return ValueList as ValueList; } }
         public bool Hidden { get; set; }
         public bool DataChanged { get; internal set; }
         public object OriginalValue { get { return originalValue ?? Value; } }
