@@ -158,6 +158,17 @@ namespace Infragistics.Win.UltraWinExplorerBar
             }
         }
 
+        /// <summary>The height the item links take, each as tall as its text or image.</summary>
+        internal int ItemsHeight
+        {
+            get
+            {
+                int h = 6;
+                foreach (Control c in ItemPanel.Controls) h += Math.Max(c.PreferredSize.Height, c.MinimumSize.Height) + c.Margin.Vertical;
+                return h;
+            }
+        }
+
         internal void Changed()
         {
             if (ItemPanel != null) Fill();
@@ -295,7 +306,7 @@ namespace Infragistics.Win.UltraWinExplorerBar
                 if (show)
                 {
                     int h = IsPane ? Math.Max(40, ClientSize.Height - headers)
-                        : g.Container != null ? Math.Max(40, g.ContainerHeight) : g.Items.Count * 22 + 6;
+                        : g.Container != null ? Math.Max(40, g.ContainerHeight) : g.ItemsHeight;
                     content.SetBounds(0, y, w, h);
                     y += h;
                 }
