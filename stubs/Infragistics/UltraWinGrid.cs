@@ -33,6 +33,24 @@ namespace Infragistics.Win.UltraWinGrid
         UltraGridColumn activeColumn;
         UltraGridCell updatingCell;
         readonly HashSet<Control> hookedEditors = new HashSet<Control>();
+        DataGridViewCell lastClickCell;
+        int lastClickTime;
+
+        static UltraGrid() { SendKeysF2(); }
+
+        /// <summary>
+        /// Mono's X11 SendKeys has no key for VK_F2 and sends the key whose symbol has the same number, 'q':
+        /// SendKeys.Send("{F2}") (the code's way to put a cell in edit mode) would type a q into the cell.
+        /// Its table of keys gets F2's X key symbol, so the grid receives F2.
+        /// </summary>
+        static void SendKeysF2()
+        {
+            var t = typeof(Control).Assembly.GetType("System.Windows.Forms.X11Keyboard");
+            var f = t == null ? null : t.GetField("nonchar_vkey_key", System.Reflection.BindingFlags.Static | System.Reflection.BindingFlags.NonPublic);
+            var keys = f == null ? null : f.GetValue(null) as int[];
+            const int XK_F2 = 0xFFBF;
+            if (keys != null && keys.Length > (int)Keys.F2 && keys[(int)Keys.F2] == 0) keys[(int)Keys.F2] = XK_F2;
+        }
 
         public UltraGrid()
         {
@@ -478,14 +496,16 @@ namespace Infragistics.Win.UltraWinGrid
             else
             {
                 object v = value;
-                if (col.dataType != null && v != null && !(v is DBNull) && v.GetType() != col.dataType)
+                var t = col.DataType; // an unbound column without a DataType holds strings
+                if (v != null && !(v is DBNull) && v.GetType() != t && t != typeof(object))
                 {
-                    if (v is string && ((string)v).Length == 0 && col.dataType != typeof(string)) v = DBNull.Value;
-                    else { try { v = Convert.ChangeType(v, col.dataType, CultureInfo.CurrentCulture); } catch (Exception) { } }
+                    if (v is string && ((string)v).Length == 0 && t != typeof(string)) v = DBNull.Value;
+                    else { try { v = Convert.ChangeType(v, t, CultureInfo.CurrentCulture); } catch (Exception) { } }
                 }
                 cell.Row.unbound[col] = v;
             }
             InvalidateRow(cell.Row);
+            if (!fromUser && IsEditing(cell)) ShowInEditor(cell);
             if (outer && AfterCellUpdate != null)
             {
                 updatingCell = cell;
@@ -494,10 +514,35 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
+        /// <summary>Puts a value set in code on the cell being edited into its editor (the edit would otherwise write the old text back).</summary>
+        void ShowInEditor(UltraGridCell cell)
+        {
+            var ctl = dgv.EditingControl;
+            if (ctl is ComboBox) { FillListEditor((ComboBox)ctl, cell); return; }
+            var tb = ctl as TextBoxBase;
+            if (tb == null) return;
+            bool was = fillingEditor;
+            fillingEditor = true;
+            try { tb.Text = FormatValue(cell, GetCellValue(cell.Row, cell.Column)); tb.SelectionStart = tb.TextLength; }
+            finally { fillingEditor = was; }
+        }
+
         internal string GetCellText(UltraGridCell cell)
         {
-            if (IsEditing(cell) && dgv.EditingControl != null) return dgv.EditingControl.Text;
+            if (IsEditing(cell) && dgv.EditingControl != null) return MaskedText(cell.Column, dgv.EditingControl.Text);
             return FormatValue(cell, GetCellValue(cell.Row, cell.Column));
+        }
+
+        /// <summary>A number in a numeric mask with decimals ("999999.99") is shown in the mask's form: "25" as "25.00".</summary>
+        static string MaskedText(UltraGridColumn col, string text)
+        {
+            string mask = col.MaskInput;
+            if (string.IsNullOrEmpty(mask) || string.IsNullOrEmpty(text)) return text;
+            int point = mask.IndexOf('.');
+            if (point < 0 || mask.Trim('9', '#', '.').Length > 0) return text;
+            decimal d;
+            if (!decimal.TryParse(text.Trim(), NumberStyles.Number, CultureInfo.CurrentCulture, out d)) return text;
+            return d.ToString("0." + new string('0', mask.Length - point - 1), CultureInfo.CurrentCulture);
         }
 
         internal static string FormatValue(UltraGridCell cell, object v)
@@ -508,6 +553,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (vl != null) return vl.GetText(v);
             if (!string.IsNullOrEmpty(col.Format) && v is IFormattable)
                 return ((IFormattable)v).ToString(col.Format, CultureInfo.CurrentCulture);
+            if (!string.IsNullOrEmpty(col.MaskInput)) return MaskedText(col, Convert.ToString(v, CultureInfo.CurrentCulture));
             if (v is DateTime)
             {
                 var d = (DateTime)v;
@@ -978,14 +1024,11 @@ namespace Infragistics.Win.UltraWinGrid
                 SyncSelection();
                 if (AfterSelectChange != null) AfterSelectChange(this, new AfterSelectChangeEventArgs(typeof(UltraGridRow)));
             };
-            dgv.CellDoubleClick += (s, e) =>
+            dgv.CellDoubleClick += (s, e) => DoubleClicked(e.RowIndex, e.ColumnIndex);
+            dgv.CellMouseDown += (s, e) =>
             {
-                if (e.RowIndex < 0) return;
-                var row = RowAt(e.RowIndex);
-                if (row == null) return;
-                var cell = CellAt(e.RowIndex, e.ColumnIndex);
-                if (cell != null && DoubleClickCell != null) DoubleClickCell(this, new DoubleClickCellEventArgs(cell));
-                if (DoubleClickRow != null) DoubleClickRow(this, new DoubleClickRowEventArgs(row));
+                lastClickCell = e.RowIndex >= 0 && e.ColumnIndex >= 0 && e.Clicks == 1 ? dgv.Rows[e.RowIndex].Cells[e.ColumnIndex] : null;
+                lastClickTime = Environment.TickCount;
             };
             dgv.RowHeaderMouseDoubleClick += (s, e) =>
             {
@@ -1049,7 +1092,7 @@ namespace Infragistics.Win.UltraWinGrid
                 {
                     ctl.TextChanged += (s2, e2) =>
                     {
-                        if (!dgv.IsCurrentCellInEditMode || dgv.EditingControl != ctl || ctl is ComboBox) return;
+                        if (!dgv.IsCurrentCellInEditMode || dgv.EditingControl != ctl || ctl is ComboBox || fillingEditor) return;
                         var cur = dgv.CurrentCell;
                         var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
                         if (cell != null && CellChange != null) CellChange(this, new CellEventArgs(cell));
@@ -1058,6 +1101,16 @@ namespace Infragistics.Win.UltraWinGrid
                     ctl.KeyDown += (s2, e2) => OnKeyDown(e2);
                     ctl.KeyPress += (s2, e2) => OnKeyPress(e2);
                     ctl.KeyUp += (s2, e2) => OnKeyUp(e2);
+                    // A double click on the cell being edited reaches the editor, not the DataGridView; so does the
+                    // second click of one whose first click opened the editor.
+                    ctl.MouseDown += (s2, e2) =>
+                    {
+                        var cur = dgv.CurrentCell;
+                        if (cur == null || dgv.EditingControl != ctl || e2.Button != MouseButtons.Left) return;
+                        bool second = e2.Clicks == 2 || (cur == lastClickCell && Environment.TickCount - lastClickTime <= SystemInformation.DoubleClickTime);
+                        lastClickCell = null;
+                        if (second) DoubleClicked(cur.RowIndex, cur.ColumnIndex);
+                    };
                     var combo = ctl as ComboBox;
                     if (combo != null)
                     {
@@ -1106,6 +1159,12 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.KeyDown += (s, e) =>
             {
                 OnKeyDown(e);
+                if (!e.Handled && e.KeyCode == Keys.F2 && e.Modifiers == Keys.None && !dgv.IsCurrentCellInEditMode)
+                {
+                    e.Handled = true;
+                    PerformAction(UltraGridAction.EnterEditMode);
+                    return;
+                }
                 if (e.Handled || e.KeyCode != Keys.Delete || dgv.IsCurrentCellInEditMode) return;
                 if (layout.Override.AllowDelete == DefaultableBoolean.False) return;
                 var rows = Selected.Rows.Cast<UltraGridRow>().ToArray();
@@ -1125,6 +1184,15 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.MouseHover += (s, e) => OnMouseHover(e);
             dgv.GotFocus += (s, e) => OnGotFocus(e);
             dgv.LostFocus += (s, e) => OnLostFocus(e);
+        }
+
+        void DoubleClicked(int rowIndex, int columnIndex)
+        {
+            var row = RowAt(rowIndex);
+            if (row == null) return;
+            var cell = CellAt(rowIndex, columnIndex);
+            if (cell != null && DoubleClickCell != null) DoubleClickCell(this, new DoubleClickCellEventArgs(cell));
+            if (DoubleClickRow != null) DoubleClickRow(this, new DoubleClickRowEventArgs(row));
         }
 
         /// <summary>Gives the combo editor the cell's own list (else the column's) and selects the cell's text.</summary>
