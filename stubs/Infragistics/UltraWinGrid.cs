@@ -28,11 +28,29 @@ namespace Infragistics.Win.UltraWinGrid
         List<UltraGridRow> allRows = new List<UltraGridRow>();
         List<UltraGridRow> visibleRows = new List<UltraGridRow>();
         List<UltraGridColumn> shownColumns = new List<UltraGridColumn>();
-        bool rowsDirty = true, layoutDirty = true, pending, syncing, initializing, refreshing, selectionSyncing;
+        bool rowsDirty = true, layoutDirty = true, pending, syncing, initializing, refreshing, selectionSyncing, editorReady, fillingEditor;
         UltraGridRow activeRow;
         UltraGridColumn activeColumn;
         UltraGridCell updatingCell;
         readonly HashSet<Control> hookedEditors = new HashSet<Control>();
+        DataGridViewCell lastClickCell;
+        int lastClickTime;
+
+        static UltraGrid() { SendKeysF2(); }
+
+        /// <summary>
+        /// Mono's X11 SendKeys has no key for VK_F2 and sends the key whose symbol has the same number, 'q':
+        /// SendKeys.Send("{F2}") (the code's way to put a cell in edit mode) would type a q into the cell.
+        /// Its table of keys gets F2's X key symbol, so the grid receives F2.
+        /// </summary>
+        static void SendKeysF2()
+        {
+            var t = typeof(Control).Assembly.GetType("System.Windows.Forms.X11Keyboard");
+            var f = t == null ? null : t.GetField("nonchar_vkey_key", System.Reflection.BindingFlags.Static | System.Reflection.BindingFlags.NonPublic);
+            var keys = f == null ? null : f.GetValue(null) as int[];
+            const int XK_F2 = 0xFFBF;
+            if (keys != null && keys.Length > (int)Keys.F2 && keys[(int)Keys.F2] == 0) keys[(int)Keys.F2] = XK_F2;
+        }
 
         public UltraGrid()
         {
@@ -478,14 +496,16 @@ namespace Infragistics.Win.UltraWinGrid
             else
             {
                 object v = value;
-                if (col.dataType != null && v != null && !(v is DBNull) && v.GetType() != col.dataType)
+                var t = col.DataType; // an unbound column without a DataType holds strings
+                if (v != null && !(v is DBNull) && v.GetType() != t && t != typeof(object))
                 {
-                    if (v is string && ((string)v).Length == 0 && col.dataType != typeof(string)) v = DBNull.Value;
-                    else { try { v = Convert.ChangeType(v, col.dataType, CultureInfo.CurrentCulture); } catch (Exception) { } }
+                    if (v is string && ((string)v).Length == 0 && t != typeof(string)) v = DBNull.Value;
+                    else { try { v = Convert.ChangeType(v, t, CultureInfo.CurrentCulture); } catch (Exception) { } }
                 }
                 cell.Row.unbound[col] = v;
             }
             InvalidateRow(cell.Row);
+            if (!fromUser && IsEditing(cell)) ShowInEditor(cell);
             if (outer && AfterCellUpdate != null)
             {
                 updatingCell = cell;
@@ -494,19 +514,46 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
-        internal string GetCellText(UltraGridCell cell)
+        /// <summary>Puts a value set in code on the cell being edited into its editor (the edit would otherwise write the old text back).</summary>
+        void ShowInEditor(UltraGridCell cell)
         {
-            if (IsEditing(cell) && dgv.EditingControl != null) return dgv.EditingControl.Text;
-            return FormatValue(cell.Column, GetCellValue(cell.Row, cell.Column));
+            var ctl = dgv.EditingControl;
+            if (ctl is ComboBox) { FillListEditor((ComboBox)ctl, cell); return; }
+            var tb = ctl as TextBoxBase;
+            if (tb == null) return;
+            bool was = fillingEditor;
+            fillingEditor = true;
+            try { tb.Text = FormatValue(cell, GetCellValue(cell.Row, cell.Column)); tb.SelectionStart = tb.TextLength; }
+            finally { fillingEditor = was; }
         }
 
-        internal static string FormatValue(UltraGridColumn col, object v)
+        internal string GetCellText(UltraGridCell cell)
         {
+            if (IsEditing(cell) && dgv.EditingControl != null) return MaskedText(cell.Column, dgv.EditingControl.Text);
+            return FormatValue(cell, GetCellValue(cell.Row, cell.Column));
+        }
+
+        /// <summary>A number in a numeric mask with decimals ("999999.99") is shown in the mask's form: "25" as "25.00".</summary>
+        static string MaskedText(UltraGridColumn col, string text)
+        {
+            string mask = col.MaskInput;
+            if (string.IsNullOrEmpty(mask) || string.IsNullOrEmpty(text)) return text;
+            int point = mask.IndexOf('.');
+            if (point < 0 || mask.Trim('9', '#', '.').Length > 0) return text;
+            decimal d;
+            if (!decimal.TryParse(text.Trim(), NumberStyles.Number, CultureInfo.CurrentCulture, out d)) return text;
+            return d.ToString("0." + new string('0', mask.Length - point - 1), CultureInfo.CurrentCulture);
+        }
+
+        internal static string FormatValue(UltraGridCell cell, object v)
+        {
+            var col = cell.Column;
             if (v == null || v is DBNull) return col.NullText ?? "";
-            var vl = col.ValueListObject;
+            var vl = cell.ValueListObject;
             if (vl != null) return vl.GetText(v);
             if (!string.IsNullOrEmpty(col.Format) && v is IFormattable)
                 return ((IFormattable)v).ToString(col.Format, CultureInfo.CurrentCulture);
+            if (!string.IsNullOrEmpty(col.MaskInput)) return MaskedText(col, Convert.ToString(v, CultureInfo.CurrentCulture));
             if (v is DateTime)
             {
                 var d = (DateTime)v;
@@ -823,13 +870,8 @@ namespace Infragistics.Win.UltraWinGrid
                 var vl = c.ValueListObject;
                 if (IsCheckColumn(c)) gc = new DataGridViewCheckBoxColumn { ThreeState = c.Style == ColumnStyle.TriStateCheckBox };
                 else if (c.Style == ColumnStyle.Button || c.Style == ColumnStyle.EditButton) gc = new DataGridViewButtonColumn();
-                else if (vl != null && c.Style != ColumnStyle.Edit)
-                {
-                    var cb = new DataGridViewComboBoxColumn { DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle = FlatStyle.Flat };
-                    cb.Items.Add("");
-                    foreach (ValueListItem it in vl.ValueListItems) if (!cb.Items.Contains(it.DisplayText)) cb.Items.Add(it.DisplayText);
-                    gc = cb;
-                }
+                else if ((vl != null && c.Style != ColumnStyle.Edit) || c.Style == ColumnStyle.DropDown || c.Style == ColumnStyle.DropDownList || c.Style == ColumnStyle.DropDownValidate)
+                    gc = new DataGridViewComboBoxColumn { DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle = FlatStyle.Flat }; // the editor gets each cell's list
                 else
                 {
                     var tc = new DataGridViewTextBoxColumn();
@@ -913,7 +955,7 @@ namespace Infragistics.Win.UltraWinGrid
                 object v = GetCellValue(row, col);
                 var gc = dgv.Columns[e.ColumnIndex];
                 if (gc is DataGridViewCheckBoxColumn) e.Value = AsBool(v);
-                else if (gc is DataGridViewComboBoxColumn) e.Value = FormatValue(col, v);
+                else if (gc is DataGridViewComboBoxColumn) e.Value = FormatValue(row.Cells[col], v);
                 else e.Value = v;
             };
             dgv.CellValuePushed += (s, e) =>
@@ -926,7 +968,7 @@ namespace Infragistics.Win.UltraWinGrid
                 if (gc is DataGridViewComboBoxColumn)
                 {
                     string text = Convert.ToString(v);
-                    var it = cell.Column.ValueListObject == null ? null : cell.Column.ValueListObject.ValueListItems.Cast<ValueListItem>().FirstOrDefault(x => x.DisplayText == text);
+                    var it = cell.ValueListObject == null ? null : cell.ValueListObject.ValueListItems.Cast<ValueListItem>().FirstOrDefault(x => x.DisplayText == text);
                     v = it != null ? it.DataValue : (string.IsNullOrEmpty(text) ? (object)DBNull.Value : text);
                 }
                 SetCellValue(cell, v, true);
@@ -938,7 +980,7 @@ namespace Infragistics.Win.UltraWinGrid
                 var gc = dgv.Columns[e.ColumnIndex];
                 if (!(gc is DataGridViewCheckBoxColumn) && !(gc is DataGridViewComboBoxColumn))
                 {
-                    e.Value = FormatValue(col, GetCellValue(row, col));
+                    e.Value = FormatValue(row.Cells[col], GetCellValue(row, col));
                     e.FormattingApplied = true;
                 }
                 var o = layout.Override;
@@ -982,19 +1024,27 @@ namespace Infragistics.Win.UltraWinGrid
                 SyncSelection();
                 if (AfterSelectChange != null) AfterSelectChange(this, new AfterSelectChangeEventArgs(typeof(UltraGridRow)));
             };
-            dgv.CellDoubleClick += (s, e) =>
+            dgv.CellDoubleClick += (s, e) => DoubleClicked(e.RowIndex, e.ColumnIndex);
+            dgv.CellMouseDown += (s, e) =>
             {
-                if (e.RowIndex < 0) return;
-                var row = RowAt(e.RowIndex);
-                if (row == null) return;
-                var cell = CellAt(e.RowIndex, e.ColumnIndex);
-                if (cell != null && DoubleClickCell != null) DoubleClickCell(this, new DoubleClickCellEventArgs(cell));
-                if (DoubleClickRow != null) DoubleClickRow(this, new DoubleClickRowEventArgs(row));
+                lastClickCell = e.RowIndex >= 0 && e.ColumnIndex >= 0 && e.Clicks == 1 ? dgv.Rows[e.RowIndex].Cells[e.ColumnIndex] : null;
+                lastClickTime = Environment.TickCount;
             };
             dgv.RowHeaderMouseDoubleClick += (s, e) =>
             {
                 var row = RowAt(e.RowIndex);
                 if (row != null && DoubleClickRow != null) DoubleClickRow(this, new DoubleClickRowEventArgs(row));
+            };
+            dgv.CellMouseClick += (s, e) =>
+            {
+                // A click on a list cell's drop-down button opens its list (Mono's combo cell does so only while edited).
+                if (e.Button != MouseButtons.Left || e.RowIndex < 0 || e.ColumnIndex < 0 || !(dgv.Columns[e.ColumnIndex] is DataGridViewComboBoxColumn)) return;
+                var cur = dgv.CurrentCell;
+                if (cur == null || cur.RowIndex != e.RowIndex || cur.ColumnIndex != e.ColumnIndex) return;
+                if (e.X < dgv.Columns[e.ColumnIndex].Width - SystemInformation.VerticalScrollBarWidth) return;
+                if (!dgv.IsCurrentCellInEditMode && !dgv.BeginEdit(false)) return;
+                var combo = dgv.EditingControl as ComboBox;
+                if (combo != null && !combo.DroppedDown) combo.DroppedDown = true;
             };
             dgv.CellContentClick += (s, e) =>
             {
@@ -1016,17 +1066,16 @@ namespace Infragistics.Win.UltraWinGrid
                 var cur = dgv.CurrentCell;
                 if (cur == null || !dgv.IsCurrentCellDirty) return;
                 var gc = dgv.Columns[cur.ColumnIndex];
-                if (gc is DataGridViewCheckBoxColumn || gc is DataGridViewComboBoxColumn)
+                if (gc is DataGridViewCheckBoxColumn)
                 {
                     var cell = CellAt(cur.RowIndex, cur.ColumnIndex);
                     dgv.CommitEdit(DataGridViewDataErrorContexts.Commit);
-                    if (cell == null) return;
-                    if (gc is DataGridViewComboBoxColumn && CellListSelect != null) CellListSelect(this, new CellEventArgs(cell));
-                    if (CellChange != null) CellChange(this, new CellEventArgs(cell));
+                    if (cell != null && CellChange != null) CellChange(this, new CellEventArgs(cell));
                 }
             };
             dgv.CellBeginEdit += (s, e) =>
             {
+                editorReady = false;
                 var bc = CellAt(e.RowIndex, e.ColumnIndex);
                 if (bc == null || !CanEdit(bc)) { e.Cancel = true; return; }
                 if (BeforeEnterEditMode != null)
@@ -1043,7 +1092,7 @@ namespace Infragistics.Win.UltraWinGrid
                 {
                     ctl.TextChanged += (s2, e2) =>
                     {
-                        if (!dgv.IsCurrentCellInEditMode || dgv.EditingControl != ctl || ctl is ComboBox) return;
+                        if (!dgv.IsCurrentCellInEditMode || dgv.EditingControl != ctl || ctl is ComboBox || fillingEditor) return;
                         var cur = dgv.CurrentCell;
                         var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
                         if (cell != null && CellChange != null) CellChange(this, new CellEventArgs(cell));
@@ -1052,15 +1101,33 @@ namespace Infragistics.Win.UltraWinGrid
                     ctl.KeyDown += (s2, e2) => OnKeyDown(e2);
                     ctl.KeyPress += (s2, e2) => OnKeyPress(e2);
                     ctl.KeyUp += (s2, e2) => OnKeyUp(e2);
+                    // A double click on the cell being edited reaches the editor, not the DataGridView; so does the
+                    // second click of one whose first click opened the editor.
+                    ctl.MouseDown += (s2, e2) =>
+                    {
+                        var cur = dgv.CurrentCell;
+                        if (cur == null || dgv.EditingControl != ctl || e2.Button != MouseButtons.Left) return;
+                        bool second = e2.Clicks == 2 || (cur == lastClickCell && Environment.TickCount - lastClickTime <= SystemInformation.DoubleClickTime);
+                        lastClickCell = null;
+                        if (second) DoubleClicked(cur.RowIndex, cur.ColumnIndex);
+                    };
                     var combo = ctl as ComboBox;
                     if (combo != null)
+                    {
                         combo.DropDownClosed += (s2, e2) =>
                         {
                             var cur = dgv.CurrentCell;
                             var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
                             if (cell != null && AfterCellListCloseUp != null) AfterCellListCloseUp(this, new CellEventArgs(cell));
                         };
+                        // Mono's combo editor tells the DataGridView nothing of a pick (mouse or keyboard).
+                        combo.SelectedIndexChanged += (s2, e2) => ListPicked(combo);
+                    }
                 }
+                var editCur = dgv.CurrentCell;
+                var editCell = editCur == null ? null : CellAt(editCur.RowIndex, editCur.ColumnIndex);
+                if (ctl is ComboBox && editCell != null) FillListEditor((ComboBox)ctl, editCell);
+                editorReady = true;
                 var tb = ctl as TextBox;
                 if (tb != null && layout.Override.CellClickAction == CellClickAction.EditAndSelectText) tb.SelectAll();
                 if (AfterEnterEditMode != null) AfterEnterEditMode(this, EventArgs.Empty);
@@ -1072,7 +1139,7 @@ namespace Infragistics.Win.UltraWinGrid
                 BeforeExitEditMode(this, be);
                 if (be.Cancel) e.Cancel = true;
             };
-            dgv.CellEndEdit += (s, e) => { if (AfterExitEditMode != null) AfterExitEditMode(this, EventArgs.Empty); };
+            dgv.CellEndEdit += (s, e) => { editorReady = false; if (AfterExitEditMode != null) AfterExitEditMode(this, EventArgs.Empty); };
             dgv.ColumnHeaderMouseClick += (s, e) =>
             {
                 var o = layout.Override;
@@ -1092,6 +1159,12 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.KeyDown += (s, e) =>
             {
                 OnKeyDown(e);
+                if (!e.Handled && e.KeyCode == Keys.F2 && e.Modifiers == Keys.None && !dgv.IsCurrentCellInEditMode)
+                {
+                    e.Handled = true;
+                    PerformAction(UltraGridAction.EnterEditMode);
+                    return;
+                }
                 if (e.Handled || e.KeyCode != Keys.Delete || dgv.IsCurrentCellInEditMode) return;
                 if (layout.Override.AllowDelete == DefaultableBoolean.False) return;
                 var rows = Selected.Rows.Cast<UltraGridRow>().ToArray();
@@ -1111,6 +1184,48 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.MouseHover += (s, e) => OnMouseHover(e);
             dgv.GotFocus += (s, e) => OnGotFocus(e);
             dgv.LostFocus += (s, e) => OnLostFocus(e);
+        }
+
+        void DoubleClicked(int rowIndex, int columnIndex)
+        {
+            var row = RowAt(rowIndex);
+            if (row == null) return;
+            var cell = CellAt(rowIndex, columnIndex);
+            if (cell != null && DoubleClickCell != null) DoubleClickCell(this, new DoubleClickCellEventArgs(cell));
+            if (DoubleClickRow != null) DoubleClickRow(this, new DoubleClickRowEventArgs(row));
+        }
+
+        /// <summary>Gives the combo editor the cell's own list (else the column's) and selects the cell's text.</summary>
+        void FillListEditor(ComboBox combo, UltraGridCell cell)
+        {
+            bool was = fillingEditor;
+            fillingEditor = true;
+            try
+            {
+                combo.Items.Clear();
+                combo.Items.Add("");
+                var vl = cell.ValueListObject;
+                if (vl != null)
+                    foreach (ValueListItem it in vl.ValueListItems) if (!combo.Items.Contains(it.DisplayText)) combo.Items.Add(it.DisplayText);
+                if (cell.Column.Style == ColumnStyle.DropDown) combo.DropDownStyle = ComboBoxStyle.DropDown;
+                string text = FormatValue(cell, GetCellValue(cell.Row, cell.Column));
+                combo.SelectedIndex = combo.Items.IndexOf(text);
+                if (combo.SelectedIndex < 0 && combo.DropDownStyle == ComboBoxStyle.DropDown) combo.Text = text;
+            }
+            finally { fillingEditor = was; }
+        }
+
+        /// <summary>A pick in a cell's list commits it, makes the cell the active one and raises CellListSelect, then CellChange.</summary>
+        void ListPicked(ComboBox combo)
+        {
+            if (!editorReady || fillingEditor || dgv.EditingControl != combo || !dgv.IsCurrentCellInEditMode) return;
+            var cur = dgv.CurrentCell;
+            var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
+            if (cell == null) return;
+            activeRow = cell.Row; activeColumn = cell.Column;
+            dgv.CommitEdit(DataGridViewDataErrorContexts.Commit);
+            if (CellListSelect != null) CellListSelect(this, new CellEventArgs(cell));
+            if (CellChange != null) CellChange(this, new CellEventArgs(cell));
         }
 
         static Color Pick(Func<AppearanceBase, Color> get, params AppearanceBase[] list)
