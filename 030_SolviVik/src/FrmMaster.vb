@@ -276,7 +276,9 @@ Friend Class FrmMaster
         Try
             objclsComnRes.LogActivity(GintCompanyID, GintUserID, GintInterfaceID, CommonModule.ClsCommonDB.Activity.Add, Me, "None", "None")
             ' The same dialog instance is reused, so fields left over from the last add or edit
-            ' are cleared here. The credit limit starts at "0".
+            ' are cleared here. The credit limit starts at "0". A direct edit from the search
+            ' leaves its flag set, so it is cleared as the list's Edit does.
+            intDirectEdit = 0
             With objfrmResContract
                 .strAction = "A"
                 .blnCancelled = True
