@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports Xunit
 
 ''' <summary>
@@ -198,6 +199,100 @@ Public Class SolviVikTests
             Assert.Equal("1|1|2024-02-01|2024-05-15|21|3", RowText("select count(*), max(resortcontractdetailid), max(fromdate), max(todate), max(releaseperiod), max(minbednights) from resortcontractdetail where rescontractid = @p0", K))
             Assert.Equal("1|1|" & K & "|9", RowText("select count(*), max(rescontractdetailid), max(roomcategoryid), max(noofrooms) from resortcontractallotmentdetail where rescontractid = @p0", K))
             Assert.Equal("revised terms", CStr(Scalar("select details from resortcontracttandc where rescontractid = @p0", K)))
+        Finally
+            clean()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A key pressed on the keyboard: its key-down message and, for Enter, its character message
+    ''' reach the control's window procedure, as Mono delivers them.
+    ''' </summary>
+    Private Shared Function Key(ByVal c As Control, ByVal k As Keys) As Boolean
+        Dim proc As MethodInfo = c.GetType().GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Return Later(Sub()
+                         proc.Invoke(c, New Object() {Message.Create(c.Handle, &H100, New IntPtr(k), IntPtr.Zero)})
+                         If k = Keys.Enter Then proc.Invoke(c, New Object() {Message.Create(c.Handle, &H102, New IntPtr(13), IntPtr.Zero)})
+                     End Sub)
+    End Function
+
+    ''' <summary>
+    ''' New contract from the list, keyed as a user does: the resort picked with the arrow key and
+    ''' Enter stays picked, so Enter on the date opens the period entry; the mode of payment chosen
+    ''' is saved with the header.
+    ''' </summary>
+    <Fact>
+    Public Sub NewKeyedContractSavesItsModeOfPayment()
+        Const K As Integer = 9431
+        Dim clean As Action = Sub()
+                                  For Each t As String In New String() {"resortcontracttandc", "resortcontractallotmentdetail", "resortcontractdetail"}
+                                      Exec("delete from " & t & " where rescontractid in (select rescontractid from resortcontractheader where companyid = 1 and resortid = @p0)", K)
+                                  Next
+                                  Exec("delete from resortcontractheader where companyid = 1 and resortid = @p0", K)
+                                  Exec("delete from resortroomcategory where resortid = @p0", K)
+                                  Exec("delete from roomcategory where roomcategoryid = @p0", K)
+                                  Exec("delete from resort where resortid = @p0", K)
+                                  Exec("delete from userrightsdetails where userid = @p0", K)
+                              End Sub
+        clean()
+        Exec("insert into resort (resortid, companyid, resortcode, name, blockresort, noofrooms, prefix) values (@p0, 1, 'KCR', 'Keyed Contract Resort', 0, 20, 'KC')", K)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'KCRC', 'Keyed room')", K)
+        Exec("insert into resortroomcategory (companyid, rrcid, resortid, roomcategoryid, dorder, active, noofrooms) values (1, @p0, @p0, @p0, 1, 1, 20)", K)
+        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1501, 'NEDP')", K)
+        Try
+            Dim c As SolviVik.clsResortContract = Launcher()
+            c.intUserID = K
+            Dim hub As Form = Nothing, master As Form = Nothing, entry As Form = Nothing, periods As Form = Nothing
+            Run(Sub()
+                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                    hub.Show()
+                    c.show(hub)
+                End Sub,
+                Function()
+                    master = VisibleForm("FrmMaster")
+                    If master Is Nothing Then Return False
+                    Return Click(Ctl(master, "cmdnew"))
+                End Function,
+                Function()
+                    entry = VisibleForm("frmResortContract")
+                    If entry Is Nothing Then Return False
+                    Dim list As Control = Ctl(entry, "CboResortList")
+                    If list.Text <> "Keyed Contract Resort" Then Return Key(list, Keys.Down) AndAlso False
+                    Return Key(list, Keys.Enter)
+                End Function,
+                Function()
+                    Assert.Equal("KC", Ctl(entry, "txtContractNo").Text)
+                    Ctl(entry, "txtSignedBy").Text = "Keyed Signer"
+                    CType(Ctl(entry, "optDirect"), RadioButton).Checked = True
+                    Return Key(Ctl(entry, "dtpdate"), Keys.Enter)
+                End Function,
+                Function()
+                    periods = VisibleForm("frmPeriods")
+                    If periods Is Nothing Then Return False
+                    CType(Ctl(periods, "cboRoomCategory"), ComboBox).SelectedIndex = 0
+                    Ctl(periods, "txtRP").Text = "7"
+                    Ctl(periods, "txtBN").Text = "1"
+                    Ctl(periods, "txtRooms").Text = "4"
+                    Return Click(Ctl(periods, "cmdOk"))
+                End Function,
+                Function()
+                    If CInt(CObj(Ctl(entry, "ugPeriodDetails")).Rows.Count) = 0 Then Return False
+                    Return Click(Ctl(periods, "cmdClose"))
+                End Function,
+                Function()
+                    If VisibleForm("frmPeriods") IsNot Nothing Then Return False
+                    Ctl(entry, "txtGeneralremarks").Text = "keyed terms"
+                    Ctl(entry, "txtRem").Text = "keyed remarks"
+                    Return Click(Ctl(entry, "CmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("frmResortContract") IsNot Nothing Then Return False
+                    master.Close()
+                    hub.Close()
+                    Return True
+                End Function)
+            Assert.Equal("Keyed Signer|keyed remarks|D|0", RowText("select signedby, remarks, modeofpayment, cancelled from resortcontractheader where companyid = 1 and resortid = @p0", K))
+            Assert.Equal("1|7|4", RowText("select count(*), max(d.releaseperiod), max(a.noofrooms) from resortcontractheader h, resortcontractdetail d, resortcontractallotmentdetail a where h.resortid = @p0 and d.rescontractid = h.rescontractid and a.rescontractid = h.rescontractid", K))
         Finally
             clean()
         End Try
