@@ -9,6 +9,7 @@ Public Class ResortTests
     Const Account As Integer = 9711
     Const Group As Integer = 9711
     Const UsedResort As Integer = 9712
+    Const DayResort As Integer = 9713
 
     Private Shared Sub SeedMasters()
         Cleanup()
@@ -21,7 +22,7 @@ Public Class ResortTests
     End Sub
 
     Private Shared Sub Cleanup()
-        Dim ids As DataTable = Table("select resortid from resort where companyid = 1 and (resortcode in ('ZRS', 'ZRU') or resortid = @p0)", UsedResort)
+        Dim ids As DataTable = Table("select resortid from resort where companyid = 1 and (resortcode in ('ZRS', 'ZRU', 'ZRD') or resortid = @p0)", UsedResort)
         For Each r As DataRow In ids.Rows
             For Each t As String In New String() {"resortroomcategory", "resortroomtype", "resortmealplans", "resorttransfertypes", "resortdayuserate", "resortcontactperson", "resort"}
                 Exec("delete from " & t & " where companyid = 1 and resortid = @p0", r(0))
@@ -185,6 +186,63 @@ Public Class ResortTests
                 Function() VisibleForm("frmMaster") Is Nothing)
             Assert.Equal("Are you sure you want to remove the selected record?", Messages(0).Trim())
             Assert.Equal("Data in use. Can't uncheck.", Messages(1).Trim())
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Resort opened for edit from the list: a day-use rate entered in the grid is saved with OK,
+    ''' and the grid shows it again, flag by flag, when the resort is opened next.
+    ''' </summary>
+    <Fact>
+    Public Sub EditedResortSavesAndShowsItsDayUseRate()
+        SeedMasters()
+        Exec("insert into resort (companyid, resortid, resortcode, name, address1, atoll, phoneno, faxno, emailid, website, contactperson, comments, noofrooms, prefix, prelastnumber, validatepax, blockresort) " &
+             "values (1, @p0, 'ZRD', 'Zeta Day Resort', '', '', '', '', '', '', 'Dai', '', 5, '', 0, 0, 0)", DayResort)
+        Exec("insert into accounts.dbo.vendormaster (vendorid, companyid, vendorname, address1, address2, contactname, resortid, currencyid, vendorcode) values (@p0, 1, 'Zeta Day Resort', '', '', 'Dai', @p0, 1, 'ZRD')", DayResort)
+        Exec("insert into resortroomcategory (companyid, resortid, roomcategoryid, rrcid, dorder, active, noofrooms) values (1, @p0, @p1, 1, 1, 1, 5)", DayResort, Cat)
+        Exec("insert into resortroomtype (companyid, resortid, rrcid, rrtid, roomtypeid) values (1, @p0, 1, 1, @p1)", DayResort, RoomType)
+        Exec("insert into resortmealplans (companyid, resortid, mealid) values (1, @p0, @p1)", DayResort, Meal)
+        Exec("insert into resorttransfertypes (companyid, resortid, transfertypeid) values (1, @p0, @p1)", DayResort, Transfer)
+        Try
+            Dim list As Form = Nothing
+            Dim resort As Form = Nothing
+            Dim shown As String = Nothing
+            Dim openEdit As Func(Of Boolean) = Function() SelectRow(Ctl(list, "ugMasterGrid"), 1, "ZRD") AndAlso Click(Ctl(list, "cmdEdit"))
+            OpenTool("Resort",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
+                    Return openEdit()
+                End Function,
+                Function()
+                    resort = VisibleForm("frmResort")
+                    If resort Is Nothing OrElse Ctl(resort, "txtCode").Text <> "ZRD" Then Return False
+                    Dim use As Object = Ctl(resort, "UltraGridResortUse")
+                    use.Rows(0).Cells(1).Value = "Late Checkout"
+                    use.Rows(0).Cells(2).Value = "Y"
+                    use.Rows(0).Cells(3).Value = 30
+                    use.Rows(0).Cells(4).Value = "N"
+                    use.Rows(0).Cells(5).Value = 12
+                    use.Rows(0).Cells(6).Value = "Y"
+                    Return Click(Ctl(resort, "cmdOK"))
+                End Function,
+                Function() VisibleForm("frmResort") Is Nothing AndAlso openEdit(),
+                Function()
+                    resort = VisibleForm("frmResort")
+                    If resort Is Nothing OrElse Ctl(resort, "txtCode").Text <> "ZRD" Then Return False
+                    Dim row As Object = CObj(Ctl(resort, "UltraGridResortUse")).Rows(0)
+                    shown = String.Join("|", row.Cells(1).Text, row.Cells(2).Text, row.Cells(3).Text, row.Cells(4).Text, row.Cells(5).Text, row.Cells(6).Text)
+                    Return Click(Ctl(resort, "cmdCancel"))
+                End Function,
+                Function()
+                    If VisibleForm("frmResort") IsNot Nothing Then Return False
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+            Assert.Equal("1|Late Checkout|30.0000|1|1|0|12.0000", RowText("select dayuseid, criteria, ratepercent, percentage, active, percentagebill, ratepercentbill from resortdayuserate where companyid = 1 and resortid = @p0", DayResort))
+            Assert.Equal("Late Checkout|Y|30.00|N|12.00|Y", shown)
         Finally
             Cleanup()
         End Try
