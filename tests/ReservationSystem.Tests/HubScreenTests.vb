@@ -95,4 +95,33 @@ Public Class HubScreenTests
         Assert.Equal(New Date(2026, 12, 14), ReservationSystem.Module1.gdtProcessDate)
         Assert.Equal(title, MainForm.Text)
     End Sub
+
+    ''' <summary>Change Company lists the user's companies other than the current one, here the only one.</summary>
+    <Fact>
+    Public Sub ChangeCompanyListsTheOnlyOtherCompany()
+        Dim clean As Action = Sub()
+                                  Exec("delete from accounts.dbo.Users where CompanyID = 9625")
+                                  Exec("delete from accounts.dbo.companymaster where companyid = 9625")
+                              End Sub
+        clean()
+        Exec("insert into accounts.dbo.companymaster (companyid, name) values (9625, 'Zeta Second Travel')")
+        Exec("insert into accounts.dbo.Users (UserID, CompanyID, UserName, UserPwd) select 1, 9625, UserName, UserPwd from accounts.dbo.Users where UserID = 1 and CompanyID = 1")
+        Try
+            Dim listed As New List(Of String)
+            OpenTool("Change Company",
+                Function()
+                    Dim f As Form = VisibleForm("frmChangeCompany")
+                    If f Is Nothing Then Return False
+                    For Each r As Object In CObj(Ctl(f, "ugcompany")).Rows
+                        listed.Add(CStr(r.Cells(1).Text))
+                    Next
+                    f.Close()
+                    Return True
+                End Function,
+                Function() VisibleForm("frmChangeCompany") Is Nothing)
+            Assert.Equal(New String() {"Zeta Second Travel"}, listed.ToArray())
+        Finally
+            clean()
+        End Try
+    End Sub
 End Class

@@ -65,4 +65,45 @@ Public Class MasterListTests
             Cleanup()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The last row opened for edit, then a row above it deleted: the list is left with fewer rows
+    ''' than that row's index, reselects a row and shows no "Data in Use" after the delete.
+    ''' </summary>
+    <Fact>
+    Public Sub DeleteBelowTheLastEditedRowReselectsWithoutDataInUse()
+        Dim clean As Action = Sub() Exec("delete from country where companyid = 1 and countrycode in ('ZQ3', 'ZQ4')")
+        clean()
+        Exec("insert into country (companyid, countryid, marketid, countrycode, countryname, countrytelephonecode, nationality) values (1, 99623, 1, 'ZQ3', 'Zequa Low', '1', 'Zq'), (1, 99624, 1, 'ZQ4', 'Zequa High', '1', 'Zq')")
+        Try
+            Dim list As Form = Nothing
+            OpenTool("country",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "country" Then Return False
+                    Dim grid As Object = Ctl(list, "ugMasterGrid")
+                    Return SelectRow(grid, 3, CStr(grid.Rows(grid.Rows.Count - 1).Cells(3).Text)) AndAlso Click(Ctl(list, "cmdEdit"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmCountry")
+                    If f Is Nothing Then Return False
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function()
+                    If VisibleForm("frmCountry") IsNot Nothing Then Return False
+                    Return SelectRow(Ctl(list, "ugMasterGrid"), 3, "Zequa High") AndAlso Click(Ctl(list, "cmdDelete"))
+                End Function,
+                Function() Answer("Yes"),
+                Function()
+                    If CInt(Scalar("select count(*) from country where companyid = 1 and countrycode = 'ZQ4'")) <> 0 Then Return False
+                    Assert.Null(VisibleForm("frmCYMessage"))
+                    Assert.Equal(1, CInt(CObj(Ctl(list, "ugMasterGrid")).Selected.Rows.Count))
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+            Assert.Equal(1, Messages.Count)
+        Finally
+            clean()
+        End Try
+    End Sub
 End Class

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Tour Operator: a new T/O is saved in reservation and as a customer in accounts.</summary>
+''' <summary>Tour Operator: a new T/O is saved in reservation and as a customer in accounts, then edited.</summary>
 Public Class TourOperatorTests
     Const Country As Integer = 9601
 
@@ -12,7 +12,7 @@ Public Class TourOperatorTests
     End Sub
 
     <Fact>
-    Public Sub NewTourOperatorIsAlsoWrittenAsAnAccountsCustomer()
+    Public Sub TourOperatorIsAddedAsAnAccountsCustomerAndEdited()
         Cleanup()
         Exec("insert into country (companyid, countryid, marketid, countrycode, countryname, countrytelephonecode, nationality) values (1, @p0, 1, 'ZTC', 'Zeta Country', '1', 'Zetan')", Country)
         Try
@@ -42,6 +42,18 @@ Public Class TourOperatorTests
                 End Function,
                 Function()
                     If VisibleForm("frmTourOperatorDetails") IsNot Nothing Then Return False
+                    Return SelectRow(Ctl(list, "ugMasterGrid"), 1, "ZTO") AndAlso Click(Ctl(list, "cmdEdit"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmTourOperatorDetails")
+                    If f Is Nothing OrElse Ctl(f, "txtcode").Text <> "ZTO" Then Return False
+                    Assert.Equal("Zeta Country", Ctl(f, "cbocountry").Text)
+                    Assert.Equal("US Dollar", Ctl(f, "cboCurrency").Text)
+                    Ctl(f, "txtphoneno").Text = "4711"
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("frmTourOperatorDetails") IsNot Nothing Then Return False
                     Return Click(Ctl(list, "cmdClose"))
                 End Function,
                 Function() VisibleForm("frmMaster") Is Nothing)
@@ -49,6 +61,7 @@ Public Class TourOperatorTests
             Assert.NotNull(toid)
             Assert.Equal("Zeta Tours", Scalar("select customername from accounts.dbo.customermaster where companyid = 1 and toid = @p0 and customercode = 'ZTO'", toid))
             Assert.Equal("Zed", Scalar("select name from TOContactPerson where companyid = 1 and toid = @p0 and personid = 1", toid))
+            Assert.Equal("4711|" & Country, RowText("select phoneno, countryid from touroperator where companyid = 1 and toid = @p0", toid))
         Finally
             Cleanup()
         End Try
