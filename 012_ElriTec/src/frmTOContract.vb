@@ -588,6 +588,7 @@ Friend Class frmTOContract
     Private Sub CboTOList_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CboTOList.KeyPress
         Try
             objclscommGen.EnterKeyNavigate(e)
+            If e.KeyChar = ChrW(13) Then e.Handled = True
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceID, objfrmTOResLst.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, GMsgBoxCaption)
