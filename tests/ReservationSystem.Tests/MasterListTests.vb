@@ -74,7 +74,8 @@ Public Class MasterListTests
     Public Sub DeleteBelowTheLastEditedRowReselectsWithoutDataInUse()
         Dim clean As Action = Sub() Exec("delete from country where companyid = 1 and countrycode in ('ZQ3', 'ZQ4')")
         clean()
-        Exec("insert into country (companyid, countryid, marketid, countrycode, countryname, countrytelephonecode, nationality) values (1, 99623, 1, 'ZQ3', 'Zequa Low', '1', 'Zq'), (1, 99624, 1, 'ZQ4', 'Zequa High', '1', 'Zq')")
+        ' the list is ordered by countryID desc: the lowest ids make Zequa Low its last row
+        Exec("insert into country (companyid, countryid, marketid, countrycode, countryname, countrytelephonecode, nationality) values (1, 3, 1, 'ZQ3', 'Zequa Low', '1', 'Zq'), (1, 4, 1, 'ZQ4', 'Zequa High', '1', 'Zq')")
         Try
             Dim list As Form = Nothing
             OpenTool("country",
@@ -82,7 +83,7 @@ Public Class MasterListTests
                     list = VisibleForm("frmMaster")
                     If list Is Nothing OrElse list.Tag <> "country" Then Return False
                     Dim grid As Object = Ctl(list, "ugMasterGrid")
-                    Return SelectRow(grid, 3, CStr(grid.Rows(grid.Rows.Count - 1).Cells(3).Text)) AndAlso Click(Ctl(list, "cmdEdit"))
+                    Return SelectRow(grid, 3, "Zequa Low") AndAlso Click(Ctl(list, "cmdEdit"))
                 End Function,
                 Function()
                     Dim f As Form = VisibleForm("frmCountry")
