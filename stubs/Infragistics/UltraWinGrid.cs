@@ -36,20 +36,23 @@ namespace Infragistics.Win.UltraWinGrid
         DataGridViewCell lastClickCell;
         int lastClickTime;
 
-        static UltraGrid() { SendKeysF2(); }
+        static UltraGrid() { SendKeysFunctionKeys(); }
 
         /// <summary>
-        /// Mono's X11 SendKeys has no key for VK_F2 and sends the key whose symbol has the same number, 'q':
-        /// SendKeys.Send("{F2}") (the code's way to put a cell in edit mode) would type a q into the cell.
-        /// Its table of keys gets F2's X key symbol, so the grid receives F2.
+        /// Mono's X11 SendKeys has no keys for F1-F24 and sends the key whose symbol has the same number:
+        /// SendKeys.Send("{F2}") (the code's way to put a cell in edit mode) types a q into the cell and "{F4}"
+        /// (to open a cell's list) an s, which picks the first item starting with s. Its table of keys gets
+        /// their X key symbols, so the grid receives F2 and F4.
         /// </summary>
-        static void SendKeysF2()
+        static void SendKeysFunctionKeys()
         {
             var t = typeof(Control).Assembly.GetType("System.Windows.Forms.X11Keyboard");
             var f = t == null ? null : t.GetField("nonchar_vkey_key", System.Reflection.BindingFlags.Static | System.Reflection.BindingFlags.NonPublic);
             var keys = f == null ? null : f.GetValue(null) as int[];
-            const int XK_F2 = 0xFFBF;
-            if (keys != null && keys.Length > (int)Keys.F2 && keys[(int)Keys.F2] == 0) keys[(int)Keys.F2] = XK_F2;
+            const int XK_F1 = 0xFFBE;
+            if (keys == null || keys.Length <= (int)Keys.F24) return;
+            for (int k = (int)Keys.F1; k <= (int)Keys.F24; k++)
+                if (keys[k] == 0) keys[k] = XK_F1 + k - (int)Keys.F1;
         }
 
         public UltraGrid()
@@ -425,7 +428,21 @@ namespace Infragistics.Win.UltraWinGrid
         void EnsureDisplay() { Sync(); if (layoutDirty || dgv.RowCount != ShownRowCount) RefreshDisplay(); }
         /// <summary>Rows the DataGridView shows (none while it has no columns: it would add a column of its own).</summary>
         int ShownRowCount { get { return dgv.ColumnCount > 0 ? visibleRows.Count : 0; } }
-        protected override void OnHandleCreated(EventArgs e) { base.OnHandleCreated(e); Sync(); RefreshDisplay(); }
+        /// <summary>The cell being edited leaves edit mode, its text committed, when the focus leaves the grid.</summary>
+        protected override void OnLeave(EventArgs e)
+        {
+            if (dgv.IsCurrentCellInEditMode) { try { dgv.EndEdit(); } catch (Exception) { } }
+            base.OnLeave(e);
+        }
+
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            // Mono's DataGridView makes the first cell current when its BindingContext first comes to be, which
+            // a list cell's editor asks for: let that happen now, not on the first edit.
+            _ = dgv.BindingContext;
+            Sync(); RefreshDisplay();
+        }
 
         internal int ListIndexOf(UltraGridRow r)
         {
@@ -529,17 +546,21 @@ namespace Infragistics.Win.UltraWinGrid
 
         internal string GetCellText(UltraGridCell cell)
         {
-            if (IsEditing(cell) && dgv.EditingControl != null) return MaskedText(cell.Column, dgv.EditingControl.Text);
+            if (IsEditing(cell) && dgv.EditingControl != null) return MaskedText(cell.Column, dgv.EditingControl.Text, true);
             return FormatValue(cell, GetCellValue(cell.Row, cell.Column));
         }
 
-        /// <summary>A number in a numeric mask with decimals ("999999.99") is shown in the mask's form: "25" as "25.00".</summary>
-        static string MaskedText(UltraGridColumn col, string text)
+        /// <summary>
+        /// A number in a numeric mask with decimals ("999999.99") is shown in the mask's form: "25" as "25.00";
+        /// the editor of an empty one holds the mask's decimal point alone.
+        /// </summary>
+        static string MaskedText(UltraGridColumn col, string text, bool editing)
         {
             string mask = col.MaskInput;
-            if (string.IsNullOrEmpty(mask) || string.IsNullOrEmpty(text)) return text;
+            if (string.IsNullOrEmpty(mask) || text == null) return text;
             int point = mask.IndexOf('.');
             if (point < 0 || mask.Trim('9', '#', '.').Length > 0) return text;
+            if (text.Trim().Length == 0) return editing ? CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : text;
             decimal d;
             if (!decimal.TryParse(text.Trim(), NumberStyles.Number, CultureInfo.CurrentCulture, out d)) return text;
             return d.ToString("0." + new string('0', mask.Length - point - 1), CultureInfo.CurrentCulture);
@@ -553,7 +574,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (vl != null) return vl.GetText(v);
             if (!string.IsNullOrEmpty(col.Format) && v is IFormattable)
                 return ((IFormattable)v).ToString(col.Format, CultureInfo.CurrentCulture);
-            if (!string.IsNullOrEmpty(col.MaskInput)) return MaskedText(col, Convert.ToString(v, CultureInfo.CurrentCulture));
+            if (!string.IsNullOrEmpty(col.MaskInput)) return MaskedText(col, Convert.ToString(v, CultureInfo.CurrentCulture), false);
             if (v is DateTime)
             {
                 var d = (DateTime)v;
@@ -1098,9 +1119,9 @@ namespace Infragistics.Win.UltraWinGrid
                         if (cell != null && CellChange != null) CellChange(this, new CellEventArgs(cell));
                     };
                     // Keys typed into the cell editor reach the grid's key events (the editor does not pass them on itself).
-                    ctl.KeyDown += (s2, e2) => OnKeyDown(e2);
-                    ctl.KeyPress += (s2, e2) => OnKeyPress(e2);
-                    ctl.KeyUp += (s2, e2) => OnKeyUp(e2);
+                    ctl.KeyDown += (s2, e2) => { OnKeyDown(e2); EditKey(e2); dgv.HandedOn(e2); };
+                    ctl.KeyPress += (s2, e2) => { OnKeyPress(e2); dgv.HandedOn(e2); };
+                    ctl.KeyUp += (s2, e2) => { OnKeyUp(e2); dgv.HandedOn(e2); };
                     // A double click on the cell being edited reaches the editor, not the DataGridView; so does the
                     // second click of one whose first click opened the editor.
                     ctl.MouseDown += (s2, e2) =>
@@ -1159,12 +1180,7 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.KeyDown += (s, e) =>
             {
                 OnKeyDown(e);
-                if (!e.Handled && e.KeyCode == Keys.F2 && e.Modifiers == Keys.None && !dgv.IsCurrentCellInEditMode)
-                {
-                    e.Handled = true;
-                    PerformAction(UltraGridAction.EnterEditMode);
-                    return;
-                }
+                if (EditKey(e)) return;
                 if (e.Handled || e.KeyCode != Keys.Delete || dgv.IsCurrentCellInEditMode) return;
                 if (layout.Override.AllowDelete == DefaultableBoolean.False) return;
                 var rows = Selected.Rows.Cast<UltraGridRow>().ToArray();
@@ -1184,6 +1200,25 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.MouseHover += (s, e) => OnMouseHover(e);
             dgv.GotFocus += (s, e) => OnGotFocus(e);
             dgv.LostFocus += (s, e) => OnLostFocus(e);
+        }
+
+        /// <summary>F2 puts the active cell in edit mode; F4 opens a list cell's list.</summary>
+        bool EditKey(KeyEventArgs e)
+        {
+            if (e.Handled || e.Modifiers != Keys.None || dgv.CurrentCell == null) return false;
+            if (e.KeyCode == Keys.F2 && !dgv.IsCurrentCellInEditMode)
+            {
+                e.Handled = true;
+                PerformAction(UltraGridAction.EnterEditMode);
+            }
+            else if (e.KeyCode == Keys.F4 && dgv.Columns[dgv.CurrentCell.ColumnIndex] is DataGridViewComboBoxColumn)
+            {
+                e.Handled = true;
+                if (!dgv.IsCurrentCellInEditMode) PerformAction(UltraGridAction.EnterEditMode);
+                var combo = dgv.EditingControl as ComboBox;
+                if (combo != null && !combo.DroppedDown) combo.DroppedDown = true;
+            }
+            return e.Handled;
         }
 
         void DoubleClicked(int rowIndex, int columnIndex)
@@ -1276,6 +1311,33 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 if ((keyData & Keys.KeyCode) == Keys.Enter && IsCurrentCellInEditMode) return owner.HandleEnter(keyData);
                 return base.ProcessDialogKey(keyData);
+            }
+            // Mono's DataGridView hands a key sent to it while a cell is edited on to the editor, then raises the
+            // key's event itself too: the grid raises it once, from the editor.
+            bool handing;
+            EventArgs handedOn;
+            protected override bool ProcessKeyEventArgs(ref Message m)
+            {
+                bool was = handing;
+                handing = true; handedOn = null;
+                try { return base.ProcessKeyEventArgs(ref m); }
+                finally { handing = was; handedOn = null; }
+            }
+            internal void HandedOn(EventArgs e) { if (handing) handedOn = e; }
+            protected override void OnKeyDown(KeyEventArgs e)
+            {
+                if (handedOn is KeyEventArgs) e.Handled = ProcessDataGridViewKey(e); // as the DataGridView does after the event
+                else base.OnKeyDown(e);
+            }
+            protected override void OnKeyPress(KeyPressEventArgs e)
+            {
+                var k = handedOn as KeyPressEventArgs;
+                if (k != null) e.Handled = k.Handled; else base.OnKeyPress(e);
+            }
+            protected override void OnKeyUp(KeyEventArgs e)
+            {
+                var k = handedOn as KeyEventArgs;
+                if (k != null) e.Handled = k.Handled; else base.OnKeyUp(e);
             }
             protected override bool ProcessDataGridViewKey(KeyEventArgs e)
             {
