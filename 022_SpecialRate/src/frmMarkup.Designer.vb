@@ -197,6 +197,7 @@ Partial Friend Class frmMarkup
         '
         'cmdOk
         '
+        Me.cmdOk.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.cmdOk.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdOk.Image = Global.SpecialRate.My.Resources.Resources.ok
         Me.cmdOk.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -209,6 +210,7 @@ Partial Friend Class frmMarkup
         '
         'cmdClose
         '
+        Me.cmdClose.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.cmdClose.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdClose.Image = Global.SpecialRate.My.Resources.Resources.close
         Me.cmdClose.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
