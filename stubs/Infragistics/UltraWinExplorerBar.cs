@@ -164,7 +164,7 @@ namespace Infragistics.Win.UltraWinExplorerBar
             get
             {
                 int h = 6;
-                foreach (Control c in ItemPanel.Controls) h += Math.Max(c.PreferredSize.Height, c.MinimumSize.Height) + c.Margin.Vertical;
+                foreach (Control c in ItemPanel.Controls) h += Math.Max(c.Height, Math.Max(c.PreferredSize.Height, c.MinimumSize.Height)) + c.Margin.Vertical;
                 return h;
             }
         }
