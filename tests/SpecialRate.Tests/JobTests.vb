@@ -19,6 +19,10 @@ Public Class JobTests
         Dim ui As New Ui With {.Answer = "No"}
         Seed.Reference()
         Seed.ClearYear(2032)
+        For Each s As Object() In {New Object() {9295, "RTSV", "Rate Test Sea View"}, New Object() {9296, "RTBA", "Rate Test Balcony"}}
+            Ui.Exec("delete from supplements where companyid=1 and supplementid=@p0", s(0))
+            Ui.Exec("insert into supplements(companyid,supplementid,supplementcode,supplementdetails) values(1,@p0,@p1,@p2)", s)
+        Next
         ui.OnForm("frmRates", Sub(f)
                                   Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Seed.Resort
                                   Ui.Find(Of ComboBox)(f, "cbomarket").SelectedValue = Seed.Market
@@ -46,6 +50,15 @@ Public Class JobTests
                                                                      transfers.Rows(0).Cells(2).Value = 9201
                                                                      Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
                                                                      Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
+                                                                     ' two supplements: Enter on the rate of the last row opens the next row
+                                                                     Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(4).Selected = True
+                                                                     Dim supplements As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugSuppleDetails")
+                                                                     Ui.Choose(supplements, supplements.Rows(0).Cells(2), "Rate Test Sea View")
+                                                                     Ui.Type(supplements, supplements.Rows(0).Cells(3), "15")
+                                                                     Ui.Press(supplements, Keys.Enter)
+                                                                     Ui.WaitFor(Function() False, 1)
+                                                                     Ui.Choose(supplements, supplements.Rows(1).Cells(2), "Rate Test Balcony")
+                                                                     Ui.Type(supplements, supplements.Rows(1).Cells(3), "20")
                                                                      Save(f)
                                                                  End Sub)
                                        End Sub)
@@ -59,6 +72,7 @@ Public Class JobTests
         Assert.Equal("1|2032-03-01|2032-03-31", Seed.Rows("select ratecodeperiodid,date_format(startdate,'%Y-%m-%d'),date_format(enddate,'%Y-%m-%d') from ratesheetdetail where companyid=1 and ratesheetid=@p0", id))
         Assert.Equal("1|9201|9201|9201|120.0000|30.0000", Seed.Rows("select ratesheetperiodid,roomcategoryid,roomtypeid,mealplanid,rate,childrate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0", id))
         Assert.Equal("1|9201|25.0000|10.0000", Seed.Rows("select ratesheetperiodid,transferid,rate,childrate from ratesheettransferdetail where companyid=1 and ratesheetid=@p0", id))
+        Assert.Equal("1|9295|15.0000;1|9296|20.0000", Seed.Rows("select ratesheetperiodid,supplementid,rate from ratesheetsuppdetail where companyid=1 and ratesheetid=@p0 order by supplementid", id))
     End Sub
 
     <Fact>

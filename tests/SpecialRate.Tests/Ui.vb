@@ -171,6 +171,31 @@ Public Class Ui
         grid.PerformAction(UltraGridAction.ExitEditMode)
     End Sub
 
+    ''' <summary>Picks an item of a list cell as a user does: the cell's editor opens and the item is chosen in its list.</summary>
+    Public Shared Sub Choose(ByVal grid As UltraGrid, ByVal cell As UltraGridCell, ByVal item As String)
+        grid.PerformAction(UltraGridAction.ExitEditMode)
+        grid.ActiveCell = cell
+        grid.PerformAction(UltraGridAction.EnterEditMode)
+        Dim list As ComboBox = Editor(Of ComboBox)(grid)
+        list.SelectedIndex = list.FindStringExact(item)
+        grid.PerformAction(UltraGridAction.ExitEditMode)
+    End Sub
+
+    ''' <summary>The grid's cell editor that is shown.</summary>
+    Private Shared Function Editor(Of T As Control)(ByVal parent As Control) As T
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T AndAlso c.Visible Then Return CType(c, T)
+            Dim inner As T = Editor(Of T)(c)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>A key pressed on the grid (its KeyDown, as the cell editor passes it on).</summary>
+    Public Shared Sub Press(ByVal grid As UltraGrid, ByVal key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, New Object() {New KeyEventArgs(key)})
+    End Sub
+
     ''' <summary>The rate sheet list the launcher opened in the hub.</summary>
     Public Shared Function Master(ByVal hub As Form) As Form
         If Not WaitFor(Function() hub.MdiChildren.Length > 0) Then Throw New Exception("no list window")
