@@ -423,6 +423,8 @@ Partial Friend Class frmReservationDetails
         '
         'ugMasterGrid
         '
+        Me.ugMasterGrid.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.[False]
+        Me.ugMasterGrid.DisplayLayout.Override.CellClickAction = Infragistics.Win.UltraWinGrid.CellClickAction.RowSelect
         Me.ugMasterGrid.Location = New System.Drawing.Point(8, 128)
         Me.ugMasterGrid.Name = "ugMasterGrid"
         Me.ugMasterGrid.Size = New System.Drawing.Size(878, 130)
@@ -441,6 +443,8 @@ Partial Friend Class frmReservationDetails
         '
         'UgpaxDetails
         '
+        Me.UgpaxDetails.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.[False]
+        Me.UgpaxDetails.DisplayLayout.Override.CellClickAction = Infragistics.Win.UltraWinGrid.CellClickAction.RowSelect
         Me.UgpaxDetails.Location = New System.Drawing.Point(6, 16)
         Me.UgpaxDetails.Name = "UgpaxDetails"
         Me.UgpaxDetails.Size = New System.Drawing.Size(866, 112)
@@ -731,6 +735,8 @@ Partial Friend Class frmReservationDetails
         '
         'UltraSupplmtts
         '
+        Me.UltraSupplmtts.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.[False]
+        Me.UltraSupplmtts.DisplayLayout.Override.CellClickAction = Infragistics.Win.UltraWinGrid.CellClickAction.RowSelect
         Me.UltraSupplmtts.Location = New System.Drawing.Point(0, 0)
         Me.UltraSupplmtts.Name = "UltraSupplmtts"
         Me.UltraSupplmtts.Size = New System.Drawing.Size(596, 140)
@@ -746,6 +752,8 @@ Partial Friend Class frmReservationDetails
         '
         'ultraFecilites
         '
+        Me.ultraFecilites.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.[False]
+        Me.ultraFecilites.DisplayLayout.Override.CellClickAction = Infragistics.Win.UltraWinGrid.CellClickAction.RowSelect
         Me.ultraFecilites.Location = New System.Drawing.Point(0, 0)
         Me.ultraFecilites.Name = "ultraFecilites"
         Me.ultraFecilites.Size = New System.Drawing.Size(596, 140)
