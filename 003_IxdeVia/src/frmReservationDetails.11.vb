@@ -1298,9 +1298,8 @@ Partial Friend Class frmReservationDetails
                                  "Airportremaks =' " & Trim(txtAirport.Text.Replace("'", "''")) & "',AccountsRemarks =' " & Trim(txtAccountsRemarks.Text.Replace("'", "''")) & "',ResortAllot=" & bitResortin & " ,TOAllot=" & bitTOIN & " ,totalPax=" & dblTotalPax & ",totalchild=" & dblTotalChild & ",CancellationNotes =' " & Trim(TXTCancellationNotes.Text.Replace("'", "''")) & "',ModifiedDate='" & Format(Date.Now, "yyyy/MM/dd HH:mm:ss") & "',totalInfant=" & dblTotalInfant & ",PaxBit=" & intPaxBit & " where reservationid= " & intReservationid & "  and companyid= " & GintCompanyID
                     Else
 
-                        ' Only an amendment sets amend=1 and writes the change history built at
-                        ' 676 into internalremarks. A plain edit discards that history when 1222
-                        ' clears it.
+                        ' Only an amendment sets amend=1. The change history built at 676 is
+                        ' stored by the remarks dialog, added to the earlier history.
                         strResSql = "update  REservationHeader set      ResortAgentId =  " & intResortAgentId & ", ResortID=" & cmbResortName.SelectedValue & _
                                  " , ArrTransferCompany=" & lstAt.SelectedIndex & ", DepTransferCompany =" & lstDt.SelectedIndex & _
                                  ", TOID =" & cmbTOName.SelectedValue & ", " & _
@@ -1309,7 +1308,7 @@ Partial Friend Class frmReservationDetails
                                  " ConfirmPrintBit=" & ConfirmPrintBit & ", PayabletoResort =" & Val(txtPaytoResort.Text) & "   , RejectChk=" & RejectChk & " , WaitDate=" & TotalWaitlistDate & " ,ModeOfPayments =" & Me.CboPayment.SelectedValue & " ,ReservationDate ='" & Format(dtpSystemDate, "yyyy/MM/dd") & "' ,SpecialRequest='" & (txtSpecialRequest.Text.Replace("'", "''")) & "'," & _
                                  " TORemarks='" & Trim(TxtTORemarks.Text.Replace("'", "''")) & "'  , ResortRemarks='" & Trim(TxtResortRemarks.Text.Replace("'", "''")) & "'  ,RateSheetId=" & intratesheet & "  ,  UserId=" & GintUserID & "  ,GroupChk=" & GroupChk & "  ,GroupName='" & Replace(GroupNam, "'", "''") & "'  ,MarketID =" & Marketing & "  ," & _
                                  " amend=1,ResortStatus='" & cboResortStatus.Text.Replace("'", "''") & "', TOStatus='" & cboToStatus.Text.Replace("'", "''") & "'  , dayuseid=" & intdayuseId & "  , clienthandling=" & clienthandling & "  ,clienthandlingonly=" & Val(cboClienthandling.Text) & "  ,RequestDate=" & WaitDate & " ,FltArrinvoiceNo=" & Val(txtArrInvoice.Text) & ", " & _
-                                 "FltDepinvoiceNo=" & Val(txtDepInvoice.Text) & " ,Airportremaks =' " & Trim(txtAirport.Text.Replace("'", "''")) & "',AccountsRemarks =' " & Trim(txtAccountsRemarks.Text.Replace("'", "''")) & "',ResortAllot=" & bitResortin & " ,TOAllot=" & bitTOIN & ",totalPax=" & dblTotalPax & ",totalchild=" & dblTotalChild & ",internalremarks='" & Replace(strHistory, "'", "''") & "',CancellationNotes =' " & Trim(TXTCancellationNotes.Text.Replace("'", "''")) & "',ModifiedDate='" & Format(Date.Now, "yyyy/MM/dd HH:mm:ss") & "',totalInfant=" & dblTotalInfant & ",PaxBit=" & intPaxBit & " where reservationid= " & intReservationid & "  and companyid= " & GintCompanyID
+                                 "FltDepinvoiceNo=" & Val(txtDepInvoice.Text) & " ,Airportremaks =' " & Trim(txtAirport.Text.Replace("'", "''")) & "',AccountsRemarks =' " & Trim(txtAccountsRemarks.Text.Replace("'", "''")) & "',ResortAllot=" & bitResortin & " ,TOAllot=" & bitTOIN & ",totalPax=" & dblTotalPax & ",totalchild=" & dblTotalChild & ",CancellationNotes =' " & Trim(TXTCancellationNotes.Text.Replace("'", "''")) & "',ModifiedDate='" & Format(Date.Now, "yyyy/MM/dd HH:mm:ss") & "',totalInfant=" & dblTotalInfant & ",PaxBit=" & intPaxBit & " where reservationid= " & intReservationid & "  and companyid= " & GintCompanyID
                     End If
                     objclscommRes.TransactionfnUpdateSelectedRecord(strResSql, Restrans, Res)
 
