@@ -1766,8 +1766,8 @@ Partial Friend Class frmReservationDetails
                         Me.Enabled = True
                         Intialise_Variables()
                         optchechkd()
-                        cmbTOName.Text = ""
-                        cmbResortName.Text = ""
+                        cmbTOName.SelectedIndex = -1
+                        cmbResortName.SelectedIndex = -1
                         txtSpecialRequest.Text = ""
                         TxtResortRemarks.Text = ""
                         TxtTORemarks.Text = ""
