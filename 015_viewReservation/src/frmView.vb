@@ -31,6 +31,22 @@ Public Class frmView
 
     End Sub
 
+    ''' <summary>
+    ''' The first value of a query whose values travel as parameters (@p0, @p1, ...), as text, on the
+    ''' second connection, so the reader open on the first one stays readable.
+    ''' </summary>
+    Private Function fnParamField(ByVal sql As String, ByVal ParamArray values() As Object) As String
+        Dim con As SqlConnection = objclsComnRes1.ConString()
+        If con.State = ConnectionState.Open Then con.Close()
+        con.Open()
+        Using cmd As New SqlCommand(sql, con)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return Convert.ToString(cmd.ExecuteScalar())
+        End Using
+    End Function
+
     Public Sub Load_Reservation_Details()
 
         Dim dr1, dr2, dr3, dr4, drTransfer As SqlDataReader
@@ -106,7 +122,7 @@ Public Class frmView
                     txtPax.Text = dr("PaxName")
                 End If
                 If IsDBNull(dr("ArrTransfer")) = False Then
-                    txtArrTransfer.Text = dr("ArrTransfer")
+                    txtArrTransfer.Text = fnParamField("select TransferDescription from TransferType where CompanyID = @p0 and TransferTypeID = @p1", GintCompanyID, dr("ArrTransfer"))
                 End If
                 If IsDBNull(dr("DepTransfer")) = False Then
                     txtDepTransfer.Text = dr("DepTransfer")
@@ -154,7 +170,7 @@ Public Class frmView
                     txtHistory.Text = txtHistory.Text + dr("UserRemarks")
                 End If
                 If IsDBNull(dr("modeofpayments")) = False Then
-                    txtPayment.Text = dr("modeofpayments")
+                    txtPayment.Text = fnParamField("select PaymentMode from PaymentMode where CompanyID = @p0 and ModeID = @p1", GintCompanyID, dr("modeofpayments"))
                 End If
                 If IsDBNull(dr("dayUseCriteria")) = False Then
                     txtDayuse.Text = dr("dayUseCriteria")
