@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The mail window for one reservation: the caller sets the company, reservation, message box
-''' caption and process date and calls Show, which opens (without blocking) a window to write and
-''' send a mail about the reservation through the SMTP server in the settings.
+''' caption and process date and calls Show, which opens (without blocking, above the active
+''' window) a window to write and send a mail about the reservation through the SMTP server in
+''' the settings.
 ''' </summary>
 Public Class Clsdatabase
 
@@ -12,7 +13,7 @@ Public Class Clsdatabase
 
     Public Sub Show()
         Dim frm As New frmEmailClient(Me)
-        frm.Show()
+        frm.Show(Form.ActiveForm)
     End Sub
 
 End Class
