@@ -174,7 +174,7 @@ Partial Friend Class frmReservationDetails
             End If
             ' This runs once per guest, so the ticket choice ends up as the last guest's value; ''
             ' becomes 0.
-            objfrmReservationDetails1.chkTicketCheck.SelectedValue = Val(dtPax.Rows(intr).Item(21).ToString)
+            objfrmReservationDetails1.chkTicketCheck.SelectedValue = CInt(Val(dtPax.Rows(intr).Item(21).ToString))
         Next
         For intr = 0 To intrCout
             ' The grid cells mirror the dtPax columns one to one by position.
@@ -203,25 +203,25 @@ Partial Friend Class frmReservationDetails
             UgpaxDetails.Rows(intr).Cells(21).Value = dtPax.Rows(intr).Item(21).ToString
         Next
         For intr = 0 To ugMasterGrid.Rows.Count - 1
-            ugMasterGrid.Rows(intr).Cells(1).Value = Nothing
-            ugMasterGrid.Rows(intr).Cells(2).Value = Nothing
-            ugMasterGrid.Rows(intr).Cells(3).Value = Nothing
-            ugMasterGrid.Rows(intr).Cells(13).Value = Nothing
-            ugMasterGrid.Rows(intr).Cells(14).Value = Nothing
-            ugMasterGrid.Rows(intr).Cells(15).Value = Nothing
+            ugMasterGrid.Rows(intr).Cells(1).Value = ""
+            ugMasterGrid.Rows(intr).Cells(2).Value = ""
+            ugMasterGrid.Rows(intr).Cells(3).Value = ""
+            ugMasterGrid.Rows(intr).Cells(13).Value = ""
+            ugMasterGrid.Rows(intr).Cells(14).Value = ""
+            ugMasterGrid.Rows(intr).Cells(15).Value = ""
         Next
         For intr = 0 To UgpaxDetails.Rows.Count - 1
-            UgpaxDetails.Rows(intr).Cells(3).Value = Nothing
-            UgpaxDetails.Rows(intr).Cells(4).Value = Nothing
-            UgpaxDetails.Rows(intr).Cells(5).Value = Nothing
-            UgpaxDetails.Rows(intr).Cells(6).Value = Nothing
-            UgpaxDetails.Rows(intr).Cells(8).Value = Nothing
-            UgpaxDetails.Rows(intr).Cells(9).Value = Nothing
-            UgpaxDetails.Rows(intr).Cells(13).Value = Nothing
-            UgpaxDetails.Rows(intr).Cells(14).Value = Nothing
-            UgpaxDetails.Rows(intr).Cells(16).Value = Nothing
-            UgpaxDetails.Rows(intr).Cells(18).Value = Nothing
-            UgpaxDetails.Rows(intr).Cells(19).Value = Nothing
+            UgpaxDetails.Rows(intr).Cells(3).Value = ""
+            UgpaxDetails.Rows(intr).Cells(4).Value = ""
+            UgpaxDetails.Rows(intr).Cells(5).Value = ""
+            UgpaxDetails.Rows(intr).Cells(6).Value = ""
+            UgpaxDetails.Rows(intr).Cells(8).Value = ""
+            UgpaxDetails.Rows(intr).Cells(9).Value = ""
+            UgpaxDetails.Rows(intr).Cells(13).Value = ""
+            UgpaxDetails.Rows(intr).Cells(14).Value = ""
+            UgpaxDetails.Rows(intr).Cells(16).Value = ""
+            UgpaxDetails.Rows(intr).Cells(18).Value = ""
+            UgpaxDetails.Rows(intr).Cells(19).Value = ""
         Next
     End Sub
 #End Region
