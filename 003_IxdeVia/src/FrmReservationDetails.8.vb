@@ -47,7 +47,7 @@ Partial Friend Class frmReservationDetails
         ' ToString turns a null PayabletoResort into an empty string.
         txtPaytoResort.Text = rs("PayabletoResort").ToString
 
-        cmbResortName.SelectedValue = Val(Rs("resortid"))
+        cmbResortName.SelectedValue = CInt(Val(Rs("resortid")))
 
         If optG.Checked = True Then
             txtGroupName.Text = rs("GroupName") & " "
@@ -91,7 +91,7 @@ Partial Friend Class frmReservationDetails
         End If
 
         'Payment Type in Reservation Request
-        cboPayment.SelectedValue = Val(rs("ModeOfPayments"))
+        cboPayment.SelectedValue = CInt(Val(rs("ModeOfPayments")))
 
         If Not IsDBNull(rs("ReservationStatus")) Then
             ' This matches the status against the wait-list option's caption, so changing that
@@ -333,7 +333,7 @@ Partial Friend Class frmReservationDetails
 
             Try
 
-                rs = objclscommRes.fnReturnRecordset("SELECT     ResortCOde from Resort where Companyid = " & GintCompanyID & " ) AND  (ResortID=" & Val(dtpaxDetails.Rows(introw).Item(19)) & ")")
+                rs = objclscommRes.fnReturnRecordset("SELECT     ResortCOde from Resort where (Companyid = " & GintCompanyID & " ) AND  (ResortID=" & Val(dtpaxDetails.Rows(introw).Item(19)) & ")")
                 dtpaxDetails.Rows(introw).Item(9) = rs.GetValue(0)
             Catch ex As Exception
             End Try
@@ -387,7 +387,7 @@ Partial Friend Class frmReservationDetails
 
             ' This is set once per guest, so after the loop it holds the last guest's ticket
             ' value.
-            chkTicketCheck.SelectedValue = Val(dtpaxDetails.Rows(introw).Item(21).ToString)
+            chkTicketCheck.SelectedValue = CInt(Val(dtpaxDetails.Rows(introw).Item(21).ToString))
 
             If Val(dtpaxDetails.Rows(introw).Item(10).ToString) = 1 Then
 

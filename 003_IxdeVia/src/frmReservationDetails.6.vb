@@ -567,7 +567,7 @@ Partial Friend Class frmReservationDetails
             Depifgt = mrdsPaxDetail.Rows(introwcntpaxdetail).Item(4)
             For loopcounterpaxdetail = 0 To introwcntpaxdetail
                 Try
-                    Recordset = objclscommRes.fnReturnRecordset("SELECT     ResortCOde from Resort where Companyid = " & GintCompanyID & " )" & _
+                    Recordset = objclscommRes.fnReturnRecordset("SELECT     ResortCOde from Resort where (Companyid = " & GintCompanyID & " )" & _
                                     " AND  (ResortID=" & Val(mrdsPaxDetail.Rows(loopcounterpaxdetail).Item(19)) & ")")
                     mrdsPaxDetail.Rows(loopcounterpaxdetail).Item(9) = Recordset.GetValue(0)
                 Catch objException As Exception
