@@ -384,9 +384,9 @@ create table reservationheader (
   touroperator varchar(255),
   userid int,
   userremarks varchar(1000),
-  voucherchkbit bit,
+  voucherchkbit bit default 0,
   voucherno varchar(255),
-  vouchershowarrangement int,
+  vouchershowarrangement int default 0,
   waitdate datetime
 );
 create table reservationpaxdetails (
