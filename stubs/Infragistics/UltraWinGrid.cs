@@ -33,6 +33,27 @@ namespace Infragistics.Win.UltraWinGrid
         UltraGridColumn activeColumn;
         UltraGridCell updatingCell;
         readonly HashSet<Control> hookedEditors = new HashSet<Control>();
+        DataGridViewCell lastClickCell;
+        int lastClickTime;
+
+        static UltraGrid() { SendKeysFunctionKeys(); }
+
+        /// <summary>
+        /// Mono's X11 SendKeys has no keys for F1-F24 and sends the key whose symbol has the same number:
+        /// SendKeys.Send("{F2}") (the code's way to put a cell in edit mode) types a q into the cell and "{F4}"
+        /// (to open a cell's list) an s, which picks the first item starting with s. Its table of keys gets
+        /// their X key symbols, so the grid receives F2 and F4.
+        /// </summary>
+        static void SendKeysFunctionKeys()
+        {
+            var t = typeof(Control).Assembly.GetType("System.Windows.Forms.X11Keyboard");
+            var f = t == null ? null : t.GetField("nonchar_vkey_key", System.Reflection.BindingFlags.Static | System.Reflection.BindingFlags.NonPublic);
+            var keys = f == null ? null : f.GetValue(null) as int[];
+            const int XK_F1 = 0xFFBE;
+            if (keys == null || keys.Length <= (int)Keys.F24) return;
+            for (int k = (int)Keys.F1; k <= (int)Keys.F24; k++)
+                if (keys[k] == 0) keys[k] = XK_F1 + k - (int)Keys.F1;
+        }
 
         public UltraGrid()
         {
@@ -407,7 +428,21 @@ namespace Infragistics.Win.UltraWinGrid
         void EnsureDisplay() { Sync(); if (layoutDirty || dgv.RowCount != ShownRowCount) RefreshDisplay(); }
         /// <summary>Rows the DataGridView shows (none while it has no columns: it would add a column of its own).</summary>
         int ShownRowCount { get { return dgv.ColumnCount > 0 ? visibleRows.Count : 0; } }
-        protected override void OnHandleCreated(EventArgs e) { base.OnHandleCreated(e); Sync(); RefreshDisplay(); }
+        /// <summary>The cell being edited leaves edit mode, its text committed, when the focus leaves the grid.</summary>
+        protected override void OnLeave(EventArgs e)
+        {
+            if (dgv.IsCurrentCellInEditMode) { try { dgv.EndEdit(); } catch (Exception) { } }
+            base.OnLeave(e);
+        }
+
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            // Mono's DataGridView makes the first cell current when its BindingContext first comes to be, which
+            // a list cell's editor asks for: let that happen now, not on the first edit.
+            _ = dgv.BindingContext;
+            Sync(); RefreshDisplay();
+        }
 
         internal int ListIndexOf(UltraGridRow r)
         {
@@ -478,14 +513,16 @@ namespace Infragistics.Win.UltraWinGrid
             else
             {
                 object v = value;
-                if (col.dataType != null && v != null && !(v is DBNull) && v.GetType() != col.dataType)
+                var t = col.DataType; // an unbound column without a DataType holds strings
+                if (v != null && !(v is DBNull) && v.GetType() != t && t != typeof(object))
                 {
-                    if (v is string && ((string)v).Length == 0 && col.dataType != typeof(string)) v = DBNull.Value;
-                    else { try { v = Convert.ChangeType(v, col.dataType, CultureInfo.CurrentCulture); } catch (Exception) { } }
+                    if (v is string && ((string)v).Length == 0 && t != typeof(string)) v = DBNull.Value;
+                    else { try { v = Convert.ChangeType(v, t, CultureInfo.CurrentCulture); } catch (Exception) { } }
                 }
                 cell.Row.unbound[col] = v;
             }
             InvalidateRow(cell.Row);
+            if (!fromUser && IsEditing(cell)) ShowInEditor(cell);
             if (outer && AfterCellUpdate != null)
             {
                 updatingCell = cell;
@@ -494,10 +531,39 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
 
+        /// <summary>Puts a value set in code on the cell being edited into its editor (the edit would otherwise write the old text back).</summary>
+        void ShowInEditor(UltraGridCell cell)
+        {
+            var ctl = dgv.EditingControl;
+            if (ctl is ComboBox) { FillListEditor((ComboBox)ctl, cell); return; }
+            var tb = ctl as TextBoxBase;
+            if (tb == null) return;
+            bool was = fillingEditor;
+            fillingEditor = true;
+            try { tb.Text = FormatValue(cell, GetCellValue(cell.Row, cell.Column)); tb.SelectionStart = tb.TextLength; }
+            finally { fillingEditor = was; }
+        }
+
         internal string GetCellText(UltraGridCell cell)
         {
-            if (IsEditing(cell) && dgv.EditingControl != null) return dgv.EditingControl.Text;
+            if (IsEditing(cell) && dgv.EditingControl != null) return MaskedText(cell.Column, dgv.EditingControl.Text, true);
             return FormatValue(cell, GetCellValue(cell.Row, cell.Column));
+        }
+
+        /// <summary>
+        /// A number in a numeric mask with decimals ("999999.99") is shown in the mask's form: "25" as "25.00";
+        /// the editor of an empty one holds the mask's decimal point alone.
+        /// </summary>
+        static string MaskedText(UltraGridColumn col, string text, bool editing)
+        {
+            string mask = col.MaskInput;
+            if (string.IsNullOrEmpty(mask) || text == null) return text;
+            int point = mask.IndexOf('.');
+            if (point < 0 || mask.Trim('9', '#', '.').Length > 0) return text;
+            if (text.Trim().Length == 0) return editing ? CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : text;
+            decimal d;
+            if (!decimal.TryParse(text.Trim(), NumberStyles.Number, CultureInfo.CurrentCulture, out d)) return text;
+            return d.ToString("0." + new string('0', mask.Length - point - 1), CultureInfo.CurrentCulture);
         }
 
         internal static string FormatValue(UltraGridCell cell, object v)
@@ -508,6 +574,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (vl != null) return vl.GetText(v);
             if (!string.IsNullOrEmpty(col.Format) && v is IFormattable)
                 return ((IFormattable)v).ToString(col.Format, CultureInfo.CurrentCulture);
+            if (!string.IsNullOrEmpty(col.MaskInput)) return MaskedText(col, Convert.ToString(v, CultureInfo.CurrentCulture), false);
             if (v is DateTime)
             {
                 var d = (DateTime)v;
@@ -978,14 +1045,11 @@ namespace Infragistics.Win.UltraWinGrid
                 SyncSelection();
                 if (AfterSelectChange != null) AfterSelectChange(this, new AfterSelectChangeEventArgs(typeof(UltraGridRow)));
             };
-            dgv.CellDoubleClick += (s, e) =>
+            dgv.CellDoubleClick += (s, e) => DoubleClicked(e.RowIndex, e.ColumnIndex);
+            dgv.CellMouseDown += (s, e) =>
             {
-                if (e.RowIndex < 0) return;
-                var row = RowAt(e.RowIndex);
-                if (row == null) return;
-                var cell = CellAt(e.RowIndex, e.ColumnIndex);
-                if (cell != null && DoubleClickCell != null) DoubleClickCell(this, new DoubleClickCellEventArgs(cell));
-                if (DoubleClickRow != null) DoubleClickRow(this, new DoubleClickRowEventArgs(row));
+                lastClickCell = e.RowIndex >= 0 && e.ColumnIndex >= 0 && e.Clicks == 1 ? dgv.Rows[e.RowIndex].Cells[e.ColumnIndex] : null;
+                lastClickTime = Environment.TickCount;
             };
             dgv.RowHeaderMouseDoubleClick += (s, e) =>
             {
@@ -1049,15 +1113,25 @@ namespace Infragistics.Win.UltraWinGrid
                 {
                     ctl.TextChanged += (s2, e2) =>
                     {
-                        if (!dgv.IsCurrentCellInEditMode || dgv.EditingControl != ctl || ctl is ComboBox) return;
+                        if (!dgv.IsCurrentCellInEditMode || dgv.EditingControl != ctl || ctl is ComboBox || fillingEditor) return;
                         var cur = dgv.CurrentCell;
                         var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
                         if (cell != null && CellChange != null) CellChange(this, new CellEventArgs(cell));
                     };
                     // Keys typed into the cell editor reach the grid's key events (the editor does not pass them on itself).
-                    ctl.KeyDown += (s2, e2) => OnKeyDown(e2);
-                    ctl.KeyPress += (s2, e2) => OnKeyPress(e2);
-                    ctl.KeyUp += (s2, e2) => OnKeyUp(e2);
+                    ctl.KeyDown += (s2, e2) => { OnKeyDown(e2); EditKey(e2); dgv.HandedOn(e2); };
+                    ctl.KeyPress += (s2, e2) => { OnKeyPress(e2); dgv.HandedOn(e2); };
+                    ctl.KeyUp += (s2, e2) => { OnKeyUp(e2); dgv.HandedOn(e2); };
+                    // A double click on the cell being edited reaches the editor, not the DataGridView; so does the
+                    // second click of one whose first click opened the editor.
+                    ctl.MouseDown += (s2, e2) =>
+                    {
+                        var cur = dgv.CurrentCell;
+                        if (cur == null || dgv.EditingControl != ctl || e2.Button != MouseButtons.Left) return;
+                        bool second = e2.Clicks == 2 || (cur == lastClickCell && Environment.TickCount - lastClickTime <= SystemInformation.DoubleClickTime);
+                        lastClickCell = null;
+                        if (second) DoubleClicked(cur.RowIndex, cur.ColumnIndex);
+                    };
                     var combo = ctl as ComboBox;
                     if (combo != null)
                     {
@@ -1106,6 +1180,7 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.KeyDown += (s, e) =>
             {
                 OnKeyDown(e);
+                if (EditKey(e)) return;
                 if (e.Handled || e.KeyCode != Keys.Delete || dgv.IsCurrentCellInEditMode) return;
                 if (layout.Override.AllowDelete == DefaultableBoolean.False) return;
                 var rows = Selected.Rows.Cast<UltraGridRow>().ToArray();
@@ -1125,6 +1200,34 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.MouseHover += (s, e) => OnMouseHover(e);
             dgv.GotFocus += (s, e) => OnGotFocus(e);
             dgv.LostFocus += (s, e) => OnLostFocus(e);
+        }
+
+        /// <summary>F2 puts the active cell in edit mode; F4 opens a list cell's list.</summary>
+        bool EditKey(KeyEventArgs e)
+        {
+            if (e.Handled || e.Modifiers != Keys.None || dgv.CurrentCell == null) return false;
+            if (e.KeyCode == Keys.F2 && !dgv.IsCurrentCellInEditMode)
+            {
+                e.Handled = true;
+                PerformAction(UltraGridAction.EnterEditMode);
+            }
+            else if (e.KeyCode == Keys.F4 && dgv.Columns[dgv.CurrentCell.ColumnIndex] is DataGridViewComboBoxColumn)
+            {
+                e.Handled = true;
+                if (!dgv.IsCurrentCellInEditMode) PerformAction(UltraGridAction.EnterEditMode);
+                var combo = dgv.EditingControl as ComboBox;
+                if (combo != null && !combo.DroppedDown) combo.DroppedDown = true;
+            }
+            return e.Handled;
+        }
+
+        void DoubleClicked(int rowIndex, int columnIndex)
+        {
+            var row = RowAt(rowIndex);
+            if (row == null) return;
+            var cell = CellAt(rowIndex, columnIndex);
+            if (cell != null && DoubleClickCell != null) DoubleClickCell(this, new DoubleClickCellEventArgs(cell));
+            if (DoubleClickRow != null) DoubleClickRow(this, new DoubleClickRowEventArgs(row));
         }
 
         /// <summary>Gives the combo editor the cell's own list (else the column's) and selects the cell's text.</summary>
@@ -1208,6 +1311,33 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 if ((keyData & Keys.KeyCode) == Keys.Enter && IsCurrentCellInEditMode) return owner.HandleEnter(keyData);
                 return base.ProcessDialogKey(keyData);
+            }
+            // Mono's DataGridView hands a key sent to it while a cell is edited on to the editor, then raises the
+            // key's event itself too: the grid raises it once, from the editor.
+            bool handing;
+            EventArgs handedOn;
+            protected override bool ProcessKeyEventArgs(ref Message m)
+            {
+                bool was = handing;
+                handing = true; handedOn = null;
+                try { return base.ProcessKeyEventArgs(ref m); }
+                finally { handing = was; handedOn = null; }
+            }
+            internal void HandedOn(EventArgs e) { if (handing) handedOn = e; }
+            protected override void OnKeyDown(KeyEventArgs e)
+            {
+                if (handedOn is KeyEventArgs) e.Handled = ProcessDataGridViewKey(e); // as the DataGridView does after the event
+                else base.OnKeyDown(e);
+            }
+            protected override void OnKeyPress(KeyPressEventArgs e)
+            {
+                var k = handedOn as KeyPressEventArgs;
+                if (k != null) e.Handled = k.Handled; else base.OnKeyPress(e);
+            }
+            protected override void OnKeyUp(KeyEventArgs e)
+            {
+                var k = handedOn as KeyEventArgs;
+                if (k != null) e.Handled = k.Handled; else base.OnKeyUp(e);
             }
             protected override bool ProcessDataGridViewKey(KeyEventArgs e)
             {
