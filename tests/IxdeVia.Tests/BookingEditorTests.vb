@@ -6,6 +6,7 @@ Public Class BookingEditorTests
     <Fact>
     Public Sub Amending_a_booking_stores_the_change_with_its_history_and_marks_it_amended()
         Bookings.Create(880031, "TT/880031", "Confirmed", ProductDate.AddDays(20), 5, "Mr Lister")
+        Exec("update reservationheader set internalremarks = @p1 where companyid = @p0 and reservationid = 880031", CompanyID, "Arrival moved a day Last Modified by : admin")
         UiSession.Run(Sub(mdi) Launcher().Show(mdi),
             Sub(s)
                 Dim list As Form = s.WaitForm("frmReservationGrid")
@@ -31,6 +32,8 @@ Public Class BookingEditorTests
         Assert.True(Bookings.Flag(880031, "amend"))
         Assert.Equal(ResortID, CInt(Bookings.Header(880031, "resortid")))
         Assert.Equal(PaymentModeID, CInt(Bookings.Header(880031, "modeofpayments")))
+        ' The history keeps the earlier change as well as this one.
+        Assert.Contains("Arrival moved a day", CStr(Bookings.Header(880031, "internalremarks")))
         Assert.Contains("changed to Late arrival by seaplane", CStr(Bookings.Header(880031, "internalremarks")))
         Assert.Equal(2, CInt(Scalar("select count(*) from reservationpaxdetails where companyid = @p0 and reservationid = @p1", CompanyID, 880031)))
         Assert.Equal(1, CInt(Scalar("select count(*) from reservationaccomodationdetails where companyid = @p0 and reservationid = @p1", CompanyID, 880031)))

@@ -40,12 +40,12 @@ Public Class NewBookingTests
                 s.Post(Sub() CType(UiSession.Part(rates, "CmdOK"), Button).PerformClick())
                 Dim rooms As Form = s.WaitForm("FfrmResEntry")
                 Dim items As Object = UiSession.Part(rooms, "ugItemDetails")
-                ' One room, two adults, seven nights.
+                ' One room, two adults, seven nights; the room types listed are those of the category picked.
                 s.OnUi(Sub()
                            Dim r As Object = items.Rows(0)
-                           UiSession.PickFromList(items, r.Cells("Room Category"), Bookings.RoomCategoryID)
-                           UiSession.PickFromList(items, r.Cells("Room Type"), Bookings.RoomTypeID)
-                           UiSession.PickFromList(items, r.Cells("Meal Plan"), Bookings.MealID)
+                           UiSession.PickFromList(items, r.Cells("Room Category"), "SUP")
+                           UiSession.PickFromList(items, r.Cells("Room Type"), "DBL")
+                           UiSession.PickFromList(items, r.Cells("Meal Plan"), "HB")
                            r.Cells("Rooms").Value = 1
                            r.Cells("Total Pax").Value = 2
                            r.Cells("Adult").Value = 2

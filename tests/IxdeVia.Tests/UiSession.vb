@@ -273,14 +273,26 @@ Public Class UiSession
     End Sub
 
     ''' <summary>
-    ''' Picks value from a grid cell's drop-down list (run on the screen's thread): the cell becomes
-    ''' the active one, takes the value, and the grid raises CellListSelect as it does for a pick.
+    ''' Picks an item of a grid cell's drop-down list as a user does (run on the screen's thread):
+    ''' the cell's editor opens and the item is chosen in its list, then the editor closes.
     ''' </summary>
-    Public Shared Sub PickFromList(ByVal grid As Object, ByVal cell As Object, ByVal value As Object)
+    Public Shared Sub PickFromList(ByVal grid As Object, ByVal cell As Object, ByVal item As String)
         grid.ActiveCell = cell
-        cell.Value = value
-        RaiseGridEvent(grid, "CellListSelect", cell)
+        grid.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.EnterEditMode)
+        Dim list As ComboBox = ListEditor(CType(grid, Control))
+        list.SelectedIndex = list.FindStringExact(item)
+        grid.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
     End Sub
+
+    ''' <summary>The list editor a grid shows for the cell being edited.</summary>
+    Private Shared Function ListEditor(ByVal parent As Control) As ComboBox
+        For Each c As Control In parent.Controls
+            If TypeOf c Is ComboBox AndAlso c.Visible Then Return CType(c, ComboBox)
+            Dim inner As ComboBox = ListEditor(c)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
 
     ''' <summary>A double click on a grid row (run on the screen's thread): the row becomes active and selected, then DoubleClickRow.</summary>
     Public Shared Sub DoubleClickRow(ByVal grid As Object, ByVal row As Object)
