@@ -20,6 +20,8 @@ Public Class BookingViewTests
         Next
         Exec("delete from touroperator where companyid = @p0 and toid = @p1", CompanyId, Id)
         Exec("delete from resort where companyid = @p0 and resortid = @p1", CompanyId, Id)
+        Exec("delete from paymentmode where companyid = @p0 and modeid = @p1", CompanyId, Id)
+        Exec("delete from transfertype where companyid = @p0 and transfertypeid = @p1", CompanyId, Id)
     End Sub
 
     ''' <summary>
@@ -38,6 +40,11 @@ Public Class BookingViewTests
                  "values (@p0, @p1, 1, @p2, @p3, 1, 2, 0, 0, 2, 0)", CompanyId, Id + i, arr, dep)
             Exec("insert into reservationpaxdetails (companyid, reservationid, paxid, resaccid, paxname) values (@p0, @p1, 1, 1, @p2)", CompanyId, Id + i, If(i = 1, "Test Otherguest", "Test Viewguest"))
         Next
+        ' The booking is paid by cheque and its guest arrives by launch.
+        Exec("insert into paymentmode (companyid, modeid, paymentmode, showinvoucher) values (@p0, @p1, 'Test Cheque', 0)", CompanyId, Id)
+        Exec("insert into transfertype (companyid, transfertypeid, transfertypecode, transferdescription, dorder, noinvoice) values (@p0, @p1, 'TLB', 'Test Launch Boat', 1, 0)", CompanyId, Id)
+        Exec("update reservationheader set modeofpayments = @p1 where companyid = @p0 and reservationid = @p1", CompanyId, Id)
+        Exec("update reservationpaxdetails set arrtransfer = @p1 where companyid = @p0 and reservationid = @p1", CompanyId, Id)
     End Sub
 
     Private Shared Function Launcher() As viewReservation.clsReservationMain
@@ -139,7 +146,7 @@ Public Class BookingViewTests
                 Sub() Launcher().edit(),
                 Sub(frm)
                     If frm.Name = "frmView" AndAlso stage = 0 Then
-                        For Each n As String In New String() {"txtreservationno", "txtResort", "txtTO", "txtPax", "txtBednights", "txtVoucherno", "txtArrDate", "txtDepDate", "txtRemarks"}
+                        For Each n As String In New String() {"txtreservationno", "txtResort", "txtTO", "txtPax", "txtBednights", "txtVoucherno", "txtArrDate", "txtDepDate", "txtRemarks", "txtArrTransfer", "txtPayment"}
                             shown(n) = Find(frm, n).Text
                         Next
                         stage = 1
@@ -162,6 +169,8 @@ Public Class BookingViewTests
             Assert.Equal("V" & ReservationNo, shown("txtVoucherno"))
             Assert.Equal("14/12/2026", shown("txtArrDate"))
             Assert.Equal("17/12/2026", shown("txtDepDate"))
+            Assert.Equal("Test Launch Boat", shown("txtArrTransfer"))
+            Assert.Equal("Test Cheque", shown("txtPayment"))
             Assert.Contains("Report: rptViewBooking", report)
             Assert.Contains("{vwBookingList.CompanyID}=" & CompanyId & " and {vwBookingList.ReservationID}=" & Id, report)
             Assert.Contains("Rows: 1", report)
