@@ -17,15 +17,24 @@ done
 runner=build/test-runner/xunit.console.exe
 rm -rf build/test-runner; cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472 build/test-runner
 for d in build/bin/*/Debug/Confirm; do [ -d "$d" ] && cp -r "$d" build/test-runner/; done
-timeout 2400 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "${dlls[@]}" -xml "$out/results.xml" -noshadow -parallel none
-python3 - "$out/results.xml" <<'PY'
-import sys, xml.etree.ElementTree as ET
-try:
-    r = ET.parse(sys.argv[1]).getroot()
-    p = sum(int(a.get("passed", 0)) for a in r.iter("assembly"))
-    f = sum(int(a.get("failed", 0)) + int(a.get("errors", 0) or 0) for a in r.iter("assembly"))
-except Exception:
-    p, f = 0, 1
+# one process a test project, without an app domain of its own (Mono can hang unloading one), its .config as the runner's
+for dll in "${dlls[@]}"; do
+  name=$(basename "$dll" .dll)
+  cp "$dll.config" "$runner.config" 2>/dev/null || printf '<?xml version="1.0" encoding="utf-8"?>\n<configuration />\n' >"$runner.config"
+  timeout 1200 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$dll" -xml "$out/$name.xml" -noshadow -noappdomain -parallel none
+done
+python3 - "$out" "${#dlls[@]}" <<'PY'
+import sys, glob, xml.etree.ElementTree as ET
+p = f = 0
+files = glob.glob(sys.argv[1] + "/*.xml")
+for x in files:
+    try:
+        for a in ET.parse(x).getroot().iter("assembly"):
+            p += int(a.get("passed", 0))
+            f += int(a.get("failed", 0)) + int(a.get("errors", 0) or 0)
+    except Exception:
+        f += 1
+f += int(sys.argv[2]) - len(files)  # a project whose run ended without results
 print(f"{p} passed, {f} failed")
 sys.exit(1 if f or not p else 0)
 PY

@@ -23,7 +23,7 @@ Public Class EditorJobsTests
 
     ''' <summary>The folder where the SMTP stand-in that tests/run.sh starts keeps the messages (build/mail).</summary>
     Private Shared Function MailFolder() As IO.DirectoryInfo
-        Return New IO.DirectoryInfo(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "mail"))
+        Return New IO.DirectoryInfo(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(EditorJobsTests).Assembly.Location), "..", "..", "..", "mail"))
     End Function
 
     <Fact>
