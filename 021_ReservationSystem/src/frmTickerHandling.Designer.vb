@@ -457,6 +457,7 @@ Partial Class frmTickerHandling
         '
         Me.dtpDepDate.CalendarMonthBackground = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.dtpDepDate.CalendarTitleForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.dtpDepDate.CustomFormat = "dd/MM/yyyy"
         Me.dtpDepDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpDepDate.Location = New System.Drawing.Point(320, 20)
         Me.dtpDepDate.Name = "dtpDepDate"
