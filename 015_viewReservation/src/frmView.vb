@@ -493,8 +493,8 @@ Public Class frmView
 
             objclsComnRes.LogActivity(GintCompanyID, GintUserID, GintInterfaceID, CommonModule.ClsCommonDB.Activity.SendEMail, Me, "None", "None")
             Me.Cursor = Cursors.WaitCursor
-            ' A new email window is made on each click. Show does not block, so the wait cursor is
-            ' reset straight away.
+            ' A new email window is made on each click. Above this modal view it opens modal, so the
+            ' wait cursor is reset when it closes.
             Dim objclsdatabase As New EmailClient.Clsdatabase
             objclsdatabase.Companyid = GintCompanyID
             objclsdatabase.Reservationid = GintReservationID

@@ -1,8 +1,8 @@
 ''' <summary>
 ''' The mail window for one reservation: the caller sets the company, reservation, message box
-''' caption and process date and calls Show, which opens (without blocking, above the active
-''' window) a window to write and send a mail about the reservation through the SMTP server in
-''' the settings.
+''' caption and process date and calls Show, which opens above the active window (without
+''' blocking, unless that window is itself a modal dialog) a window to write and send a mail about
+''' the reservation through the SMTP server in the settings.
 ''' </summary>
 Public Class Clsdatabase
 
@@ -13,7 +13,9 @@ Public Class Clsdatabase
 
     Public Sub Show()
         Dim frm As New frmEmailClient(Me)
-        frm.Show(Form.ActiveForm)
+        ' Above a modal dialog the mail window is modal too: under Mono a modeless window opened from
+        ' a modal one falls behind it once another dialog of that one has closed.
+        If Form.ActiveForm IsNot Nothing AndAlso Form.ActiveForm.Modal Then frm.ShowDialog(Form.ActiveForm) Else frm.Show(Form.ActiveForm)
     End Sub
 
 End Class
