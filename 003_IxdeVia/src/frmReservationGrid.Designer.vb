@@ -259,7 +259,7 @@ Partial Class frmReservationGrid
         Me.cmdRemarks.Name = "cmdRemarks"
         Me.cmdRemarks.Size = New System.Drawing.Size(90, 40)
         Me.cmdRemarks.TabIndex = 7
-        Me.cmdRemarks.Text = "    &History"
+        Me.cmdRemarks.Text = "          &History"
         Me.cmdRemarks.UseVisualStyleBackColor = True
         '
         'CmdClose
@@ -311,7 +311,7 @@ Partial Class frmReservationGrid
         Me.CmdDelete.Name = "CmdDelete"
         Me.CmdDelete.Size = New System.Drawing.Size(100, 40)
         Me.CmdDelete.TabIndex = 3
-        Me.CmdDelete.Text = "Cancel B&ooking"
+        Me.CmdDelete.Text = "         Cancel               B&ooking"
         Me.CmdDelete.UseVisualStyleBackColor = True
         '
         'ToolStrip1
