@@ -891,7 +891,8 @@ namespace Infragistics.Win.UltraWinGrid
                 var vl = c.ValueListObject;
                 if (IsCheckColumn(c)) gc = new DataGridViewCheckBoxColumn { ThreeState = c.Style == ColumnStyle.TriStateCheckBox };
                 else if (c.Style == ColumnStyle.Button || c.Style == ColumnStyle.EditButton) gc = new DataGridViewButtonColumn();
-                else if ((vl != null && c.Style != ColumnStyle.Edit) || c.Style == ColumnStyle.DropDown || c.Style == ColumnStyle.DropDownList || c.Style == ColumnStyle.DropDownValidate)
+                // a date column styled as a drop-down without a list of its own is a date drop-down: its cell edits the date
+                else if ((vl != null && c.Style != ColumnStyle.Edit) || (c.DataType != typeof(DateTime) && (c.Style == ColumnStyle.DropDown || c.Style == ColumnStyle.DropDownList || c.Style == ColumnStyle.DropDownValidate)))
                     gc = new DataGridViewComboBoxColumn { DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle = FlatStyle.Flat }; // the editor gets each cell's list
                 else
                 {

@@ -40,28 +40,40 @@ Public Class NewBookingTests
                 s.Post(Sub() CType(UiSession.Part(rates, "CmdOK"), Button).PerformClick())
                 Dim rooms As Form = s.WaitForm("FfrmResEntry")
                 Dim items As Object = UiSession.Part(rooms, "ugItemDetails")
-                ' One room, two adults, seven nights; the room types listed are those of the category picked.
-                s.OnUi(Sub()
-                           Dim r As Object = items.Rows(0)
-                           UiSession.PickFromList(items, r.Cells("Room Category"), "SUP")
-                           UiSession.PickFromList(items, r.Cells("Room Type"), "DBL")
-                           UiSession.PickFromList(items, r.Cells("Meal Plan"), "HB")
-                           r.Cells("Rooms").Value = 1
-                           r.Cells("Total Pax").Value = 2
-                           r.Cells("Adult").Value = 2
-                           r.Cells("Child").Value = 0
-                           r.Cells("Infant").Value = 0
-                       End Sub)
+                ' One room, two adults, seven nights on two lines (the first leaves after three nights); the room
+                ' types listed are those of the category picked. Enter walks a line from Infant through the
+                ' dates (the arrival's drop-down opens and keeps its date) and on Free Nights opens the next line.
+                Dim enter As Action(Of String) = Sub(col) s.OnUi(Sub()
+                                                                     items.ActiveCell = items.ActiveRow.Cells(col)
+                                                                     UiSession.Raise(items, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                                                 End Sub)
+                For line As Integer = 0 To 1
+                    s.OnUi(Sub()
+                               Dim r As Object = items.Rows(line)
+                               UiSession.PickFromList(items, r.Cells("Room Category"), "SUP")
+                               UiSession.PickFromList(items, r.Cells("Room Type"), "DBL")
+                               UiSession.PickFromList(items, r.Cells("Meal Plan"), "HB")
+                               r.Cells("Rooms").Value = 1
+                               r.Cells("Total Pax").Value = 2
+                               r.Cells("Adult").Value = 2
+                               r.Cells("Child").Value = 0
+                               r.Cells("Infant").Value = 0
+                               If line = 0 Then r.Cells("Dep Date").Value = arrival.AddDays(3)
+                           End Sub)
+                    enter("Infant")
+                    enter("Arr Date")
+                    If line = 0 Then enter("Free Nights")
+                Next
                 s.Post(Sub() CType(UiSession.Part(rooms, "cmdOK"), Button).PerformClick())
                 Dim roomLines As Object = UiSession.Part(frm, "ugMasterGrid")
-                s.WaitUntil("the room to be entered", Function() Not rooms.Visible AndAlso roomLines.Rows.Count = 1)
+                s.WaitUntil("the rooms to be entered", Function() Not rooms.Visible AndAlso roomLines.Rows.Count = 2)
                 Assert.Equal(New String() {"SUP", "DBL", "HB"}, s.OnUi(Function() New String() {CStr(roomLines.Rows(0).Cells(1).Value), CStr(roomLines.Rows(0).Cells(2).Value), CStr(roomLines.Rows(0).Cells(3).Value)}))
-                ' A double click on the empty guest list opens the guest entry; it adds a guest for each
-                ' place in the room under the lead guest's name. A double click on a guest edits it.
+                ' A double click on the empty guest list opens the guest entry; it adds a guest for each place of each
+                ' room line under the lead guest's name. A double click on the last guest edits it (and closes the entry).
                 Dim guests As Object = UiSession.Part(frm, "UgpaxDetails")
                 EnterGuest(s, Sub() UiSession.Raise(guests, "OnDoubleClick", EventArgs.Empty), "Mr Lister")
-                Assert.Equal(2, s.OnUi(Function() CInt(guests.Rows.Count)))
-                EnterGuest(s, Sub() UiSession.DoubleClickRow(guests, guests.Rows(1)), "Ms Kochanski")
+                Assert.Equal(4, s.OnUi(Function() CInt(guests.Rows.Count)))
+                EnterGuest(s, Sub() UiSession.DoubleClickRow(guests, guests.Rows(3)), "Ms Kochanski")
                 ' "Booking number is ..." OK, "Do you want to make another Booking ?" No.
                 s.Answer("OK", "No")
                 s.Post(Sub() CType(UiSession.Part(frm, "cmdOK"), Button).PerformClick())
@@ -81,14 +93,16 @@ Public Class NewBookingTests
             ' Numbered: the booking counter and the resort's request counter moved on by one.
             Assert.Equal(maxResNo + 1, CInt(Scalar("select maxresno from settings where companyid = @p0", CompanyID)))
             Assert.Equal(1, CInt(Scalar("select prelastnumber from resort where companyid = @p0 and resortid = @p1", CompanyID, Bookings.ResortID)))
-            Dim a As DataTable = Table("select roomcategoryid, roomtypeid, mealplanid, noofrooms, noofadults, noofchild, arrdate, depdate from reservationaccomodationdetails where companyid = @p0 and reservationid = @p1", CompanyID, id)
-            Assert.Equal(1, a.Rows.Count)
-            Assert.Equal(New Object() {Bookings.RoomCategoryID, Bookings.RoomTypeID, Bookings.MealID, 1, 2, 0, arrival, arrival.AddDays(7)},
-                         New Object() {CInt(a.Rows(0)(0)), CInt(a.Rows(0)(1)), CInt(a.Rows(0)(2)), CInt(a.Rows(0)(3)), CInt(a.Rows(0)(4)), CInt(a.Rows(0)(5)), CDate(a.Rows(0)(6)), CDate(a.Rows(0)(7))})
+            Dim a As DataTable = Table("select roomcategoryid, roomtypeid, mealplanid, noofrooms, noofadults, noofchild, arrdate, depdate from reservationaccomodationdetails where companyid = @p0 and reservationid = @p1 order by arrdate", CompanyID, id)
+            Assert.Equal(2, a.Rows.Count)
+            For line As Integer = 0 To 1
+                Assert.Equal(New Object() {Bookings.RoomCategoryID, Bookings.RoomTypeID, Bookings.MealID, 1, 2, 0, arrival.AddDays(3 * line), arrival.AddDays(3 + 4 * line)},
+                             New Object() {CInt(a.Rows(line)(0)), CInt(a.Rows(line)(1)), CInt(a.Rows(line)(2)), CInt(a.Rows(line)(3)), CInt(a.Rows(line)(4)), CInt(a.Rows(line)(5)), CDate(a.Rows(line)(6)), CDate(a.Rows(line)(7))})
+            Next
             Dim p As DataTable = Table("select paxname, paxtypeid, countryid, arrresortid from reservationpaxdetails where companyid = @p0 and reservationid = @p1 order by paxid", CompanyID, id)
-            Assert.Equal(New String() {"Mr Lister", "Ms Kochanski"}, p.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("paxname"))).ToArray())
+            Assert.Equal(New String() {"Mr Lister", "Mr Lister", "Mr Lister", "Ms Kochanski"}, p.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("paxname"))).ToArray())
             Assert.All(p.Rows.Cast(Of DataRow)(), Sub(r) Assert.Equal(New Integer() {Bookings.AdultTypeID, Bookings.CountryID, Bookings.ResortID}, New Integer() {CInt(r("paxtypeid")), CInt(r("countryid")), CInt(r("arrresortid"))}))
-            ' spReservationRates priced the stay from the operator's sheet: 120 a night a person, 7 nights, 2 adults.
+            ' spReservationRates priced the stay from the operator's sheet: 120 a night a person, 3 + 4 nights, 2 adults.
             Assert.Equal(1680D, CDec(Scalar("select sum(amount) from reservationaccomodationrates where companyid = @p0 and reservationid = @p1", CompanyID, id)))
         Finally
             Bookings.Remove(id)
