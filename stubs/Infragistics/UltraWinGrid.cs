@@ -1285,6 +1285,9 @@ namespace Infragistics.Win.UltraWinGrid
             if (cellChanged && AfterCellActivate != null) AfterCellActivate(this, EventArgs.Empty);
         }
 
+        /// <summary>Gives the forms around the grid the key's preview (their KeyPreview).</summary>
+        internal bool PreviewKey(ref Message m) { return ProcessKeyPreview(ref m); }
+
         /// <summary>Enter ends the edit and goes to the grid's KeyDown (it does not move to the next row).</summary>
         internal bool HandleEnter(Keys keyData)
         {
@@ -1325,6 +1328,15 @@ namespace Infragistics.Win.UltraWinGrid
                 finally { handing = was; handedOn = null; }
             }
             internal void HandedOn(EventArgs e) { if (handing) handedOn = e; }
+            // Mono's DataGridView hands a key its cell editor wants straight to the editor, past the form's KeyPreview
+            // (F5 pressed in an edited cell never reached the form's KeyDown): such a key goes by the form first.
+            protected override bool ProcessKeyPreview(ref Message m)
+            {
+                var editor = EditingControl as IDataGridViewEditingControl;
+                if (m.Msg == 0x100 && IsCurrentCellInEditMode && editor != null && editor.EditingControlWantsInputKey((Keys)m.WParam.ToInt32() | ModifierKeys, false))
+                    return owner.PreviewKey(ref m);
+                return base.ProcessKeyPreview(ref m);
+            }
             protected override void OnKeyDown(KeyEventArgs e)
             {
                 if (handedOn is KeyEventArgs) e.Handled = ProcessDataGridViewKey(e); // as the DataGridView does after the event
