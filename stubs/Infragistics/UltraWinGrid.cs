@@ -817,6 +817,8 @@ namespace Infragistics.Win.UltraWinGrid
             int ci = col == null ? -1 : shownColumns.IndexOf(col);
             if (ci < 0 || ci >= dgv.ColumnCount || !dgv.Columns[ci].Visible)
             {
+                // a cell of a hidden column stays the active cell; the DataGridView, which can't show it, stays in its row
+                if (ci >= 0 && dgv.CurrentCell != null && dgv.CurrentCell.RowIndex == r.visibleIndex) return;
                 ci = -1;
                 foreach (DataGridViewColumn c in dgv.Columns) if (c.Visible) { ci = c.Index; break; }
             }
@@ -828,6 +830,7 @@ namespace Infragistics.Win.UltraWinGrid
             catch (Exception) { }
             finally { moving = false; }
             activeRow = r;
+            if (shownColumns.Contains(col)) activeColumn = col;
         }
 
         bool MoveTo(DataGridViewCell cur, int dRow, int dCol)

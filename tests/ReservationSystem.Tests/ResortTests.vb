@@ -226,6 +226,16 @@ Public Class ResortTests
                     use.Rows(0).Cells(4).Value = "N"
                     use.Rows(0).Cells(5).Value = 12
                     use.Rows(0).Cells(6).Value = "Y"
+                    ' On the day-use tab, Enter in the last column opens the next day-use row.
+                    CObj(Ctl(resort, "ugMasterTab")).Tabs(2).Selected = True
+                    use.ActiveCell = use.Rows(0).Cells(6)
+                    Return Press(CType(use, Control), Keys.Enter)
+                End Function,
+                Function()
+                    Dim use As Object = Ctl(resort, "UltraGridResortUse")
+                    If use.Rows.Count < 2 Then Return False
+                    use.Rows(1).Cells(1).Value = "Early Checkin"
+                    use.Rows(1).Cells(3).Value = 20
                     Return Click(Ctl(resort, "cmdOK"))
                 End Function,
                 Function() VisibleForm("frmResort") Is Nothing AndAlso openEdit(),
@@ -242,6 +252,7 @@ Public Class ResortTests
                 End Function,
                 Function() VisibleForm("frmMaster") Is Nothing)
             Assert.Equal("1|Late Checkout|30.0000|1|1|0|12.0000", RowText("select dayuseid, criteria, ratepercent, percentage, active, percentagebill, ratepercentbill from resortdayuserate where companyid = 1 and resortid = @p0", DayResort))
+            Assert.Equal("2|Early Checkin|20.0000|0|0|0|0.0000", RowText("select dayuseid, criteria, ratepercent, percentage, active, percentagebill, ratepercentbill from resortdayuserate where companyid = 1 and resortid = @p0 and dayuseid = 2", DayResort))
             Assert.Equal("Late Checkout|Y|30.00|N|12.00|Y", shown)
         Finally
             Cleanup()
