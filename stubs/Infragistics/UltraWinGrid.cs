@@ -817,6 +817,8 @@ namespace Infragistics.Win.UltraWinGrid
             int ci = col == null ? -1 : shownColumns.IndexOf(col);
             if (ci < 0 || ci >= dgv.ColumnCount || !dgv.Columns[ci].Visible)
             {
+                // a cell of a hidden column stays the active cell; the DataGridView, which can't show it, stays in its row
+                if (ci >= 0 && dgv.CurrentCell != null && dgv.CurrentCell.RowIndex == r.visibleIndex) return;
                 ci = -1;
                 foreach (DataGridViewColumn c in dgv.Columns) if (c.Visible) { ci = c.Index; break; }
             }
@@ -828,6 +830,7 @@ namespace Infragistics.Win.UltraWinGrid
             catch (Exception) { }
             finally { moving = false; }
             activeRow = r;
+            if (shownColumns.Contains(col)) activeColumn = col;
         }
 
         bool MoveTo(DataGridViewCell cur, int dRow, int dCol)
@@ -891,7 +894,8 @@ namespace Infragistics.Win.UltraWinGrid
                 var vl = c.ValueListObject;
                 if (IsCheckColumn(c)) gc = new DataGridViewCheckBoxColumn { ThreeState = c.Style == ColumnStyle.TriStateCheckBox };
                 else if (c.Style == ColumnStyle.Button || c.Style == ColumnStyle.EditButton) gc = new DataGridViewButtonColumn();
-                else if ((vl != null && c.Style != ColumnStyle.Edit) || c.Style == ColumnStyle.DropDown || c.Style == ColumnStyle.DropDownList || c.Style == ColumnStyle.DropDownValidate)
+                // a date column styled as a drop-down without a list of its own is a date drop-down: its cell edits the date
+                else if ((vl != null && c.Style != ColumnStyle.Edit) || (c.DataType != typeof(DateTime) && (c.Style == ColumnStyle.DropDown || c.Style == ColumnStyle.DropDownList || c.Style == ColumnStyle.DropDownValidate)))
                     gc = new DataGridViewComboBoxColumn { DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle = FlatStyle.Flat }; // the editor gets each cell's list
                 else
                 {
@@ -1284,6 +1288,9 @@ namespace Infragistics.Win.UltraWinGrid
             if (cellChanged && AfterCellActivate != null) AfterCellActivate(this, EventArgs.Empty);
         }
 
+        /// <summary>Gives the forms around the grid the key's preview (their KeyPreview).</summary>
+        internal bool PreviewKey(ref Message m) { return ProcessKeyPreview(ref m); }
+
         /// <summary>Enter ends the edit and goes to the grid's KeyDown (it does not move to the next row).</summary>
         internal bool HandleEnter(Keys keyData)
         {
@@ -1324,6 +1331,15 @@ namespace Infragistics.Win.UltraWinGrid
                 finally { handing = was; handedOn = null; }
             }
             internal void HandedOn(EventArgs e) { if (handing) handedOn = e; }
+            // Mono's DataGridView hands a key its cell editor wants straight to the editor, past the form's KeyPreview
+            // (F5 pressed in an edited cell never reached the form's KeyDown): such a key goes by the form first.
+            protected override bool ProcessKeyPreview(ref Message m)
+            {
+                var editor = EditingControl as IDataGridViewEditingControl;
+                if (m.Msg == 0x100 && IsCurrentCellInEditMode && editor != null && editor.EditingControlWantsInputKey((Keys)m.WParam.ToInt32() | ModifierKeys, false))
+                    return owner.PreviewKey(ref m);
+                return base.ProcessKeyPreview(ref m);
+            }
             protected override void OnKeyDown(KeyEventArgs e)
             {
                 if (handedOn is KeyEventArgs) e.Handled = ProcessDataGridViewKey(e); // as the DataGridView does after the event
