@@ -18,8 +18,8 @@ runner=build/test-runner/xunit.console.exe
 rm -rf build/test-runner; cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472 build/test-runner
 for d in build/bin/*/Debug/Confirm; do [ -d "$d" ] && cp -r "$d" build/test-runner/; done
 # one process a test project, without an app domain of its own (Mono can hang unloading one), its .config as the
-# runner's; all of them on one X server
-timeout 3000 xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
+# runner's; all of them on one X server, which is not reset between them (a new client could not connect during a reset)
+timeout 3000 xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" bash -c '
   runner=$1 out=$2; shift 2
   for dll in "$@"; do
     cp "$dll.config" "$runner.config" 2>/dev/null || printf "<?xml version=\"1.0\"?>\n<configuration />\n" >"$runner.config"
