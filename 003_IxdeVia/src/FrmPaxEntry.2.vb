@@ -65,6 +65,7 @@ Partial Friend Class FrmPaxEntry
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		' Enter (13) or Right arrow (39) moves on to the arrival transfer.
 		If KeyCode = 39 Or KeyCode = 13 Then
+			eventArgs.SuppressKeyPress = (KeyCode = 13) ' Enter's key press would drop the pick in the list under Mono.
 			If Not IsNothing(Trim(cmbArrFlightNo.Text)) Then
 				CmbArrResort.Enabled = False
 			End If

@@ -46,6 +46,7 @@ Partial Friend Class FrmPaxEntry
     Private Sub CmbArrResort_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbArrResort.KeyDown
 
         If e.KeyCode = Keys.Enter Then
+            e.SuppressKeyPress = True ' Enter's key press would drop the pick in the list under Mono.
             If cmbDepFlightNo.Enabled = True Then
                 cmbDepFlightNo.Focus()
             Else
@@ -110,6 +111,7 @@ Partial Friend Class FrmPaxEntry
     Private Sub cmbPAXType_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbPAXType.KeyDown
 
         If e.KeyCode = Keys.Enter Then
+            e.SuppressKeyPress = True ' Enter's key press would drop the pick in the list under Mono.
             ' A blank person type keeps focus here. Otherwise a Tab keystroke moves on in tab
             ' order.
             If cmbPAXType.Text = "" Then
@@ -180,6 +182,7 @@ Partial Friend Class FrmPaxEntry
     Private Sub cmbCountry_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbCountry.KeyDown
 
         If e.KeyCode = Keys.Enter Then
+            e.SuppressKeyPress = True ' Enter's key press would drop the pick in the list under Mono.
             ' A blank nationality keeps focus. Enter moves on to the remarks only after a country
             ' is entered.
             If cmbCountry.Text = "" Then
@@ -213,6 +216,7 @@ Partial Friend Class FrmPaxEntry
         intShift = e.KeyData \ &H10000
 
         If CmbDepResortcode = 39 Or CmbDepResortcode = 13 Then
+            e.SuppressKeyPress = (CmbDepResortcode = 13) ' Enter's key press would drop the pick in the list under Mono.
             ' The country box is made enabled and visible before Focus, which cannot move to a
             ' hidden or disabled control.
             cmbCountry.Enabled = True
@@ -270,6 +274,7 @@ Partial Friend Class FrmPaxEntry
         CmbDepTransferCode = e.KeyCode
         intShift = e.KeyData \ &H10000
         If CmbDepTransferCode = 39 Or CmbDepTransferCode = 13 Then
+            e.SuppressKeyPress = (CmbDepTransferCode = 13) ' Enter's key press would drop the pick in the list under Mono.
             ' Trim never returns Nothing, so this test always passes and focus moves on even when
             ' the transfer is blank.
             If IsNothing(Trim(CmbDepTransfer.Text)) = False Then
@@ -317,6 +322,7 @@ Partial Friend Class FrmPaxEntry
         CmbArrTransfercode = e.KeyCode
         intShift = e.KeyData \ &H10000
         If CmbArrTransfercode = 39 Or CmbArrTransfercode = 13 Then
+            e.SuppressKeyPress = (CmbArrTransfercode = 13) ' Enter's key press would drop the pick in the list under Mono.
             If IsNothing(Trim(CmbArrTransfer.Text)) = False Then
                 If CmbArrResort.Enabled = True Then
                     CmbArrResort.Focus()
@@ -370,6 +376,7 @@ Partial Friend Class FrmPaxEntry
         ArrOPcode = e.KeyCode
         intShift = e.KeyData \ &H10000
         If ArrOPcode = 39 Or ArrOPcode = 13 Then
+            e.SuppressKeyPress = (ArrOPcode = 13) ' Enter's key press would drop the pick in the list under Mono.
             ' Trim never returns Nothing, so the departure resort is disabled on every Enter or
             ' Right key, even with no flight chosen.
             If Not IsNothing(Trim(cmbDepFlightNo.Text)) Then
