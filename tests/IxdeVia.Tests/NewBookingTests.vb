@@ -115,12 +115,20 @@ Public Class NewBookingTests
         s.OnUi(Sub()
                    UiSession.Part(pax, "TxtPaxName").Text = name
                    CType(UiSession.Part(pax, "cmbPAXType"), ComboBox).SelectedValue = Bookings.AdultTypeID
-                   CType(UiSession.Part(pax, "CmbArrResort"), ComboBox).SelectedValue = Bookings.ResortID
                    CType(UiSession.Part(pax, "CmbDepResort"), ComboBox).SelectedValue = Bookings.ResortID
                    CType(UiSession.Part(pax, "CmbArrTransfer"), ComboBox).SelectedValue = Bookings.TransferTypeID
                    CType(UiSession.Part(pax, "CmbDepTransfer"), ComboBox).SelectedValue = Bookings.TransferTypeID
                    CType(UiSession.Part(pax, "cmbCountry"), ComboBox).SelectedValue = Bookings.CountryID
                End Sub)
+        ' The arrival resort is picked as a keyboard user does: Down until it shows, then Enter.
+        Dim arrival As ComboBox = CType(UiSession.Part(pax, "CmbArrResort"), ComboBox)
+        s.OnUi(Sub()
+                   Do While CInt(arrival.SelectedValue) <> Bookings.ResortID AndAlso arrival.SelectedIndex < arrival.Items.Count - 1
+                       UiSession.Key(arrival, Keys.Down)
+                   Loop
+                   UiSession.Key(arrival, Keys.Enter)
+               End Sub)
+        Assert.Equal(Bookings.ResortID, s.OnUi(Function() CInt(arrival.SelectedValue)))
         s.Post(Sub() CType(UiSession.Part(pax, "cmdOK"), Button).PerformClick())
         s.WaitUntil("the guest entry to close", Function() pax.IsDisposed OrElse Not pax.Visible)
     End Sub

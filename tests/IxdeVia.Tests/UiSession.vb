@@ -273,6 +273,16 @@ Public Class UiSession
     End Sub
 
     ''' <summary>
+    ''' A key pressed on the keyboard (run on the screen's thread): its key-down message and, for Enter,
+    ''' its character message reach the control's window procedure, as Mono delivers them.
+    ''' </summary>
+    Public Shared Sub Key(ByVal ctl As Control, ByVal k As Keys)
+        Dim proc As MethodInfo = ctl.GetType().GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+        proc.Invoke(ctl, New Object() {Message.Create(ctl.Handle, &H100, New IntPtr(k), IntPtr.Zero)})
+        If k = Keys.Enter Then proc.Invoke(ctl, New Object() {Message.Create(ctl.Handle, &H102, New IntPtr(13), IntPtr.Zero)})
+    End Sub
+
+    ''' <summary>
     ''' Picks an item of a grid cell's drop-down list as a user does (run on the screen's thread):
     ''' the cell's editor opens and the item is chosen in its list, then the editor closes.
     ''' </summary>
