@@ -222,6 +222,7 @@ Partial Friend Class frmUser
                     Do
                         If Not (IsDBNull(dr.GetValue(3))) Then
                             DisReportsRights(ugResReport, dr.GetValue(3))
+                            If dr.GetValue(3) = 1831 Then DisRightsFromTable(UgResRights, 1831, dr.GetValue(4))
                         End If
                     Loop While dr.Read()
                 End If

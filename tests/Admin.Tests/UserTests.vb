@@ -106,7 +106,7 @@ Public Class UserTests
             End Sub)
         Assert.Equal(name, shownName)
         Assert.Equal(screens, rows)
-        Assert.Equal(screens - 1, ticked) ' all but 1831: Edit reads this grid's rights from 'res' only
+        Assert.Equal(screens, ticked)
         RemoveUser(name)
     End Sub
 
