@@ -692,9 +692,9 @@ Public Class frmcompany1
         Ugexp.Rows(3).Cells(2).Value = dr("Address3")
         Ugexp.Rows(5).Cells(2).Value = dr("tempchar")
         Ugexp.Rows(5).Cells(2).Appearance.ForeColor = Color.Red
-        Ugexp.Rows(7).Cells(2).Value = Format(CDate(objencode.DeCrypt(dr("instdate"), "<ENCRYPTION-KEY>" & UCase(strCompanyName).Remove(4))), "dd-MMM-yy")
-        If Val(objencode.DeCrypt(dr("extensionno"), "<ENCRYPTION-KEY>" & UCase(strCompanyName).Remove(4))) > 0 Then
-            Ugexp.Rows(8).Cells(2).Value = Format(CDate(objencode.DeCrypt(dr("lockdate"), "<ENCRYPTION-KEY>" & UCase(strCompanyName).Remove(4))), "dd-MMM-yy")
+        Ugexp.Rows(7).Cells(2).Value = Format(CDate(objencode.DeCrypt(dr("instdate"), "<ENCRYPTION-KEY>" & UCase(strComName).Remove(4))), "dd-MMM-yy")
+        If Val(objencode.DeCrypt(dr("extensionno"), "<ENCRYPTION-KEY>" & UCase(strComName).Remove(4))) > 0 Then
+            Ugexp.Rows(8).Cells(2).Value = Format(CDate(objencode.DeCrypt(dr("lockdate"), "<ENCRYPTION-KEY>" & UCase(strComName).Remove(4))), "dd-MMM-yy")
         End If
         Dim saveFileDialog1 As New SaveFileDialog()
         saveFileDialog1.Filter = "Excel (*.xls)|*.xls "

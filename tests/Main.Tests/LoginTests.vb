@@ -167,4 +167,35 @@ Public Class LoginTests
                  End Sub)
         End Try
     End Sub
+
+    ''' <summary>Edit renames the master company (its registration is written anew under the new name), then the renewal form is printed.</summary>
+    <Fact>
+    Public Sub RegisterScreen_RenameThenPrint_ReadsTheRegistrationUnderTheNewName()
+        SetAdminPassword("admin")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "renewal-" & Guid.NewGuid().ToString("N") & ".xls")
+        Dim name As String = CStr(Scalar("conacc", "select name from companymaster where companyid = 1"))
+        Try
+            Run(Function() New frmLogin(), Sub(f) LogIn(CType(f, frmLogin), "admin", "admin"),
+                Function(text) If(text = RegisterPrompt OrElse text.StartsWith("This company is already set as the master company"), "Yes", "OK"),
+                Sub(w)
+                    Dim entry = TryCast(w, frmCompanyEntry)
+                    If entry IsNot Nothing Then entry.txtComName.Text = "Nova Travel" : entry.cmdOk.PerformClick() : Return
+                    Dim register = TryCast(w, frmcompany1)
+                    If register Is Nothing Then SaveAs(w, file) : Return
+                    register.cmdEdit.PerformClick()
+                    register.cmdprint.PerformClick()
+                End Sub)
+            Dim sheet As String = IO.File.ReadAllText(file)
+            Assert.Contains("NOVA TRAVEL", sheet)
+            Assert.Contains(Date.Today.ToString("dd-MMM-yy"), sheet)
+        Finally
+            IO.File.Delete(file)
+            Exec("conacc", "update companymaster set name = @p0 where companyid = 1", name)
+            Exec("conres", "update company set companyname = @p0 where companyid = 1", name)
+            OnUi(Sub()
+                     mdlReservation.objfrmcompany.Tag = Nothing
+                     mdlReservation.strRegisterType = ""
+                 End Sub)
+        End Try
+    End Sub
 End Class
