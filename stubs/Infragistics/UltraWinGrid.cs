@@ -1333,12 +1333,21 @@ namespace Infragistics.Win.UltraWinGrid
             internal void HandedOn(EventArgs e) { if (handing) handedOn = e; }
             // Mono's DataGridView hands a key its cell editor wants straight to the editor, past the form's KeyPreview
             // (F5 pressed in an edited cell never reached the form's KeyDown): such a key goes by the form first.
+            // A moving key the editor leaves to the DataGridView (arrows, pages, Tab, Escape) it takes at once, past the
+            // form and the grid's KeyDown: such a key goes by both first and moves the cell only when left unhandled.
+            static readonly Keys[] movingKeys = { Keys.Left, Keys.Right, Keys.Up, Keys.Down, Keys.PageUp, Keys.PageDown, Keys.Tab, Keys.Escape };
             protected override bool ProcessKeyPreview(ref Message m)
             {
                 var editor = EditingControl as IDataGridViewEditingControl;
-                if (m.Msg == 0x100 && IsCurrentCellInEditMode && editor != null && editor.EditingControlWantsInputKey((Keys)m.WParam.ToInt32() | ModifierKeys, false))
-                    return owner.PreviewKey(ref m);
-                return base.ProcessKeyPreview(ref m);
+                if (m.Msg != 0x100 || !IsCurrentCellInEditMode || editor == null) return base.ProcessKeyPreview(ref m);
+                var keyData = (Keys)m.WParam.ToInt32() | ModifierKeys;
+                if (editor.EditingControlWantsInputKey(keyData, false)) return owner.PreviewKey(ref m);
+                if (Array.IndexOf(movingKeys, keyData) < 0) return base.ProcessKeyPreview(ref m);
+                if (owner.PreviewKey(ref m)) return true;
+                var e = new KeyEventArgs(keyData);
+                owner.OnKeyDown(e);
+                if (!e.Handled) ProcessDataGridViewKey(e);
+                return true;
             }
             protected override void OnKeyDown(KeyEventArgs e)
             {
