@@ -1010,8 +1010,7 @@ namespace Infragistics.Win.UltraWinGrid
                 }
                 var o = layout.Override;
                 var cell = row.Cells[col];
-                Color back = Pick(a => a.BackColor, cell.AppearanceOrNull, row.AppearanceOrNull, col.CellAppearanceOrNull,
-                    e.RowIndex % 2 == 1 ? o.RowAlternateAppearance : null, o.RowAppearance, o.CellAppearance);
+                Color back = CellBackColor(cell, e.RowIndex % 2 == 1);
                 Color fore = Pick(a => a.ForeColor, cell.AppearanceOrNull, row.AppearanceOrNull, col.CellAppearanceOrNull, o.RowAppearance, o.CellAppearance);
                 if (!back.IsEmpty && back.A == 255) e.CellStyle.BackColor = back;
                 if (!fore.IsEmpty) e.CellStyle.ForeColor = fore;
@@ -1265,6 +1264,14 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.CommitEdit(DataGridViewDataErrorContexts.Commit);
             if (CellListSelect != null) CellListSelect(this, new CellEventArgs(cell));
             if (CellChange != null) CellChange(this, new CellEventArgs(cell));
+        }
+
+        /// <summary>The back colour a cell shows: its own appearance's, else its row's, its column's, then the layout's.</summary>
+        internal Color CellBackColor(UltraGridCell cell, bool alternate)
+        {
+            var o = layout.Override;
+            return Pick(a => a.BackColor, cell.AppearanceOrNull, cell.Row.AppearanceOrNull, cell.Column.CellAppearanceOrNull,
+                alternate ? o.RowAlternateAppearance : null, o.RowAppearance, o.CellAppearance);
         }
 
         static Color Pick(Func<AppearanceBase, Color> get, params AppearanceBase[] list)
