@@ -1010,8 +1010,7 @@ namespace Infragistics.Win.UltraWinGrid
                 }
                 var o = layout.Override;
                 var cell = row.Cells[col];
-                Color back = Pick(a => a.BackColor, cell.AppearanceOrNull, row.AppearanceOrNull, col.CellAppearanceOrNull,
-                    e.RowIndex % 2 == 1 ? o.RowAlternateAppearance : null, o.RowAppearance, o.CellAppearance);
+                Color back = CellBackColor(cell, e.RowIndex % 2 == 1);
                 Color fore = Pick(a => a.ForeColor, cell.AppearanceOrNull, row.AppearanceOrNull, col.CellAppearanceOrNull, o.RowAppearance, o.CellAppearance);
                 if (!back.IsEmpty && back.A == 255) e.CellStyle.BackColor = back;
                 if (!fore.IsEmpty) e.CellStyle.ForeColor = fore;
@@ -1267,6 +1266,14 @@ namespace Infragistics.Win.UltraWinGrid
             if (CellChange != null) CellChange(this, new CellEventArgs(cell));
         }
 
+        /// <summary>The back colour a cell shows: its own appearance's, else its row's, its column's, then the layout's.</summary>
+        internal Color CellBackColor(UltraGridCell cell, bool alternate)
+        {
+            var o = layout.Override;
+            return Pick(a => a.BackColor, cell.AppearanceOrNull, cell.Row.AppearanceOrNull, cell.Column.CellAppearanceOrNull,
+                alternate ? o.RowAlternateAppearance : null, o.RowAppearance, o.CellAppearance);
+        }
+
         static Color Pick(Func<AppearanceBase, Color> get, params AppearanceBase[] list)
         {
             foreach (var a in list) if (a != null && !get(a).IsEmpty) return get(a);
@@ -1333,12 +1340,21 @@ namespace Infragistics.Win.UltraWinGrid
             internal void HandedOn(EventArgs e) { if (handing) handedOn = e; }
             // Mono's DataGridView hands a key its cell editor wants straight to the editor, past the form's KeyPreview
             // (F5 pressed in an edited cell never reached the form's KeyDown): such a key goes by the form first.
+            // A moving key the editor leaves to the DataGridView (arrows, pages, Tab, Escape) it takes at once, past the
+            // form and the grid's KeyDown: such a key goes by both first and moves the cell only when left unhandled.
+            static readonly Keys[] movingKeys = { Keys.Left, Keys.Right, Keys.Up, Keys.Down, Keys.PageUp, Keys.PageDown, Keys.Tab, Keys.Escape };
             protected override bool ProcessKeyPreview(ref Message m)
             {
                 var editor = EditingControl as IDataGridViewEditingControl;
-                if (m.Msg == 0x100 && IsCurrentCellInEditMode && editor != null && editor.EditingControlWantsInputKey((Keys)m.WParam.ToInt32() | ModifierKeys, false))
-                    return owner.PreviewKey(ref m);
-                return base.ProcessKeyPreview(ref m);
+                if (m.Msg != 0x100 || !IsCurrentCellInEditMode || editor == null) return base.ProcessKeyPreview(ref m);
+                var keyData = (Keys)m.WParam.ToInt32() | ModifierKeys;
+                if (editor.EditingControlWantsInputKey(keyData, false)) return owner.PreviewKey(ref m);
+                if (Array.IndexOf(movingKeys, keyData) < 0) return base.ProcessKeyPreview(ref m);
+                if (owner.PreviewKey(ref m)) return true;
+                var e = new KeyEventArgs(keyData);
+                owner.OnKeyDown(e);
+                if (!e.Handled) ProcessDataGridViewKey(e);
+                return true;
             }
             protected override void OnKeyDown(KeyEventArgs e)
             {
