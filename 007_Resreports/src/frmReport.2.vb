@@ -61,6 +61,9 @@ Partial Public Class frmReport
         cboTO1.Text = ""
         cboRoomcategory.Text = ""
         cboTouroperator.Text = ""
+        ' Under Mono the first -1 on a data-bound combo lands on its first item; the second empties it.
+        cboTouroperator.SelectedIndex = -1
+        cboTouroperator.SelectedIndex = -1
         cboFlight.Text = ""
         cboPayment.Text = ""
         cboSalesPerson.Text = ""

@@ -175,6 +175,33 @@ Public Class ReportJobsTests
         End Try
     End Sub
 
+    ''' <summary>Confirmed run for the seeded operator (not the first in the list), then Confirmed again with no operator: the second run names no operator and reads the booking.</summary>
+    <Fact>
+    Public Sub ConfirmedAfterAnOperatorRunReadsItsOwnSelection()
+        Seed()
+        Try
+            Scalar("insert into touroperator (companyid, touroperatorid, toid, toname, tocode, stopsales) values (@p0, @p1, @p1, @p2, @p3, 0)", CompanyId, Id + 1, "A Test Tours", "AT")
+            Dim viewerText As String = Nothing
+            RunUi(Sub()
+                      Dim frm As Resreports.frmReport = OpenReports(LaunchArgument)
+                      OpenItem(frm, "Confirmed ")
+                      CType(Find(frm, "cboTouroperator"), ComboBox).SelectedValue = Id
+                      Click(Find(frm, "btnOK"))
+                      Pump()
+                      OpenItem(frm, "Confirmed ")
+                      Click(Find(frm, "btnOK"))
+                      Pump()
+                      viewerText = AllText(CType(Find(frm, "UtabReportViewer"), Object).SelectedTab.TabPage)
+                      frm.Close()
+                  End Sub, Nothing, 90)
+            Assert.DoesNotContain("{vwToReplay.toid}", viewerText)
+            Assert.Contains("Rows: 1" & vbCrLf, viewerText)
+        Finally
+            Scalar("delete from touroperator where companyid = @p0 and toid = @p1", CompanyId, Id + 1)
+            Remove()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TabMenuClosesOtherTabsAndTheSelectedOne()
         Seed()
