@@ -237,6 +237,8 @@ Public Class frmTourOperatorDetails
         txtPrefix.Text = ""
         txtNextNo.Text = ""
         txtLastInvNum.Text = ""
+        ' Under Mono the first -1 on a data-bound combo lands on its first item; the second empties it.
+        cbosalesPerson.SelectedIndex = -1
         cbosalesPerson.SelectedIndex = -1
         txtcode.Focus()
     End Sub
