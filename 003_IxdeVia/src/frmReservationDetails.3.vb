@@ -145,15 +145,15 @@ Partial Friend Class frmReservationDetails
         For intr = 0 To intrCout
             Try
                 ' A transfer description is found only if that transfer type is linked to the
-                ' resort currently selected in cmbResortName. Otherwise the cell stays blank.
-                sdr1 = objclscommRes.fnReturnRecordset("SELECT      dbo.TransferType.TransferDescription, dbo.ResortTransferTypes.ResortID fROM         dbo.TransferType INNER JOIN      dbo.ResortTransferTypes ON dbo.TransferType.TransferTypeID = dbo.ResortTransferTypes.TransferTypeID AND   dbo.TransferType.CompanyID = dbo.ResortTransferTypes.Companyid WHERE     (dbo.TransferType.CompanyID = " & GintCompanyID & " ) AND (dbo.ResortTransferTypes.ResortID =" & objfrmReservationDetails1.cmbResortName.SelectedValue & " ) and (dbo.TransferType.TransferTypeID=" & Val(dtPax.Rows(intr).Item(14)) & ")")
+                ' resort of the row being opened (RID). Otherwise the cell stays blank.
+                sdr1 = objclscommRes.fnReturnRecordset("SELECT      dbo.TransferType.TransferDescription, dbo.ResortTransferTypes.ResortID fROM         dbo.TransferType INNER JOIN      dbo.ResortTransferTypes ON dbo.TransferType.TransferTypeID = dbo.ResortTransferTypes.TransferTypeID AND   dbo.TransferType.CompanyID = dbo.ResortTransferTypes.Companyid WHERE     (dbo.TransferType.CompanyID = " & GintCompanyID & " ) AND (dbo.ResortTransferTypes.ResortID =" & RID & " ) and (dbo.TransferType.TransferTypeID=" & Val(dtPax.Rows(intr).Item(14)) & ")")
                 dtPax.Rows(intr).Item(5) = sdr1.GetValue(0)
             Catch ex As Exception
             End Try
         Next
         For intr = 0 To intrCout
             Try
-                sdr1 = objclscommRes.fnReturnRecordset("SELECT      dbo.TransferType.TransferDescription, dbo.ResortTransferTypes.ResortID fROM         dbo.TransferType INNER JOIN      dbo.ResortTransferTypes ON dbo.TransferType.TransferTypeID = dbo.ResortTransferTypes.TransferTypeID AND   dbo.TransferType.CompanyID = dbo.ResortTransferTypes.Companyid WHERE     (dbo.TransferType.CompanyID = " & GintCompanyID & " ) AND (dbo.ResortTransferTypes.ResortID =" & objfrmReservationDetails1.cmbResortName.SelectedValue & " ) and (dbo.TransferType.TransferTypeID=" & Val(dtPax.Rows(intr).Item(18)) & ")")
+                sdr1 = objclscommRes.fnReturnRecordset("SELECT      dbo.TransferType.TransferDescription, dbo.ResortTransferTypes.ResortID fROM         dbo.TransferType INNER JOIN      dbo.ResortTransferTypes ON dbo.TransferType.TransferTypeID = dbo.ResortTransferTypes.TransferTypeID AND   dbo.TransferType.CompanyID = dbo.ResortTransferTypes.Companyid WHERE     (dbo.TransferType.CompanyID = " & GintCompanyID & " ) AND (dbo.ResortTransferTypes.ResortID =" & RID & " ) and (dbo.TransferType.TransferTypeID=" & Val(dtPax.Rows(intr).Item(18)) & ")")
                 dtPax.Rows(intr).Item(6) = sdr1.GetValue(0)
             Catch ex As Exception
             End Try

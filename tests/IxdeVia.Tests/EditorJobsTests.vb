@@ -73,6 +73,10 @@ Public Class EditorJobsTests
         Exec("update reservationheader set resortid = @p1 where companyid = @p0 and reservationid = 880082", CompanyID, secondResortID)
         Exec("update reservationheader set marketid = @p1 where companyid = @p0 and reservationid in (880081, 880082)", CompanyID, MarketID)
         Exec("update reservationaccomodationdetails set arrtime = @p1, deptime = @p2 where companyid = @p0 and reservationid in (880081, 880082)", CompanyID, New Date(1900, 1, 1, 14, 30, 0), New Date(1900, 1, 1, 11, 0, 0))
+        ' The second stay's guests come and go by the seaplane, which the second resort offers too.
+        Bookings.EnsureResortRooms()
+        Exec("insert into resorttransfertypes (companyid, resortid, transfertypeid) values (@p0, @p1, @p2)", CompanyID, secondResortID, TransferTypeID)
+        Exec("update reservationpaxdetails set arrtransfer = @p1, deptransfer = @p1 where companyid = @p0 and reservationid = 880082", CompanyID, TransferTypeID)
         Dim multipleResort As Object = Scalar("select multipleresort from settings where companyid = @p0", CompanyID)
         Exec("update settings set multipleresort = 1 where companyid = @p0", CompanyID)
         Try
@@ -104,12 +108,15 @@ Public Class EditorJobsTests
                            End Sub)
                     Dim frm As Form = s.WaitForm("frmReservationDetails")
                     Assert.Equal(New String() {"TT/880081", "Test Atoll Resort"}, s.OnUi(Function() New String() {CStr(UiSession.Part(frm, "lblRes").Text), CStr(UiSession.Part(frm, "cmbResortName").Text)}))
+                    Dim guests As Object = UiSession.Part(frm, "UgpaxDetails")
+                    Assert.Equal(New String() {"Seaplane|Seaplane", "Seaplane|Seaplane"}, s.OnUi(Function() Enumerable.Range(0, guests.Rows.Count).Select(Function(i) guests.Rows(i).Cells(5).Text & "|" & guests.Rows(i).Cells(6).Text).ToArray()))
                 End Sub)
         Finally
             Exec("update settings set multipleresort = @p1 where companyid = @p0", CompanyID, multipleResort)
             Bookings.Remove(880081)
             Bookings.Remove(880082)
             Exec("delete from resort where companyid = @p0 and resortid = @p1", CompanyID, secondResortID)
+            Exec("delete from resorttransfertypes where companyid = @p0 and resortid = @p1", CompanyID, secondResortID)
         End Try
     End Sub
 
