@@ -24,7 +24,7 @@ Partial Public Class frmReport
         Dim rst As SqlDataReader
         Dim i As Integer
         Dim resort As String
-        resort = BasResReport.objclsres.fnReturnField("Select name from resort Where ResortID = " & resortID & " and CompanyID = " & 3 & "")
+        resort = BasResReport.objclsres.fnReturnField("Select name from resort Where ResortID = " & resortID & " and CompanyID = " & BasResReport.Gintcompanyid & "")
         rst = BasResReport.objclsres.fnReturnRecordset("spRoomStatusGraph '" & Format(dtpGfrom.Value, "yyyy/MM/dd") & "','" & Format(dtpGTO.Value, "yyyy/MM/dd") & "'," & resortID & "," & BasResReport.Gintcompanyid & ",'" & RoomId & "'")
         i = 1
         If rst.HasRows Then
