@@ -302,6 +302,7 @@ Partial Friend Class frmClientHandling
         'dtpSystemDate
         '
         Me.dtpSystemDate.Enabled = False
+        Me.dtpSystemDate.CustomFormat = "dd/MM/yyyy"
         Me.dtpSystemDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpSystemDate.Location = New System.Drawing.Point(838, 6)
         Me.dtpSystemDate.MaxDate = New Date(2050, 12, 31, 0, 0, 0, 0)

@@ -87,6 +87,7 @@ Partial Class frmLogoffSystem
         '
         'dtplogDate
         '
+        Me.dtplogDate.CustomFormat = "dd/MM/yyyy"
         Me.dtplogDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtplogDate.Location = New System.Drawing.Point(200, 84)
         Me.dtplogDate.Name = "dtplogDate"

@@ -299,6 +299,7 @@ Partial Class frmRoomAllocationChart
         'dtpFromDate
         '
         Me.dtpFromDate.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom), System.Windows.Forms.AnchorStyles)
+        Me.dtpFromDate.CustomFormat = "dd/MM/yyyy"
         Me.dtpFromDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpFromDate.Location = New System.Drawing.Point(267, 17)
         Me.dtpFromDate.Name = "dtpFromDate"
@@ -309,6 +310,7 @@ Partial Class frmRoomAllocationChart
         'dtpToDate
         '
         Me.dtpToDate.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom), System.Windows.Forms.AnchorStyles)
+        Me.dtpToDate.CustomFormat = "dd/MM/yyyy"
         Me.dtpToDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpToDate.Location = New System.Drawing.Point(380, 17)
         Me.dtpToDate.Name = "dtpToDate"

@@ -54,6 +54,7 @@ Partial Class frmRoomStatus
         '
         'dtpFromDate
         '
+        Me.dtpFromDate.CustomFormat = "dd/MM/yyyy"
         Me.dtpFromDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpFromDate.Location = New System.Drawing.Point(70, 19)
         Me.dtpFromDate.Name = "dtpFromDate"
@@ -72,6 +73,7 @@ Partial Class frmRoomStatus
         '
         'dtpToDate
         '
+        Me.dtpToDate.CustomFormat = "dd/MM/yyyy"
         Me.dtpToDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpToDate.Location = New System.Drawing.Point(245, 19)
         Me.dtpToDate.Name = "dtpToDate"

@@ -196,6 +196,7 @@ Partial Class frmShowRoomStatus
         '
         'dtpToDate
         '
+        Me.dtpToDate.CustomFormat = "dd/MM/yyyy"
         Me.dtpToDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpToDate.Location = New System.Drawing.Point(198, 16)
         Me.dtpToDate.Name = "dtpToDate"
@@ -205,6 +206,7 @@ Partial Class frmShowRoomStatus
         '
         'dtpFromDate
         '
+        Me.dtpFromDate.CustomFormat = "dd/MM/yyyy"
         Me.dtpFromDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpFromDate.Location = New System.Drawing.Point(51, 15)
         Me.dtpFromDate.Name = "dtpFromDate"

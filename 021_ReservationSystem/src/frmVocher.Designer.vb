@@ -50,6 +50,7 @@ Partial Class frmVocher
         '
         'dtpCurrentDate
         '
+        Me.dtpCurrentDate.CustomFormat = "dd/MM/yyyy"
         Me.dtpCurrentDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpCurrentDate.Location = New System.Drawing.Point(77, 11)
         Me.dtpCurrentDate.Name = "dtpCurrentDate"
@@ -68,6 +69,7 @@ Partial Class frmVocher
         'dtpArrDate
         '
         Me.dtpArrDate.Enabled = False
+        Me.dtpArrDate.CustomFormat = "dd/MM/yyyy"
         Me.dtpArrDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpArrDate.Location = New System.Drawing.Point(781, 11)
         Me.dtpArrDate.Name = "dtpArrDate"
