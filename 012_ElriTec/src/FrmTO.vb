@@ -131,8 +131,7 @@ Friend Class FrmTO
 
 		Try
 			CboTOList.Focus()
-			' The list is rebuilt on every activation, so changes made in the contract dialog show
-			' once this form is active again.
+			' The list is rebuilt on every activation.
 			loadlist()
 
         Catch ex As Exception
@@ -369,10 +368,10 @@ Friend Class FrmTO
 				Exit Sub
             End If
 
-            ' The dialog is modal. When it closes and this form is activated again, the list is
-            ' rebuilt.
+            ' The dialog is modal. When it closes, the list is rebuilt.
             objfrmTOContract.strAction = "E"
             objfrmTOContract.ShowDialog()
+            loadlist()
 
         Catch ex As Exception
             objLog.WriteEventLog(CInt(GintCompanyID), CInt(GintUserID), CInt(GintInterfaceID), CStr(objfrmTOResLst.Tag), "Albatross 2008", ex, Err)
@@ -637,6 +636,7 @@ Friend Class FrmTO
 				Exit Sub
 			End If
 			objfrmTOContract.ShowDialog()
+			loadlist()
 
 		Catch ex As Exception
             objLog.WriteEventLog(CInt(GintCompanyID), CInt(GintUserID), CInt(GintInterfaceID), CStr(objfrmTOResLst.Tag), "Albatross 2008", ex, Err)

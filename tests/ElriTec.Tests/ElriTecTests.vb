@@ -221,6 +221,7 @@ Public Class ElriTecTests
                 End Function,
                 Function()
                     If VisibleForm("frmTOContract") IsNot Nothing Then Return False
+                    Assert.Contains("New Contract Resort", CType(Ctl(lst, "LstData"), ListBox).Items(0).ToString())
                     lst.Close()
                     Return True
                 End Function,
