@@ -136,6 +136,7 @@ namespace Infragistics.Win.UltraWinExplorerBar
                 if (ItemPanel == null)
                 {
                     ItemPanel = new FlowLayoutPanel { FlowDirection = FlowDirection.TopDown, WrapContents = false, AutoScroll = true, BackColor = SystemColors.Window };
+                    ItemPanel.Paint += PaintImages;
                     Fill();
                 }
                 return ItemPanel;
@@ -151,11 +152,19 @@ namespace Infragistics.Win.UltraWinExplorerBar
             {
                 if (it.Link == null) continue;
                 var img = it.Image;
-                if (ReferenceEquals(it.Link.Image, img)) continue;
-                it.Link.Image = img;
-                it.Link.Padding = new Padding(img == null ? 0 : img.Width + 2, 0, 0, 0);
+                if (ReferenceEquals(it.Link.Tag, img)) continue;
+                it.Link.Tag = img;
+                it.Link.Margin = new Padding(8 + (img == null ? 0 : img.Width + 2), 3, 3, 3);
                 if (img != null) it.Link.MinimumSize = new Size(0, img.Height + 2);
+                ItemPanel.Invalidate();
             }
+        }
+
+        /// <summary>Draws each item's image in the margin left of its link (Mono's LinkLabel misplaces text that Padding moves).</summary>
+        private void PaintImages(object sender, PaintEventArgs e)
+        {
+            foreach (UltraExplorerBarItem it in Items)
+                if (it.Link?.Tag is Image img) e.Graphics.DrawImage(img, it.Link.Left - img.Width - 2, it.Link.Top + (it.Link.Height - img.Height) / 2, img.Width, img.Height);
         }
 
         /// <summary>The height the item links take, each as tall as its text or image.</summary>
@@ -182,7 +191,7 @@ namespace Infragistics.Win.UltraWinExplorerBar
             foreach (UltraExplorerBarItem it in Items)
             {
                 var item = it;
-                var link = new LinkLabel { Text = item.Text, AutoSize = true, Margin = new Padding(8, 3, 3, 3), LinkBehavior = LinkBehavior.HoverUnderline, ImageAlign = ContentAlignment.MiddleLeft };
+                var link = new LinkLabel { Text = item.Text, AutoSize = true, Margin = new Padding(8, 3, 3, 3), LinkBehavior = LinkBehavior.HoverUnderline, UseMnemonic = false };
                 link.LinkClicked += (s, e) => Bar?.OnItemClick(item);
                 item.Link = link;
                 ItemPanel.Controls.Add(link);
