@@ -225,8 +225,6 @@ Public Class frmTourOperatorDetails
         txtHR.Text = ""
         txtname.Text = ""
         txtaddress.Text = ""
-        cbocountry.Text = ""
-        cboCurrency.Text = ""
         cbocity.Text = ""
         txtCredit.Text = ""
         txtemail.Text = ""
@@ -238,6 +236,10 @@ Public Class frmTourOperatorDetails
         txtNextNo.Text = ""
         txtLastInvNum.Text = ""
         ' Under Mono the first -1 on a data-bound combo lands on its first item; the second empties it.
+        cbocountry.SelectedIndex = -1
+        cbocountry.SelectedIndex = -1
+        cboCurrency.SelectedIndex = -1
+        cboCurrency.SelectedIndex = -1
         cbosalesPerson.SelectedIndex = -1
         cbosalesPerson.SelectedIndex = -1
         txtcode.Focus()
