@@ -103,7 +103,6 @@ Partial Class frmCountry
         Me.cboRegion.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.cboRegion.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.cboRegion.FormattingEnabled = True
-        Me.cboRegion.ItemHeight = 13
         Me.cboRegion.Location = New System.Drawing.Point(100, 19)
         Me.cboRegion.Name = "cboRegion"
         Me.cboRegion.Size = New System.Drawing.Size(209, 21)

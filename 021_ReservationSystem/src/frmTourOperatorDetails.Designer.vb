@@ -393,7 +393,6 @@ Partial Class frmTourOperatorDetails
 	Me.cboCurrency.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
 	Me.cboCurrency.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
 	Me.cboCurrency.FormattingEnabled = True
-	Me.cboCurrency.ItemHeight = 13
 	Me.cboCurrency.Location = New System.Drawing.Point(107, 205)
 	Me.cboCurrency.Name = "cboCurrency"
 	Me.cboCurrency.Size = New System.Drawing.Size(170, 21)
@@ -414,7 +413,6 @@ Partial Class frmTourOperatorDetails
 	Me.cbocity.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
 	Me.cbocity.BackColor = System.Drawing.Color.White
 	Me.cbocity.FormattingEnabled = True
-	Me.cbocity.ItemHeight = 13
 	Me.cbocity.Location = New System.Drawing.Point(440, 180)
 	Me.cbocity.Name = "cbocity"
 	Me.cbocity.Size = New System.Drawing.Size(198, 21)
@@ -435,7 +433,6 @@ Partial Class frmTourOperatorDetails
 	Me.cbocountry.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
 	Me.cbocountry.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
 	Me.cbocountry.FormattingEnabled = True
-	Me.cbocountry.ItemHeight = 13
 	Me.cbocountry.Location = New System.Drawing.Point(107, 177)
 	Me.cbocountry.Name = "cbocountry"
 	Me.cbocountry.Size = New System.Drawing.Size(170, 21)

@@ -159,7 +159,6 @@ Partial Class frmcity
         Me.cbocountry.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.cbocountry.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.cbocountry.FormattingEnabled = True
-        Me.cbocountry.ItemHeight = 13
         Me.cbocountry.Location = New System.Drawing.Point(108, 15)
         Me.cbocountry.Name = "cbocountry"
         Me.cbocountry.Size = New System.Drawing.Size(209, 21)
