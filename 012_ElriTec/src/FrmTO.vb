@@ -539,6 +539,9 @@ Friend Class FrmTO
 	Private Sub cboResortList_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboResortList.KeyPress
 
 		Try
+            ' Enter opens the dialog for the picked contract, as a mouse pick does: Mono raises no
+            ' SelectionChangeCommitted for a pick made with the keys.
+            If e.KeyChar = ChrW(13) And cboResortList.SelectedIndex > -1 Then cboResortList_SelectionChangeCommitted(sender, e)
             objclscommGen.EnterKeyNavigate(e)
             If e.KeyChar = ChrW(13) Then e.Handled = True
 

@@ -131,9 +131,9 @@ Public Class ElriTecTests
     End Sub
 
     ''' <summary>
-    ''' New from the list: the operator's contracts (FrmTO), Add, a resort contract picked, its period
-    ''' changed in the period editor, then one save that writes the header, period, allotment and
-    ''' terms rows.
+    ''' New from the list: the operator's contracts (FrmTO), Add, a resort contract picked and Enter
+    ''' pressed on it, its period changed in the period editor, then one save that writes the header,
+    ''' period, allotment and terms rows.
     ''' </summary>
     <Fact>
     Public Sub NewContractFromAResortContractSavesItsPeriod()
@@ -190,7 +190,7 @@ Public Class ElriTecTests
                         If CInt(cbo.Items(i).Row(0)) = T Then cbo.SelectedIndex = i
                     Next
                     Assert.Contains("New Contract Resort", cbo.Text)
-                    Return Raise(cbo, "OnSelectionChangeCommitted")
+                    Return Press(cbo, Keys.Enter)
                 End Function,
                 Function()
                     entry = VisibleForm("frmTOContract")
