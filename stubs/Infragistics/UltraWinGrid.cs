@@ -552,13 +552,17 @@ namespace Infragistics.Win.UltraWinGrid
 
         /// <summary>
         /// A number in a numeric mask with decimals ("999999.99") is shown in the mask's form: "25" as "25.00";
-        /// the editor of an empty one holds the mask's decimal point alone.
+        /// the editor of an empty one holds the mask's decimal point alone. A mask with literals ("##:##") shows
+        /// the digits in its places between its literals, the places left open as prompts: "1430" as "14:30".
         /// </summary>
         static string MaskedText(UltraGridColumn col, string text, bool editing)
         {
             string mask = col.MaskInput;
             if (string.IsNullOrEmpty(mask) || text == null) return text;
             int point = mask.IndexOf('.');
+            var digits = new Queue<char>(text.Where(char.IsDigit));
+            if (point < 0 && mask.Trim('9', '#').Length > 0 && digits.Count > 0)
+                return new string(mask.Select(m => m != '#' && m != '9' ? m : digits.Count > 0 ? digits.Dequeue() : '_').ToArray());
             if (point < 0 || mask.Trim('9', '#', '.').Length > 0) return text;
             if (text.Trim().Length == 0) return editing ? CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : text;
             decimal d;
