@@ -950,6 +950,7 @@ Friend Class frmmultipleresort
     Private Sub cboMarket_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboMarket.KeyDown
         Try
             If e.KeyCode = Keys.Enter Then
+                e.SuppressKeyPress = True ' Enter's key press would drop the pick in the list under Mono.
                 If cboMarket.Text = "" Then
                     cboMarket.Focus()
                 Else

@@ -122,6 +122,51 @@ Public Class EditorJobsTests
 
 
     <Fact>
+    Public Sub A_booking_over_several_resorts_begun_with_New_opens_its_first_stay_with_the_market_picked_by_keyboard_and_the_typed_times()
+        Bookings.EnsureResortRooms()
+        Dim arrival As Date = ProductDate.AddDays(40)
+        Dim multipleResort As Object = Scalar("select multipleresort from settings where companyid = @p0", CompanyID)
+        Exec("update settings set multipleresort = 1 where companyid = @p0", CompanyID)
+        Try
+            UiSession.Run(Sub(mdi) Launcher().Show(mdi),
+                Sub(s)
+                    Dim list As Form = s.WaitForm("frmReservationGrid")
+                    s.Post(Sub() CType(UiSession.Part(list, "cmdnew"), Button).PerformClick())
+                    Dim multi As Form = s.WaitForm("frmmultipleresort")
+                    Dim stays As Object = UiSession.Part(multi, "ugItemDetails")
+                    ' The market is picked as a keyboard user does: Down, then Enter, which goes on to the stays.
+                    s.OnUi(Sub()
+                               CType(UiSession.Part(multi, "cboTo"), ComboBox).SelectedValue = Bookings.TOID
+                               UiSession.Key(CType(UiSession.Part(multi, "cboMarket"), ComboBox), Keys.Down)
+                               UiSession.Key(CType(UiSession.Part(multi, "cboMarket"), ComboBox), Keys.Enter)
+                           End Sub)
+                    ' The stay: its resort, dates and times as typed in the time masks (digits only); F3 opens it.
+                    s.OnUi(Sub()
+                               Dim r As Object = stays.Rows(0)
+                               r.Cells(1).Value = CDbl(Bookings.ResortID)
+                               r.Cells(2).Value = arrival
+                               r.Cells(3).Value = "1430"
+                               r.Cells(4).Value = arrival.AddDays(3)
+                               r.Cells(5).Value = "1100"
+                               stays.ActiveCell = r.Cells(1)
+                           End Sub)
+                    s.Post(Sub() UiSession.Raise(stays, "OnKeyDown", New KeyEventArgs(Keys.F3)))
+                    Dim frm As Form = s.WaitForm("frmReservationDetails")
+                    Assert.Equal(New String() {"Test Island Resort", "14:30", "11:00"}, s.OnUi(Function() New String() {CStr(UiSession.Part(frm, "cmbResortName").Text), Format(CObj(frm).MArrTime, "HH:mm"), Format(CObj(frm).MdepTime, "HH:mm")}))
+                    ' Closed unsaved: "Do you want to save the changes ?" No.
+                    s.Post(Sub() frm.Close())
+                    s.WaitUntil("the stay to close", Function() frm.IsDisposed OrElse Not frm.Visible)
+                    s.Answer("No")
+                    s.Post(Sub() CType(UiSession.Part(multi, "cmdClose"), Button).PerformClick())
+                    s.WaitUntil("the booking to close", Function() multi.IsDisposed OrElse Not multi.Visible)
+                End Sub)
+        Finally
+            Exec("update settings set multipleresort = @p1 where companyid = @p0", CompanyID, multipleResort)
+        End Try
+    End Sub
+
+
+    <Fact>
     Public Sub A_supplement_added_in_the_editor_is_stored_with_the_booking_counted_per_adult_and_night()
         Const supplementID As Integer = 9851
         Bookings.Create(880091, "TT/880091", "Confirmed", ProductDate.AddDays(70), 5, "Mrs Rimmer")
