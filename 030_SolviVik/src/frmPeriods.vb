@@ -18,8 +18,10 @@ Friend Class frmPeriods
     Private Sub cboRoomCategory_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboRoomCategory.KeyDown
         Try
             ' Enter with nothing selected is swallowed, so focus stays on the list until a
-            ' category is picked.
+            ' category is picked. Its key press is not passed on to the list, which would drop the
+            ' pick there.
             If eventArgs.KeyCode = System.Windows.Forms.Keys.Enter Then
+                eventArgs.SuppressKeyPress = True
                 If cboRoomCategory.SelectedIndex = -1 Then
                     eventArgs.Handled = True
                 Else

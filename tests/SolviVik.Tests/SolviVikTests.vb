@@ -269,7 +269,7 @@ Public Class SolviVikTests
                 Function()
                     periods = VisibleForm("frmPeriods")
                     If periods Is Nothing Then Return False
-                    CType(Ctl(periods, "cboRoomCategory"), ComboBox).SelectedIndex = 0
+                    If Ctl(periods, "cboRoomCategory").Text = "" Then Return Key(Ctl(periods, "cboRoomCategory"), Keys.Down) AndAlso False Else Key(Ctl(periods, "cboRoomCategory"), Keys.Enter)
                     Ctl(periods, "txtRP").Text = "7"
                     Ctl(periods, "txtBN").Text = "1"
                     Ctl(periods, "txtRooms").Text = "4"
