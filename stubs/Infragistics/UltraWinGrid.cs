@@ -1302,12 +1302,13 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Gives the forms around the grid the key's preview (their KeyPreview).</summary>
         internal bool PreviewKey(ref Message m) { return ProcessKeyPreview(ref m); }
 
-        /// <summary>Enter ends the edit and goes to the grid's KeyDown (it does not move to the next row).</summary>
+        /// <summary>Enter ends the edit and goes to the grid's KeyDown, then its KeyPress (it does not move to the next row).</summary>
         internal bool HandleEnter(Keys keyData)
         {
             var e = new KeyEventArgs(keyData);
             OnKeyDown(e);
             if (!e.Handled && dgv.IsCurrentCellInEditMode) dgv.EndEdit();
+            if (!e.SuppressKeyPress) OnKeyPress(new KeyPressEventArgs('\r'));
             return true;
         }
 
@@ -1328,7 +1329,25 @@ namespace Infragistics.Win.UltraWinGrid
             protected override bool ProcessDialogKey(Keys keyData)
             {
                 if ((keyData & Keys.KeyCode) == Keys.Enter && IsCurrentCellInEditMode) return owner.HandleEnter(keyData);
+                // Mono's DataGridView moves by Tab here, before any key event (the editor and the grid take Tab for no
+                // input key): Tab goes by the form's KeyPreview and the grid's KeyDown first.
+                if ((keyData & Keys.KeyCode) == Keys.Tab)
+                {
+                    var m = Message.Create(Handle, 0x100, (IntPtr)(int)Keys.Tab, IntPtr.Zero);
+                    var e = new KeyEventArgs(keyData);
+                    if (owner.PreviewKey(ref m)) return true;
+                    owner.OnKeyDown(e);
+                    if (e.Handled) return true;
+                }
                 return base.ProcessDialogKey(keyData);
+            }
+            // Mono's DataGridView drops the cell's text editor as the focus leaves it, and the grid around it (a container
+            // whose active control that editor was) then selects its next control, the DataGridView, taking the focus back
+            // (Tab to OK from a typed cell stayed in the grid): the DataGridView is no tab stop meanwhile.
+            protected override void OnLeave(EventArgs e)
+            {
+                TabStop = false;
+                try { base.OnLeave(e); } finally { TabStop = true; }
             }
             // Mono's DataGridView hands a key sent to it while a cell is edited on to the editor, then raises the
             // key's event itself too: the grid raises it once, from the editor.
