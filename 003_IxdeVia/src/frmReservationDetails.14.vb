@@ -78,6 +78,7 @@ Partial Friend Class frmReservationDetails
     Private Sub cmbTOName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbTOName.KeyPress
         ' Enter moves on only when an operator has been chosen.
         If Asc(e.KeyChar) = 13 Then
+            e.Handled = True ' Enter's key press would drop the pick in the list under Mono.
             If Trim(cmbTOName.Text) <> "" Then
                 obclscommGen.EnterKeyNavigate(e)
             End If
@@ -224,6 +225,7 @@ Partial Friend Class frmReservationDetails
 
     Private Sub cmbResortName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbResortName.KeyPress
         If Asc(e.KeyChar) = 13 Then
+            e.Handled = True ' Enter's key press would drop the pick in the list under Mono.
         End If
     End Sub
     Private Sub cmbResortName_Leave1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbResortName.Leave

@@ -16,13 +16,21 @@ Public Class NewBookingTests
                 Dim list As Form = s.WaitForm("frmReservationGrid")
                 s.Post(Sub() CType(UiSession.Part(list, "cmdnew"), Button).PerformClick())
                 Dim frm As Form = s.WaitForm("frmReservationDetails")
+                ' The operator and the resort are picked as a keyboard user does: Down until each shows, then Enter;
+                ' Enter on the resort shows the rates, then the room entry.
+                Dim pick As Action(Of String, Integer) = Sub(name, value)
+                                                             Dim combo As ComboBox = CType(UiSession.Part(frm, name), ComboBox)
+                                                             Do While CInt(combo.SelectedValue) <> value AndAlso combo.SelectedIndex < combo.Items.Count - 1
+                                                                 UiSession.Key(combo, Keys.Down)
+                                                             Loop
+                                                         End Sub
                 s.OnUi(Sub()
-                           CType(UiSession.Part(frm, "cmbTOName"), ComboBox).SelectedValue = Bookings.TOID
-                           CType(UiSession.Part(frm, "cmbResortName"), ComboBox).SelectedValue = Bookings.ResortID
+                           pick("cmbTOName", Bookings.TOID)
+                           UiSession.Key(CType(UiSession.Part(frm, "cmbTOName"), ComboBox), Keys.Enter)
+                           pick("cmbResortName", Bookings.ResortID)
                            CType(UiSession.Part(frm, "cboPayment"), ComboBox).SelectedValue = Bookings.PaymentModeID
                        End Sub)
-                ' A double click on the empty room list shows the rates, then the room entry.
-                s.Post(Sub() UiSession.Raise(UiSession.Part(frm, "ugMasterGrid"), "OnDoubleClick", EventArgs.Empty))
+                s.Post(Sub() UiSession.Key(CType(UiSession.Part(frm, "cmbResortName"), ComboBox), Keys.Enter))
                 ' The stay's dates list the markets the operator has rates for; the market is picked.
                 Dim rates As Form = s.WaitForm("FrmRateView")
                 Dim markets As ListView = CType(UiSession.Part(rates, "lstMarket"), ListView)
