@@ -39,10 +39,11 @@ Public Module Hub
         Run(AddressOf StartHub, all.ToArray())
     End Sub
 
-    ''' <summary>Selects and activates a grid row whose cell in the given column has the text.</summary>
+    ''' <summary>Selects (in place of the selection, as a click does) and activates a grid row whose cell in the given column has the text.</summary>
     Public Function SelectRow(ByVal grid As Object, ByVal column As Integer, ByVal text As String) As Boolean
         For Each r As Object In grid.Rows
             If CStr(r.Cells(column).Text) = text Then
+                grid.Selected.Rows.Clear()
                 r.Activated = True
                 r.Selected = True
                 grid.ActiveRow = r
