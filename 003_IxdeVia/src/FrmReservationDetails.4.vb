@@ -227,6 +227,7 @@ Partial Friend Class frmReservationDetails
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         If KeyAscii = 13 Then
             System.Windows.Forms.SendKeys.Send("{Tab}")
+            eventArgs.Handled = True ' Enter's key press would drop the pick in the list under Mono.
         End If
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
@@ -242,6 +243,7 @@ Partial Friend Class frmReservationDetails
             UltraTabControl2.Tabs(0).Selected = True
             UltraSupplmtts.Focus()
             UltraSupplmtts.Rows(0).Activated = True
+            eventArgs.Handled = True ' Enter's key press would drop the pick in the list under Mono.
         End If
     End Sub
 	Private Sub meWaitDate_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _

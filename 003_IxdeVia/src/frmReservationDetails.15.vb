@@ -115,6 +115,7 @@ Partial Friend Class frmReservationDetails
         Dim Shift As Short = CShort(e.KeyData \ &H10000)
         If KeyCode = System.Windows.Forms.Keys.Enter Then
             SendKeys.Send("{TAB}")
+            e.SuppressKeyPress = True ' Enter's key press would drop the pick in the list under Mono.
         End If
     End Sub
 

@@ -16,8 +16,9 @@ Public Class NewBookingTests
                 Dim list As Form = s.WaitForm("frmReservationGrid")
                 s.Post(Sub() CType(UiSession.Part(list, "cmdnew"), Button).PerformClick())
                 Dim frm As Form = s.WaitForm("frmReservationDetails")
-                ' The operator and the resort are picked as a keyboard user does: Down until each shows, then Enter;
-                ' Enter on the resort shows the rates, then the room entry.
+                ' The operator and the resort are picked as a keyboard user does: Down until each shows, then Enter
+                ' (Enter also on the payment and transfer lists, whose picks stay); Enter on the resort shows the
+                ' rates, then the room entry.
                 Dim pick As Action(Of String, Integer) = Sub(name, value)
                                                              Dim combo As ComboBox = CType(UiSession.Part(frm, name), ComboBox)
                                                              Do While CInt(combo.SelectedValue) <> value AndAlso combo.SelectedIndex < combo.Items.Count - 1
@@ -29,6 +30,9 @@ Public Class NewBookingTests
                            UiSession.Key(CType(UiSession.Part(frm, "cmbTOName"), ComboBox), Keys.Enter)
                            pick("cmbResortName", Bookings.ResortID)
                            CType(UiSession.Part(frm, "cboPayment"), ComboBox).SelectedValue = Bookings.PaymentModeID
+                           For Each name As String In New String() {"cboPayment", "lstAt", "lstDt"}
+                               UiSession.Key(CType(UiSession.Part(frm, name), ComboBox), Keys.Enter)
+                           Next
                        End Sub)
                 s.Post(Sub() UiSession.Key(CType(UiSession.Part(frm, "cmbResortName"), ComboBox), Keys.Enter))
                 ' The stay's dates list the markets the operator has rates for; the market is picked.
