@@ -258,7 +258,7 @@ Partial Public Class frmMaster
                     End If
                 End If
                 ' CurrtickDepfli is 0 when no flight id was found.
-                obgFrmticker.cboDepFlt.SelectedValue = CurrtickDepfli
+                obgFrmticker.cboDepFlt.SelectedValue = CInt(CurrtickDepfli)
                 obgFrmticker.txtRemarks.Text = strRemarks
 
                 obgFrmticker.ShowDialog()

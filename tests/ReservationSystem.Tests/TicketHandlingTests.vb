@@ -6,7 +6,7 @@ Public Class TicketHandlingTests
     ''' <summary>
     ''' The booking's two guests, each in a room line of their own, with a ticket job each (as the
     ''' booking screen writes them): one saved through the ticket dialog, then the reloaded list
-    ''' shows each guest once.
+    ''' shows each guest once; the same guest's ticket edited again shows the saved flight and saves.
     ''' </summary>
     <Fact>
     Public Sub EditLeavesEachGuestOnceInTheList()
@@ -36,6 +36,14 @@ Public Class TicketHandlingTests
                     Ctl(f, "txtConfirmNo").Text = "ZQ-1"
                     Return Click(Ctl(f, "cmdOK"))
                 End Function,
+                Function() VisibleForm("frmTickerHandling") Is Nothing AndAlso SelectRow(Ctl(list, "ugMasterGrid"), 2, "Zora Quill") AndAlso Click(Ctl(list, "btnticketEdit")),
+                Function()
+                    Dim f As Form = VisibleForm("frmTickerHandling")
+                    If f Is Nothing Then Return False
+                    Assert.StartsWith("ZQ901", Ctl(f, "cboDepFlt").Text)
+                    Ctl(f, "txtConfirmNo").Text = "ZQ-2"
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
                 Function()
                     If VisibleForm("frmTickerHandling") IsNot Nothing Then Return False
                     For Each r As Object In CObj(Ctl(list, "ugMasterGrid")).Rows
@@ -44,7 +52,7 @@ Public Class TicketHandlingTests
                     Return Click(Ctl(list, "cmdClose"))
                 End Function,
                 Function() VisibleForm("frmMaster") Is Nothing)
-            Assert.Equal("ZQ-1", Scalar("select ticketconfirmno from reservationtickethandling where companyid = 1 and thid = @p0", Booking.Id))
+            Assert.Equal("ZQ-2", Scalar("select ticketconfirmno from reservationtickethandling where companyid = 1 and thid = @p0", Booking.Id))
             guests.Sort()
             Assert.Equal(New String() {"Zeb Quill", "Zora Quill"}, guests.ToArray())
         Finally
