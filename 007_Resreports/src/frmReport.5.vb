@@ -370,6 +370,8 @@ Partial Public Class frmReport
                 cboresortname.Visible = True
                 lblToName.Visible = True
                 lblresName.Visible = True
+                cboresortname.Location = New Point(83, 126)
+                lblresName.Location = New Point(7, 130)
                 If e.Item.Key = "cConfirm" Then
                     fraResOccupancy.Text = "Confirmed Booking "
 

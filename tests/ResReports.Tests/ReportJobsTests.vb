@@ -202,6 +202,20 @@ Public Class ReportJobsTests
         End Try
     End Sub
 
+    ''' <summary>Operator Confirmation puts the resort box on the T/O box's place; Confirmed opened next gives the T/O box back.</summary>
+    <Fact>
+    Public Sub ConfirmedAfterOperatorConfirmationLeavesTheOperatorBoxFree()
+        Dim covered As Boolean = True
+        RunUi(Sub()
+                  Dim frm As Resreports.frmReport = OpenReports(LaunchArgument)
+                  OpenItem(frm, "Operator Confirmation ")
+                  OpenItem(frm, "Confirmed ")
+                  covered = Find(frm, "cboresortname").Bounds.IntersectsWith(Find(frm, "cboTouroperator").Bounds)
+                  frm.Close()
+              End Sub, Nothing, 90)
+        Assert.False(covered)
+    End Sub
+
     <Fact>
     Public Sub TabMenuClosesOtherTabsAndTheSelectedOne()
         Seed()
