@@ -174,6 +174,10 @@ sealed class Rewriter(Func<string, Hint> columnHint, IReadOnlyDictionary<string,
         var nodes = new List<Node>(stmt);
         // T-SQL allows DELETE without FROM
         if (nodes.Count > 1 && nodes[0].IsKw("delete") && !nodes[1].IsKw("from")) nodes.Insert(1, Node.Word("FROM"));
+        // T-SQL sorts a UNION by the first select's alias.column; MariaDB only by the column's own name
+        int union = nodes.FindIndex(n => n.IsKw("union")), order = nodes.FindLastIndex(n => n.IsKw("order"));
+        if (union >= 0 && order > union)
+            for (int i = order; i < nodes.Count; i++) if (nodes[i].Kind == NodeKind.Name && nodes[i].Parts.Count > 1) nodes[i] = new Node { Kind = NodeKind.Name, Parts = [nodes[i].Parts[^1]] };
         return Render(NameExpressions(Level(nodes)));
     }
 

@@ -151,6 +151,34 @@ Public Class ReportJobsTests
         End Try
     End Sub
 
+    ''' <summary>Occupancy Analysis Graph T/O Wise over the booked nights, the seeded operator ticked: a tab with the operator's row in its chart.</summary>
+    <Fact>
+    Public Sub OccupancyGraphByOperatorOpens()
+        Seed()
+        Try
+            Dim tabText As String = Nothing, values As Double(,) = Nothing
+            RunUi(Sub()
+                      Dim frm As Resreports.frmReport = OpenReports(LaunchArgument)
+                      OpenItem(frm, "Occupancy Analysis Graph T/O Wise")
+                      CType(Find(frm, "dtpGfrom"), DateTimePicker).Value = ProcessDate
+                      CType(Find(frm, "dtpGTO"), DateTimePicker).Value = ProcessDate.AddDays(1)
+                      For Each it As ListViewItem In CType(Find(frm, "lstOperators"), ListView).Items
+                          If it.SubItems(1).Text = CStr(Id) Then it.Checked = True
+                      Next
+                      Click(Find(frm, "btnOK"))
+                      Pump()
+                      Dim tabs As Object = Find(frm, "UtabReportViewer")
+                      tabText = tabs.SelectedTab.Text
+                      values = CType(GetType(UltraChart).GetField("values", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(FirstOf(Of UltraChart)(tabs.SelectedTab.TabPage)), Double(,))
+                      frm.Close()
+                  End Sub, Nothing, 90)
+            Assert.Equal("Occupancy Analysis Graph T/O Wise", tabText)
+            Assert.Equal(1, values.GetLength(0))
+        Finally
+            Remove()
+        End Try
+    End Sub
+
     ''' <summary>Arrival Forecast, T/O-wise, the seeded operator chosen: the selection names the operator and the viewer reads its booking.</summary>
     <Fact>
     Public Sub ArrivalForecastByOperatorReadsTheOperatorsBooking()
