@@ -209,6 +209,7 @@ Partial Public Class frmReport
                         End If
                     End If
                     Values = ""
+                    FinalValueas = ""
                 Next
         End Select
         ' Whether a chart is drawn depends only on the rows in table "r". With no rows, the tab is

@@ -46,9 +46,12 @@ Partial Public Class frmReport
             Case "Occupancy Analysis Graph T/O Wise", "Room Nights Analysis Graph T/O Wise"
                 dataread = BasResReport.objclsres.fnReturnRecordset("spToRoomStatusTest '" & Format(dtpGfrom.Value, "yyyy/MM/dd") & "','" & Format(dtpGTO.Value, "yyyy/MM/dd") & "','" & ResortIDs & "'," & BasResReport.Gintcompanyid & ",'" & RoomIDS & "'," & Toid & "")
         End Select
-        i = 0
+        i = 1
         If dataread.HasRows Then
             Dim newRow As DataRow = ds.Tables(0).NewRow
+            For Each item As ListViewItem In lstOperators.Items
+                If Val(item.SubItems(1).Text) = Toid Then newRow(0) = item.Text
+            Next
             Do
                 newRow(i) = Val(dataread.GetValue(1))
                 i = i + 1

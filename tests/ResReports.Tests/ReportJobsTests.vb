@@ -151,12 +151,12 @@ Public Class ReportJobsTests
         End Try
     End Sub
 
-    ''' <summary>Occupancy Analysis Graph T/O Wise over the booked nights, the seeded operator ticked: a tab with the operator's row in its chart.</summary>
+    ''' <summary>Occupancy Analysis Graph T/O Wise over the booked nights, the seeded operator ticked: a tab whose chart has the operator's row, named and with each night's rooms.</summary>
     <Fact>
     Public Sub OccupancyGraphByOperatorOpens()
         Seed()
         Try
-            Dim tabText As String = Nothing, values As Double(,) = Nothing
+            Dim tabText As String = Nothing, row As Object() = Nothing
             RunUi(Sub()
                       Dim frm As Resreports.frmReport = OpenReports(LaunchArgument)
                       OpenItem(frm, "Occupancy Analysis Graph T/O Wise")
@@ -169,11 +169,11 @@ Public Class ReportJobsTests
                       Pump()
                       Dim tabs As Object = Find(frm, "UtabReportViewer")
                       tabText = tabs.SelectedTab.Text
-                      values = CType(GetType(UltraChart).GetField("values", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(FirstOf(Of UltraChart)(tabs.SelectedTab.TabPage)), Double(,))
+                      row = CType(FirstOf(Of UltraChart)(tabs.SelectedTab.TabPage).DataSource, DataSet).Tables(0).Rows(0).ItemArray
                       frm.Close()
                   End Sub, Nothing, 90)
             Assert.Equal("Occupancy Analysis Graph T/O Wise", tabText)
-            Assert.Equal(1, values.GetLength(0))
+            Assert.Equal(New Object() {"Test Tours", 1, 1}, row)
         Finally
             Remove()
         End Try
