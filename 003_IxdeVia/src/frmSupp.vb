@@ -179,6 +179,7 @@ Friend Class frmSupp
 		Dim Shift As Short = e.KeyData \ &H10000
 		If KeyCode = 13 Then
 			cboType.Focus()
+			e.SuppressKeyPress = True ' Enter's key press would drop the pick in the list under Mono.
 		End If
 	End Sub
 
