@@ -553,15 +553,17 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>
         /// A number in a numeric mask with decimals ("999999.99") is shown in the mask's form: "25" as "25.00";
         /// the editor of an empty one holds the mask's decimal point alone. A mask with literals ("##:##") shows
-        /// the digits in its places between its literals, the places left open as prompts: "1430" as "14:30".
+        /// the digits in its places between its literals, the places left open as prompts: "1430" as "14:30"; its
+        /// empty editor shows the prompts alone. A date column with no mask of its own has the date editor's
+        /// ##/##/####: "10012027" as "10/01/2027", an empty one "__/__/____".
         /// </summary>
         static string MaskedText(UltraGridColumn col, string text, bool editing)
         {
-            string mask = col.MaskInput;
+            string mask = string.IsNullOrEmpty(col.MaskInput) && col.DataType == typeof(DateTime) ? "##/##/####" : col.MaskInput;
             if (string.IsNullOrEmpty(mask) || text == null) return text;
             int point = mask.IndexOf('.');
             var digits = new Queue<char>(text.Where(char.IsDigit));
-            if (point < 0 && mask.Trim('9', '#').Length > 0 && digits.Count > 0)
+            if (point < 0 && mask.Trim('9', '#').Length > 0 && (digits.Count > 0 || editing))
                 return new string(mask.Select(m => m != '#' && m != '9' ? m : digits.Count > 0 ? digits.Dequeue() : '_').ToArray());
             if (point < 0 || mask.Trim('9', '#', '.').Length > 0) return text;
             if (text.Trim().Length == 0) return editing ? CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator : text;
@@ -904,6 +906,7 @@ namespace Infragistics.Win.UltraWinGrid
                 else
                 {
                     var tc = new DataGridViewTextBoxColumn();
+                    if (c.DataType == typeof(DateTime) && string.IsNullOrEmpty(c.MaskInput)) tc.CellTemplate = new DateCell();
                     if (c.MaxLength > 0) tc.MaxInputLength = c.MaxLength;
                     var t = c.DataType;
                     if (t != typeof(string) && t != typeof(object) && !t.IsArray) tc.ValueType = t;
@@ -1310,6 +1313,18 @@ namespace Infragistics.Win.UltraWinGrid
             if (!e.Handled && dgv.IsCurrentCellInEditMode) dgv.EndEdit();
             if (!e.SuppressKeyPress) OnKeyPress(new KeyPressEventArgs('\r'));
             return true;
+        }
+
+        /// <summary>A date cell: the digits typed in its mask are the date they spell, "10012027" 10/01/2027.</summary>
+        class DateCell : DataGridViewTextBoxCell
+        {
+            public override object ParseFormattedValue(object value, DataGridViewCellStyle style, TypeConverter formattedConverter, TypeConverter valueConverter)
+            {
+                var text = value as string;
+                var grid = DataGridView == null ? null : DataGridView.Parent as UltraGrid;
+                if (grid != null && !string.IsNullOrEmpty(text) && text.All(char.IsDigit)) value = MaskedText(grid.ColAt(ColumnIndex), text, false);
+                return base.ParseFormattedValue(value, style, formattedConverter, valueConverter);
+            }
         }
 
         class GridView : DataGridView

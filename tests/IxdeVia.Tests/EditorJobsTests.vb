@@ -122,7 +122,7 @@ Public Class EditorJobsTests
 
 
     <Fact>
-    Public Sub A_booking_over_several_resorts_begun_with_New_opens_its_first_stay_with_the_market_picked_by_keyboard_and_the_typed_times()
+    Public Sub A_booking_over_several_resorts_begun_with_New_opens_its_first_stay_with_the_market_picked_by_keyboard_and_the_typed_dates_and_times()
         Bookings.EnsureResortRooms()
         Dim arrival As Date = ProductDate.AddDays(40)
         Dim multipleResort As Object = Scalar("select multipleresort from settings where companyid = @p0", CompanyID)
@@ -140,19 +140,23 @@ Public Class EditorJobsTests
                                UiSession.Key(CType(UiSession.Part(multi, "cboMarket"), ComboBox), Keys.Down)
                                UiSession.Key(CType(UiSession.Part(multi, "cboMarket"), ComboBox), Keys.Enter)
                            End Sub)
-                    ' The stay: its resort, dates and times as typed in the time masks (digits only); F3 opens it.
+                    ' The stay: its resort, dates typed in the date masks and times as typed in the time masks (digits only); F3 opens it.
                     s.OnUi(Sub()
                                Dim r As Object = stays.Rows(0)
                                r.Cells(1).Value = CDbl(Bookings.ResortID)
-                               r.Cells(2).Value = arrival
+                               For Each typed As Object() In {New Object() {r.Cells(2), arrival}, New Object() {r.Cells(4), arrival.AddDays(3)}}
+                                   stays.ActiveCell = typed(0)
+                                   stays.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.EnterEditMode)
+                                   typed(0).SelText = Format(typed(1), "ddMMyyyy")
+                                   stays.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
+                               Next
                                r.Cells(3).Value = "1430"
-                               r.Cells(4).Value = arrival.AddDays(3)
                                r.Cells(5).Value = "1100"
                                stays.ActiveCell = r.Cells(1)
                            End Sub)
                     s.Post(Sub() UiSession.Raise(stays, "OnKeyDown", New KeyEventArgs(Keys.F3)))
                     Dim frm As Form = s.WaitForm("frmReservationDetails")
-                    Assert.Equal(New String() {"Test Island Resort", "14:30", "11:00"}, s.OnUi(Function() New String() {CStr(UiSession.Part(frm, "cmbResortName").Text), Format(CObj(frm).MArrTime, "HH:mm"), Format(CObj(frm).MdepTime, "HH:mm")}))
+                    Assert.Equal(New String() {"Test Island Resort", Format(arrival, "dd/MM/yyyy"), "14:30", Format(arrival.AddDays(3), "dd/MM/yyyy"), "11:00"}, s.OnUi(Function() New String() {CStr(UiSession.Part(frm, "cmbResortName").Text), Format(CObj(frm).MarrDate, "dd/MM/yyyy"), Format(CObj(frm).MArrTime, "HH:mm"), Format(CObj(frm).MDepDate, "dd/MM/yyyy"), Format(CObj(frm).MdepTime, "HH:mm")}))
                     ' Closed unsaved: "Do you want to save the changes ?" No.
                     s.Post(Sub() frm.Close())
                     s.WaitUntil("the stay to close", Function() frm.IsDisposed OrElse Not frm.Visible)
