@@ -1302,12 +1302,14 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Gives the forms around the grid the key's preview (their KeyPreview).</summary>
         internal bool PreviewKey(ref Message m) { return ProcessKeyPreview(ref m); }
 
-        /// <summary>Enter ends the edit and goes to the grid's KeyDown, then its KeyPress (it does not move to the next row).</summary>
+        /// <summary>Enter goes to the grid's KeyDown, then ends the edit (not one the KeyDown opened on another cell),
+        /// then goes to its KeyPress (it does not move to the next row).</summary>
         internal bool HandleEnter(Keys keyData)
         {
             var e = new KeyEventArgs(keyData);
+            var cell = dgv.CurrentCell;
             OnKeyDown(e);
-            if (!e.Handled && dgv.IsCurrentCellInEditMode) dgv.EndEdit();
+            if (!e.Handled && dgv.IsCurrentCellInEditMode && dgv.CurrentCell == cell) dgv.EndEdit();
             if (!e.SuppressKeyPress) OnKeyPress(new KeyPressEventArgs('\r'));
             return true;
         }
@@ -1350,9 +1352,11 @@ namespace Infragistics.Win.UltraWinGrid
                 try { base.OnLeave(e); } finally { TabStop = true; }
             }
             // Mono's DataGridView hands a key sent to it while a cell is edited on to the editor, then raises the
-            // key's event itself too: the grid raises it once, from the editor.
+            // key's event itself too: the grid raises it once, from the editor (or from the preview below, which
+            // then leaves the DataGridView nothing to do: the key moved the cell once).
             bool handing;
             EventArgs handedOn;
+            static readonly EventArgs previewed = new EventArgs();
             protected override bool ProcessKeyEventArgs(ref Message m)
             {
                 bool was = handing;
@@ -1370,6 +1374,7 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 var editor = EditingControl as IDataGridViewEditingControl;
                 if (m.Msg != 0x100 || !IsCurrentCellInEditMode || editor == null) return base.ProcessKeyPreview(ref m);
+                HandedOn(previewed); // the editor's own KeyDown replaces this when the key goes on to it
                 var keyData = (Keys)m.WParam.ToInt32() | ModifierKeys;
                 if (editor.EditingControlWantsInputKey(keyData, false)) return owner.PreviewKey(ref m);
                 if (Array.IndexOf(movingKeys, keyData) < 0) return base.ProcessKeyPreview(ref m);
@@ -1381,7 +1386,8 @@ namespace Infragistics.Win.UltraWinGrid
             }
             protected override void OnKeyDown(KeyEventArgs e)
             {
-                if (handedOn is KeyEventArgs) e.Handled = ProcessDataGridViewKey(e); // as the DataGridView does after the event
+                if (handedOn == previewed) e.Handled = true;
+                else if (handedOn is KeyEventArgs) e.Handled = ProcessDataGridViewKey(e); // as the DataGridView does after the event
                 else base.OnKeyDown(e);
             }
             protected override void OnKeyPress(KeyPressEventArgs e)

@@ -75,6 +75,61 @@ Public Class JobTests
         Assert.Equal("1|9295|15.0000;1|9296|20.0000", Seed.Rows("select ratesheetperiodid,supplementid,rate from ratesheetsuppdetail where companyid=1 and ratesheetid=@p0 order by supplementid", id))
     End Sub
 
+    ''' <summary>A new sheet of four room categories whose rates are typed row by row, moving by the arrow keys.</summary>
+    <Fact>
+    Public Sub RatesEnteredByArrowsSaveAsTyped()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2035)
+        For Each id As Integer In {9297, 9298, 9299}
+            Ui.Exec("delete from roomcategory where companyid=1 and roomcategoryid=@p0", id)
+            Ui.Exec("insert into roomcategory(companyid,roomcategoryid,roomcategorycode,roomcategorydescription) values(1,@p0,@p1,@p1)", id, "Rate Test Room " & id)
+            Ui.Exec("insert into resortroomcategory(companyid,resortid,roomcategoryid,dorder,active) values(1,@p0,@p1,2,1)", Seed.Resort, id)
+        Next
+        ui.OnForm("frmRates", Sub(f)
+                                  Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Seed.Resort
+                                  Ui.Find(Of ComboBox)(f, "cbomarket").SelectedValue = Seed.Market
+                                  Ui.Find(Of ComboBox)(f, "cboCrrency").SelectedValue = 1
+                                  Ui.Find(Of TextBox)(f, "txtRateCode").Text = "RT-ARROWS"
+                                  Ui.Find(Of TextBox)(f, "txtDesc").Text = "Rates by arrows"
+                                  Ui.Find(Of TextBox)(f, "txtInfentRate").Text = "5"
+                                  Ui.Find(Of DateTimePicker)(f, "dtpFrmDt").Value = New Date(2035, 3, 1)
+                                  Ui.Find(Of DateTimePicker)(f, "dtpToDt").Value = New Date(2035, 3, 31)
+                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
+                              End Sub)
+        ui.OnForm("frmRateSheetPopup", Sub(p)
+                                           For Each item As ListViewItem In Ui.Find(Of ListView)(p, "lvwRoomCategory").Items
+                                               item.Checked = True
+                                           Next
+                                           Ui.Find(Of ListView)(p, "lvwRoomType").Items(0).Checked = True
+                                           Ui.Find(Of ListView)(p, "lvwMealPlans").Items(0).Checked = True
+                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
+                                           ui.OnForm("frmRates", Sub(f)
+                                                                     Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                                                     Assert.Equal(4, rooms.Rows.Count)
+                                                                     rooms.ActiveCell = rooms.Rows(0).Cells(5)
+                                                                     rooms.PerformAction(UltraGridAction.EnterEditMode)
+                                                                     Ui.KeyIn(f, Keys.D1, Keys.D1, Keys.D0, Keys.Down, Keys.D1, Keys.D2, Keys.D0, Keys.Down, Keys.D1, Keys.D3, Keys.D0, Keys.Down, Keys.D1, Keys.D4, Keys.D0, Keys.Up, Keys.Up, Keys.Up)
+                                                                     Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
+                                                                     For Each row As UltraGridRow In children.Rows
+                                                                         Ui.Type(children, row.Cells(3), "30")
+                                                                     Next
+                                                                     Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
+                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(2)
+                                                                     transfers.Rows(0).Cells(2).Value = 9201
+                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
+                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
+                                                                     Save(f)
+                                                                 End Sub)
+                                       End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
+               End Sub)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.Equal("110.0000;120.0000;130.0000;140.0000", Seed.Rows("select a.rate from ratesheetaccodetail a inner join ratesheetheader h on h.companyid=a.companyid and h.ratesheetid=a.ratesheetid where h.companyid=1 and h.ratesheetcode=@p0 order by a.rate", "RT-ARROWS"))
+    End Sub
+
     <Fact>
     Public Sub DuplicatedPeriodIsSavedWithTheSameRates()
         Dim ui As New Ui With {.Answer = "No"}

@@ -196,6 +196,24 @@ Public Class Ui
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, New Object() {New KeyEventArgs(key)})
     End Sub
 
+    ''' <summary>
+    ''' Keys pressed on the keyboard: each key's key-down message (then a digit's character message)
+    ''' goes to the control that has the focus, through its preprocessing and window procedure, as
+    ''' Mono's message loop delivers them.
+    ''' </summary>
+    Public Shared Sub KeyIn(ByVal form As Control, ByVal ParamArray pressed() As Keys)
+        Dim proc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        For Each k As Keys In pressed
+            Dim c As Control = form
+            Do While Not c.Focused
+                c = c.Controls.Cast(Of Control).First(Function(x) x.ContainsFocus)
+            Loop
+            Dim m As Message = Message.Create(c.Handle, &H100, New IntPtr(k), IntPtr.Zero)
+            If Not c.PreProcessMessage(m) Then proc.Invoke(c, New Object() {m})
+            If k >= Keys.D0 AndAlso k <= Keys.D9 Then proc.Invoke(c, New Object() {Message.Create(c.Handle, &H102, New IntPtr(AscW("0"c) + k - Keys.D0), IntPtr.Zero)})
+        Next
+    End Sub
+
     ''' <summary>The rate sheet list the launcher opened in the hub.</summary>
     Public Shared Function Master(ByVal hub As Form) As Form
         If Not WaitFor(Function() hub.MdiChildren.Length > 0) Then Throw New Exception("no list window")
