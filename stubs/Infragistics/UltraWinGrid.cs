@@ -843,6 +843,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (cur == null) return false;
             if (dgv.IsCurrentCellInEditMode && !dgv.EndEdit()) return false;
+            if (activeColumn == null) TrackCurrent(false); // a deactivated cell is where the move starts and, with no cell that way, stays active
             int ri = cur.RowIndex, ci = cur.ColumnIndex;
             if (dRow != 0)
             {

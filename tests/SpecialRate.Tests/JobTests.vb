@@ -75,7 +75,7 @@ Public Class JobTests
         Assert.Equal("1|9295|15.0000;1|9296|20.0000", Seed.Rows("select ratesheetperiodid,supplementid,rate from ratesheetsuppdetail where companyid=1 and ratesheetid=@p0 order by supplementid", id))
     End Sub
 
-    ''' <summary>A new sheet of four room categories whose rates are typed row by row, moving by the arrow keys.</summary>
+    ''' <summary>A new sheet of four room categories whose rates are typed row by row, moving by the arrow keys; its one tour leader rate is typed after Down and Up.</summary>
     <Fact>
     Public Sub RatesEnteredByArrowsSaveAsTyped()
         Dim ui As New Ui With {.Answer = "No"}
@@ -119,6 +119,11 @@ Public Class JobTests
                                                                      transfers.Rows(0).Cells(2).Value = 9201
                                                                      Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
                                                                      Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
+                                                                     Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(2).Selected = True
+                                                                     Dim leader As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourLeader")
+                                                                     leader.ActiveCell = leader.Rows(0).Cells(1)
+                                                                     leader.PerformAction(UltraGridAction.EnterEditMode)
+                                                                     Ui.KeyIn(f, Keys.Down, Keys.Up, Keys.D1, Keys.D5)
                                                                      Save(f)
                                                                  End Sub)
                                        End Sub)
@@ -128,6 +133,7 @@ Public Class JobTests
                End Sub)
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
         Assert.Equal("110.0000;120.0000;130.0000;140.0000", Seed.Rows("select a.rate from ratesheetaccodetail a inner join ratesheetheader h on h.companyid=a.companyid and h.ratesheetid=a.ratesheetid where h.companyid=1 and h.ratesheetcode=@p0 order by a.rate", "RT-ARROWS"))
+        Assert.Equal("15.0000", Seed.Rows("select d.tourleaderrate from ratesheetdetail d inner join ratesheetheader h on h.companyid=d.companyid and h.ratesheetid=d.ratesheetid where h.companyid=1 and h.ratesheetcode=@p0", "RT-ARROWS"))
     End Sub
 
     <Fact>
