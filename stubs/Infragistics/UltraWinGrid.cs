@@ -28,7 +28,7 @@ namespace Infragistics.Win.UltraWinGrid
         List<UltraGridRow> allRows = new List<UltraGridRow>();
         List<UltraGridRow> visibleRows = new List<UltraGridRow>();
         List<UltraGridColumn> shownColumns = new List<UltraGridColumn>();
-        bool rowsDirty = true, layoutDirty = true, pending, syncing, initializing, refreshing, selectionSyncing, editorReady, fillingEditor;
+        bool rowsDirty = true, layoutDirty = true, pending, syncing, initializing, refreshing, selectionSyncing, editorReady, fillingEditor, resort;
         UltraGridRow activeRow;
         UltraGridColumn activeColumn;
         UltraGridCell updatingCell;
@@ -371,7 +371,11 @@ namespace Infragistics.Win.UltraWinGrid
                     foreach (var dead in rowMap.Keys.Where(k => !live.Contains(k)).ToList()) rowMap.Remove(dead);
                 }
                 var band = Band0;
-                if (band.SortedColumns.Count > 0)
+                // as in the grid, rows added or changed after the rows were sorted do not move the sorted ones
+                // and follow them in the order added, until the sort changes or all the rows are new
+                if (band.SortedColumns.Count > 0 && !resort && created.Count < list.Count)
+                    list = list.Where(r => !created.Contains(r)).OrderBy(r => r.index).Concat(created).ToList();
+                else if (band.SortedColumns.Count > 0)
                 {
                     var keys = band.SortedColumns.Cast<UltraGridColumn>().ToList();
                     var order = list.Select((r, i) => new { r, i }).ToList();
@@ -387,6 +391,7 @@ namespace Infragistics.Win.UltraWinGrid
                     });
                     list = order.Select(x => x.r).ToList();
                 }
+                resort = false;
                 var vis = new List<UltraGridRow>();
                 for (int i = 0; i < list.Count; i++)
                 {
@@ -413,7 +418,7 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         internal void LayoutChanged() { layoutDirty = true; Schedule(); }
-        internal void FilterOrSortChanged() { rowsDirty = true; Schedule(); }
+        internal void FilterOrSortChanged() { rowsDirty = true; resort = true; Schedule(); }
 
         void Schedule()
         {

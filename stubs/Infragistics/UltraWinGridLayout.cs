@@ -398,6 +398,7 @@ namespace Infragistics.Win.UltraWinGrid
             get { return sortIndicator; }
             set
             {
+                if (sortIndicator == value) return;
                 sortIndicator = value;
                 if (band != null)
                 {

@@ -130,6 +130,68 @@ Public Class JobTests
         Assert.Equal("110.0000;120.0000;130.0000;140.0000", Seed.Rows("select a.rate from ratesheetaccodetail a inner join ratesheetheader h on h.companyid=a.companyid and h.ratesheetid=a.ratesheetid where h.companyid=1 and h.ratesheetcode=@p0 order by a.rate", "RT-ARROWS"))
     End Sub
 
+    ''' <summary>A new sheet of two room categories and two periods, each added through the period popup, its rates typed row by row.</summary>
+    <Fact>
+    Public Sub SheetOfTwoPeriodsSavesEachPeriodsRates()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2036)
+        Ui.Exec("delete from roomcategory where companyid=1 and roomcategoryid=9297")
+        Ui.Exec("insert into roomcategory(companyid,roomcategoryid,roomcategorycode,roomcategorydescription) values(1,9297,'Rate Test Room 9297','Rate Test Room 9297')")
+        Ui.Exec("insert into resortroomcategory(companyid,resortid,roomcategoryid,dorder,active) values(1,@p0,9297,2,1)", Seed.Resort)
+        Dim period As Action(Of Form, Action(Of Form)) =
+            Sub(f, after)
+                ui.OnForm("frmRateSheetPopup", Sub(p)
+                                                   For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
+                                                       For Each item As ListViewItem In Ui.Find(Of ListView)(p, name).Items
+                                                           item.Checked = True
+                                                       Next
+                                                   Next
+                                                   Ui.Find(Of Button)(p, "cmdOK").PerformClick()
+                                                   ui.OnForm("frmRates", after)
+                                               End Sub)
+                Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
+            End Sub
+        ui.OnForm("frmRates", Sub(f)
+                                  Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Seed.Resort
+                                  Ui.Find(Of ComboBox)(f, "cbomarket").SelectedValue = Seed.Market
+                                  Ui.Find(Of ComboBox)(f, "cboCrrency").SelectedValue = 1
+                                  Ui.Find(Of TextBox)(f, "txtRateCode").Text = "RT-TWO"
+                                  Ui.Find(Of TextBox)(f, "txtDesc").Text = "Two periods"
+                                  Ui.Find(Of TextBox)(f, "txtInfentRate").Text = "5"
+                                  Ui.Find(Of DateTimePicker)(f, "dtpFrmDt").Value = New Date(2036, 3, 1)
+                                  Ui.Find(Of DateTimePicker)(f, "dtpToDt").Value = New Date(2036, 3, 31)
+                                  period(f, Sub(f2) period(f2, Sub(f3)
+                                                                   ' each room row's rate: its category id, and 1000 more in the second period
+                                                                   Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f3, "ugRoomRateMstr")
+                                                                   Assert.Equal(4, rooms.Rows.Count)
+                                                                   For Each row As UltraGridRow In rooms.Rows
+                                                                       Ui.Type(rooms, row.Cells(5), CStr(CInt(row.Cells(0).Value) - 9000 + If(CStr(row.Cells(2).Value).Contains("Apr"), 1000, 0)))
+                                                                   Next
+                                                                   Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f3, "ugChildRateMstr")
+                                                                   For Each row As UltraGridRow In children.Rows
+                                                                       Ui.Type(children, row.Cells(3), "30")
+                                                                   Next
+                                                                   Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f3, "ugTransferDetails")
+                                                                   For Each row As UltraGridRow In transfers.Rows
+                                                                       transfers.ActiveCell = row.Cells(2)
+                                                                       row.Cells(2).Value = 9201
+                                                                       Ui.Type(transfers, row.Cells(3), "25")
+                                                                       Ui.Type(transfers, row.Cells(4), "10")
+                                                                   Next
+                                                                   Save(f3)
+                                                               End Sub))
+                              End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
+               End Sub)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Dim id As Integer = CInt(Ui.Scalar("select max(ratesheetid) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-TWO"))
+        Assert.Equal("1|2036-03-01|2036-03-31;2|2036-04-01|2036-04-30", Seed.Rows("select ratecodeperiodid,date_format(startdate,'%Y-%m-%d'),date_format(enddate,'%Y-%m-%d') from ratesheetdetail where companyid=1 and ratesheetid=@p0 order by ratecodeperiodid", id))
+        Assert.Equal("1|9201|201.0000;1|9297|297.0000;2|9201|1201.0000;2|9297|1297.0000", Seed.Rows("select ratesheetperiodid,roomcategoryid,rate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0 order by ratesheetperiodid,roomcategoryid", id))
+    End Sub
+
     <Fact>
     Public Sub DuplicatedPeriodIsSavedWithTheSameRates()
         Dim ui As New Ui With {.Answer = "No"}
