@@ -14,6 +14,18 @@ Public Class JobTests
         Assert.False(f.Visible, "the rates form stayed open")
     End Sub
 
+    ''' <summary>Fills a new sheet's header for the seeded resort and market, its first period March of the year.</summary>
+    Private Shared Sub Header(ByVal f As Form, ByVal code As String, ByVal desc As String, ByVal year As Integer)
+        Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Seed.Resort
+        Ui.Find(Of ComboBox)(f, "cbomarket").SelectedValue = Seed.Market
+        Ui.Find(Of ComboBox)(f, "cboCrrency").SelectedValue = 1
+        Ui.Find(Of TextBox)(f, "txtRateCode").Text = code
+        Ui.Find(Of TextBox)(f, "txtDesc").Text = desc
+        Ui.Find(Of TextBox)(f, "txtInfentRate").Text = "5"
+        Ui.Find(Of DateTimePicker)(f, "dtpFrmDt").Value = New Date(year, 3, 1)
+        Ui.Find(Of DateTimePicker)(f, "dtpToDt").Value = New Date(year, 3, 31)
+    End Sub
+
     <Fact>
     Public Sub NewBuyingSheetIsSavedWithThePopupChoices()
         Dim ui As New Ui With {.Answer = "No"}
@@ -24,14 +36,7 @@ Public Class JobTests
             Ui.Exec("insert into supplements(companyid,supplementid,supplementcode,supplementdetails) values(1,@p0,@p1,@p2)", s)
         Next
         ui.OnForm("frmRates", Sub(f)
-                                  Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Seed.Resort
-                                  Ui.Find(Of ComboBox)(f, "cbomarket").SelectedValue = Seed.Market
-                                  Ui.Find(Of ComboBox)(f, "cboCrrency").SelectedValue = 1
-                                  Ui.Find(Of TextBox)(f, "txtRateCode").Text = "RT-NEW"
-                                  Ui.Find(Of TextBox)(f, "txtDesc").Text = "New villa sheet"
-                                  Ui.Find(Of TextBox)(f, "txtInfentRate").Text = "5"
-                                  Ui.Find(Of DateTimePicker)(f, "dtpFrmDt").Value = New Date(2032, 3, 1)
-                                  Ui.Find(Of DateTimePicker)(f, "dtpToDt").Value = New Date(2032, 3, 31)
+                                  Header(f, "RT-NEW", "New villa sheet", 2032)
                                   Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
                               End Sub)
         ui.OnForm("frmRateSheetPopup", Sub(p)
@@ -87,14 +92,7 @@ Public Class JobTests
             Ui.Exec("insert into resortroomcategory(companyid,resortid,roomcategoryid,dorder,active) values(1,@p0,@p1,2,1)", Seed.Resort, id)
         Next
         ui.OnForm("frmRates", Sub(f)
-                                  Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Seed.Resort
-                                  Ui.Find(Of ComboBox)(f, "cbomarket").SelectedValue = Seed.Market
-                                  Ui.Find(Of ComboBox)(f, "cboCrrency").SelectedValue = 1
-                                  Ui.Find(Of TextBox)(f, "txtRateCode").Text = "RT-ARROWS"
-                                  Ui.Find(Of TextBox)(f, "txtDesc").Text = "Rates by arrows"
-                                  Ui.Find(Of TextBox)(f, "txtInfentRate").Text = "5"
-                                  Ui.Find(Of DateTimePicker)(f, "dtpFrmDt").Value = New Date(2035, 3, 1)
-                                  Ui.Find(Of DateTimePicker)(f, "dtpToDt").Value = New Date(2035, 3, 31)
+                                  Header(f, "RT-ARROWS", "Rates by arrows", 2035)
                                   Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
                               End Sub)
         ui.OnForm("frmRateSheetPopup", Sub(p)
@@ -159,14 +157,7 @@ Public Class JobTests
                 Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
             End Sub
         ui.OnForm("frmRates", Sub(f)
-                                  Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Seed.Resort
-                                  Ui.Find(Of ComboBox)(f, "cbomarket").SelectedValue = Seed.Market
-                                  Ui.Find(Of ComboBox)(f, "cboCrrency").SelectedValue = 1
-                                  Ui.Find(Of TextBox)(f, "txtRateCode").Text = "RT-TWO"
-                                  Ui.Find(Of TextBox)(f, "txtDesc").Text = "Two periods"
-                                  Ui.Find(Of TextBox)(f, "txtInfentRate").Text = "5"
-                                  Ui.Find(Of DateTimePicker)(f, "dtpFrmDt").Value = New Date(2036, 3, 1)
-                                  Ui.Find(Of DateTimePicker)(f, "dtpToDt").Value = New Date(2036, 3, 31)
+                                  Header(f, "RT-TWO", "Two periods", 2036)
                                   period(f, Sub(f2) period(f2, Sub(f3)
                                                                    ' each room row's rate: its category id, and 1000 more in the second period
                                                                    Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f3, "ugRoomRateMstr")
