@@ -20,8 +20,8 @@ Partial Friend Class frmReservationGrid
             rsSingle = objclscommRes.fnReturnRecordset("select ArrDate,DepDate  from vwReservationAccomodationDetails where ReservationID =" & ugMasterGrid.Rows(intGridIndex).Cells(0).Value & "and CompanyID=" & GintCompanyID)
             ' Cells 9 and 10 are Arrdate and Depdate from the list query. Any failure here is
             ' swallowed, so the row keeps its loaded dates.
-            objfrmReservationGrid.ugMasterGrid.Rows(objfrmReservationGrid.ugMasterGrid.ActiveRow.Index).Cells(9).Value = rsSingle.GetValue(0)
-            objfrmReservationGrid.ugMasterGrid.Rows(objfrmReservationGrid.ugMasterGrid.ActiveRow.Index).Cells(10).Value = rsSingle.GetValue(1)
+            ugMasterGrid.Rows(intGridIndex).Cells(9).Value = rsSingle.GetValue(0)
+            ugMasterGrid.Rows(intGridIndex).Cells(10).Value = rsSingle.GetValue(1)
         Catch ex As Exception
 
         End Try

@@ -60,7 +60,7 @@ Partial Public Class frmReport
                     SetParameters(0, "pUser")
                 End If
                 If cboInterface.SelectedIndex > -1 Then
-                    SetParameters(cboInterface.SelectedText, "pTransaction")
+                    SetParameters(cboInterface.Text, "pTransaction")
                     UtabReportViewer.Tabs(strselectedKey).ToolTipText = "Audit Reports for the Interface  " & cboInterface.Text & " from " & Format(dtpFromdate.Value, "dd/MM/yyyy") & " to " & Format(dtpTodate.Value, "dd/MM/yyyy") & " by all Users"
                 Else
                     SetParameters("", "pTransaction")

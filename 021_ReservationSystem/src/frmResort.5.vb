@@ -38,11 +38,9 @@ Partial Public Class frmResort
 
             'Room Category - Room Types----------------------------------------------------
 
-            sql = "select rc.roomcategorydescription,rc.roomcategoryid,rrc.dorder,rrc.Active,rrc.noofrooms from roomcategory rc inner join ResortRoomCategory rrc on rrc.roomcategoryid=rc.roomcategoryid and rrc.companyid=rc.companyid where rrc.resortid=" & MasterID & " and rrc.companyid=" & GintCompanyID & " order by rrc.dorder"
+            sql = "select rc.roomcategorydescription,rc.roomcategoryid,rrc.dorder,rrc.Active,rrc.noofrooms,rrc.RRCID from roomcategory rc inner join ResortRoomCategory rrc on rrc.roomcategoryid=rc.roomcategoryid and rrc.companyid=rc.companyid where rrc.resortid=" & MasterID & " and rrc.companyid=" & GintCompanyID & " order by rrc.dorder"
             dr = objclscommRes.fnReturnRecordset(sql)
-            ' intRoomCatId counts categories from 1 in dorder order and is sent as RRCID. The nth
-            ' category listed gets the room types whose RRCID is n for this resort.
-            intRoomCatId = 1
+            ' Each category listed gets the room types stored under its own RRCID (column 5).
             intNodeCnt = 0
             If (dr.HasRows) Then
                 ' One grid row is added before the loop and one more only after a further Read
@@ -68,7 +66,7 @@ Partial Public Class frmResort
                     End If
                     UltraGridViewOrder.Rows(intNodeCnt).Cells(5).Value = dr.GetValue(4)
 
-                    sql = "select rt.roomdescription,rt.roomtypeid from roomtype rt inner join ResortRoomtype rrt on rt.roomtypeid=rrt.roomtypeid and rt.companyid=rrt.companyid inner join ResortRoomCategory rrc on rrt.resortid=rrc.resortid and rrt.RRCID=rrc.RRCID and rrc.companyid=rrt.companyid where rrc.RRCID =" & intRoomCatId & " and rrt.resortid = " & MasterID & " and rrt.companyid = " & GintCompanyID & " order by rt.dorder"
+                    sql = "select rt.roomdescription,rt.roomtypeid from roomtype rt inner join ResortRoomtype rrt on rt.roomtypeid=rrt.roomtypeid and rt.companyid=rrt.companyid inner join ResortRoomCategory rrc on rrt.resortid=rrc.resortid and rrt.RRCID=rrc.RRCID and rrc.companyid=rrt.companyid where rrc.RRCID =" & dr.GetValue(5) & " and rrt.resortid = " & MasterID & " and rrt.companyid = " & GintCompanyID & " order by rt.dorder"
                     ' The inner reader goes through objclscommRes2 because dr is still open on
                     ' objclscommRes at this point. Room type nodes go under the single "Room
                     ' Types" child at index 0.
@@ -82,7 +80,6 @@ Partial Public Class frmResort
                         Exit Do
                     End If
                     intNodeCnt = intNodeCnt + 1
-                    intRoomCatId = intRoomCatId + 1
                     UltraGridViewOrder.DisplayLayout.Bands(0).AddNew()
                 Loop
             End If

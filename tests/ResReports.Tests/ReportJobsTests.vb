@@ -203,6 +203,29 @@ Public Class ReportJobsTests
         End Try
     End Sub
 
+    ''' <summary>Audit Reports for the admin user and one of the user's interfaces: the report gets that interface as pTransaction.</summary>
+    <Fact>
+    Public Sub AuditReportsPassesThePickedInterface()
+        Dim picked As String = Nothing, viewerText As String = Nothing
+        RunUi(Sub()
+                  Dim frm As Resreports.frmReport = OpenReports(LaunchArgument)
+                  OpenItem(frm, "Audit Reports")
+                  CType(Find(frm, "cboSalesPerson"), ComboBox).SelectedValue = 1
+                  Dim box As ComboBox = CType(Find(frm, "cboInterface"), ComboBox)
+                  box.SelectedIndex = 0
+                  picked = box.Text
+                  ' picked in the box, then OK takes the focus as a click on it does
+                  box.Focus()
+                  Find(frm, "btnOK").Focus()
+                  Click(Find(frm, "btnOK"))
+                  Pump()
+                  viewerText = AllText(CType(Find(frm, "UtabReportViewer"), Object).SelectedTab.TabPage)
+                  frm.Close()
+              End Sub, Nothing, 90)
+        Assert.NotEqual("", picked)
+        Assert.Contains("pTransaction = " & picked, viewerText)
+    End Sub
+
     ''' <summary>Confirmed run for the seeded operator (not the first in the list), then Confirmed again with no operator: the second run names no operator and reads the booking.</summary>
     <Fact>
     Public Sub ConfirmedAfterAnOperatorRunReadsItsOwnSelection()

@@ -10,11 +10,16 @@ Public Class ResortTests
     Const Group As Integer = 9711
     Const UsedResort As Integer = 9712
     Const DayResort As Integer = 9713
+    Const Cat2 As Integer = 9712
+    Const RoomType2 As Integer = 9712
+    Const OrderResort As Integer = 9714
 
     Private Shared Sub SeedMasters()
         Cleanup()
         Exec("insert into roomcategory (companyid, roomcategoryid, roomcategorycode, roomcategorydescription) values (1, @p0, 'ZRV', 'Zeta Reef Villa')", Cat)
         Exec("insert into roomtype (companyid, roomtypeid, roomtypecode, roomdescription, dorder, noofadult, noofpax) values (1, @p0, 'ZRD', 'Zeta Reef Double', 1, 2, 2)", RoomType)
+        Exec("insert into roomcategory (companyid, roomcategoryid, roomcategorycode, roomcategorydescription) values (1, @p0, 'ZLS', 'Zeta Lagoon Suite')", Cat2)
+        Exec("insert into roomtype (companyid, roomtypeid, roomtypecode, roomdescription, dorder, noofadult, noofpax) values (1, @p0, 'ZLT', 'Zeta Lagoon Twin', 2, 2, 2)", RoomType2)
         Exec("insert into mealplans (companyid, mealid, mealcode, mealdescription, dorder) values (1, @p0, 'ZHB', 'Zeta Half Board', 1)", Meal)
         Exec("insert into transfertype (companyid, transfertypeid, transfertypecode, transferdescription, dorder) values (1, @p0, 'ZSP', 'Zeta Speedboat', 1)", Transfer)
         Exec("insert into accounts.dbo.groupmaster (companyid, groupid, accounttype) values (1, @p0, 'I')", Group)
@@ -22,7 +27,7 @@ Public Class ResortTests
     End Sub
 
     Private Shared Sub Cleanup()
-        Dim ids As DataTable = Table("select resortid from resort where companyid = 1 and (resortcode in ('ZRS', 'ZRU', 'ZRD') or resortid = @p0)", UsedResort)
+        Dim ids As DataTable = Table("select resortid from resort where companyid = 1 and (resortcode in ('ZRS', 'ZRU', 'ZRD', 'ZRO') or resortid = @p0)", UsedResort)
         For Each r As DataRow In ids.Rows
             For Each t As String In New String() {"resortroomcategory", "resortroomtype", "resortmealplans", "resorttransfertypes", "resortdayuserate", "resortcontactperson", "resort"}
                 Exec("delete from " & t & " where companyid = 1 and resortid = @p0", r(0))
@@ -31,8 +36,8 @@ Public Class ResortTests
         Next
         Exec("delete from reservationaccomodationdetails where companyid = 1 and reservationid = @p0", UsedResort)
         Exec("delete from reservationheader where companyid = 1 and reservationid = @p0", UsedResort)
-        Exec("delete from roomcategory where companyid = 1 and roomcategoryid = @p0", Cat)
-        Exec("delete from roomtype where companyid = 1 and roomtypeid = @p0", RoomType)
+        Exec("delete from roomcategory where companyid = 1 and roomcategoryid in (@p0, @p1)", Cat, Cat2)
+        Exec("delete from roomtype where companyid = 1 and roomtypeid in (@p0, @p1)", RoomType, RoomType2)
         Exec("delete from mealplans where companyid = 1 and mealid = @p0", Meal)
         Exec("delete from transfertype where companyid = 1 and transfertypeid = @p0", Transfer)
         Exec("delete from accounts.dbo.accountmaster where companyid = 1 and groupid = @p0", Group)
@@ -254,6 +259,46 @@ Public Class ResortTests
             Assert.Equal("1|Late Checkout|30.0000|1|1|0|12.0000", RowText("select dayuseid, criteria, ratepercent, percentage, active, percentagebill, ratepercentbill from resortdayuserate where companyid = 1 and resortid = @p0", DayResort))
             Assert.Equal("2|Early Checkin|20.0000|0|0|0|0.0000", RowText("select dayuseid, criteria, ratepercent, percentage, active, percentagebill, ratepercentbill from resortdayuserate where companyid = 1 and resortid = @p0 and dayuseid = 2", DayResort))
             Assert.Equal("Late Checkout|Y|30.00|N|12.00|Y", shown)
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Resort opened for edit and saved with OK: each room category keeps its own room types when
+    ''' the view order runs opposite to the order the categories were stored in (RRCID).
+    ''' </summary>
+    <Fact>
+    Public Sub EditedResortKeepsEachCategorysRoomTypes()
+        SeedMasters()
+        Exec("insert into resort (companyid, resortid, resortcode, name, address1, atoll, phoneno, faxno, emailid, website, contactperson, comments, noofrooms, prefix, prelastnumber, validatepax, blockresort) " &
+             "values (1, @p0, 'ZRO', 'Zeta Order Resort', '', '', '', '', '', '', 'Ora', '', 5, '', 0, 0, 0)", OrderResort)
+        Exec("insert into accounts.dbo.vendormaster (vendorid, companyid, vendorname, address1, address2, contactname, resortid, currencyid, vendorcode) values (@p0, 1, 'Zeta Order Resort', '', '', 'Ora', @p0, 1, 'ZRO')", OrderResort)
+        Exec("insert into resortroomcategory (companyid, resortid, roomcategoryid, rrcid, dorder, active, noofrooms) values (1, @p0, @p1, 1, 2, 1, 5), (1, @p0, @p2, 2, 1, 1, 5)", OrderResort, Cat, Cat2)
+        Exec("insert into resortroomtype (companyid, resortid, rrcid, rrtid, roomtypeid) values (1, @p0, 1, 1, @p1), (1, @p0, 2, 1, @p2)", OrderResort, RoomType, RoomType2)
+        Exec("insert into resortmealplans (companyid, resortid, mealid) values (1, @p0, @p1)", OrderResort, Meal)
+        Exec("insert into resorttransfertypes (companyid, resortid, transfertypeid) values (1, @p0, @p1)", OrderResort, Transfer)
+        Try
+            Dim list As Form = Nothing
+            OpenTool("Resort",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
+                    Return SelectRow(Ctl(list, "ugMasterGrid"), 1, "ZRO") AndAlso Click(Ctl(list, "cmdEdit"))
+                End Function,
+                Function()
+                    Dim resort As Form = VisibleForm("frmResort")
+                    If resort Is Nothing OrElse Ctl(resort, "txtCode").Text <> "ZRO" Then Return False
+                    Return Click(Ctl(resort, "cmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("frmResort") IsNot Nothing Then Return False
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+            Dim sql As String = "select rrt.roomtypeid from resortroomtype rrt inner join resortroomcategory rrc on rrc.rrcid = rrt.rrcid and rrc.resortid = rrt.resortid and rrc.companyid = rrt.companyid where rrt.companyid = 1 and rrt.resortid = @p0 and rrc.roomcategoryid = @p1"
+            Assert.Equal(RoomType, CInt(Scalar(sql, OrderResort, Cat)))
+            Assert.Equal(RoomType2, CInt(Scalar(sql, OrderResort, Cat2)))
         Finally
             Cleanup()
         End Try
