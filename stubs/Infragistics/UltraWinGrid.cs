@@ -1421,9 +1421,13 @@ namespace Infragistics.Win.UltraWinGrid
                 var k = handedOn as KeyEventArgs;
                 if (k != null) e.Handled = k.Handled; else base.OnKeyUp(e);
             }
+            // Mono's Tab that meets a hidden column looks for a shown one after it in the row and, finding none (Shift+Tab
+            // finds the cell it left), stays: Tab goes to the next (Shift+Tab the previous) shown cell as the grid's own Tab
+            // does, past the last one to the next control.
             protected override bool ProcessDataGridViewKey(KeyEventArgs e)
             {
                 if (e.KeyCode == Keys.Enter) return true;
+                if (e.KeyCode == Keys.Tab && !StandardTab) return owner.PerformAction(e.Shift ? UltraGridAction.PrevCellByTab : UltraGridAction.NextCellByTab);
                 return base.ProcessDataGridViewKey(e);
             }
         }
