@@ -14,6 +14,15 @@ Public Class JobTests
         Assert.False(f.Visible, "the rates form stayed open")
     End Sub
 
+    ''' <summary>Opens the list from the hub and clicks New; the sheet's steps, set on ui beforehand, ran with no message.</summary>
+    Private Shared Sub RunFromNew(ByVal ui As Ui)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
+               End Sub)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+    End Sub
+
     ''' <summary>Fills a new sheet's header for the seeded resort and market, its first period March of the year.</summary>
     Private Shared Sub Header(ByVal f As Form, ByVal code As String, ByVal desc As String, ByVal year As Integer)
         Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Seed.Resort
@@ -67,11 +76,7 @@ Public Class JobTests
                                                                      Save(f)
                                                                  End Sub)
                                        End Sub)
-        ui.Run(Sub(hub)
-                   Ui.Launcher(0).Show(hub)
-                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
-               End Sub)
-        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        RunFromNew(ui)
         Dim id As Integer = CInt(Ui.Scalar("select max(ratesheetid) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-NEW"))
         Assert.Equal("New villa sheet|9201|9201|5.0000|False|0.0000|False|1", Seed.Rows("select ratesheetdesc,resortid,marketid,infantbedrate,tobit,sprate,verified,currencyid from ratesheetheader where companyid=1 and ratesheetid=@p0", id))
         Assert.Equal("1|2032-03-01|2032-03-31", Seed.Rows("select ratecodeperiodid,date_format(startdate,'%Y-%m-%d'),date_format(enddate,'%Y-%m-%d') from ratesheetdetail where companyid=1 and ratesheetid=@p0", id))
@@ -125,11 +130,7 @@ Public Class JobTests
                                                                      Save(f)
                                                                  End Sub)
                                        End Sub)
-        ui.Run(Sub(hub)
-                   Ui.Launcher(0).Show(hub)
-                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
-               End Sub)
-        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        RunFromNew(ui)
         Assert.Equal("110.0000;120.0000;130.0000;140.0000", Seed.Rows("select a.rate from ratesheetaccodetail a inner join ratesheetheader h on h.companyid=a.companyid and h.ratesheetid=a.ratesheetid where h.companyid=1 and h.ratesheetcode=@p0 order by a.rate", "RT-ARROWS"))
         Assert.Equal("15.0000", Seed.Rows("select d.tourleaderrate from ratesheetdetail d inner join ratesheetheader h on h.companyid=d.companyid and h.ratesheetid=d.ratesheetid where h.companyid=1 and h.ratesheetcode=@p0", "RT-ARROWS"))
     End Sub
@@ -179,11 +180,7 @@ Public Class JobTests
                                                                    Save(f3)
                                                                End Sub))
                               End Sub)
-        ui.Run(Sub(hub)
-                   Ui.Launcher(0).Show(hub)
-                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
-               End Sub)
-        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        RunFromNew(ui)
         Dim id As Integer = CInt(Ui.Scalar("select max(ratesheetid) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-TWO"))
         Assert.Equal("1|2036-03-01|2036-03-31;2|2036-04-01|2036-04-30", Seed.Rows("select ratecodeperiodid,date_format(startdate,'%Y-%m-%d'),date_format(enddate,'%Y-%m-%d') from ratesheetdetail where companyid=1 and ratesheetid=@p0 order by ratecodeperiodid", id))
         Assert.Equal("1|9201|201.0000;1|9297|297.0000;2|9201|1201.0000;2|9297|1297.0000", Seed.Rows("select ratesheetperiodid,roomcategoryid,rate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0 order by ratesheetperiodid,roomcategoryid", id))
