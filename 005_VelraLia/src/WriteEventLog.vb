@@ -97,10 +97,11 @@ Public Class WriteEventLog
     End Sub
 
     ''' <summary>
-    ''' Fills and shows the same form instance on every call, then runs its Activated handler
-    ''' directly after Show.
+    ''' Fills and shows the same form instance on every call until it is closed (closing disposes
+    ''' it; the next call makes a new one), then runs its Activated handler directly after Show.
     ''' </summary>
     Public Sub DisplayMessage(ByVal objErr As ErrObject, ByVal MsgBoxCaption As String)
+        If objException.IsDisposed Then objException = New frmException
         objException.lblTitle.Text = MsgBoxCaption
         objException.txtCaption.Text = "Unhandled exception during execution !"
         objException.lblSubCaption.Text = "Send this error report to FI-ES support."
