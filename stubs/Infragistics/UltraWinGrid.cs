@@ -552,7 +552,10 @@ namespace Infragistics.Win.UltraWinGrid
         internal string GetCellText(UltraGridCell cell)
         {
             if (IsEditing(cell) && dgv.EditingControl != null) return MaskedText(cell.Column, dgv.EditingControl.Text, true);
-            return FormatValue(cell, GetCellValue(cell.Row, cell.Column));
+            object v = GetCellValue(cell.Row, cell.Column);
+            // An empty value (not a null one, which gives the NullText) of a mask with decimals reads as its editor shows it.
+            if (v is string && ((string)v).Trim().Length == 0 && (cell.Column.MaskInput ?? "").Contains(".")) return MaskedText(cell.Column, (string)v, true);
+            return FormatValue(cell, v);
         }
 
         /// <summary>
@@ -1007,7 +1010,7 @@ namespace Infragistics.Win.UltraWinGrid
                 {
                     string text = Convert.ToString(v);
                     var it = cell.ValueListObject == null ? null : cell.ValueListObject.ValueListItems.Cast<ValueListItem>().FirstOrDefault(x => x.DisplayText == text);
-                    v = it != null ? it.DataValue : (string.IsNullOrEmpty(text) ? (object)DBNull.Value : text);
+                    v = it != null ? it.DataValue : (string.IsNullOrEmpty(text) ? null : text);
                 }
                 SetCellValue(cell, v, true);
             };
@@ -1151,14 +1154,21 @@ namespace Infragistics.Win.UltraWinGrid
                     var combo = ctl as ComboBox;
                     if (combo != null)
                     {
+                        bool movedInList = false;
                         combo.DropDownClosed += (s2, e2) =>
                         {
+                            if (movedInList) { movedInList = false; ListPicked(combo); }
                             var cur = dgv.CurrentCell;
                             var cell = cur == null ? null : CellAt(cur.RowIndex, cur.ColumnIndex);
                             if (cell != null && AfterCellListCloseUp != null) AfterCellListCloseUp(this, new CellEventArgs(cell));
                         };
-                        // Mono's combo editor tells the DataGridView nothing of a pick (mouse or keyboard).
-                        combo.SelectedIndexChanged += (s2, e2) => ListPicked(combo);
+                        // Mono's combo editor tells the DataGridView nothing of a pick (mouse or keyboard); a move in the
+                        // dropped-down list is the pick once the list closes.
+                        combo.SelectedIndexChanged += (s2, e2) =>
+                        {
+                            if (!combo.DroppedDown) ListPicked(combo);
+                            else if (!fillingEditor) movedInList = true;
+                        };
                     }
                 }
                 var editCur = dgv.CurrentCell;
@@ -1171,6 +1181,9 @@ namespace Infragistics.Win.UltraWinGrid
             };
             dgv.CellValidating += (s, e) =>
             {
+                // An edit left with its list down (Tab, a move, ExitEditMode) closes the list first: a move in it is the pick.
+                var list = dgv.EditingControl as ComboBox;
+                if (list != null && list.DroppedDown && dgv.IsCurrentCellInEditMode) list.DroppedDown = false;
                 if (!dgv.IsCurrentCellInEditMode || BeforeExitEditMode == null) return;
                 var be = new BeforeExitEditModeEventArgs(false, false);
                 BeforeExitEditMode(this, be);

@@ -44,6 +44,8 @@ Public Class JobTests
             Ui.Exec("delete from supplements where companyid=1 and supplementid=@p0", s(0))
             Ui.Exec("insert into supplements(companyid,supplementid,supplementcode,supplementdetails) values(1,@p0,@p1,@p2)", s)
         Next
+        ' the list has a blank item first, then the supplements by code
+        Dim downs As Integer = CInt(Ui.Scalar("select count(*) from supplements where companyid=1 and supplementcode<'RTSV'")) + 1
         ui.OnForm("frmRates", Sub(f)
                                   Header(f, "RT-NEW", "New villa sheet", 2032)
                                   Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
@@ -64,14 +66,22 @@ Public Class JobTests
                                                                      transfers.Rows(0).Cells(2).Value = 9201
                                                                      Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
                                                                      Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
-                                                                     ' two supplements: Enter on the rate of the last row opens the next row
+                                                                     ' two supplements: Enter on the rate of the last row opens the next row with its list
+                                                                     ' down, where the second is picked by keyboard, past the first
                                                                      Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(4).Selected = True
                                                                      Dim supplements As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugSuppleDetails")
-                                                                     Ui.Choose(supplements, supplements.Rows(0).Cells(2), "Rate Test Sea View")
+                                                                     Ui.Choose(supplements, supplements.Rows(0).Cells(2), "Rate Test Balcony")
                                                                      Ui.Type(supplements, supplements.Rows(0).Cells(3), "15")
-                                                                     Ui.Press(supplements, Keys.Enter)
-                                                                     Ui.WaitFor(Function() False, 1)
-                                                                     Ui.Choose(supplements, supplements.Rows(1).Cells(2), "Rate Test Balcony")
+                                                                     supplements.ActiveCell = supplements.Rows(0).Cells(3)
+                                                                     supplements.PerformAction(UltraGridAction.EnterEditMode)
+                                                                     Ui.KeyIn(f, Keys.Enter)
+                                                                     Assert.True(Ui.WaitFor(Function() supplements.Rows.Count = 2 AndAlso supplements.Rows(1).Cells(2).IsInEditMode, 5), "Enter on the rate opened no next row")
+                                                                     ' the form drops the list down by SendKeys("{F4}"), which reaches no window under the tests' X server
+                                                                     Ui.KeyIn(f, Keys.F4)
+                                                                     For i As Integer = 1 To downs
+                                                                         Ui.KeyIn(f, Keys.Down)
+                                                                     Next
+                                                                     Ui.KeyIn(f, Keys.Enter)
                                                                      Ui.Type(supplements, supplements.Rows(1).Cells(3), "20")
                                                                      Save(f)
                                                                  End Sub)
@@ -82,7 +92,7 @@ Public Class JobTests
         Assert.Equal("1|2032-03-01|2032-03-31", Seed.Rows("select ratecodeperiodid,date_format(startdate,'%Y-%m-%d'),date_format(enddate,'%Y-%m-%d') from ratesheetdetail where companyid=1 and ratesheetid=@p0", id))
         Assert.Equal("1|9201|9201|9201|120.0000|30.0000", Seed.Rows("select ratesheetperiodid,roomcategoryid,roomtypeid,mealplanid,rate,childrate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0", id))
         Assert.Equal("1|9201|25.0000|10.0000", Seed.Rows("select ratesheetperiodid,transferid,rate,childrate from ratesheettransferdetail where companyid=1 and ratesheetid=@p0", id))
-        Assert.Equal("1|9295|15.0000;1|9296|20.0000", Seed.Rows("select ratesheetperiodid,supplementid,rate from ratesheetsuppdetail where companyid=1 and ratesheetid=@p0 order by supplementid", id))
+        Assert.Equal("1|9295|20.0000;1|9296|15.0000", Seed.Rows("select ratesheetperiodid,supplementid,rate from ratesheetsuppdetail where companyid=1 and ratesheetid=@p0 order by supplementid", id))
     End Sub
 
     ''' <summary>A new sheet of four room categories whose rates are typed row by row, moving by the arrow keys; its one tour leader rate is typed after Down and Up.</summary>
