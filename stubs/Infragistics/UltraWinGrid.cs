@@ -1366,14 +1366,15 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 if ((keyData & Keys.KeyCode) == Keys.Enter && IsCurrentCellInEditMode) return owner.HandleEnter(keyData);
                 // Mono's DataGridView moves by Tab here, before any key event (the editor and the grid take Tab for no
-                // input key): Tab goes by the form's KeyPreview and the grid's KeyDown first.
+                // input key): Tab goes by the form's KeyPreview and the grid's KeyDown first, and ends there when the
+                // KeyDown handled it or took the focus out of the grid.
                 if ((keyData & Keys.KeyCode) == Keys.Tab)
                 {
                     var m = Message.Create(Handle, 0x100, (IntPtr)(int)Keys.Tab, IntPtr.Zero);
                     var e = new KeyEventArgs(keyData);
                     if (owner.PreviewKey(ref m)) return true;
                     owner.OnKeyDown(e);
-                    if (e.Handled) return true;
+                    if (e.Handled || !ContainsFocus) return true;
                 }
                 return base.ProcessDialogKey(keyData);
             }
@@ -1436,10 +1437,11 @@ namespace Infragistics.Win.UltraWinGrid
             }
             // Mono's Tab that meets a hidden column looks for a shown one after it in the row and, finding none (Shift+Tab
             // finds the cell it left), stays: Tab goes to the next (Shift+Tab the previous) shown cell as the grid's own Tab
-            // does, past the last one to the next control.
+            // does, past the last one to the next control. A key the grid's KeyDown handled does not move the cell
+            // (Mono's OnKeyDown hands it here after the event whatever the event said).
             protected override bool ProcessDataGridViewKey(KeyEventArgs e)
             {
-                if (e.KeyCode == Keys.Enter) return true;
+                if (e.KeyCode == Keys.Enter || e.Handled) return true;
                 if (e.KeyCode == Keys.Tab && !StandardTab) return owner.PerformAction(e.Shift ? UltraGridAction.PrevCellByTab : UltraGridAction.NextCellByTab);
                 return base.ProcessDataGridViewKey(e);
             }
