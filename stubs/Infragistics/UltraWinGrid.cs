@@ -1005,13 +1005,16 @@ namespace Infragistics.Win.UltraWinGrid
                 if (cell == null) return;
                 object v = e.Value;
                 var gc = dgv.Columns[e.ColumnIndex];
-                if (SameValue(GetCellValue(cell.Row, cell.Column), v, gc)) return;
+                object old = GetCellValue(cell.Row, cell.Column);
+                if (SameValue(old, v, gc)) return;
                 if (gc is DataGridViewComboBoxColumn)
                 {
                     string text = Convert.ToString(v);
                     var it = cell.ValueListObject == null ? null : cell.ValueListObject.ValueListItems.Cast<ValueListItem>().FirstOrDefault(x => x.DisplayText == text);
                     v = it != null ? it.DataValue : (string.IsNullOrEmpty(text) ? null : text);
                 }
+                // a number cleared from a decimal mask reads as an untouched cell, not as the empty value that shows the point
+                else if ("".Equals(v) && !"".Equals(old) && (cell.Column.MaskInput ?? "").Contains(".")) v = null;
                 SetCellValue(cell, v, true);
             };
             dgv.CellFormatting += (s, e) =>
