@@ -1425,7 +1425,13 @@ namespace Infragistics.Win.UltraWinGrid
             protected override void OnKeyDown(KeyEventArgs e)
             {
                 if (handedOn == previewed) e.Handled = true;
-                else if (handedOn is KeyEventArgs) e.Handled = ProcessDataGridViewKey(e); // as the DataGridView does after the event
+                else if (handedOn is KeyEventArgs)
+                {
+                    // as the DataGridView does after the event, unless the grid's KeyDown handled the key or it is a list
+                    // editor's Up or Down (which pick its items)
+                    bool listKey = EditingControl is ComboBox && (e.KeyCode == Keys.Up || e.KeyCode == Keys.Down);
+                    e.Handled = ((KeyEventArgs)handedOn).Handled || listKey || ProcessDataGridViewKey(e);
+                }
                 else base.OnKeyDown(e);
             }
             protected override void OnKeyPress(KeyPressEventArgs e)
