@@ -18,7 +18,7 @@ namespace graphtoprofit
       System.Data.SqlClient.SqlConnection sqlcon;
       System.Data.SqlClient.SqlConnection sqlconacc;
       /// <summary>
-      /// Both connections open here, so a missing or bad setting throws before any caller can use
+      /// Both connections are opened and closed here, so a missing or bad setting throws before any caller can use
       /// the object.
       /// </summary>
       public Classdatabase()
@@ -30,6 +30,7 @@ namespace graphtoprofit
           value = ((string)dd.GetValue("conres", value.GetType()));
           sqlcon = new System.Data.SqlClient.SqlConnection(value);
           sqlcon.Open();
+          sqlcon.Close();
           // The second setting reuses the same variable; conres is already consumed by the first
           // connection.
           value = ((string)dd.GetValue("conacc", value.GetType()));
@@ -37,6 +38,7 @@ namespace graphtoprofit
           // Every graph query below runs on this second connection and reaches the reservation
           // database by its three-part name.
           sqlconacc.Open();
+          sqlconacc.Close();
       }
       public int Companyid
       {

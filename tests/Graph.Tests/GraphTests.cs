@@ -54,6 +54,18 @@ namespace Graph.Tests
             }
         }
 
+        /// <summary>A graph shown again and again (more times than the connection pool holds) keeps drawing.</summary>
+        [Fact]
+        public void GraphShownManyTimesKeepsDrawing()
+        {
+            var messages = Ui.Run(() => new graphtoprofit.FrmGraph { companyid = 1, userid = 1, intrefaceid = 1819, mesagecaption = "Graph test", ProjectKey = "CALDANIX/VB/PROJ/002", prosdate = new DateTime(2030, 3, 31), graphtype = "TOPP" }, form =>
+            {
+                for (int i = 0; i <= 200; i++)
+                    Ui.Find<System.Windows.Forms.Button>(form, "cmdShow").PerformClick();
+            });
+            Assert.Empty(messages);
+        }
+
         static string Rows(DataTable t, bool withName)
         {
             return string.Join("|", t.Rows.Cast<DataRow>().Select(r =>
