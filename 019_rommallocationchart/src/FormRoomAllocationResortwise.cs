@@ -85,7 +85,7 @@ namespace rommallocationchart
                 // The joins rebuild this list whenever the dates or the resort change. Each
                 // category keeps its highest contracted room count, which later sets how many room
                 // rows the chart gets.
-                da = new SqlDataAdapter("select rc.roomcategoryid,rc.roomcategorycode,max(ra.noofrooms) as noofrooms from ResortContractDetail rd left outer join ResortContractHeader rh on rd.rescontractid=rh.rescontractid and rh.companyid=@companyid and rh.resortid=@resortid and rh.cancelled=0 left outer join ResortContractAllotmentDetail ra on ra.rescontractid=rh.rescontractid  left outer join RoomCategory rc on rc.roomcategoryid=ra.roomcategoryid and rc.companyid=@companyid where fromdate>=@fromdate and   (todate<=@todate or todate>=@todate) and rc.roomcategorycode is not null GROUP BY rc.roomcategorycode,rc.roomcategoryid", sqlcon);
+                da = new SqlDataAdapter("select rc.roomcategoryid,rc.roomcategorycode,max(ra.noofrooms) as noofrooms from ResortContractDetail rd left outer join ResortContractHeader rh on rd.rescontractid=rh.rescontractid and rh.companyid=@companyid and rh.resortid=@resortid and rh.cancelled=0 left outer join ResortContractAllotmentDetail ra on ra.rescontractid=rh.rescontractid  left outer join RoomCategory rc on rc.roomcategoryid=ra.roomcategoryid and rc.companyid=@companyid where fromdate<=@todate and todate>=@fromdate and rc.roomcategorycode is not null GROUP BY rc.roomcategorycode,rc.roomcategoryid", sqlcon);
                 da.SelectCommand.Parameters.AddWithValue("@companyid", companyid);
                 da.SelectCommand.Parameters.AddWithValue("@resortid", Convert.ToInt16(cboResort.SelectedValue));
                 da.SelectCommand.Parameters.AddWithValue("@fromdate", string.Format("{0:yyyyMMdd}", dtpFromDate.Value));
@@ -407,12 +407,13 @@ namespace rommallocationchart
 
                     int TO_Id = Convert.ToInt16(ds.Tables[0].Rows[rescount][3].ToString());
                     // Each booked room is placed separately. It takes the row the tracker names
-                    // for its arrival column and then fills one cell per night to the right.
+                    // for its arrival column and then fills one cell per night to the right, from
+                    // the first night on or after the From date.
                     for (int allotedcount = 1; allotedcount <= Convert.ToInt16(ds.Tables[0].Rows[rescount][2]); allotedcount++)
                     {
                         roomno = datepointer;
                         colpointer = Convert.ToInt16(this.ultraGridroomchart.Rows[ultraGridroomchart.Rows.Count - 1].Cells[datepointer].Value);
-                        for (int stayavcount = 1; stayavcount <= Convert.ToInt16(ds.Tables[0].Rows[rescount][4]); stayavcount++)
+                        for (int stayavcount = 1 + (Convert.ToDateTime(this.ultraGridroomchart.Rows[0].Cells[datepointer].Value) - Convert.ToDateTime(ds.Tables[0].Rows[rescount][5]).Date).Days; stayavcount <= Convert.ToInt16(ds.Tables[0].Rows[rescount][4]); stayavcount++)
                         {
                             // The checks stop painting past the last column, for arrivals after
                             // the last charted date, and in the hidden tracker row.
@@ -535,7 +536,7 @@ namespace rommallocationchart
             // red if either query matches.
             for (int y = 1; y <= ultraGridroomchart.Rows.Count - 3; y++)
             {
-                for (int x = 1; x <= ultraGridroomchart.ColumnCount - 3; x++)
+                for (int x = 1; x <= ultraGridroomchart.ColumnCount - 1 && ultraGridroomchart.Rows[0].Cells[x].Value != null; x++)
                 {
                     if (ultraGridroomchart.Rows[y].Cells[x].Value == null)
                     {

@@ -11,8 +11,7 @@ namespace RoomAllocation.Tests
     /// contracted room categories, and draws each booked room as a run of cells, one per night,
     /// holding the reservation number, pax count, name and country.
     /// The seed keeps the room category and tour operator ids below 2000 (the chart's arrays are indexed
-    /// by them) and starts the contract period on the chart's From date (its category list takes contract
-    /// periods starting on or after that date).
+    /// by them).
     /// </summary>
     public class ResortChartTests
     {
@@ -32,9 +31,10 @@ namespace RoomAllocation.Tests
                 Ui.Exec(res, "insert into reservationheader (reservationid, companyid, reservationno, resortid, toid, cancelledbit) values (@p0, @p1, @p2, @p3, @p4, @p5)", 1921, 1, "CH-1921", 1921, 1921, false);
                 Ui.Exec(res, "insert into reservationaccomodationdetails (reservationid, companyid, roomcategoryid, noofrooms, noofadults, noofchild, noofinfants, arrdate, depdate) values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)", 1921, 1, 1921, 1, 2, 0, 0, new DateTime(2030, 3, 2), new DateTime(2030, 3, 5));
                 Ui.Exec(res, "insert into reservationpaxdetails (reservationid, companyid, paxid, paxname, countryid) values (@p0, @p1, @p2, @p3, @p4)", 1921, 1, 1921, "Chart Guest", 1921);
+                Ui.Exec(res, "insert into stopsalesheader (stopsalesid, companyid, resortid, roomcategory, fromdate, todate) values (@p0, @p1, @p2, @p3, @p4, @p5)", 1921, 1, 1921, 0, new DateTime(2030, 3, 10), new DateTime(2030, 3, 10));
                 try
                 {
-                    string[] cells = null;
+                    string[] cells = null, later = new string[4];
                     var messages = Ui.Run(() => OpenChart(), form =>
                     {
                         Ui.Find<DateTimePicker>(form, "dtpToDate").Value = new DateTime(2030, 3, 10);
@@ -52,6 +52,14 @@ namespace RoomAllocation.Tests
                         for (int c = 0; c < chart.ColumnCount; c++)
                             cells[c] = Convert.ToString(chart.Rows[1].Cells[c].Value);
                         Assert.Equal(new DateTime(2030, 3, 2).ToShortDateString(), Convert.ToString(chart.Rows[0].Cells[2].Value));
+                        // from the 3rd: the contract and the stay began before the chart
+                        Ui.Find<DateTimePicker>(form, "dtpFromDate").Value = new DateTime(2030, 3, 3);
+                        resort.SelectedValue = 1921;
+                        category.SelectedValue = 1921;
+                        Assert.Equal("CHDLX", category.Text);
+                        Ui.Find<Button>(form, "cmdShowchart").PerformClick();
+                        for (int c = 0; c < later.Length; c++)
+                            later[c] = Convert.ToString(chart.Rows[1].Cells[c].Value);
                     });
                     Assert.Empty(messages);
                     Assert.Equal("", cells[1]);
@@ -63,6 +71,10 @@ namespace RoomAllocation.Tests
                         Assert.Contains("Chartland", cells[night]);
                     }
                     Assert.Equal("", cells[5]);
+                    Assert.Equal("Stop Sales", cells[10]);
+                    Assert.StartsWith("CH-1921", later[1]);
+                    Assert.StartsWith("CH-1921", later[2]);
+                    Assert.Equal("", later[3]);
                 }
                 finally
                 {
@@ -91,6 +103,7 @@ namespace RoomAllocation.Tests
 
         static void Cleanup(SqlConnection res)
         {
+            Ui.Exec(res, "delete from stopsalesheader where stopsalesid=1921");
             Ui.Exec(res, "delete from reservationpaxdetails where reservationid=1921");
             Ui.Exec(res, "delete from reservationaccomodationdetails where reservationid=1921");
             Ui.Exec(res, "delete from reservationheader where reservationid=1921");
