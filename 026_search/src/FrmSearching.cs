@@ -130,6 +130,7 @@ namespace search
             // Filters left by an earlier pane click would hide new rows, so they are cleared
             // before the grid is refilled.
             ultraGridSercch.DisplayLayout.Bands[0].ColumnFilters.ClearAllFilters();
+          stopsearch = false;
           Clsdatabase objdb=new Clsdatabase();
           int inttype=0;
           ultraGridSercch.Visible=true;
@@ -302,6 +303,8 @@ namespace search
             dstoret.Tables[0].Columns.Add("Transaction Name", typeof(string));
             dstoret.Tables[0].Columns.Add("Results Found in", typeof(string));
           
+            if (ds.Tables.Count == 0)
+                ds.Tables.Add();
             ultraProgressBarFimd.Minimum = 0;
             // Value runs from 0 to Rows.Count - 1, so Maximum is set to that last index. With zero
             // or one row it stays 0.

@@ -162,6 +162,22 @@ namespace Search.Tests
             }
         }
 
+        /// <summary>Find Now with only the tree's root checked searches no type and shows an empty result.</summary>
+        [Fact]
+        public void FindNowWithOnlyTheRootCheckedShowsNoRows()
+        {
+            int rows = -1;
+            var messages = Ui.Run(() => new search.FrmSearching { companyid = 1, userid = 1, mesagecaption = "Search test" }, form =>
+            {
+                Ui.Find<TreeView>(form, "treeViewTrans").Nodes[0].Checked = true;
+                Ui.Find<ComboBox>(form, "cboSearchText").Text = "Quillport";
+                Ui.Find<Button>(form, "cmdfindNow").PerformClick();
+                rows = Ui.Find<UltraGrid>(form, "ultraGridSercch").Rows.Count;
+            });
+            Assert.Empty(messages);
+            Assert.Equal(0, rows);
+        }
+
         static void FlightCleanup(SqlConnection res)
         {
             Ui.Exec(res, "delete from flightsheduledetails where companyid=1 and flightsheduleid in (9303, 9304)");
