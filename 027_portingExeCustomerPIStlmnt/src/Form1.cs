@@ -7,6 +7,7 @@ namespace portingExe_CustomerPIStlmnt {
     using System.ComponentModel;
     using System.Diagnostics;
     using System.Drawing;
+    using System.Globalization;
     using System.Runtime.CompilerServices;
     using System.Windows.Forms;
     using Microsoft.VisualBasic;
@@ -195,11 +196,11 @@ namespace portingExe_CustomerPIStlmnt {
                                     this.dblExrate = 1.0;
                                 }
                             }
-                            // The double is concatenated with the current culture's formatting, so
-                            // under a culture that uses a comma as the decimal separator, 1.25
-                            // becomes "1,25" and breaks the SQL. A null CurrencyID from the
-                            // invoice yields an empty string here and an invalid statement.
-                            this.sql = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("update CustomerPISettlementHeader set currencyid= ", table1.Rows[0]["CurrencyID"]), ","), "currExRate="), this.dblExrate), " where companyid= "), table.Rows[this.i]["CompanyID"]), " and csid= "), table.Rows[this.i]["CSID"]), ""));
+                            // The double is formatted with the invariant culture, so the decimal
+                            // separator is always a point whatever the machine's culture. A null
+                            // CurrencyID from the invoice yields an empty string here and an
+                            // invalid statement.
+                            this.sql = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("update CustomerPISettlementHeader set currencyid= ", table1.Rows[0]["CurrencyID"]), ","), "currExRate="), this.dblExrate.ToString(CultureInfo.InvariantCulture)), " where companyid= "), table.Rows[this.i]["CompanyID"]), " and csid= "), table.Rows[this.i]["CSID"]), ""));
                             // Updates go through Res and Restrans, so they commit or roll back
                             // together. The reads use objComnRes and objComnRes1, outside the
                             // transaction, and do not see these pending updates.
@@ -221,7 +222,7 @@ namespace portingExe_CustomerPIStlmnt {
                                     this.dblExrate = 1.0;
                                 }
                             }
-                            this.sql = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("update CustomerPISettlementHeader set currencyid= ", table1.Rows[0]["CurrencyID"]), ","), "currExRate="), this.dblExrate), " where companyid= "), table.Rows[this.i]["CompanyID"]), " and csid= "), table.Rows[this.i]["CSID"]), ""));
+                            this.sql = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("update CustomerPISettlementHeader set currencyid= ", table1.Rows[0]["CurrencyID"]), ","), "currExRate="), this.dblExrate.ToString(CultureInfo.InvariantCulture)), " where companyid= "), table.Rows[this.i]["CompanyID"]), " and csid= "), table.Rows[this.i]["CSID"]), ""));
                             this.objComnRes2.TransactionfnUpdateSelectedRecord(this.sql, this.Restrans, this.Res);
                         }
                         this.i++;

@@ -7,12 +7,15 @@ namespace Settlement.Tests
     /// <summary>
     /// The tool fills in the currency and rate of proforma settlements that have none, from the
     /// first settled invoice: a reservation invoice, else a service invoice; the rate is the
-    /// company's selling rate (InvoiceBR false) and 1 when the currency has no rate.
+    /// company's selling rate (InvoiceBR false) and 1 when the currency has no rate; also where the
+    /// machine's culture writes a decimal comma.
     /// </summary>
     public class SettlementTests
     {
-        [Fact]
-        public void ExecuteSetsCurrencyAndRateOfOpenSettlements()
+        [Theory]
+        [InlineData("en-GB")]
+        [InlineData("de-DE")]
+        public void ExecuteSetsCurrencyAndRateOfOpenSettlements(string culture)
         {
             bool addedMisc = false;
             using (var acc = Ui.Open("conacc"))
@@ -33,7 +36,11 @@ namespace Settlement.Tests
                 Ui.Exec(acc, "insert into accountsinvoiceheader (invoiceid, companyid, currencyid, proforma) values (@p0, @p1, @p2, @p3)", 9102, 1, 9108, 1);
                 try
                 {
-                    var messages = Ui.Run(() => new portingExe_CustomerPIStlmnt.Form1(), form =>
+                    var messages = Ui.Run(() =>
+                    {
+                        System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo(culture);
+                        return new portingExe_CustomerPIStlmnt.Form1();
+                    }, form =>
                     {
                         Ui.Find<TextBox>(form, "txtServer").Text = Ui.Server("conacc");
                         Ui.Find<Button>(form, "Button1").PerformClick();
