@@ -6,7 +6,7 @@ namespace ReportGraphSelection
 {
     /// <summary>
     /// Holds the graph parameters and checks user rights against UserRightsDetails. Both
-    /// connections are opened in the constructor and are never closed or disposed in this class.
+    /// connections are opened and closed again in the constructor; securitycheck opens sqlcon only while it runs.
     /// </summary>
     public class ClassDatabase
     {
@@ -29,9 +29,11 @@ namespace ReportGraphSelection
             connect = st.GetValue("conres", connect.GetType()).ToString();
             sqlcon = new SqlConnection(connect);
             sqlcon.Open();
+            sqlcon.Close();
             connect=st.GetValue("conacc", connect.GetType()).ToString();
             sqlconacc = new SqlConnection(connect);
             sqlconacc.Open();
+            sqlconacc.Close();
 
         }
 
@@ -106,7 +108,15 @@ namespace ReportGraphSelection
             sscommand.Parameters.AddWithValue("@userid", userid);
             sscommand.Parameters.AddWithValue("@interfaceid", intrefaceid);
             sscommand.Parameters.AddWithValue("@companyid", companyid);
-            gstrfunctionrights = Convert.ToString(sscommand.ExecuteScalar());
+            sqlcon.Open();
+            try
+            {
+                gstrfunctionrights = Convert.ToString(sscommand.ExecuteScalar());
+            }
+            finally
+            {
+                sqlcon.Close();
+            }
             if (gstrfunctionrights.Contains("P"))
             {
                 return true;

@@ -113,9 +113,8 @@ namespace ReportGraphSelection
         /// </summary>
         private void showgraph()
         {
-            // Both objects are created before the switch, and ClassDatabase opens its SQL
-            // connections in its constructor. This happens on every call, even when the rights
-            // check fails.
+            // Both objects are created before the switch, and both try their SQL connections in
+            // their constructors. This happens on every call, even when the rights check fails.
             Classdatabase ss = new Classdatabase();
             ClassDatabase cc = new ClassDatabase();
             string gstrvalues = "";
