@@ -27,6 +27,7 @@ namespace search
             connect = st.GetValue("conres", connect.GetType()).ToString();
             sqlcon = new SqlConnection(connect);
             sqlcon.Open();
+            sqlcon.Close();
         }
 
         public int Companyid
@@ -148,7 +149,16 @@ namespace search
             cmd.Parameters.AddWithValue("@companyid", companyid);
             cmd.Parameters.AddWithValue("@userid", userid);
             cmd.Parameters.AddWithValue("@interfaceid", interfaceid);
-            string rights = Convert.ToString(cmd.ExecuteScalar());
+            sqlcon.Open();
+            string rights;
+            try
+            {
+                rights = Convert.ToString(cmd.ExecuteScalar());
+            }
+            finally
+            {
+                sqlcon.Close();
+            }
             return rights.Contains("E");
         }
     }
