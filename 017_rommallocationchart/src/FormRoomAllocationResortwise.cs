@@ -331,7 +331,8 @@ namespace rommallocationchart
                     int ss = Convert.ToInt16(dsreservationdetails.Tables[0].Rows[i][3].ToString());
 
                     // Each booked room of the reservation is drawn as its own horizontal bar,
-                    // starting at the arrival column and running for the number of nights.
+                    // starting at the arrival column and running to its last night; the nights of a
+                    // stay before the From date are not drawn.
                     for (m = 1; m <= Convert.ToInt16(dsreservationdetails.Tables[0].Rows[i][2]); m++)
                     {
                         row = colmn;
@@ -343,7 +344,7 @@ namespace rommallocationchart
 
 
 
-                        for (int j = 1; j <= Convert.ToInt16(dsreservationdetails.Tables[0].Rows[i][4]); j++)
+                        for (int j = 1 + Math.Max(0, (dtpFromDate.Value.Date - Convert.ToDateTime(dsreservationdetails.Tables[0].Rows[i][5]).Date).Days); j <= Convert.ToInt16(dsreservationdetails.Tables[0].Rows[i][4]); j++)
                         {
                             // A night is drawn only while the column is inside the grid, the
                             // arrival is not after the last date column, and the row is above the
@@ -474,11 +475,11 @@ namespace rommallocationchart
         private void checkStopSales()
         {
 
-            // This walks the room rows and skips both the header and the hidden pointer row. It
-            // also skips the last day column, because g1 stops before ColumnCount - 1.
+            // This walks the room rows between the header and the hidden pointer row, and every
+            // day column through the last one.
             for (int g = 1; g < ultraGridroomchart.Rows.Count - 1; g++)
             {
-                for (int g1 = 1; g1 < ultraGridroomchart.ColumnCount - 1; g1++)
+                for (int g1 = 1; g1 <= ultraGridroomchart.ColumnCount - 1; g1++)
                 {
 
 
