@@ -346,6 +346,7 @@ Partial Public Class frmmain
         End If
 
         If chk = True Then
+            stopsearch = False
             Dim TmpMatch As Integer
             ' Match mode passed to searchdb: 1 = starts with, 2 = matches, 4 = contains. It stays
             ' 0 when none of the three options is selected.
