@@ -19,7 +19,7 @@ Public Module Hub
         Return "127.0.0.1," & port
     End Function
 
-    ''' <summary>A launcher filled as frmmain.8.vb mnuRes_Click fills it.</summary>
+    ''' <summary>A launcher filled as frmmain.ContextMenuAndReservation.vb mnuRes_Click fills it.</summary>
     Public Function Launcher() As IxdeVia.Class1
         Dim c As New IxdeVia.Class1
         c.Dsnlogin = "sa"
