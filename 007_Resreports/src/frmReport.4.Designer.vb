@@ -1,4 +1,0 @@
-Partial Class frmReport
-    Inherits System.Windows.Forms.Form
-
-End Class
