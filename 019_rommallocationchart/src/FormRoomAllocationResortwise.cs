@@ -95,7 +95,7 @@ namespace rommallocationchart
                 da.Fill(ds);
 
                 this.cboroomcategory.Text = "";
-                this.cboroomcategory.DataSource = (object)(ds.Tables[0]);
+                this.cboroomcategory.DataSource = ds.Tables[0];
                 this.cboroomcategory.DisplayMember = ds.Tables[0].Columns[1].ToString();
                 this.cboroomcategory.ValueMember = ds.Tables[0].Columns[0].ToString();
 
@@ -149,7 +149,7 @@ namespace rommallocationchart
                 da.Fill(ds);
 
                 this.cboroomcategory.Text = "";
-                this.cboResort.DataSource = (object)(ds.Tables[0]);
+                this.cboResort.DataSource = ds.Tables[0];
                 this.cboResort.DisplayMember = ds.Tables[0].Columns[1].ToString();
                 this.cboResort.ValueMember = ds.Tables[0].Columns[0].ToString();
                 ds.Dispose();
