@@ -384,8 +384,7 @@ namespace rommallocationchart
             Int32 datepointer = 0;
             Int32 colpointer = 0;
 
-            DataSet ds = new DataSet();
-            ds = getreservationdetails(Convert.ToInt16(cboResort.SelectedValue), Convert.ToInt16(cboroomcategory.SelectedValue));
+            DataSet ds = getreservationdetails(Convert.ToInt16(cboResort.SelectedValue), Convert.ToInt16(cboroomcategory.SelectedValue));
 
             if (ds.Tables[0].Rows.Count > 0)
             {
