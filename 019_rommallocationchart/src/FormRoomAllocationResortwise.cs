@@ -380,9 +380,9 @@ namespace rommallocationchart
                 chartdate = chartdate.AddDays(1);
             }
 
-            Int32 roomno = 0;
+            Int32 daycol = 0;
             Int32 datepointer = 0;
-            Int32 colpointer = 0;
+            Int32 roomrow = 0;
 
             DataSet ds = getreservationdetails(Convert.ToInt16(cboResort.SelectedValue), Convert.ToInt16(cboroomcategory.SelectedValue));
 
@@ -410,26 +410,26 @@ namespace rommallocationchart
                     // the first night on or after the From date.
                     for (int allotedcount = 1; allotedcount <= Convert.ToInt16(ds.Tables[0].Rows[rescount][2]); allotedcount++)
                     {
-                        roomno = datepointer;
-                        colpointer = Convert.ToInt16(this.ultraGridroomchart.Rows[ultraGridroomchart.Rows.Count - 1].Cells[datepointer].Value);
+                        daycol = datepointer;
+                        roomrow = Convert.ToInt16(this.ultraGridroomchart.Rows[ultraGridroomchart.Rows.Count - 1].Cells[datepointer].Value);
                         for (int stayavcount = 1 + (Convert.ToDateTime(this.ultraGridroomchart.Rows[0].Cells[datepointer].Value) - Convert.ToDateTime(ds.Tables[0].Rows[rescount][5]).Date).Days; stayavcount <= Convert.ToInt16(ds.Tables[0].Rows[rescount][4]); stayavcount++)
                         {
                             // The checks stop painting past the last column, for arrivals after
                             // the last charted date, and in the hidden tracker row.
-                            if (roomno <= (ultraGridroomchart.ColumnCount - 1) && Convert.ToDateTime(ds.Tables[0].Rows[rescount][5]) <= Convert.ToDateTime(this.ultraGridroomchart.Rows[0].Cells[datediff].Value) && colpointer < (ultraGridroomchart.RowCount - 2))
+                            if (daycol <= (ultraGridroomchart.ColumnCount - 1) && Convert.ToDateTime(ds.Tables[0].Rows[rescount][5]) <= Convert.ToDateTime(this.ultraGridroomchart.Rows[0].Cells[datediff].Value) && roomrow < (ultraGridroomchart.RowCount - 2))
                             {
-                                ultraGridroomchart.Rows[colpointer].Cells[roomno].Style.BackColor = System.Drawing.Color.FromArgb(legend[TO_Id, 0], legend[TO_Id, 1], legend[TO_Id, 2]);
-                                ultraGridroomchart.Rows[colpointer].Cells[roomno].Value = ds.Tables[0].Rows[rescount][6].ToString() + "\nNo of Pax:" + ds.Tables[0].Rows[rescount][7].ToString() + "\n" + ds.Tables[0].Rows[rescount][8].ToString().Trim() + "\n" + ds.Tables[0].Rows[rescount][9].ToString();
+                                ultraGridroomchart.Rows[roomrow].Cells[daycol].Style.BackColor = System.Drawing.Color.FromArgb(legend[TO_Id, 0], legend[TO_Id, 1], legend[TO_Id, 2]);
+                                ultraGridroomchart.Rows[roomrow].Cells[daycol].Value = ds.Tables[0].Rows[rescount][6].ToString() + "\nNo of Pax:" + ds.Tables[0].Rows[rescount][7].ToString() + "\n" + ds.Tables[0].Rows[rescount][8].ToString().Trim() + "\n" + ds.Tables[0].Rows[rescount][9].ToString();
                                 // After a cell is taken, that column's pointer moves to its next
                                 // free row, so the next room booked that day stacks below.
-                                ultraGridroomchart.Rows[ultraGridroomchart.Rows.Count - 1].Cells[roomno].Value = findfreerow(roomno);
+                                ultraGridroomchart.Rows[ultraGridroomchart.Rows.Count - 1].Cells[daycol].Value = findfreerow(daycol);
 
-                                roomno = roomno + 1;
+                                daycol = daycol + 1;
                             }
                         }
 
                     }
-                    roomno = 0;
+                    daycol = 0;
 
 
                 } 
