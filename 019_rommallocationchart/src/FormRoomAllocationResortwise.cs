@@ -194,19 +194,19 @@ namespace rommallocationchart
                 ultrgridlegent.DisplayLayout.Bands[0].Columns[1].Hidden = true;
                 Random r;
                 r = new Random();
-                int alpha, beta, gama;
+                int red, green, blue;
                 for (int row = 0; row <= ultrgridlegent.Rows.Count - 1; row++)
                 {
                     // Random.Next leaves out its upper bound, so each part falls in 100..249. This
                     // keeps the colours light enough for black cell text and always distinct from
                     // GhostWhite's meaning only by chance.
-                    alpha = r.Next(100, 250);
-                    beta = r.Next(100, 250);
-                    gama = r.Next(100, 250);
-                    ultrgridlegent.Rows[row].Cells[2].Appearance.BackColor = System.Drawing.Color.FromArgb(alpha, beta, gama);
-                    legend[Convert.ToInt16(ultrgridlegent.Rows[row].Cells[0].Value), 0] = alpha;
-                    legend[Convert.ToInt16(ultrgridlegent.Rows[row].Cells[0].Value), 1] = beta;
-                    legend[Convert.ToInt16(ultrgridlegent.Rows[row].Cells[0].Value), 2] = gama;
+                    red = r.Next(100, 250);
+                    green = r.Next(100, 250);
+                    blue = r.Next(100, 250);
+                    ultrgridlegent.Rows[row].Cells[2].Appearance.BackColor = System.Drawing.Color.FromArgb(red, green, blue);
+                    legend[Convert.ToInt16(ultrgridlegent.Rows[row].Cells[0].Value), 0] = red;
+                    legend[Convert.ToInt16(ultrgridlegent.Rows[row].Cells[0].Value), 1] = green;
+                    legend[Convert.ToInt16(ultrgridlegent.Rows[row].Cells[0].Value), 2] = blue;
                 }
                 // The extra row explains the GhostWhite cells that loadgraph leaves for contracted
                 // rooms that are still free.
