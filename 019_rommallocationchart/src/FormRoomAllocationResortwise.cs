@@ -20,7 +20,7 @@ namespace rommallocationchart
         int companyid;
         bool ff;
         bool resortloading = false;
-        int[] a;
+        int[] roomsbycategory;
         int[,] legend;
         int legentcount;
         public FormRoomAllocationResortwise()
@@ -102,13 +102,13 @@ namespace rommallocationchart
                 // This array is indexed directly by room category id and holds that category's
                 // contracted room count, so ids must stay below 2000. Ids not returned here read
                 // as 0.
-                a = new int[2000];
+                roomsbycategory = new int[2000];
 
                 if (ds.Tables[0].Rows.Count > 0)
                 {
                     for (int i = 0; i <= ds.Tables[0].Rows.Count - 1; i++)
                     {
-                        a[Convert.ToInt16(ds.Tables[0].Rows[i][0])] = Convert.ToInt16(ds.Tables[0].Rows[i][2]);
+                        roomsbycategory[Convert.ToInt16(ds.Tables[0].Rows[i][0])] = Convert.ToInt16(ds.Tables[0].Rows[i][2]);
                     }
 
                 }
@@ -337,10 +337,10 @@ namespace rommallocationchart
             ultraGridroomchart.Columns[0].DefaultCellStyle.Font = new System.Drawing.Font("", 7, FontStyle.Bold);
             ultraGridroomchart.Rows[0].DefaultCellStyle.Font = new Font("", 7, FontStyle.Bold);
             int j;
-            // The loop runs a+1 times, so RowCount ends as a+2. That is the header, a room rows
-            // and the hidden tracker row. For a=10, rows 1..10 are rooms and row 11 is the
-            // tracker.
-            for (j = 0; j <= a[Convert.ToInt16(cboroomcategory.SelectedValue)]; j++)
+            // With n the category's roomsbycategory entry, the loop runs n+1 times, so RowCount
+            // ends as n+2. That is the header, n room rows and the hidden tracker row. For n=10,
+            // rows 1..10 are rooms and row 11 is the tracker.
+            for (j = 0; j <= roomsbycategory[Convert.ToInt16(cboroomcategory.SelectedValue)]; j++)
             {
                 ultraGridroomchart.Rows.Add();
                 ultraGridroomchart.Rows[j + 1].Cells[0].Value = (j + 1).ToString();
