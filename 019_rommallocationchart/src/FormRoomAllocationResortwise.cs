@@ -705,13 +705,13 @@ namespace rommallocationchart
         {
             // Starting a new category restarts the legend caption rotation from its first row.
             legentcount = 0;
-            int colcount;
-            colcount = cboroomcategory.SelectedIndex;
+            int categoryindex;
+            categoryindex = cboroomcategory.SelectedIndex;
 
-            colcount++;
+            categoryindex++;
             // After the last category the cycle wraps to the first. Setting SelectedIndex also
             // raises the handler that enables the full-screen button.
-            if (colcount > cboroomcategory.Items.Count - 1)
+            if (categoryindex > cboroomcategory.Items.Count - 1)
             {
 
 
@@ -719,7 +719,7 @@ namespace rommallocationchart
             }
             else
             {
-                cboroomcategory.SelectedIndex = colcount;
+                cboroomcategory.SelectedIndex = categoryindex;
             }
             loadgraph(0);
             checkStopSales();
