@@ -311,8 +311,7 @@ namespace rommallocationchart
             int row = 0;
             int colmn = 0;
             int rowcount = 0;
-            DataSet dsreservationdetails = new DataSet();
-            dsreservationdetails = getreservationdetails(Convert.ToInt16(cboResort.SelectedValue), Convert.ToInt16(cboroomcategory.SelectedValue), Convert.ToInt16(CboTo.SelectedValue));
+            DataSet dsreservationdetails = getreservationdetails(Convert.ToInt16(cboResort.SelectedValue), Convert.ToInt16(cboroomcategory.SelectedValue), Convert.ToInt16(CboTo.SelectedValue));
             if (dsreservationdetails.Tables[0].Rows.Count > 0)
             {
                 for (i = 0; i <= dsreservationdetails.Tables[0].Rows.Count - 1; i++)
