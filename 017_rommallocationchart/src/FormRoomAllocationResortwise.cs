@@ -36,10 +36,9 @@ namespace rommallocationchart
         {
           string[] args = System.Environment.GetCommandLineArgs();
           AppSettingsReader obj= new AppSettingsReader();
-          string[] ss=new string[5];
           // The first command-line argument must exist and look like "companyid:..."; only the
           // part before the first colon is used. Without it, an index error ends startup.
-          ss = args[1].Split(':');
+          string[] ss = args[1].Split(':');
           companyid = Convert.ToInt16(ss[0].ToString());
           string a;
           
