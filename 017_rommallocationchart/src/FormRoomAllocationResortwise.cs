@@ -40,15 +40,15 @@ namespace rommallocationchart
           // part before the first colon is used. Without it, an index error ends startup.
           string[] ss = args[1].Split(':');
           companyid = Convert.ToInt16(ss[0].ToString());
-          string a;
+          string strcon;
           
-          a = "";
-          a = obj.GetValue("conres", a.GetType()).ToString();
-          sqlcon = new SqlConnection(a);
+          strcon = "";
+          strcon = obj.GetValue("conres", strcon.GetType()).ToString();
+          sqlcon = new SqlConnection(strcon);
           sqlcon.Open();
-           a = "";
-          a = obj.GetValue("conacc", a.GetType()).ToString();
-          sqlconacc = new SqlConnection(a);
+           strcon = "";
+          strcon = obj.GetValue("conacc", strcon.GetType()).ToString();
+          sqlconacc = new SqlConnection(strcon);
           sqlconacc.Open();
 
                               SqlCommand comver = new SqlCommand("Select Version from build where BuildId = (select MAX(BuildId) from Build)", sqlcon);
