@@ -22,7 +22,7 @@ namespace rommallocationchart
         bool ff;
         bool fff;
         bool resortloading;
-        int[] a;
+        int[] roomsbycategory;
         string gstrMessageboxCaption = "Albatross 2008";
 
         public FormRoomAllocationResortwise()
@@ -125,14 +125,14 @@ namespace rommallocationchart
                 // Each slot is indexed by room category id and holds the highest contracted room
                 // count for that category, which loadgraph uses to size the rows. An id of 2000 or
                 // above, or a negative id, throws. A new array replaces the old one on every load.
-                a=new int[2000];
+                roomsbycategory=new int[2000];
                 if(ds.Tables[0].Rows.Count>0)
                 {
                     for(i=0;i<=ds.Tables[0].Rows.Count-1;i++)
                     {
                         // A null noofrooms converts to 0, but the SQL already filters out rows
                         // that have no category code.
-                        a[Convert.ToInt16(ds.Tables[0].Rows[i][0])]=Convert.ToInt16(ds.Tables[0].Rows[i][2]);
+                        roomsbycategory[Convert.ToInt16(ds.Tables[0].Rows[i][0])]=Convert.ToInt16(ds.Tables[0].Rows[i][2]);
                     }
                 }
                 da.Dispose();
@@ -254,7 +254,7 @@ namespace rommallocationchart
             // Adds one row per room plus one extra, because the loop runs to the allotment
             // inclusive. With an allotment of 3 it adds rows 1 to 4, and the last row becomes the
             // hidden bookkeeping row.
-            for (m = 0; m <= a[Convert.ToInt16(cboroomcategory.SelectedValue)]; m++)
+            for (m = 0; m <= roomsbycategory[Convert.ToInt16(cboroomcategory.SelectedValue)]; m++)
             {
 
                 ultraGridroomchart.Rows.Add();
