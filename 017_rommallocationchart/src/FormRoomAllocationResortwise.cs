@@ -269,13 +269,13 @@ namespace rommallocationchart
             // This is the inclusive day count. From the 1st to the 3rd gives a difference of 2
             // days, so 3 columns. The loop below runs to this value inclusive, so one extra column
             // is added before the break, and that column is removed at the end.
-            int chartennyears = Convert.ToInt16(diff.Days.ToString()) + 1;
+            int daycount = Convert.ToInt16(diff.Days.ToString()) + 1;
 
             // The last row is hidden and stores, for each day column, the grid row where the next
             // booking will be drawn. It starts at 1 for each column, set in the loop below.
             ultraGridroomchart.Rows[ultraGridroomchart.Rows.Count - 1].Visible = false;
            
-            for (m = 0; m <= chartennyears; m++)
+            for (m = 0; m <= daycount; m++)
             {
                 ultraGridroomchart.Columns.Add("", "");
                 ultraGridroomchart.Rows[0].Cells[m + 1].Value = initialdate.ToShortDateString();
@@ -318,7 +318,7 @@ namespace rommallocationchart
                     // This finds the first day column on or after the arrival date. If no column
                     // qualifies, colmn keeps its value from the previous reservation, or 0 for the
                     // first one.
-                    for (int j = 1; j <= chartennyears; j++)
+                    for (int j = 1; j <= daycount; j++)
                     {
                         if (Convert.ToDateTime(ultraGridroomchart.Rows[0].Cells[j].Value) >= Convert.ToDateTime(dsreservationdetails.Tables[0].Rows[i][5]))
                         {
@@ -347,7 +347,7 @@ namespace rommallocationchart
                             // A night is drawn only while the column is inside the grid, the
                             // arrival is not after the last date column, and the row is above the
                             // hidden pointer row.
-                            if (row <= ultraGridroomchart.ColumnCount - 1 && Convert.ToDateTime(dsreservationdetails.Tables[0].Rows[i][5]) <= Convert.ToDateTime(ultraGridroomchart.Rows[0].Cells[chartennyears].Value) && rowcount < ultraGridroomchart.RowCount - 2)
+                            if (row <= ultraGridroomchart.ColumnCount - 1 && Convert.ToDateTime(dsreservationdetails.Tables[0].Rows[i][5]) <= Convert.ToDateTime(ultraGridroomchart.Rows[0].Cells[daycount].Value) && rowcount < ultraGridroomchart.RowCount - 2)
                             {
                                 ultraGridroomchart.Rows[rowcount].Cells[row].Style.BackColor = System.Drawing.Color.Aquamarine;
                                 ultraGridroomchart.Rows[rowcount].Cells[row].Value = dsreservationdetails.Tables[0].Rows[i][6].ToString() + "\n" + "No of Pax:" + dsreservationdetails.Tables[0].Rows[i][7].ToString() + "\n" + dsreservationdetails.Tables[0].Rows[i][8].ToString().Trim() + "\n" + dsreservationdetails.Tables[0].Rows[i][9].ToString();
