@@ -307,9 +307,9 @@ namespace rommallocationchart
 
             }
 
-            int row = 0;
+            int daycol = 0;
             int colmn = 0;
-            int rowcount = 0;
+            int roomrow = 0;
             DataSet dsreservationdetails = getreservationdetails(Convert.ToInt16(cboResort.SelectedValue), Convert.ToInt16(cboroomcategory.SelectedValue), Convert.ToInt16(CboTo.SelectedValue));
             if (dsreservationdetails.Tables[0].Rows.Count > 0)
             {
@@ -333,11 +333,11 @@ namespace rommallocationchart
                     // stay before the From date are not drawn.
                     for (m = 1; m <= Convert.ToInt16(dsreservationdetails.Tables[0].Rows[i][2]); m++)
                     {
-                        row = colmn;
+                        daycol = colmn;
                         // The bar row is taken from the arrival column's free-row pointer. The bar
                         // stays on that row for every night, even if later columns have filled
                         // that row.
-                        rowcount = Convert.ToInt16(ultraGridroomchart.Rows[ultraGridroomchart.Rows.Count - 1].Cells[colmn].Value);
+                        roomrow = Convert.ToInt16(ultraGridroomchart.Rows[ultraGridroomchart.Rows.Count - 1].Cells[colmn].Value);
 
 
 
@@ -347,21 +347,21 @@ namespace rommallocationchart
                             // A night is drawn only while the column is inside the grid, the
                             // arrival is not after the last date column, and the row is above the
                             // hidden pointer row.
-                            if (row <= ultraGridroomchart.ColumnCount - 1 && Convert.ToDateTime(dsreservationdetails.Tables[0].Rows[i][5]) <= Convert.ToDateTime(ultraGridroomchart.Rows[0].Cells[daycount].Value) && rowcount < ultraGridroomchart.RowCount - 2)
+                            if (daycol <= ultraGridroomchart.ColumnCount - 1 && Convert.ToDateTime(dsreservationdetails.Tables[0].Rows[i][5]) <= Convert.ToDateTime(ultraGridroomchart.Rows[0].Cells[daycount].Value) && roomrow < ultraGridroomchart.RowCount - 2)
                             {
-                                ultraGridroomchart.Rows[rowcount].Cells[row].Style.BackColor = System.Drawing.Color.Aquamarine;
-                                ultraGridroomchart.Rows[rowcount].Cells[row].Value = dsreservationdetails.Tables[0].Rows[i][6].ToString() + "\n" + "No of Pax:" + dsreservationdetails.Tables[0].Rows[i][7].ToString() + "\n" + dsreservationdetails.Tables[0].Rows[i][8].ToString().Trim() + "\n" + dsreservationdetails.Tables[0].Rows[i][9].ToString();
+                                ultraGridroomchart.Rows[roomrow].Cells[daycol].Style.BackColor = System.Drawing.Color.Aquamarine;
+                                ultraGridroomchart.Rows[roomrow].Cells[daycol].Value = dsreservationdetails.Tables[0].Rows[i][6].ToString() + "\n" + "No of Pax:" + dsreservationdetails.Tables[0].Rows[i][7].ToString() + "\n" + dsreservationdetails.Tables[0].Rows[i][8].ToString().Trim() + "\n" + dsreservationdetails.Tables[0].Rows[i][9].ToString();
                                 // After each cell is filled, the column's pointer moves to the
                                 // first row that is still GhostWhite or unstyled. If no such row
                                 // exists, it points at the hidden row, which the check above then
                                 // refuses.
-                                ultraGridroomchart.Rows[ultraGridroomchart.Rows.Count - 1].Cells[row].Value = findfreerow(row);
-                            row = row + 1;
+                                ultraGridroomchart.Rows[ultraGridroomchart.Rows.Count - 1].Cells[daycol].Value = findfreerow(daycol);
+                            daycol = daycol + 1;
                         }
 
                         }
                     }
-                    row = 0;
+                    daycol = 0;
 
                 }
 
