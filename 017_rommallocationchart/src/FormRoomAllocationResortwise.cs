@@ -326,7 +326,7 @@ namespace rommallocationchart
                             break;
                         }
                     }
-                    int ss = Convert.ToInt16(dsreservationdetails.Tables[0].Rows[i][3].ToString());
+                    int toid = Convert.ToInt16(dsreservationdetails.Tables[0].Rows[i][3].ToString());
 
                     // Each booked room of the reservation is drawn as its own horizontal bar,
                     // starting at the arrival column and running to its last night; the nights of a
