@@ -172,12 +172,12 @@ namespace rommallocationchart
         private DataSet getreservationdetails(int resortid, int roomcatid, int toid)
         {
             System.Data.DataSet dsroomdetails;
-            SqlDataAdapter airportda;
+            SqlDataAdapter reservationda;
             try
             {
-                airportda = new SqlDataAdapter("select rh.reservationid,rd.roomcategoryid,rd.noofrooms ,rh.toid,datediff(day,arrdate,depdate) as noofdays,arrdate,reservationno,noofadults+noofchild+noofinfants as noofpax,paxname,c.countryname  from ReservationAccomodationDetails  rd,ReservationHeader rh,ReservationPaxDetails pxd, Country c  where (arrdate between '" + string.Format("{0:yyyyMMdd}", dtpFromDate.Value) + "' and '" + string.Format("{0:yyyyMMdd}", dtpToDate.Value) + "'or depdate>='" + string.Format("{0:yyyyMMdd}", dtpFromDate.Value) + "') and roomcategoryid=" + roomcatid + " and rh.companyid=" + companyid + " and rh.resortid=" + resortid + " and toid=" + toid + " and rh.reservationid=rd.reservationid and pxd.reservationid=rh.reservationid and pxd.countryid=c.countryid and c.companyid=" + companyid + " and rh.CancelledBit=0 order by  arrdate", sqlcon);
+                reservationda = new SqlDataAdapter("select rh.reservationid,rd.roomcategoryid,rd.noofrooms ,rh.toid,datediff(day,arrdate,depdate) as noofdays,arrdate,reservationno,noofadults+noofchild+noofinfants as noofpax,paxname,c.countryname  from ReservationAccomodationDetails  rd,ReservationHeader rh,ReservationPaxDetails pxd, Country c  where (arrdate between '" + string.Format("{0:yyyyMMdd}", dtpFromDate.Value) + "' and '" + string.Format("{0:yyyyMMdd}", dtpToDate.Value) + "'or depdate>='" + string.Format("{0:yyyyMMdd}", dtpFromDate.Value) + "') and roomcategoryid=" + roomcatid + " and rh.companyid=" + companyid + " and rh.resortid=" + resortid + " and toid=" + toid + " and rh.reservationid=rd.reservationid and pxd.reservationid=rh.reservationid and pxd.countryid=c.countryid and c.companyid=" + companyid + " and rh.CancelledBit=0 order by  arrdate", sqlcon);
                 dsroomdetails = new DataSet();
-                airportda.Fill(dsroomdetails);
+                reservationda.Fill(dsroomdetails);
                 return dsroomdetails;
 
             }
