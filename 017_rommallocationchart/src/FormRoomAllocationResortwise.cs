@@ -475,21 +475,21 @@ namespace rommallocationchart
 
             // This walks the room rows between the header and the hidden pointer row, and every
             // day column through the last one.
-            for (int g = 1; g < ultraGridroomchart.Rows.Count - 1; g++)
+            for (int roomrow = 1; roomrow < ultraGridroomchart.Rows.Count - 1; roomrow++)
             {
-                for (int g1 = 1; g1 <= ultraGridroomchart.ColumnCount - 1; g1++)
+                for (int daycol = 1; daycol <= ultraGridroomchart.ColumnCount - 1; daycol++)
                 {
 
 
 
                     // Only empty cells are checked, so booked cells are never overwritten by a
                     // stop-sale marker.
-                    if (ultraGridroomchart.Rows[g].Cells[g1].Value == null)
+                    if (ultraGridroomchart.Rows[roomrow].Cells[daycol].Value == null)
                     {
                         string sqlstopsalescommand;
                         SqlDataReader sqlstopsalesdatareader;
                         SqlCommand sqlcommand;
-                        string stopdate = string.Format("{0:yyyyMMdd}", Convert.ToDateTime(ultraGridroomchart.Rows[0].Cells[g1].Value));
+                        string stopdate = string.Format("{0:yyyyMMdd}", Convert.ToDateTime(ultraGridroomchart.Rows[0].Cells[daycol].Value));
 
                         // The first query matches a stop sale for the whole resort, where
                         // roomcategory=0. The second query, further down, matches a stop sale for
@@ -508,10 +508,10 @@ namespace rommallocationchart
 
                         if (sqlstopsalesdatareader.HasRows)
                         {
-                            ultraGridroomchart.Rows[g].Cells[g1].Value = "Stop Sales";
-                            ultraGridroomchart.Rows[g].Cells[g1].Style.BackColor = System.Drawing.Color.Red;
-                            ultraGridroomchart.Rows[g].Cells[g1].Style.ForeColor = System.Drawing.Color.White;
-                            ultraGridroomchart.Rows[g].Cells[g1].OwningColumn.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter;
+                            ultraGridroomchart.Rows[roomrow].Cells[daycol].Value = "Stop Sales";
+                            ultraGridroomchart.Rows[roomrow].Cells[daycol].Style.BackColor = System.Drawing.Color.Red;
+                            ultraGridroomchart.Rows[roomrow].Cells[daycol].Style.ForeColor = System.Drawing.Color.White;
+                            ultraGridroomchart.Rows[roomrow].Cells[daycol].OwningColumn.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter;
                         }
                         else
                         {
@@ -533,8 +533,8 @@ namespace rommallocationchart
 
                             if (sqlstopsalesdatareader.HasRows)
                             {
-                                ultraGridroomchart.Rows[g].Cells[g1].Value = "Stop Sales";
-                                ultraGridroomchart.Rows[g].Cells[g1].Style.BackColor = System.Drawing.Color.Red;
+                                ultraGridroomchart.Rows[roomrow].Cells[daycol].Value = "Stop Sales";
+                                ultraGridroomchart.Rows[roomrow].Cells[daycol].Style.BackColor = System.Drawing.Color.Red;
                             }
                         }
 
