@@ -707,11 +707,11 @@ namespace rommallocationchart
             }
 
 
-            SqlCommand cmdfindrooms = new SqlCommand("select roomcategorydescription from RoomCategory where roomcategoryid=@roomcatid and companyid=" + companyid+"", sqlcon);
-            cmdfindrooms.Parameters.AddWithValue("@roomcatid", cboroomcategory.SelectedValue ?? DBNull.Value);
+            SqlCommand cmdcategorydesc = new SqlCommand("select roomcategorydescription from RoomCategory where roomcategoryid=@roomcatid and companyid=" + companyid+"", sqlcon);
+            cmdcategorydesc.Parameters.AddWithValue("@roomcatid", cboroomcategory.SelectedValue ?? DBNull.Value);
             // This shows the category description rather than its code. A null result from the
             // query throws here.
-            lblroomcategoryhead.Text = cmdfindrooms .ExecuteScalar().ToString();
+            lblroomcategoryhead.Text = cmdcategorydesc .ExecuteScalar().ToString();
             lblresortheading.Text = cboResort.Text;
 
             loadgraph(0);
