@@ -20,7 +20,7 @@ namespace rommallocationchart
         DataSet ds;
         int companyid;
         bool ff;
-        bool fff;
+        bool toloaded;
         bool resortloading;
         int[] roomsbycategory;
         string gstrMessageboxCaption = "Albatross 2008";
@@ -72,7 +72,7 @@ namespace rommallocationchart
         {
             // Reacts only after tour operators have loaded and outside a Resort() rebind. Without
             // this guard, setting DataSource would fire this handler before the list is ready.
-            if (fff == true && !resortloading)
+            if (toloaded == true && !resortloading)
                 roomcategory();
         }
         #region Function_Touroperator
@@ -80,9 +80,9 @@ namespace rommallocationchart
         {
             try
             {
-                // fff stays false while the tour operator list is rebound, so
+                // toloaded stays false while the tour operator list is rebound, so
                 // CboTo_SelectedIndexChanged does not call Resort() on a half-built list.
-                fff = false;
+                toloaded = false;
                 CboTo.DataSource = null;
                 CboTo.Items.Clear();
                 SqlDataAdapter da;
@@ -97,7 +97,7 @@ namespace rommallocationchart
                 CboTo.ValueMember = ds.Tables[0].Columns[0].ToString();
                 ds.Dispose();
                 da.Dispose();
-                fff = true;
+                toloaded = true;
             }
             catch (Exception ex)
             {
@@ -735,7 +735,7 @@ namespace rommallocationchart
         #region CboTo_SelectedIndexChanged
         private void CboTo_SelectedIndexChanged(object sender, EventArgs e)
         {
-            if (fff == true)
+            if (toloaded == true)
             {
                 Resort();
             }
