@@ -35,7 +35,7 @@ namespace rommallocationchart
         private void Form1_Load(object sender, EventArgs e)
         {
           string[] args = System.Environment.GetCommandLineArgs();
-          AppSettingsReader obj= new AppSettingsReader();
+          AppSettingsReader appReader= new AppSettingsReader();
           // The first command-line argument must exist and look like "companyid:..."; only the
           // part before the first colon is used. Without it, an index error ends startup.
           string[] ss = args[1].Split(':');
@@ -43,11 +43,11 @@ namespace rommallocationchart
           string strcon;
           
           strcon = "";
-          strcon = obj.GetValue("conres", strcon.GetType()).ToString();
+          strcon = appReader.GetValue("conres", strcon.GetType()).ToString();
           sqlcon = new SqlConnection(strcon);
           sqlcon.Open();
            strcon = "";
-          strcon = obj.GetValue("conacc", strcon.GetType()).ToString();
+          strcon = appReader.GetValue("conacc", strcon.GetType()).ToString();
           sqlconacc = new SqlConnection(strcon);
           sqlconacc.Open();
 
@@ -61,10 +61,10 @@ namespace rommallocationchart
 
           // This opens a second connection to the same "conres" database. checkStopSales uses it
           // for its readers.
-          AppSettingsReader obj1 = new AppSettingsReader();
-          string vfromcon1 = "";
-          vfromcon1 = obj1.GetValue("conres", vfromcon1.GetType()).ToString();
-          sqlcon1 = new SqlConnection(vfromcon1);
+          AppSettingsReader appReader1 = new AppSettingsReader();
+          string strcon1 = "";
+          strcon1 = appReader1.GetValue("conres", strcon1.GetType()).ToString();
+          sqlcon1 = new SqlConnection(strcon1);
           sqlcon1.Open();
         }
 
