@@ -23,17 +23,17 @@ namespace graphtoprofit
       /// </summary>
       public Classdatabase()
       {
-          System.Configuration.AppSettingsReader dd = new System.Configuration.AppSettingsReader();
+          System.Configuration.AppSettingsReader appReader = new System.Configuration.AppSettingsReader();
           string value = "";
           // Passing value.GetType() asks for the setting as a string; the empty initial value only
           // supplies that type.
-          value = ((string)dd.GetValue("conres", value.GetType()));
+          value = ((string)appReader.GetValue("conres", value.GetType()));
           sqlcon = new System.Data.SqlClient.SqlConnection(value);
           sqlcon.Open();
           sqlcon.Close();
           // The second setting reuses the same variable; conres is already consumed by the first
           // connection.
-          value = ((string)dd.GetValue("conacc", value.GetType()));
+          value = ((string)appReader.GetValue("conacc", value.GetType()));
           sqlconacc = new System.Data.SqlClient.SqlConnection(value);
           // Every graph query below runs on this second connection and reaches the reservation
           // database by its three-part name.
