@@ -15,7 +15,7 @@ namespace search
         public string mesagecaption;
         public string ProjectKey;
         public string trans;
-        string[] aa = new string[9];
+        string[] matchedFields = new string[9];
         public bool blnFirst;
         public bool stopsearch=false;
         Clsdatabase dbcon;
@@ -103,9 +103,9 @@ namespace search
                             // Split on '-' always leaves an empty last element after the trailing
                             // '-'. The loop stops one element short to drop it. For example,
                             // "Name-Code-" splits into three parts with upper bound 2, so only j =
-                            // 0 and 1 are added. An empty aa slot adds no field items, only "Show
+                            // 0 and 1 are added. An empty matchedFields slot adds no field items, only "Show
                             // All".
-                            sid = (aa[i] ?? "").Split('-');
+                            sid = (matchedFields[i] ?? "").Split('-');
                             for (int j = 0; j <= sid.GetUpperBound(0) - 1; j++)
                                 ultraExplorerBarSearchResult.Groups[treeViewTrans.Nodes[0].Nodes[i].Text].Items.Add(sid[j], sid[j]);
                             ultraExplorerBarSearchResult.Groups[treeViewTrans.Nodes[0].Nodes[i].Text].Items.Add("Show All", "Show All");
@@ -143,10 +143,10 @@ namespace search
           else if(optContains.Checked==true)
           inttype=4;
           DataSet dsresult = new DataSet();
-          // aa is reset on every search, so the Search Results pane lists only fields from this
+          // matchedFields is reset on every search, so the Search Results pane lists only fields from this
           // run.
-          for (int i = 0; i <= aa.GetUpperBound(0); i++)
-              aa[i] = "";
+          for (int i = 0; i <= matchedFields.GetUpperBound(0); i++)
+              matchedFields[i] = "";
           if (treeViewTrans.Nodes[0].Nodes[0].Checked == true)
           {
               // The number passed with each type must equal the interface number that the
@@ -394,8 +394,8 @@ namespace search
 
         /// <summary>
         /// Records each field name that matched for a transaction type, so the Search Results pane
-        /// can list it later. The transaction text from column 2 picks the aa slot. Slot order must
-        /// match the node order in treeViewTrans, because the pane reads aa[i] for node i. Names
+        /// can list it later. The transaction text from column 2 picks the matchedFields slot. Slot order must
+        /// match the node order in treeViewTrans, because the pane reads matchedFields[i] for node i. Names
         /// are joined with '-'; for example "Name" then "Code" gives "Name-Code-". The Contains
         /// test skips repeats, but a name that is a substring of one already stored is skipped too.
         /// </summary>
@@ -405,56 +405,56 @@ namespace search
             {
                 case "Flight Schedule":
                     {
-                        if(aa[0].Contains(result)==false)
-                        aa[0] = aa[0] + result + "-";
+                        if(matchedFields[0].Contains(result)==false)
+                        matchedFields[0] = matchedFields[0] + result + "-";
                         break;
                     }
                 case "Rates":
                     {
-                        if (aa[1].Contains(result) == false)
-                        aa[1] = aa[1] + result + "-";
+                        if (matchedFields[1].Contains(result) == false)
+                        matchedFields[1] = matchedFields[1] + result + "-";
                         break;
                     }
                 case "Special Offer":
                     {
-                        if (aa[2].Contains(result) == false)
-                        aa[2] = aa[2] + result + "-";
+                        if (matchedFields[2].Contains(result) == false)
+                        matchedFields[2] = matchedFields[2] + result + "-";
                         break;
                     }
                 case "Stop Sales":
                     {
-                        if (aa[3].Contains(result) == false)
-                        aa[3] = aa[3] + result + "-";
+                        if (matchedFields[3].Contains(result) == false)
+                        matchedFields[3] = matchedFields[3] + result + "-";
                         break;
                     }
                 case "Resort Contracts":
                     {
-                        if (aa[4].Contains(result) == false)
-                        aa[4] = aa[4] + result + "-";
+                        if (matchedFields[4].Contains(result) == false)
+                        matchedFields[4] = matchedFields[4] + result + "-";
                         break;
                     }
                 case "To Contracts":
                     {
-                        if (aa[5].Contains(result) == false)
-                        aa[5] = aa[5] + result + "-";
+                        if (matchedFields[5].Contains(result) == false)
+                        matchedFields[5] = matchedFields[5] + result + "-";
                         break;
                     }
                 case "Reservation":
                     {
-                        if (aa[6].Contains(result) == false)
-                        aa[6] = aa[6] + result + "-";
+                        if (matchedFields[6].Contains(result) == false)
+                        matchedFields[6] = matchedFields[6] + result + "-";
                         break;
                     }
                 case "Client Handling":
                     {
-                        if (aa[7].Contains(result) == false)
-                        aa[7] = aa[7] + result + "-";
+                        if (matchedFields[7].Contains(result) == false)
+                        matchedFields[7] = matchedFields[7] + result + "-";
                         break;
                     }
                 case "Ticket Handling":
                     {
-                        if (aa[8].Contains(result) == false)
-                        aa[8] = aa[8] + result + "-";
+                        if (matchedFields[8].Contains(result) == false)
+                        matchedFields[8] = matchedFields[8] + result + "-";
                         break;
                     }
 
