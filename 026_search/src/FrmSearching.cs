@@ -337,7 +337,7 @@ namespace search
                 {
                     if (ds.Tables[0].Rows[i][j].ToString().Trim().ToUpper() == cboSearchText.Text.ToUpper() && optMatchesLike.Checked == true)
                     {
-                        stiretoarraysearchresult(ds.Tables[0].Columns[j].ColumnName, ds.Tables[0].Rows[i][2].ToString());
+                        addMatchedField(ds.Tables[0].Columns[j].ColumnName, ds.Tables[0].Rows[i][2].ToString());
                         strTaskNames = strTaskNames + ds.Tables[0].Columns[j].ColumnName + "--";
                         DataRow datarow;
                         datarow = dstoret.Tables[0].NewRow();
@@ -349,7 +349,7 @@ namespace search
                     }
                     if (ds.Tables[0].Rows[i][j].ToString().Trim().ToUpper().StartsWith(cboSearchText.Text.ToUpper()) == true && optStartsLike.Checked == true)
                     {
-                        stiretoarraysearchresult(ds.Tables[0].Columns[j].ColumnName, ds.Tables[0].Rows[i][2].ToString());
+                        addMatchedField(ds.Tables[0].Columns[j].ColumnName, ds.Tables[0].Rows[i][2].ToString());
                         strTaskNames = strTaskNames + ds.Tables[0].Columns[j].ColumnName + "--";
                         DataRow datarow;
                         datarow = dstoret.Tables[0].NewRow();
@@ -361,7 +361,7 @@ namespace search
                     }
                     if (ds.Tables[0].Rows[i][j].ToString().Trim().ToUpper().Contains(cboSearchText.Text.ToUpper()) == true && optContains.Checked == true)
                     {
-                        stiretoarraysearchresult(ds.Tables[0].Columns[j].ColumnName, ds.Tables[0].Rows[i][2].ToString());
+                        addMatchedField(ds.Tables[0].Columns[j].ColumnName, ds.Tables[0].Rows[i][2].ToString());
 
                         strTaskNames = strTaskNames + ds.Tables[0].Columns[j].ColumnName + "--";
                         DataRow datarow;
@@ -399,7 +399,7 @@ namespace search
         /// are joined with '-'; for example "Name" then "Code" gives "Name-Code-". The Contains
         /// test skips repeats, but a name that is a substring of one already stored is skipped too.
         /// </summary>
-        void stiretoarraysearchresult(string result, string transaction)
+        void addMatchedField(string result, string transaction)
         {
             switch (transaction)
             {
