@@ -575,65 +575,65 @@ namespace search
             }
             else if (dbcon.securityCheck(Convert.ToInt32(e.Row.Cells[0].Text.ToString()), companyid, userid) == true && Convert.ToInt32(e.Row.Cells[0].Text.ToString()) == 1507)
             {
-                ClientHandling.clsClient objfs = new ClientHandling.clsClient();
-                objfs.database = arrconnectstring[1];
-                objfs.Server = arrconnectstring[0];
-                objfs.userid = arrconnectstring[2];
-                objfs.password = arrconnectstring[3];
-                objfs.dtProcessDate = prosdate;
-                objfs.gintCompanyID = (short)companyid;
-                objfs.gintUserID = (short)userid;
-                objfs.intClientID = Convert.ToInt32(e.Row.Cells[1].Text.ToString());
-                objfs.strMsgboxCaption = mesagecaption;
-                objfs.strProjectKey = ProjectKey;
-               objfs.Edit();
+                ClientHandling.clsClient objclient = new ClientHandling.clsClient();
+                objclient.database = arrconnectstring[1];
+                objclient.Server = arrconnectstring[0];
+                objclient.userid = arrconnectstring[2];
+                objclient.password = arrconnectstring[3];
+                objclient.dtProcessDate = prosdate;
+                objclient.gintCompanyID = (short)companyid;
+                objclient.gintUserID = (short)userid;
+                objclient.intClientID = Convert.ToInt32(e.Row.Cells[1].Text.ToString());
+                objclient.strMsgboxCaption = mesagecaption;
+                objclient.strProjectKey = ProjectKey;
+               objclient.Edit();
             }
             else if (dbcon.securityCheck(Convert.ToInt32(e.Row.Cells[0].Text.ToString()), companyid, userid) == true && Convert.ToInt32(e.Row.Cells[0].Text.ToString()) == 1818)
             {
-                StopSales.clsStopSales objfs = new StopSales.clsStopSales();
-                objfs.database = arrconnectstring[1];
-                objfs.server = arrconnectstring[0];
-                objfs.Userid = arrconnectstring[2];
-                objfs.password = arrconnectstring[3];
-                objfs.dtProcessDate = prosdate;
-                objfs.gintCompanyID = (short)companyid;
-                objfs.gintUserID = (short)userid;
-                objfs.intstopsalesid = Convert.ToInt32(e.Row.Cells[1].Text.ToString());
-                objfs.strMsgboxCaption = mesagecaption;
-                objfs.strProjectKey = ProjectKey;
-                objfs.intMasterEditid = objfs.intstopsalesid;
-                objfs.intEditMode = 1;
-                objfs.edit();
+                StopSales.clsStopSales objstopsales = new StopSales.clsStopSales();
+                objstopsales.database = arrconnectstring[1];
+                objstopsales.server = arrconnectstring[0];
+                objstopsales.Userid = arrconnectstring[2];
+                objstopsales.password = arrconnectstring[3];
+                objstopsales.dtProcessDate = prosdate;
+                objstopsales.gintCompanyID = (short)companyid;
+                objstopsales.gintUserID = (short)userid;
+                objstopsales.intstopsalesid = Convert.ToInt32(e.Row.Cells[1].Text.ToString());
+                objstopsales.strMsgboxCaption = mesagecaption;
+                objstopsales.strProjectKey = ProjectKey;
+                objstopsales.intMasterEditid = objstopsales.intstopsalesid;
+                objstopsales.intEditMode = 1;
+                objstopsales.edit();
             }
             else if (dbcon.securityCheck(Convert.ToInt32(e.Row.Cells[0].Text.ToString()), companyid, userid) == true && Convert.ToInt32(e.Row.Cells[0].Text.ToString()) == 1509)
             {
-                SpecialRate.clsSpecialRate objfs = new SpecialRate.clsSpecialRate();
-                objfs.database = arrconnectstring[1];
-                objfs.Server = arrconnectstring[0];
-                objfs.userid = arrconnectstring[2];
-                objfs.password = arrconnectstring[3];
-                objfs.dtProcessDate = prosdate;
-                objfs.intCompanyID = (short)companyid;
-                objfs.intUserID = (short)userid;
-                objfs.editMaster = Convert.ToInt32(e.Row.Cells[1].Text.ToString());
-                objfs.strMsgBoxCaption = mesagecaption;
-                objfs.strProjectKey = ProjectKey;
-                objfs.edit();
+                SpecialRate.clsSpecialRate objspecialrate = new SpecialRate.clsSpecialRate();
+                objspecialrate.database = arrconnectstring[1];
+                objspecialrate.Server = arrconnectstring[0];
+                objspecialrate.userid = arrconnectstring[2];
+                objspecialrate.password = arrconnectstring[3];
+                objspecialrate.dtProcessDate = prosdate;
+                objspecialrate.intCompanyID = (short)companyid;
+                objspecialrate.intUserID = (short)userid;
+                objspecialrate.editMaster = Convert.ToInt32(e.Row.Cells[1].Text.ToString());
+                objspecialrate.strMsgBoxCaption = mesagecaption;
+                objspecialrate.strProjectKey = ProjectKey;
+                objspecialrate.edit();
             }
             else if (dbcon.securityCheck(Convert.ToInt32(e.Row.Cells[0].Text.ToString()), companyid, userid) == true && Convert.ToInt32(e.Row.Cells[0].Text.ToString()) == 1501)
             {
-                SolviVik.clsResortContract objfs = new SolviVik.clsResortContract();
-                objfs.database = arrconnectstring[1];
-                objfs.Server = arrconnectstring[0];
-                objfs.userid = arrconnectstring[2];
-                objfs.password = arrconnectstring[3];
-                objfs.dtmProductDate = prosdate;
-                objfs.intCompanyID = (short)companyid;
-                objfs.intUserID = (short)userid;
-                objfs.ResortConID = Convert.ToInt32(e.Row.Cells[1].Text.ToString());
-                objfs.MsgBoxCaption = mesagecaption;
-                objfs.strProjectKey = ProjectKey;
-                objfs.Edit();
+                SolviVik.clsResortContract objresortcontract = new SolviVik.clsResortContract();
+                objresortcontract.database = arrconnectstring[1];
+                objresortcontract.Server = arrconnectstring[0];
+                objresortcontract.userid = arrconnectstring[2];
+                objresortcontract.password = arrconnectstring[3];
+                objresortcontract.dtmProductDate = prosdate;
+                objresortcontract.intCompanyID = (short)companyid;
+                objresortcontract.intUserID = (short)userid;
+                objresortcontract.ResortConID = Convert.ToInt32(e.Row.Cells[1].Text.ToString());
+                objresortcontract.MsgBoxCaption = mesagecaption;
+                objresortcontract.strProjectKey = ProjectKey;
+                objresortcontract.Edit();
             }
             else
             {
