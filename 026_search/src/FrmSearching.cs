@@ -99,13 +99,12 @@ namespace search
                         if (treeViewTrans.Nodes[0].Nodes[i].Checked == true || treeViewTrans.Nodes[0].Checked == true)
                         {
                             ultraExplorerBarSearchResult.Groups.Add(treeViewTrans.Nodes[0].Nodes[i].Text,treeViewTrans.Nodes[0].Nodes[i].Text);
-                            string[] sid = new string[10];
                             // Split on '-' always leaves an empty last element after the trailing
                             // '-'. The loop stops one element short to drop it. For example,
                             // "Name-Code-" splits into three parts with upper bound 2, so only j =
                             // 0 and 1 are added. An empty matchedFields slot adds no field items, only "Show
                             // All".
-                            sid = (matchedFields[i] ?? "").Split('-');
+                            string[] sid = (matchedFields[i] ?? "").Split('-');
                             for (int j = 0; j <= sid.GetUpperBound(0) - 1; j++)
                                 ultraExplorerBarSearchResult.Groups[treeViewTrans.Nodes[0].Nodes[i].Text].Items.Add(sid[j], sid[j]);
                             ultraExplorerBarSearchResult.Groups[treeViewTrans.Nodes[0].Nodes[i].Text].Items.Add("Show All", "Show All");
@@ -518,19 +517,17 @@ namespace search
             AppSettingsReader configurationAppSettings = new AppSettingsReader();
             string conn = "";
             conn = ((string)(configurationAppSettings.GetValue("conres", conn.GetType())));
-            string[] conbuild = new string[5];
-            string[] conarray = new string[2];
             string[] arrconnectstring = new string[5];
 
             // The "conres" setting is split on ';' into parts and each part on '=' into a key and
             // a value. Only the exact lowercase keys server, database, user and pwd are kept, in
             // slots 0 to 3. A key that is missing leaves its slot null.
             string st=conn;
-            conbuild = st.Split(';');
+            string[] conbuild = st.Split(';');
             for (int i = 0; i <= conbuild.GetUpperBound(0); i++)
             {
                 string str = conbuild[i];
-                conarray = str.Split('=');
+                string[] conarray = str.Split('=');
                 for (int j = 0; j <= conarray.GetUpperBound(0); j++)
                 {
                     switch (conarray[0])
