@@ -131,7 +131,7 @@ namespace portingExe_CustomerPIStlmnt {
         }
 
         private void cmdExe_Click(object sender, EventArgs e) {
-            bool flag;
+            bool useBuyingRate;
             try {
                 if (this.cboCompany.SelectedIndex == -1) {
                     FiesMsgBox.Show("Select Company ", "Albatross", FiesMsgBox.CYButtons.btnOK, FiesMsgBox.CYIcon.Exclamation);
@@ -144,7 +144,7 @@ namespace portingExe_CustomerPIStlmnt {
                     this.objComnRes2.initializeConnection(Strings.Trim(this.txtServer.Text), "accounts", "accounts", "accounts");
                     // Conversions.ToBoolean throws if the company has no Miscsettings row or the
                     // value cannot be converted. This happens before any transaction is opened.
-                    flag = Conversions.ToBoolean(this.objComnRes.fnReturnField("select InvoiceBR from Miscsettings where companyid=" + Conversions.ToString(Operators.ConcatenateObject(this.cboCompany.SelectedValue, ""))));
+                    useBuyingRate = Conversions.ToBoolean(this.objComnRes.fnReturnField("select InvoiceBR from Miscsettings where companyid=" + Conversions.ToString(Operators.ConcatenateObject(this.cboCompany.SelectedValue, ""))));
                     base.Cursor = Cursors.WaitCursor;
                     this.Res = this.objComnRes2.ConString();
                     // Any leftover open state on the connection returned by ConString is closed
@@ -181,7 +181,7 @@ namespace portingExe_CustomerPIStlmnt {
                             table1 = this.objComnRes1.fnReturnDataTable(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("select ri.InvoiceID,ri.CompanyID,ri.CurrencyID,isnull(ex.BuyingRate,0) as BuyingRate,isnull(ex.SellingRate,0) as SellingRate from ResAccountsInvoice ri left outer join ExchangeRateDetail ex on ex.CurrencyID=ri.CurrencyID and ex.CompanyID=ri.CompanyID  where ri.Proforma = 1 And ri.InvoiceID = ", table.Rows[this.i]["ResInvoiceID"]), " and ri.CompanyID = "), this.cboCompany.SelectedValue), " ")));
                             // InvoiceBR from Miscsettings picks the rate: true means BuyingRate,
                             // false means SellingRate.
-                            if (!flag) {
+                            if (!useBuyingRate) {
                                 this.dblExrate = Conversions.ToDouble(table1.Rows[0]["SellingRate"]);
                                 // A 0 rate, which also covers a missing ExchangeRateDetail row, is
                                 // stored as 1.0. For example, a missing rate gives currExRate=1
@@ -210,7 +210,7 @@ namespace portingExe_CustomerPIStlmnt {
                             // This has the same lookup as the ResInvoiceID branch, but against
                             // accountsinvoiceheader. The same Rows[0] and rate rules apply.
                             table1 = this.objComnRes1.fnReturnDataTable(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(" select aih.InvoiceID,aih.CompanyID,aih.currencyId,isnull(ex.BuyingRate,0) as BuyingRate,isnull(ex.SellingRate,0) as SellingRate from accountsinvoiceheader aih left outer join ExchangeRateDetail ex on ex.CurrencyID=aih.CurrencyID and ex.CompanyID=aih.CompanyID  where aih.Proforma = 1 And aih.InvoiceID = ", table.Rows[this.i]["ServiceInvoiceId"]), " and aih.CompanyID = "), this.cboCompany.SelectedValue), " ")));
-                            if (!flag) {
+                            if (!useBuyingRate) {
                                 this.dblExrate = Conversions.ToDouble(table1.Rows[0]["SellingRate"]);
                                 if (this.dblExrate == 0.0) {
                                     this.dblExrate = 1.0;
