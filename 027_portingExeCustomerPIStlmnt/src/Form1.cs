@@ -156,33 +156,33 @@ namespace portingExe_CustomerPIStlmnt {
                     // Everything up to the Commit runs in this one transaction, so either every
                     // header is updated or none is.
                     this.Restrans = this.Res.BeginTransaction();
-                    DataTable table = new DataTable();
-                    DataTable table1 = new DataTable();
+                    DataTable headers = new DataTable();
+                    DataTable invoice = new DataTable();
                     // Only header rows with currencyid still null are picked, so re-running the
                     // tool skips headers already filled in. The join keeps only detail row 1
                     // (CSDetailID = 1), giving one row per settlement header, and that row's
                     // invoice ids decide the currency.
-                    table = this.objComnRes.fnReturnDataTable(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject("select ch.CSID,ch.CompanyID,ch.ReceiptID,cd.ResInvoiceID,cd.ServiceInvoiceId from CustomerPISettlementHeader ch inner join customerPIsettlementdetail cd on cd.CompanyID=ch.CompanyID and cd.CSID = ch.CSID  where cd.CSDetailID = 1 And ch.CompanyID = ", this.cboCompany.SelectedValue), " And ch.currencyid Is null ")));
+                    headers = this.objComnRes.fnReturnDataTable(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject("select ch.CSID,ch.CompanyID,ch.ReceiptID,cd.ResInvoiceID,cd.ServiceInvoiceId from CustomerPISettlementHeader ch inner join customerPIsettlementdetail cd on cd.CompanyID=ch.CompanyID and cd.CSID = ch.CSID  where cd.CSDetailID = 1 And ch.CompanyID = ", this.cboCompany.SelectedValue), " And ch.currencyid Is null ")));
                     this.i = 0;
-                    int num = table.Rows.Count - 1;
+                    int lastRow = headers.Rows.Count - 1;
                     // The loop counter j only bounds the iteration count; rows are read through
                     // this.i, which starts at 0 and is advanced at the bottom, so both move
                     // together. Moving the this.i++ would desynchronise them. An empty result
-                    // makes num -1, so the body never runs and the commit still happens.
-                    for (int j = this.i; j <= num; j++) {
+                    // makes lastRow -1, so the body never runs and the commit still happens.
+                    for (int j = this.i; j <= lastRow; j++) {
                         // ResInvoiceID takes precedence: ServiceInvoiceId is read only when
                         // ResInvoiceID is DBNull. A row with both ids null is left untouched and
                         // stays null.
-                        if (!Information.IsDBNull(table.Rows[this.i]["ResInvoiceID"])) {
+                        if (!Information.IsDBNull(headers.Rows[this.i]["ResInvoiceID"])) {
                             // The left outer join keeps the invoice even when the company has no
                             // exchange-rate row, and isnull turns the missing rates into 0. If the
                             // invoice is not proforma or does not match the company, no row comes
                             // back and Rows[0] throws, which rolls back every update made so far.
-                            table1 = this.objComnRes1.fnReturnDataTable(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("select ri.InvoiceID,ri.CompanyID,ri.CurrencyID,isnull(ex.BuyingRate,0) as BuyingRate,isnull(ex.SellingRate,0) as SellingRate from ResAccountsInvoice ri left outer join ExchangeRateDetail ex on ex.CurrencyID=ri.CurrencyID and ex.CompanyID=ri.CompanyID  where ri.Proforma = 1 And ri.InvoiceID = ", table.Rows[this.i]["ResInvoiceID"]), " and ri.CompanyID = "), this.cboCompany.SelectedValue), " ")));
+                            invoice = this.objComnRes1.fnReturnDataTable(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("select ri.InvoiceID,ri.CompanyID,ri.CurrencyID,isnull(ex.BuyingRate,0) as BuyingRate,isnull(ex.SellingRate,0) as SellingRate from ResAccountsInvoice ri left outer join ExchangeRateDetail ex on ex.CurrencyID=ri.CurrencyID and ex.CompanyID=ri.CompanyID  where ri.Proforma = 1 And ri.InvoiceID = ", headers.Rows[this.i]["ResInvoiceID"]), " and ri.CompanyID = "), this.cboCompany.SelectedValue), " ")));
                             // InvoiceBR from Miscsettings picks the rate: true means BuyingRate,
                             // false means SellingRate.
                             if (!useBuyingRate) {
-                                this.dblExrate = Conversions.ToDouble(table1.Rows[0]["SellingRate"]);
+                                this.dblExrate = Conversions.ToDouble(invoice.Rows[0]["SellingRate"]);
                                 // A 0 rate, which also covers a missing ExchangeRateDetail row, is
                                 // stored as 1.0. For example, a missing rate gives currExRate=1
                                 // instead of 0.
@@ -191,7 +191,7 @@ namespace portingExe_CustomerPIStlmnt {
                                 }
                             }
                             else {
-                                this.dblExrate = Conversions.ToDouble(table1.Rows[0]["BuyingRate"]);
+                                this.dblExrate = Conversions.ToDouble(invoice.Rows[0]["BuyingRate"]);
                                 if (this.dblExrate == 0.0) {
                                     this.dblExrate = 1.0;
                                 }
@@ -200,29 +200,29 @@ namespace portingExe_CustomerPIStlmnt {
                             // separator is always a point whatever the machine's culture. A null
                             // CurrencyID from the invoice yields an empty string here and an
                             // invalid statement.
-                            this.sql = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("update CustomerPISettlementHeader set currencyid= ", table1.Rows[0]["CurrencyID"]), ","), "currExRate="), this.dblExrate.ToString(CultureInfo.InvariantCulture)), " where companyid= "), table.Rows[this.i]["CompanyID"]), " and csid= "), table.Rows[this.i]["CSID"]), ""));
+                            this.sql = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("update CustomerPISettlementHeader set currencyid= ", invoice.Rows[0]["CurrencyID"]), ","), "currExRate="), this.dblExrate.ToString(CultureInfo.InvariantCulture)), " where companyid= "), headers.Rows[this.i]["CompanyID"]), " and csid= "), headers.Rows[this.i]["CSID"]), ""));
                             // Updates go through Res and Restrans, so they commit or roll back
                             // together. The reads use objComnRes and objComnRes1, outside the
                             // transaction, and do not see these pending updates.
                             this.objComnRes2.TransactionfnUpdateSelectedRecord(this.sql, this.Restrans, this.Res);
                         }
-                        else if (!Information.IsDBNull(table.Rows[this.i]["ServiceInvoiceId"])) {
+                        else if (!Information.IsDBNull(headers.Rows[this.i]["ServiceInvoiceId"])) {
                             // This has the same lookup as the ResInvoiceID branch, but against
                             // accountsinvoiceheader. The same Rows[0] and rate rules apply.
-                            table1 = this.objComnRes1.fnReturnDataTable(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(" select aih.InvoiceID,aih.CompanyID,aih.currencyId,isnull(ex.BuyingRate,0) as BuyingRate,isnull(ex.SellingRate,0) as SellingRate from accountsinvoiceheader aih left outer join ExchangeRateDetail ex on ex.CurrencyID=aih.CurrencyID and ex.CompanyID=aih.CompanyID  where aih.Proforma = 1 And aih.InvoiceID = ", table.Rows[this.i]["ServiceInvoiceId"]), " and aih.CompanyID = "), this.cboCompany.SelectedValue), " ")));
+                            invoice = this.objComnRes1.fnReturnDataTable(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(" select aih.InvoiceID,aih.CompanyID,aih.currencyId,isnull(ex.BuyingRate,0) as BuyingRate,isnull(ex.SellingRate,0) as SellingRate from accountsinvoiceheader aih left outer join ExchangeRateDetail ex on ex.CurrencyID=aih.CurrencyID and ex.CompanyID=aih.CompanyID  where aih.Proforma = 1 And aih.InvoiceID = ", headers.Rows[this.i]["ServiceInvoiceId"]), " and aih.CompanyID = "), this.cboCompany.SelectedValue), " ")));
                             if (!useBuyingRate) {
-                                this.dblExrate = Conversions.ToDouble(table1.Rows[0]["SellingRate"]);
+                                this.dblExrate = Conversions.ToDouble(invoice.Rows[0]["SellingRate"]);
                                 if (this.dblExrate == 0.0) {
                                     this.dblExrate = 1.0;
                                 }
                             }
                             else {
-                                this.dblExrate = Conversions.ToDouble(table1.Rows[0]["BuyingRate"]);
+                                this.dblExrate = Conversions.ToDouble(invoice.Rows[0]["BuyingRate"]);
                                 if (this.dblExrate == 0.0) {
                                     this.dblExrate = 1.0;
                                 }
                             }
-                            this.sql = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("update CustomerPISettlementHeader set currencyid= ", table1.Rows[0]["CurrencyID"]), ","), "currExRate="), this.dblExrate.ToString(CultureInfo.InvariantCulture)), " where companyid= "), table.Rows[this.i]["CompanyID"]), " and csid= "), table.Rows[this.i]["CSID"]), ""));
+                            this.sql = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("update CustomerPISettlementHeader set currencyid= ", invoice.Rows[0]["CurrencyID"]), ","), "currExRate="), this.dblExrate.ToString(CultureInfo.InvariantCulture)), " where companyid= "), headers.Rows[this.i]["CompanyID"]), " and csid= "), headers.Rows[this.i]["CSID"]), ""));
                             this.objComnRes2.TransactionfnUpdateSelectedRecord(this.sql, this.Restrans, this.Res);
                         }
                         this.i++;
