@@ -156,13 +156,12 @@ namespace portingExe_CustomerPIStlmnt {
                     // Everything up to the Commit runs in this one transaction, so either every
                     // header is updated or none is.
                     this.Restrans = this.Res.BeginTransaction();
-                    DataTable headers = new DataTable();
                     DataTable invoice = new DataTable();
                     // Only header rows with currencyid still null are picked, so re-running the
                     // tool skips headers already filled in. The join keeps only detail row 1
                     // (CSDetailID = 1), giving one row per settlement header, and that row's
                     // invoice ids decide the currency.
-                    headers = this.objComnRes.fnReturnDataTable(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject("select ch.CSID,ch.CompanyID,ch.ReceiptID,cd.ResInvoiceID,cd.ServiceInvoiceId from CustomerPISettlementHeader ch inner join customerPIsettlementdetail cd on cd.CompanyID=ch.CompanyID and cd.CSID = ch.CSID  where cd.CSDetailID = 1 And ch.CompanyID = ", this.cboCompany.SelectedValue), " And ch.currencyid Is null ")));
+                    DataTable headers = this.objComnRes.fnReturnDataTable(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject("select ch.CSID,ch.CompanyID,ch.ReceiptID,cd.ResInvoiceID,cd.ServiceInvoiceId from CustomerPISettlementHeader ch inner join customerPIsettlementdetail cd on cd.CompanyID=ch.CompanyID and cd.CSID = ch.CSID  where cd.CSDetailID = 1 And ch.CompanyID = ", this.cboCompany.SelectedValue), " And ch.currencyid Is null ")));
                     this.i = 0;
                     int lastRow = headers.Rows.Count - 1;
                     // The loop counter j only bounds the iteration count; rows are read through
