@@ -115,8 +115,8 @@ namespace ReportGraphSelection
         {
             // Both objects are created before the switch, and both try their SQL connections in
             // their constructors. This happens on every call, even when the rights check fails.
-            Classdatabase ss = new Classdatabase();
-            ClassDatabase cc = new ClassDatabase();
+            Classdatabase graph = new Classdatabase();
+            ClassDatabase rightsCheck = new ClassDatabase();
             string gstrvalues = "";
             string gstrprojectname = graphtype;
             // The six performance graphs share one viewer and differ only in interface id (1819 to
@@ -126,19 +126,19 @@ namespace ReportGraphSelection
             {
                 case "TOPP":
                     {
-                        if (cc.securitycheck(companyid, userid, 1819))
+                        if (rightsCheck.securitycheck(companyid, userid, 1819))
                         {
-                            ss.Companyid = companyid;
-                            ss.messagecaption = mesagecaption;
+                            graph.Companyid = companyid;
+                            graph.messagecaption = mesagecaption;
                             // The viewer gets the same interface id that was just checked, so the
                             // id given to the viewer and the id used for the rights check stay in
                             // step. If one is changed, change the other with it.
-                            ss.intrefaceid = 1819;
-                            ss.packeadate = prosdate;
-                            ss.projectkey = ProjectKey;
-                            ss.userid = userid;
-                            ss.graphtype = graphtype;
-                            ss.show();
+                            graph.intrefaceid = 1819;
+                            graph.packeadate = prosdate;
+                            graph.projectkey = ProjectKey;
+                            graph.userid = userid;
+                            graph.graphtype = graphtype;
+                            graph.show();
                         }
                         else
                         {
@@ -148,16 +148,16 @@ namespace ReportGraphSelection
                     }
                 case "TOPRN":
                     {
-                        if (cc.securitycheck(companyid, userid, 1820))
+                        if (rightsCheck.securitycheck(companyid, userid, 1820))
                         {
-                            ss.Companyid = companyid;
-                            ss.messagecaption = mesagecaption;
-                            ss.intrefaceid = 1820;
-                            ss.packeadate = prosdate;
-                            ss.projectkey = ProjectKey;
-                            ss.userid = userid;
-                            ss.graphtype = graphtype;
-                            ss.show();
+                            graph.Companyid = companyid;
+                            graph.messagecaption = mesagecaption;
+                            graph.intrefaceid = 1820;
+                            graph.packeadate = prosdate;
+                            graph.projectkey = ProjectKey;
+                            graph.userid = userid;
+                            graph.graphtype = graphtype;
+                            graph.show();
                         }
                         else
                         {
@@ -167,16 +167,16 @@ namespace ReportGraphSelection
                     }
                 case "TOPI":
                     {
-                        if (cc.securitycheck(companyid, userid, 1821))
+                        if (rightsCheck.securitycheck(companyid, userid, 1821))
                         {
-                            ss.Companyid = companyid;
-                            ss.messagecaption = mesagecaption;
-                            ss.intrefaceid = 1821;
-                            ss.packeadate = prosdate;
-                            ss.projectkey = ProjectKey;
-                            ss.userid = userid;
-                            ss.graphtype = graphtype;
-                            ss.show();
+                            graph.Companyid = companyid;
+                            graph.messagecaption = mesagecaption;
+                            graph.intrefaceid = 1821;
+                            graph.packeadate = prosdate;
+                            graph.projectkey = ProjectKey;
+                            graph.userid = userid;
+                            graph.graphtype = graphtype;
+                            graph.show();
                         }
                         else
                         {
@@ -186,16 +186,16 @@ namespace ReportGraphSelection
                     }
                 case "RPP":
                     {
-                        if (cc.securitycheck(companyid, userid, 1822))
+                        if (rightsCheck.securitycheck(companyid, userid, 1822))
                         {
-                            ss.Companyid = companyid;
-                            ss.messagecaption = mesagecaption;
-                            ss.intrefaceid = 1822;
-                            ss.packeadate = prosdate;
-                            ss.projectkey = ProjectKey;
-                            ss.userid = userid;
-                            ss.graphtype = graphtype;
-                            ss.show();
+                            graph.Companyid = companyid;
+                            graph.messagecaption = mesagecaption;
+                            graph.intrefaceid = 1822;
+                            graph.packeadate = prosdate;
+                            graph.projectkey = ProjectKey;
+                            graph.userid = userid;
+                            graph.graphtype = graphtype;
+                            graph.show();
                         }
                         else
                         {
@@ -205,16 +205,16 @@ namespace ReportGraphSelection
                     }
                 case "RPRN":
                     {
-                        if (cc.securitycheck(companyid ,userid, 1823))
+                        if (rightsCheck.securitycheck(companyid ,userid, 1823))
                         {
-                            ss.Companyid = companyid;
-                            ss.messagecaption = mesagecaption;
-                            ss.intrefaceid = 1823;
-                            ss.packeadate = prosdate;
-                            ss.projectkey = ProjectKey;
-                            ss.userid = userid;
-                            ss.graphtype = graphtype;
-                            ss.show();
+                            graph.Companyid = companyid;
+                            graph.messagecaption = mesagecaption;
+                            graph.intrefaceid = 1823;
+                            graph.packeadate = prosdate;
+                            graph.projectkey = ProjectKey;
+                            graph.userid = userid;
+                            graph.graphtype = graphtype;
+                            graph.show();
                         }
                         else
                         {
@@ -225,16 +225,16 @@ namespace ReportGraphSelection
                 case "RPI":
                     {
 
-                        if (cc.securitycheck(companyid, userid, 1824))
+                        if (rightsCheck.securitycheck(companyid, userid, 1824))
                         {
-                            ss.Companyid = companyid;
-                            ss.messagecaption = mesagecaption;
-                            ss.intrefaceid = 1824;
-                            ss.packeadate = prosdate;
-                            ss.projectkey = ProjectKey;
-                            ss.userid = userid;
-                            ss.graphtype = graphtype;
-                            ss.show();
+                            graph.Companyid = companyid;
+                            graph.messagecaption = mesagecaption;
+                            graph.intrefaceid = 1824;
+                            graph.packeadate = prosdate;
+                            graph.projectkey = ProjectKey;
+                            graph.userid = userid;
+                            graph.graphtype = graphtype;
+                            graph.show();
                         }
                         else
                         {
@@ -244,7 +244,7 @@ namespace ReportGraphSelection
                     }
                 case "RACR":
                     {
-                        if (cc.securitycheck(companyid,userid,1826))
+                        if (rightsCheck.securitycheck(companyid,userid,1826))
                         {
                             // The leading backslash is needed because Application.StartupPath has
                             // no trailing separator.
@@ -266,7 +266,7 @@ namespace ReportGraphSelection
                     }
                 case "RACT":
                     {
-                        if (cc.securitycheck(companyid,userid,1827))
+                        if (rightsCheck.securitycheck(companyid,userid,1827))
                         {
                             gstrprojectname = "\\rommallocationchartto.exe";
                             // This case passes the DateTime with its default ToString, which
