@@ -34,8 +34,6 @@ namespace VendorDifferenceTool.DataLayer
             string strSql = "";
             string strSql1 = "";
             DataSet ds = new DataSet();
-            DataTable dtSqldetails = ds.Tables["tblvedordifference"];
-            DataTable dtSqldetails1 = ds.Tables["tblvedorjournal"];
             // TypeID 1 compares the c-prefixed view amounts with journal Amount; TypeID 3 compares
             // the plain amounts with ActualAmount. Any other value leaves both queries empty
             // before they are run.
@@ -77,13 +75,13 @@ namespace VendorDifferenceTool.DataLayer
             // The transaction query runs first and its copy becomes table 0, which is then named
             // "tblvedordifference"; the journal copy becomes table 1. Swapping these two steps
             // would swap the table names.
-            dtSqldetails = SqlHelper.ExecuteDataset(_conString, CommandType.Text, strSql).Tables[0];
+            DataTable dtSqldetails = SqlHelper.ExecuteDataset(_conString, CommandType.Text, strSql).Tables[0];
             // Copy is used because a DataTable that already belongs to one DataSet cannot be added
             // to another.
             ds.Tables.Add(dtSqldetails.Copy());
             ds.Tables[0].TableName = "tblvedordifference";
 
-            dtSqldetails1 = SqlHelper.ExecuteDataset(_conString, CommandType.Text, strSql1).Tables[0];
+            DataTable dtSqldetails1 = SqlHelper.ExecuteDataset(_conString, CommandType.Text, strSql1).Tables[0];
             ds.Tables.Add(dtSqldetails1.Copy());
             ds.Tables[1].TableName = "tblvedorjournal";
 
