@@ -769,8 +769,7 @@ Public Class ClsCommonDB
 
                 ElseIf TypeOf ctrl Is CheckBox Then
 
-                    Dim chkTmp As New CheckBox
-                    chkTmp = CType(ctrl, CheckBox)
+                    Dim chkTmp As CheckBox = CType(ctrl, CheckBox)
                     chkTmp.Tag = chkTmp.Checked
 
                     dsGetValue.Tables("OldValues").Rows.Add()
@@ -780,8 +779,7 @@ Public Class ClsCommonDB
 
                 ElseIf TypeOf ctrl Is RadioButton Then
 
-                    Dim rdoTmp As New RadioButton
-                    rdoTmp = CType(ctrl, RadioButton)
+                    Dim rdoTmp As RadioButton = CType(ctrl, RadioButton)
                     rdoTmp.Tag = rdoTmp.Checked
 
                     dsGetValue.Tables("OldValues").Rows.Add()
@@ -882,8 +880,7 @@ Public Class ClsCommonDB
 
                 ElseIf TypeOf ctrl Is CheckBox Then
 
-                    Dim chkTmp As New CheckBox
-                    chkTmp = CType(ctrl, CheckBox)
+                    Dim chkTmp As CheckBox = CType(ctrl, CheckBox)
                     chkTmp.Tag = chkTmp.Checked
 
                     dsGetValue.Tables("NewValues").Rows.Add()
@@ -893,8 +890,7 @@ Public Class ClsCommonDB
 
                 ElseIf TypeOf ctrl Is RadioButton Then
 
-                    Dim rdoTmp As New RadioButton
-                    rdoTmp = CType(ctrl, RadioButton)
+                    Dim rdoTmp As RadioButton = CType(ctrl, RadioButton)
                     rdoTmp.Tag = rdoTmp.Checked
 
                     dsGetValue.Tables("NewValues").Rows.Add()
@@ -1010,8 +1006,7 @@ Public Class ClsCommonDB
     Private Sub SaveDetailsToDataBase(ByVal dt As DataTable, ByVal ActivityID As Integer, ByVal CompanyID As Integer)
         Try
             Dim cmd As New SqlCommand
-            Dim dtList As New DataTable
-            dtList = dt
+            Dim dtList As DataTable = dt
             For i As Integer = 0 To dtList.Rows.Count - 1
                 cmd = Mycon.createcommand("Insert Into UserActivityDetail Values(" & ActivityID & "," & CompanyID & "," & (i + 1) & ",@ControlType,@ControlName,@OldValue,@NewValue)")
                 cmd.Parameters.AddWithValue("@ControlType", dtList.Rows(i).Item("ControlType").ToString)
