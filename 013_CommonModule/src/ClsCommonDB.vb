@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports FiesMessageBox
 Public Class ClsCommonDB
     Dim i, ObjSql As Integer
-    Dim srtRetun As String
+    Dim strReturn As String
     Public Server As String
     Public Database As String
     Public UserID As String
@@ -108,13 +108,13 @@ Public Class ClsCommonDB
         Return dReader
     End Function
     Public Function fnReturnField(ByVal sql As String) As String
-        srtRetun = ""
+        strReturn = ""
         cmd = Mycon.createcommand(sql)
         dReader1 = cmd.ExecuteReader()
         If dReader1.Read = True Then
-            srtRetun = dReader1.GetValue(0).ToString()
+            strReturn = dReader1.GetValue(0).ToString()
         End If
-        Return srtRetun.ToString()
+        Return strReturn.ToString()
     End Function
     Public Function fnReturnDataReaderCount(ByVal dr As SqlDataReader) As Integer
         Dim i As Integer
@@ -222,15 +222,15 @@ Public Class ClsCommonDB
 
 
     Public Function TransactionfnReturnField(ByVal sql As String, ByVal transaction As SqlTransaction, ByVal Connection As SqlConnection) As String
-        srtRetun = ""
+        strReturn = ""
         cmd = Mycon.createcommandWithTransaction(sql, transaction, Connection)
 
         dReader = cmd.ExecuteReader()
         If dReader.Read = True Then
-            srtRetun = dReader.GetValue(0)
+            strReturn = dReader.GetValue(0)
         End If
         dReader.Close()
-        Return srtRetun.ToString()
+        Return strReturn.ToString()
     End Function
 
     Public Function TransactionfnReturnRecordset(ByVal sql As String, ByVal transaction As SqlTransaction, ByVal Connection As SqlConnection) As SqlDataReader
