@@ -31,18 +31,18 @@ Public Class ClsCommonDB
     End Function
 
     Public Sub fnInsertDatagrid(ByVal Dtgrid As System.Windows.Forms.DataGrid, ByVal sql As String)
-        Dim ds As DataTable
-        ds = New DataTable
+        Dim dt As DataTable
+        dt = New DataTable
         adpt = Mycon.createadapter(sql)
-        adpt.Fill(ds)
-        Dtgrid.DataSource = ds
+        adpt.Fill(dt)
+        Dtgrid.DataSource = dt
     End Sub
     Public Sub fnInsertDatagrid(ByVal Dtgrid As System.Windows.Forms.DataGridView, ByVal sql As String)
-        Dim ds As DataTable
-        ds = New DataTable
+        Dim dt As DataTable
+        dt = New DataTable
         adpt = Mycon.createadapter(sql)
-        adpt.Fill(ds)
-        Dtgrid.DataSource = ds
+        adpt.Fill(dt)
+        Dtgrid.DataSource = dt
     End Sub
     Public Sub fnInsertListView(ByVal Lstview As System.Windows.Forms.ListView, ByVal sql As String, ByVal argument As Integer)
         Dim itm As System.Windows.Forms.ListViewItem
@@ -129,11 +129,11 @@ Public Class ClsCommonDB
         Return i
     End Function
     Public Function fnReturnDataTable(ByVal sql As String) As DataTable
-        Dim ds As DataTable
-        ds = New DataTable
+        Dim dt As DataTable
+        dt = New DataTable
         adpt = Mycon.createadapter(sql)
-        adpt.Fill(ds)
-        Return ds
+        adpt.Fill(dt)
+        Return dt
     End Function
     Public Function fnGetNextMaxNo(ByVal strTableName As String, ByVal fieldName As String, Optional ByVal Criteria As String = Nothing) As Integer
         Dim mystr As String
