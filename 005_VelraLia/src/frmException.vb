@@ -1,7 +1,7 @@
 Imports System.Net.Mail
 Public Class frmException
     Private objRand As New Random
-    Private intRand As Integer
+    Private intSlideFrom As Integer
     Public GintCompanyID1 As Integer
     Public GintUserID1 As Integer
     Public GintInterfaceID1 As Integer
@@ -20,7 +20,7 @@ Public Class frmException
         Me.Refresh()
         ' Activated fires each time the form regains focus, but once centred the loop conditions
         ' are false and it stays put.
-        Select Case intRand
+        Select Case intSlideFrom
             Case 1
                 ' Steps of 5 pixels can overshoot the centre by up to 4. Example: working width
                 ' 1280 and form width 435 give a target of 422.5, so Left stops at 425.
@@ -45,8 +45,8 @@ Public Class frmException
     Public Sub frmException_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         StartPosition = FormStartPosition.CenterScreen
         ' Next(1, 5) returns 1 to 4. These cases must match the ones in Activated.
-        intRand = objRand.Next(1, 5)
-        Select Case intRand
+        intSlideFrom = objRand.Next(1, 5)
+        Select Case intSlideFrom
             Case 1
                 ' Starts fully off the left edge. Activated then slides it right.
                 Me.Left = 0 - Me.Width
