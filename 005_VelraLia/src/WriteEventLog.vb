@@ -9,7 +9,7 @@ Public Class WriteEventLog
     ''' One EventLog instance is reused, and its Source and Log are set again on every write.
     ''' </summary>
     Dim objLog As New System.Diagnostics.EventLog
-    Dim objException As New frmException
+    Dim objExceptionForm As New frmException
     ''' <summary>
     ''' Records the failure context globally, then writes one error entry to the shared application
     ''' log under the given product's source.
@@ -101,12 +101,12 @@ Public Class WriteEventLog
     ''' it; the next call makes a new one), then runs its Activated handler directly after Show.
     ''' </summary>
     Public Sub DisplayMessage(ByVal objErr As ErrObject, ByVal MsgBoxCaption As String)
-        If objException.IsDisposed Then objException = New frmException
-        objException.lblTitle.Text = MsgBoxCaption
-        objException.txtCaption.Text = "Unhandled exception during execution !"
-        objException.lblSubCaption.Text = "Send this error report to FI-ES support."
-        objException.txtDescription.Text = GException.Message & vbCrLf & "Origin: " & GException.TargetSite.ReflectedType.Name.ToString & ", Event: " & GException.TargetSite.Name.ToString & ", Company ID: " & GintCompanyID & ", User ID: " & GintUserID & ", Interface ID: " & GintInterfaceID & ", Mode: " & GstrMode & ", Error Message: " & GException.Message & ", Error Number: " & objErr.Number & ", Details: " & GException.StackTrace.ToString() & ", Contact: http://www.fi-es.example"
-        objException.Show()
-        objException.frmException_Activated(Me, Nothing)
+        If objExceptionForm.IsDisposed Then objExceptionForm = New frmException
+        objExceptionForm.lblTitle.Text = MsgBoxCaption
+        objExceptionForm.txtCaption.Text = "Unhandled exception during execution !"
+        objExceptionForm.lblSubCaption.Text = "Send this error report to FI-ES support."
+        objExceptionForm.txtDescription.Text = GException.Message & vbCrLf & "Origin: " & GException.TargetSite.ReflectedType.Name.ToString & ", Event: " & GException.TargetSite.Name.ToString & ", Company ID: " & GintCompanyID & ", User ID: " & GintUserID & ", Interface ID: " & GintInterfaceID & ", Mode: " & GstrMode & ", Error Message: " & GException.Message & ", Error Number: " & objErr.Number & ", Details: " & GException.StackTrace.ToString() & ", Contact: http://www.fi-es.example"
+        objExceptionForm.Show()
+        objExceptionForm.frmException_Activated(Me, Nothing)
     End Sub
 End Class
