@@ -225,13 +225,13 @@ namespace Infragistics.Win.UltraWinGrid
                     dgv.CurrentCell = dgv.Rows[cur.RowIndex].Cells[(action == UltraGridAction.FirstCellInRow ? cols[0] : cols[cols.Count - 1]).Index];
                     return true;
                 case UltraGridAction.ToggleCheckbox:
-                    var c0 = ActiveCell;
-                    if (c0 == null) return false;
-                    SetCellValue(c0, !AsBool(c0.Value), true); return true;
+                    var checkCell = ActiveCell;
+                    if (checkCell == null) return false;
+                    SetCellValue(checkCell, !AsBool(checkCell.Value), true); return true;
                 case UltraGridAction.ToggleDropdown:
-                    var c1 = ActiveCell;
-                    if (c1 == null) return false;
-                    SetDroppedDown(c1, !IsDroppedDown(c1)); return true;
+                    var listCell = ActiveCell;
+                    if (listCell == null) return false;
+                    SetDroppedDown(listCell, !IsDroppedDown(listCell)); return true;
                 case UltraGridAction.DeleteRows:
                     return DeleteRows(Selected.Rows.Cast<UltraGridRow>().ToArray(), true);
                 case UltraGridAction.ToggleRowSel:
@@ -1119,8 +1119,8 @@ namespace Infragistics.Win.UltraWinGrid
             dgv.CellBeginEdit += (s, e) =>
             {
                 editorReady = false;
-                var bc = CellAt(e.RowIndex, e.ColumnIndex);
-                if (bc == null || !CanEdit(bc)) { e.Cancel = true; return; }
+                var cell = CellAt(e.RowIndex, e.ColumnIndex);
+                if (cell == null || !CanEdit(cell)) { e.Cancel = true; return; }
                 if (BeforeEnterEditMode != null)
                 {
                     var ce = new CancelEventArgs();
