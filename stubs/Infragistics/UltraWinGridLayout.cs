@@ -286,7 +286,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             foreach (UltraGridColumn c in columns) if (Find(c.Key) == null) Attach(c);
             foreach (UltraGridColumn c in columns)
-                if (c.sortIndicator0 == SortIndicator.Ascending || c.sortIndicator0 == SortIndicator.Descending) c.SortIndicator = c.sortIndicator0;
+                if (c.designerSortIndicator == SortIndicator.Ascending || c.designerSortIndicator == SortIndicator.Descending) c.SortIndicator = c.designerSortIndicator;
             band.Changed();
         }
         public void Remove(UltraGridColumn column) { list.Remove(column); Reindex(); band.Changed(); }
@@ -350,9 +350,9 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridColumn(string key, int visiblePosition, object valueList, int sortedIndex, SortIndicator sortIndicator, bool hidden) : this(key)
         {
             designerUnbound = unbound = visiblePosition >= 0;
-            this.valueList = valueList; sortIndicator0 = sortIndicator; this.hidden = hidden;
+            this.valueList = valueList; designerSortIndicator = sortIndicator; this.hidden = hidden;
         }
-        internal SortIndicator sortIndicator0;
+        internal SortIndicator designerSortIndicator;
 
         public string Key { get; set; }
         public int Index { get { return index; } }
