@@ -508,7 +508,7 @@ sealed class Rewriter(Func<string, Hint> columnHint, IReadOnlyDictionary<string,
             return $"1900-01-01 {h:00}:{mi:00}:{sec:00}" + (tm.Groups[4].Success ? "." + tm.Groups[4].Value.PadRight(3, '0') : "");
         }
         if (s.Length < 6 || s.Length > 32 || !char.IsLetterOrDigit(s.TrimStart().FirstOrDefault())) return s;
-        Match m; int day, month, year; int t = 4;
+        Match m; int day, month, year; int hourGroup = 4;
         if ((m = NumericDate.Match(s)).Success)
         {
             int x = int.Parse(m.Groups[1].Value), y = int.Parse(m.Groups[2].Value);
@@ -521,13 +521,13 @@ sealed class Rewriter(Func<string, Hint> columnHint, IReadOnlyDictionary<string,
         if (year < 100) year += year < 50 ? 2000 : 1900;
         if (month < 1 || month > 12 || day < 1 || day > DateTime.DaysInMonth(year, month)) return s;
         var iso = $"{year:0000}-{month:00}-{day:00}";
-        if (m.Groups[t].Success)
+        if (m.Groups[hourGroup].Success)
         {
-            int hh = int.Parse(m.Groups[t].Value), mi = int.Parse(m.Groups[t + 1].Value);
-            int ss = m.Groups[t + 2].Success ? int.Parse(m.Groups[t + 2].Value) : 0;
-            if (m.Groups[t + 4].Success) { bool pm = char.ToUpperInvariant(m.Groups[t + 4].Value[0]) == 'P'; if (hh == 12) hh = 0; if (pm) hh += 12; }
+            int hh = int.Parse(m.Groups[hourGroup].Value), mi = int.Parse(m.Groups[hourGroup + 1].Value);
+            int ss = m.Groups[hourGroup + 2].Success ? int.Parse(m.Groups[hourGroup + 2].Value) : 0;
+            if (m.Groups[hourGroup + 4].Success) { bool pm = char.ToUpperInvariant(m.Groups[hourGroup + 4].Value[0]) == 'P'; if (hh == 12) hh = 0; if (pm) hh += 12; }
             iso += $" {hh:00}:{mi:00}:{ss:00}";
-            if (m.Groups[t + 3].Success) iso += "." + m.Groups[t + 3].Value.PadRight(3, '0');
+            if (m.Groups[hourGroup + 3].Success) iso += "." + m.Groups[hourGroup + 3].Value.PadRight(3, '0');
         }
         return iso;
     }
