@@ -219,7 +219,7 @@ Friend Class FrmMaster
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         Try
             CmdDelete_Click(CmdDelete(), New System.EventArgs())
-            ugMaster.Rows(0).Selected = True
+            If ugMaster.Rows.Count > 0 Then ugMaster.Rows(0).Selected = True
         Catch exp As Exception
             objLog.WriteEventLog(mdlAdmin.intCompanyid, mdlAdmin.intUserid, 0, objfrmUsers.Tag, "Albatross 2008", exp, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
