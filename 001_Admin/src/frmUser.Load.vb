@@ -50,7 +50,7 @@ Partial Friend Class frmUser
             LstReportInterface("resR", ugResReport, objclsRes, "InterfaceName", "InterfaceID", "interfaces")
             LstReportInterface("AccR", ugAccRep, objclsAcc, "InterfaceName", "InterfaceID", "interface")
 
-            If UgBud.Rows.Count < 0 Then
+            If UgBud.Rows.Count = 0 Then
                 Me.tabInterfaceRights.Tabs(4).Visible = False
                 Me.UgBud.TabStop = False
                 Me.chkfullbudrights.Visible = False
@@ -103,30 +103,6 @@ Partial Friend Class frmUser
                             DisRightsFromTable(UgAcc, dr.GetValue(3), dr.GetValue(4))
                         End If
                     Loop While dr.Read()
-                End If
-
-                If CheckFullNewRights(UgResRights) = True Then
-                    chkNew.Checked = True
-                Else
-                    chkNew.Checked = False
-                End If
-
-                If CheckFullEditRights(UgResRights) = True Then
-                    chkEdit.Checked = True
-                Else
-                    chkEdit.Checked = False
-                End If
-
-                If CheckFullDeleteRights(UgResRights) = True Then
-                    chkDelete.Checked = True
-                Else
-                    chkDelete.Checked = False
-                End If
-
-                If CheckFullPrintRights(UgResRights) = True Then
-                    chkPrint.Checked = True
-                Else
-                    chkPrint.Checked = False
                 End If
 
                 'reading acc reports rights
@@ -226,6 +202,30 @@ Partial Friend Class frmUser
                         End If
                     Loop While dr.Read()
                 End If
+                If CheckFullNewRights(UgResRights) = True Then
+                    chkNew.Checked = True
+                Else
+                    chkNew.Checked = False
+                End If
+
+                If CheckFullEditRights(UgResRights) = True Then
+                    chkEdit.Checked = True
+                Else
+                    chkEdit.Checked = False
+                End If
+
+                If CheckFullDeleteRights(UgResRights) = True Then
+                    chkDelete.Checked = True
+                Else
+                    chkDelete.Checked = False
+                End If
+
+                If CheckFullPrintRights(UgResRights) = True Then
+                    chkPrint.Checked = True
+                Else
+                    chkPrint.Checked = False
+                End If
+
                 If CheckFullReportsRight(ugResReport) = True Then
                     chkFullReservationReports.Checked = True
                 Else
@@ -273,7 +273,7 @@ Partial Friend Class frmUser
 
                 'Check full reservation rights
 
-                dr = objclsRes.fnReturnRecordset("select * from userrightsdetails where userid=" & Val(objMaster.ugMaster.Selected.Rows(0).Cells(0).Value) & " and modulecode='res' and (InterfaceID= 1818 or InterfaceID= 1509 or interfaceid=1508 and companyid =" & intCompanyid & ")")
+                dr = objclsRes.fnReturnRecordset("select * from userrightsdetails where userid=" & Val(objMaster.ugMaster.Selected.Rows(0).Cells(0).Value) & " and modulecode='res' and (InterfaceID= 1818 or InterfaceID= 1509 or interfaceid=1508) and companyid =" & intCompanyid & "")
                 If dr.HasRows = True Then
                     Dim strresright As String
                     ' Only the first returned row is read, so when several interfaces match, the
