@@ -41,6 +41,7 @@ Partial Friend Class FfrmResEntry
             strAdult = reader.GetValue(0)
             intAdult = reader.GetValue(1)
         End If
+        reader.Close()
 
         reader = objclscommRes.fnReturnRecordset("select PersonTypeDetails,PersonTypeID from  PersonType where  CompanyId=" & GintCompanyID & "  and Type='C'")
         Dim strChild As String
@@ -50,6 +51,7 @@ Partial Friend Class FfrmResEntry
             strChild = reader.GetValue(0)
             intChild = reader.GetValue(1)
         End If
+        reader.Close()
 
         reader = objclscommRes.fnReturnRecordset("select PersonTypeDetails,PersonTypeID from  PersonType where  CompanyId=" & GintCompanyID & "  and Type='I'")
         Dim strInfant As String
@@ -58,6 +60,7 @@ Partial Friend Class FfrmResEntry
             strInfant = reader.GetValue(0)
             intInfant = reader.GetValue(1)
         End If
+        reader.Close()
 
 
         ' Open counts are recomputed on every pass, so rows added earlier in this call count as
@@ -81,6 +84,7 @@ Partial Friend Class FfrmResEntry
                     reader = objclscommRes.fnReturnRecordset("select Type from  PersonType where  CompanyId=" & GintCompanyID & "  and  PersonTypeID=" & CInt(objfrmReservationDetails1.UgpaxDetails.Rows(i).Cells(20).Value))
                     Dim Strtype As String
                     Strtype = reader.GetValue(0)
+                    reader.Close()
 
                     If Trim(Strtype) = "A" Then
                         intadults = intadults - 1
@@ -106,9 +110,9 @@ Partial Friend Class FfrmResEntry
             End If
 
 
-            ' This is read again from the row at AddPos on every pass, so every row added in one
-            ' call gets the same number.
-            intRows = CInt(Val(objfrmReservationDetails1.UgpaxDetails.Rows(AddPos).Cells(0).Text) + 1)
+            ' This is read from the row at AddPos on the first pass only; later rows added in one
+            ' call count up from it.
+            If intAddDetails = 1 Then intRows = CInt(Val(objfrmReservationDetails1.UgpaxDetails.Rows(AddPos).Cells(0).Text) + 1)
 
             objfrmReservationDetails1.UgpaxDetails.DisplayLayout.Bands(0).AddNew()
             ' AddNew appends at the end, so the new row is taken to be the last index.
