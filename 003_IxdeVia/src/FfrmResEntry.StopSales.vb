@@ -18,8 +18,8 @@ Partial Friend Class FfrmResEntry
     Inherits System.Windows.Forms.Form
     Private Function fnCheckStopSales() As Boolean
 
-        Dim rsstopsales As SqlDataReader
-        Dim rds As SqlDataReader
+        Dim rsstopsales As SqlDataReader = Nothing
+        Dim rds As SqlDataReader = Nothing
         Dim inti As Integer
         Dim strStopSalesqry As String
         Dim strTOcondition As String
@@ -55,9 +55,10 @@ Partial Friend Class FfrmResEntry
                     gstrMsgBoxCaption, CYButtons.OKOnly, CYIcon.Information)
                 Return True
             End If
-            If objfrmReservationDetails1.cmbResortName.SelectedIndex > -1 Then
+            If objfrmReservationDetails1.cmbTOName.SelectedIndex > -1 Then
                 strTOcondition = " and (ResortID is null and TourOperatorID= " & objfrmReservationDetails1.cmbTOName.SelectedValue & ")"
             End If
+            rsstopsales.Close()
             strStopSalesqry = "select count(1) as [ww] from StopSalesHeader where cancelled = 0 and Confirmed =1 " _
                         & " and companyID=" & GintCompanyID & " and (( FromDate between '" & Format(DTPArrDate.Value, "yyyy/MM/dd") & "' and '" & _
                       Format(DTPDepDate.Value, "yyyy/MM/dd") & "') or (todate between '" & Format(DTPArrDate.Value, "yyyy/MM/dd") & "' and '" & _
@@ -77,6 +78,7 @@ Partial Friend Class FfrmResEntry
                     gstrMsgBoxCaption, CYButtons.OKOnly, CYIcon.Information)
                 Return True
             End If
+            rsstopsales.Close()
             If objfrmReservationDetails1.cmbTOName.SelectedIndex > -1 And objfrmReservationDetails1.cmbResortName.SelectedIndex > -1 Then
                 strTOcondition = " and (ResortID =" & objfrmReservationDetails1.cmbResortName.SelectedValue & " and TourOperatorID= " & objfrmReservationDetails1.cmbTOName.SelectedValue & ")"
             End If
@@ -111,10 +113,11 @@ Partial Friend Class FfrmResEntry
                      & " ('" & Format(ugItemDetails.Rows(inti).Cells(9).Value, "yyyy/MM/dd") & " ' < isnull(b.fromdate,0) and " _
                      & "('" & Format(ugItemDetails.Rows(inti).Cells(10).Value, "yyyy/MM/dd") & " ' > isnull(b.todate,0))))"
 
+                rsstopsales.Close()
                 rsstopsales = objclscommRes.fnReturnRecordset(strStopSalesqry)
                 If rsstopsales.HasRows = True Then
                     CaldanixMsgBox.Show("Stop sales done for this Resort - " & objfrmReservationDetails1.cmbResortName.Text _
-                                        & " in Roomcategory - " & " " & CmbRoomCategory.Text _
+                                        & " in Roomcategory - " & " " & ugItemDetails.Rows(inti).Cells(1).Text _
                                      & " From " & rsstopsales.GetValue(0) & " To " & rsstopsales.GetValue(1), _
                                   gstrMsgBoxCaption, CYButtons.OKOnly, CYIcon.Information)
                     Return True
@@ -130,6 +133,7 @@ Partial Friend Class FfrmResEntry
                      & " ('" & Format(ugItemDetails.Rows(inti).Cells(9).Value, "yyyy/MM/dd") & " ' < isnull(b.fromdate,0) and " _
                      & "'" & Format(ugItemDetails.Rows(inti).Cells(10).Value, "yyyy/MM/dd") & " ' > isnull(b.todate,0)))"
 
+                rsstopsales.Close()
                 rsstopsales = objclscommres1.fnReturnRecordset(strStopSalesqry)
                 If rsstopsales.HasRows = True Then
                     CmbRoomCategory.Text = ugItemDetails.Rows(inti).Cells(1).Text
@@ -146,6 +150,9 @@ Partial Friend Class FfrmResEntry
             Next inti
         Catch ex As Exception
             CaldanixMsgBox.Show(ex.Message, gstrMsgBoxCaption, CYButtons.OKOnly, CYIcon.Information)
+        Finally
+            If rsstopsales IsNot Nothing AndAlso Not rsstopsales.IsClosed Then rsstopsales.Close()
+            If rds IsNot Nothing AndAlso Not rds.IsClosed Then rds.Close()
         End Try
     End Function
     Public Function GetFlexGridDataString() As Boolean
