@@ -15,6 +15,7 @@ Partial Friend Class FfrmResEntry
 
         Dim inti As Integer
         Dim introw As Integer
+        Dim blnRemoved As Boolean = False
 
         Try
             If blnDeleteKey = False Then
@@ -28,7 +29,7 @@ Partial Friend Class FfrmResEntry
             introw = ugItemDetails.ActiveRow.Index
             If ugItemDetails.ActiveRow.Index = 0 Then
             End If
-            If ugItemDetails.ActiveCell.Row.Index = 0 Then
+            If ugItemDetails.ActiveRow.Index = 0 Then
 
 
                 If FiesMsgBox.Show("Do you want to Delete this Row ?", gstrMsgBoxCaption, FiesMsgBox.CYButtons.YesNo, FiesMsgBox.CYIcon.Information) = DialogResult.Yes Then
@@ -52,7 +53,7 @@ Partial Friend Class FfrmResEntry
 
             End If
         Catch ex As Exception
-
+            Exit Sub
         End Try
 
         intDeleteRowid = (Val(ugItemDetails.ActiveRow.Cells(0).Value))
@@ -74,6 +75,7 @@ Partial Friend Class FfrmResEntry
                 End If
 
                 ugItemDetails.ActiveRow.Delete(False)
+                blnRemoved = True
 
                 If ugItemDetails.Rows.Count > 0 Then
                     ' After every removal the first row is forced to Same Pax and locked.
@@ -99,7 +101,7 @@ Partial Friend Class FfrmResEntry
         ' When a row is removed, the row that moved up into position introw takes the previous
         ' row's column 10 as its column 9, so stays stay chained. For example, with rows departing
         ' on the 5th, 8th and 10th, removing the middle row makes the last row arrive on the 5th.
-        If ugItemDetails.Rows.Count > 1 And introw <> 0 Then
+        If ugItemDetails.Rows.Count > 1 And introw <> 0 And blnRemoved Then
             ' If the last row was removed, no row sits at introw, so nothing is chained.
             If introw <> ugItemDetails.Rows.Count Then
                 If ugItemDetails.Rows(introw).Cells(9).Value <> ugItemDetails.Rows(introw - 1).Cells(9).Value Then
@@ -124,7 +126,7 @@ Partial Friend Class FfrmResEntry
 
         If blnFirstTime = False Then
 
-            If Not (eventArgs.KeyCode = System.Windows.Forms.Keys.Escape) Or Not (eventArgs.KeyCode = System.Windows.Forms.Keys.Tab) Then
+            If Not (eventArgs.KeyCode = System.Windows.Forms.Keys.Escape) And Not (eventArgs.KeyCode = System.Windows.Forms.Keys.Tab) Then
                 keyprv = True
 
             End If
@@ -173,6 +175,7 @@ Partial Friend Class FfrmResEntry
             If DateTime.Compare(DTPDepDate.Value, DTPArrDate.Value) < 0 Then
                 ' Setting the arrival here fires DTPArrDate_ValueChanged while Activedate is still
                 ' True, and that handler then recomputes the departure.
+                depDate = DTPDepDate.Value
                 DTPArrDate.Value = DTPDepDate.Value.AddDays(-1)
             End If
 
@@ -477,7 +480,7 @@ Partial Friend Class FfrmResEntry
     ''' reached, since 11..19 map to 1..9.
     ''' </summary>
     Private Shared Function FindNumber(ByVal Number As Long) As String
-        Dim s0To9() As String = {"Zeroth", "First", "Second", "Third", "Fourth", "Fifth", "Sixth", "Seventh", "Eigth", "Nineth", "Tenth"}
+        Dim s0To9() As String = {"Zero", "One", "Two", "Three", "Four", "Five", "Six", "Seven", "Eight", "Nine", "Ten"}
         Dim s11To19() As String = {"", "Eleven", "Twelve", "Thirteen", "Fourteen", "Fifteen", "Sixteen", "Seventeen", "Eighteen", "Nineteen"}
         Dim szResult As String = Nothing
         Dim szLower As String
