@@ -33,6 +33,7 @@ Partial Friend Class FfrmResEntry
         'Resultset for total records count
 
         rsql = objclscommRes.fnReturnRecordset(strquery)
+        Try
 
 
         Do
@@ -46,6 +47,9 @@ Partial Friend Class FfrmResEntry
             End If
             intcnt = intcnt + 1
         Loop While rsql.Read()
+        Finally
+            rsql.Close()
+        End Try
 
         If intcnt > 0 Then
             GStrDates = strdateconvert
