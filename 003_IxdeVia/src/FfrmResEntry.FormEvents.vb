@@ -37,7 +37,7 @@ Partial Friend Class FfrmResEntry
         ' segment dates stay as they are. For example, three rows all departing on the 12th are
         ' all reset, but if row 2 departs on the 12th and row 3 on the 15th, only the two outer
         ' dates move.
-        If ugItemDetails.Rows.Count = intCount Then
+        If ugItemDetails.Rows.Count <= intCount Then
 
             For indx = 0 To ugItemDetails.Rows.Count - 1
                 ugItemDetails.Rows(indx).Cells("Arr Date").Value = DTPArrDate.Value
@@ -68,14 +68,13 @@ Partial Friend Class FfrmResEntry
 
     Private Sub DTPDepDate_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 
-        ' The grid takes the picker dates before the check below, so it still holds them when the
-        ' message returns early.
-        Delete_DeleteAccdetails()
-
         If DTPDepDate.Value < DTPArrDate.Value Then
             FiesMessageBox.FiesMsgBox.Show("Departure Date should be larger than the Arrival Date", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Information)
             Exit Sub
         End If
+
+        ' The grid takes the picker dates only after the check above passes.
+        Delete_DeleteAccdetails()
 
         ' DateDiff counts calendar-day boundaries, so arriving on the 10th and leaving on the 13th
         ' gives 3 bed nights.
@@ -86,7 +85,7 @@ Partial Friend Class FfrmResEntry
         If Val(LblBedNights.Text) = 0 Then
             If cboDayuse.SelectedIndex > -1 Then LblBedNights.Text = 0 Else LblBedNights.Text = 1
         End If
-        If ugItemDetails.Rows.Count > -1 Then ugItemDetails.Rows(0).Cells("Dep Date").Value = DTPDepDate.Value
+        If ugItemDetails.Rows.Count > 0 Then ugItemDetails.Rows(0).Cells("Dep Date").Value = DTPDepDate.Value
 
 
     End Sub
@@ -190,7 +189,6 @@ Partial Friend Class FfrmResEntry
                     .password = TDsnPassword
                     .Userid = TDsnlogin
                     .dtProcessDate = dtmProductDateR
-                    .dtProcessDate = Now
                     .gintCompanyID = GintCompanyID
                     .gintUserID = GintUserID
                     .strMsgboxCaption = gstrMsgBoxCaption
