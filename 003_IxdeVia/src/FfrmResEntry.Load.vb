@@ -32,18 +32,18 @@ Partial Friend Class FfrmResEntry
         ' A Date compared with Nothing is its default value, so this branch runs when the parent
         ' has no arrival yet. The product date is then written back so both forms agree.
         If objfrmReservationDetails1.ArvDate <> Nothing Then
-            Me.DTPArrDate.Value = Format(objfrmReservationDetails1.ArvDate, "dd/MM/yyyy")
+            Me.DTPArrDate.Value = objfrmReservationDetails1.ArvDate.Date
         Else
-            Me.DTPArrDate.Value = Format(dtmProductDateR, "dd/MM/yyyy")
+            Me.DTPArrDate.Value = dtmProductDateR.Date
             objfrmReservationDetails1.ArvDate = dtmProductDateR
         End If
 
         If objfrmReservationDetails1.DprDate <> Nothing Then
-            Me.DTPDepDate.Value = Format(objfrmReservationDetails1.DprDate, "dd/MM/yyyy")
+            Me.DTPDepDate.Value = objfrmReservationDetails1.DprDate.Date
         Else
             ' The default departure is one day after the product date, which makes a one-night
             ' stay.
-            Me.DTPDepDate.Value = Format(dtmProductDateR.AddDays(1), "dd/MM/yyyy")
+            Me.DTPDepDate.Value = dtmProductDateR.AddDays(1).Date
             objfrmReservationDetails1.DprDate = dtmProductDateR.AddDays(1)
         End If
         ' Multi-resort dates run after the defaults so they always win. The pickers are locked
@@ -215,13 +215,11 @@ Partial Friend Class FfrmResEntry
                         Me.ugItemDetails.Rows(i).Cells("Same Pax").Value = False
 
                     End If
-                    ' A null TL on any master line sets TL to 0 on every detail row. It also
+                    ' A null TL on a master line sets TL to 0 on its own detail row. It also
                     ' stores 0 back, so the copy below gets 0 rather than null.
                     If IsDBNull(objfrmReservationDetails1.ugMasterGrid.Rows(i).Cells(16).Value) Then
-                        For intTLRow As Integer = 0 To Me.ugItemDetails.Rows.Count - 1
-                            Me.ugItemDetails.Rows(intTLRow).Cells("TL").Value = 0
-                            objfrmReservationDetails1.ugMasterGrid.Rows(i).Cells(16).Value = 0
-                        Next
+                        Me.ugItemDetails.Rows(i).Cells("TL").Value = 0
+                        objfrmReservationDetails1.ugMasterGrid.Rows(i).Cells(16).Value = 0
                     End If
 
 
@@ -302,7 +300,7 @@ Partial Friend Class FfrmResEntry
     ''' gives 0 when no category is selected.
     ''' </summary>
     Private Sub LoadRoom()
-        Dim Rec As SqlDataReader
+        Dim Rec As SqlDataReader = Nothing
 
         Try
             Dim strSQLRODR As String
@@ -324,6 +322,10 @@ Partial Friend Class FfrmResEntry
             Loop
         Catch Excp As Exception
             FiesMsgBox.Show(Excp.Message, gstrMsgBoxCaption, FiesMsgBox.CYButtons.TYPEOKONLY, FiesMsgBox.CYIcon.TYPEERROR)
+        Finally
+            If Rec IsNot Nothing Then
+                Rec.Close()
+            End If
         End Try
 
     End Sub
