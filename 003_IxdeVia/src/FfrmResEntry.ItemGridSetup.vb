@@ -26,6 +26,7 @@ Partial Friend Class FfrmResEntry
             ' With no matching category the list is returned empty but still styled.
             If drRoomtype.HasRows Then
                 RoomCategoryID = drRoomtype.GetValue(0)
+                drRoomtype.Close()
                 ' The subquery must yield at most one resortroomcategory row for this resort,
                 ' company and category, because SQL Server rejects a scalar subquery that returns
                 ' more. The outer Catch then shows the error. DISTINCT drops rows repeated by the
@@ -52,6 +53,7 @@ Partial Friend Class FfrmResEntry
                     Loop While drRoomtype.Read
                 End If
             End If
+            drRoomtype.Close()
             CategoryVL.Appearance.ForeColor = Color.Green
             CategoryVL.Appearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.True
             CategoryVL.Appearance.BackColor = Color.FloralWhite
@@ -108,6 +110,8 @@ Partial Friend Class FfrmResEntry
             ugItemDetails.DisplayLayout.Bands(0).Columns(3).ValueList = strCategoryML
         Catch ex As Exception
             FiesMessageBox.FiesMsgBox.Show(ex.Message, gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.Ok, FiesMessageBox.FiesMsgBox.CYIcon.Error)
+        Finally
+            If drMealPlan IsNot Nothing Then drMealPlan.Close()
         End Try
     End Sub
 #End Region
@@ -141,6 +145,8 @@ Partial Friend Class FfrmResEntry
             CategoryMuliple.Appearance.BackColor = Color.FloralWhite
         Catch ex As Exception
 
+        Finally
+            If drMultiRoom IsNot Nothing Then drMultiRoom.Close()
         End Try
     End Sub
 #End Region
