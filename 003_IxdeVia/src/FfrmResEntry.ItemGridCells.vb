@@ -212,7 +212,7 @@ Partial Friend Class FfrmResEntry
 
 
             ' Counting runs only for rows after the first in a grid of two or more rows. Otherwise
-            ' temp stays 1, so a one-row grid always exits at the count check.
+            ' temp stays 1.
             If ugItemDetails.Rows.Count > 1 AndAlso ugItemDetails.ActiveRow.Index <> 0 Then
                 depdate = ugItemDetails.ActiveRow.Cells("Dep Date").IsActiveCell()
                 arrdate = ugItemDetails.ActiveRow.Cells("Arr Date").IsActiveCell()
@@ -238,7 +238,7 @@ Partial Friend Class FfrmResEntry
                 End If
             End If
 
-            If ugItemDetails.Rows.Count = temp Then Exit Sub
+            If ugItemDetails.Rows.Count > 1 AndAlso ugItemDetails.Rows.Count = temp Then Exit Sub
 
             If ugItemDetails.Rows.Count > 1 Then
 
