@@ -204,7 +204,7 @@ Partial Friend Class FfrmResEntry
                             ' closed.
                             If Trim(.ActiveRow.Cells("Infant").Value) = "" Then .ActiveRow.Cells("Infant").Value = 0
                             If Trim(.ActiveRow.Cells("Child").Value) = "" Then .ActiveRow.Cells("Child").Value = 0
-                            If IsDBNull(Trim(.ActiveRow.Cells("Adult").Text)) Then .ActiveRow.Cells("Adult").Value = 0
+                            If Trim(.ActiveRow.Cells("Adult").Text) = "" Then .ActiveRow.Cells("Adult").Value = 0
                             ' A blank Total Pax gets its drop-down opened, and processing still
                             ' continues.
                             If Trim(.ActiveRow.Cells("Total Pax").Value) = "" Then
