@@ -230,11 +230,13 @@ Partial Class FfrmResEntry
             If dtrFSchd.HasRows Then
                 dtblResPax.Rows(k)(8) = dtrFSchd.GetValue(0)
             End If
+            dtrFSchd.Close()
 
             dtrFSchd = objclscommRes.fnReturnRecordset("select ResortCOde from  Resort  where   Companyid = " & GintCompanyID & "  And ResortID =" & Val(dtblResPax.Rows(k)(19).ToString))
             If dtrFSchd.HasRows Then
                 dtblResPax.Rows(k)(9) = dtrFSchd.GetValue(0)
             End If
+            dtrFSchd.Close()
             ' Set once per guest, so the last guest's Ticket value is the one left shown. ''
             ' becomes 0.
             objfrmReservationDetails1.chkTicketCheck.SelectedValue = Val(dtblResPax.Rows(k)(21).ToString)
