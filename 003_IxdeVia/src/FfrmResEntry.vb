@@ -91,7 +91,7 @@ Partial Friend Class FfrmResEntry
     Private Const cMFGRNoOfInfants As Short = 8
     Private Const cMFGRNoOfTLeaders As Short = 9
     Private Const cMFGRTypeID As Short = 10
-    Private Const cMFGRMPlanID As Short = 111
+    Private Const cMFGRMPlanID As Short = 11
 
     ''' <summary>
     ''' This third set of positions also reuses numbers from the sets above, so each constant
