@@ -66,7 +66,7 @@ Partial Friend Class FrmPaxEntry
 		' Enter (13) or Right arrow (39) moves on to the arrival transfer.
 		If KeyCode = 39 Or KeyCode = 13 Then
 			eventArgs.SuppressKeyPress = (KeyCode = 13) ' Enter's key press would drop the pick in the list under Mono.
-			If Not IsNothing(Trim(cmbArrFlightNo.Text)) Then
+			If Trim(cmbArrFlightNo.Text) <> vbNullString Then
 				CmbArrResort.Enabled = False
 			End If
 			CmbArrTransfer.Visible = True
