@@ -83,7 +83,7 @@ Partial Friend Class FrmPaxEntry
 
     End Sub
     Private Sub CmbDepTransfer_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        If Not IsNothing(Trim(CmbDepTransfer.Text)) Then
+        If Trim(CmbDepTransfer.Text) <> "" Then
             If CmbDepResort.Enabled Then
                 CmbDepResort.Focus()
             Else
@@ -286,7 +286,9 @@ Partial Friend Class FrmPaxEntry
             ' Reset after ExitsPax so that filling fields from an existing row does not count as
             ' an unsaved change.
             keyPrv = False
-        Catch
+        Catch ex As Exception
+            keyPrv = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical, gstrMsgBoxCaption)
         End Try
     End Sub
     Private Sub ExitsPax()
@@ -489,11 +491,11 @@ Partial Friend Class FrmPaxEntry
             Dim strQuery As String
             ' AND binds tighter than OR here, so "DepFltNo is not null" applies only to rows with
             ' no validity dates. Schedules whose range covers the date are listed even without a
-            ' flight number. The date tested is the departure date of the last room row.
-            strQuery = " select FlightsheduleID,(DepFltNo   +' ' + CONVERT(varchar(8), isnull(DepTime,''), 114)) as [pp] from FlightSchedules where  Companyid = " & GintCompanyID & " and  DepFltDay='" & sDayOfWeek & "' and ('" & Format(CDate(objfrmReservationDetails1.ugMasterGrid.Rows(objfrmReservationDetails1.ugMasterGrid.Rows.Count - 1).Cells(9).Value), "yyyy/MM/dd") & "'  between ValidFrom    and   ValidTo  or ( ValidFrom is null or validTo is null) and  DepFltNo is not null ) order by pp"
+            ' flight number. The date tested is the departure date of the active room row.
+            strQuery = " select FlightsheduleID,(DepFltNo   +' ' + CONVERT(varchar(8), isnull(DepTime,''), 114)) as [pp] from FlightSchedules where  Companyid = " & GintCompanyID & " and  DepFltDay='" & sDayOfWeek & "' and ('" & Format(dtDate, "yyyy/MM/dd") & "'  between ValidFrom    and   ValidTo  or ( ValidFrom is null or validTo is null) and  DepFltNo is not null ) order by pp"
             objclscommRes.PopulateComboMultipleTable(cmbDepFlightNo, strQuery)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, gstrMsgBoxCaption)
         End Try
 
     End Sub
@@ -527,8 +529,8 @@ Partial Friend Class FrmPaxEntry
 
         Dim strQuery As String
         ' Same filter as the departure list, but the validity date is the arrival date of the
-        ' first room row, not of the active one. The weekday still comes from the active room.
-        strQuery = " select FlightsheduleID,(ArrFltNo   +' ' + CONVERT(varchar(8), isnull(ArrTime,''), 114)) as [pp] from FlightSchedules where  Companyid = " & GintCompanyID & " and  ArrFltDay='" & sDayOfWeek & "' and ('" & Format(CDate(objfrmReservationDetails1.ugMasterGrid.Rows(0).Cells(8).Value), "yyyy/MM/dd") & "'  between ValidFrom    and   ValidTo  or ( ValidFrom is null or validTo is null) and  ArrFltNo is not null ) order by pp"
+        ' active room row, the same room the weekday comes from.
+        strQuery = " select FlightsheduleID,(ArrFltNo   +' ' + CONVERT(varchar(8), isnull(ArrTime,''), 114)) as [pp] from FlightSchedules where  Companyid = " & GintCompanyID & " and  ArrFltDay='" & sDayOfWeek & "' and ('" & Format(dtDate, "yyyy/MM/dd") & "'  between ValidFrom    and   ValidTo  or ( ValidFrom is null or validTo is null) and  ArrFltNo is not null ) order by pp"
         objclscommRes.PopulateComboMultipleTable(cmbArrFlightNo, strQuery)
     End Sub
     Private Sub CmbTitle_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles CmbTitle.KeyDown
