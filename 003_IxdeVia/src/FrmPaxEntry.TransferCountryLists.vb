@@ -19,6 +19,7 @@ Partial Friend Class FrmPaxEntry
                                         "     dbo.ResortTransferTypes ON dbo.TransferType.TransferTypeID = dbo.ResortTransferTypes.TransferTypeID AND   dbo.TransferType.CompanyID = dbo.ResortTransferTypes.Companyid " & _
                                         "WHERE     (dbo.TransferType.CompanyID = " & GintCompanyID & " ) AND (dbo.ResortTransferTypes.ResortID =" & objfrmReservationDetails1.cmbResortName.SelectedValue & " )")
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
 
@@ -33,6 +34,7 @@ Partial Friend Class FrmPaxEntry
                 "FROM dbo.TransferType INNER JOIN dbo.ResortTransferTypes ON dbo.TransferType.CompanyID = dbo.ResortTransferTypes.Companyid AND         dbo.TransferType.TransferTypeID = dbo.ResortTransferTypes.TransferTypeID          WHERE(dbo.ResortTransferTypes.ResortID = " & objfrmReservationDetails1.cmbResortName.SelectedValue & _
                 ") and dbo.TransferType.companyid=" & GintCompanyID & " ORDER BY dbo.TransferType.TransferDescription DESC")
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
 
