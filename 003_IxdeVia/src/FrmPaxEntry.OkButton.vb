@@ -71,7 +71,7 @@ Partial Friend Class FrmPaxEntry
             CmbDepTransfer.Focus()
         ElseIf CmbDepTransfer.SelectedIndex < 0 Then
             statusbar.Panels(0).Text = " Select the Facility..."
-            CmbArrTransfer.Focus()
+            CmbDepTransfer.Focus()
         ElseIf cmbCountry.Text = "" Then
             statusbar.Panels(0).Text = " Select the Nationality ..."
             cmbCountry.Enabled = True
@@ -88,6 +88,12 @@ Partial Friend Class FrmPaxEntry
             End If
             If cmbArrFlightNo.SelectedValue = Nothing Then
                 cmbArrFlightNo.Text = ""
+            End If
+            If CmbDepResort.SelectedValue = Nothing Then
+                CmbDepResort.Text = ""
+            End If
+            If cmbDepFlightNo.SelectedValue = Nothing Then
+                cmbDepFlightNo.Text = ""
             End If
 
             ' "exist" means the dialog is editing the existing row at idx rather than building a
