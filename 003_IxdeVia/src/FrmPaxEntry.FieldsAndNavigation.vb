@@ -94,9 +94,9 @@ Partial Friend Class FrmPaxEntry
     End Sub
 
     Private Sub CmbArrResort_TextChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbArrResort.TextChanged
-        ' SelectedText is only the highlighted part, so typing that leaves nothing highlighted
-        ' re-enables the flight list.
-        If CmbArrResort.SelectedText <> "" Then
+        ' Any resort text, typed or chosen, clears and locks the flight list; an empty box
+        ' unlocks it.
+        If CmbArrResort.Text <> "" Then
             cmbArrFlightNo.SelectedIndex = -1
             cmbArrFlightNo.Enabled = False
         Else
@@ -252,9 +252,9 @@ Partial Friend Class FrmPaxEntry
     End Sub
 
     Private Sub CmbDepResort_TextChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbDepResort.TextChanged
-        ' Only the highlighted text is tested; with nothing highlighted, the departure flight list
-        ' is enabled again.
-        If CmbDepResort.SelectedText <> "" Then
+        ' Any resort text locks the departure flight list; with the box empty, the departure
+        ' flight list is enabled again.
+        If CmbDepResort.Text <> "" Then
             cmbDepFlightNo.SelectedIndex = -1
             cmbDepFlightNo.Enabled = False
         Else
@@ -602,7 +602,7 @@ Partial Friend Class FrmPaxEntry
         ' null. So the not-null flight number test applies only to open-ended schedules.
         Arrdate = " select FlightsheduleID,(ArrFltNo   +' ' + CONVERT(varchar(8), isnull(ArrTime,''), 114)) as [pp]" & _
          " from FlightSchedules where  Companyid = " & GintCompanyID & _
-         " and " & " ArrFltDay='" & AddRes & "' and ('" & Format(CDate(objfrmReservationDetails1.ugMasterGrid.Rows(0).Cells(8).Value), "yyyy/MM/dd") & "' " & _
+         " and " & " ArrFltDay='" & AddRes & "' and ('" & Format(CDate(objfrmReservationDetails1.ugMasterGrid.Rows(introw - 1).Cells(8).Value), "yyyy/MM/dd") & "' " & _
         " between ValidFrom    and   ValidTo  or ( ValidFrom is null or validTo is null) and  ArrFltNo is not null ) order by pp"
         objclscommRes.PopulateComboMultipleTable(cmbArrFlightNo, Arrdate)
     End Sub
@@ -646,7 +646,7 @@ Partial Friend Class FrmPaxEntry
 
             Dim Depdate As String
             ' The departure weekday is read from cell 9 of the guest's master row. The validity
-            ' date below is read from the last master row instead.
+            ' date below is read from the same row.
             Select Case CDate(objfrmReservationDetails1.ugMasterGrid.Rows(intrwindx - 1).Cells(9).Value).DayOfWeek
                 Case DayOfWeek.Sunday
                     Addres = "Sunday"
@@ -668,7 +668,7 @@ Partial Friend Class FrmPaxEntry
             ' ValidFrom or ValidTo is null.
             Depdate = " select FlightsheduleID,(DepFltNo   +' ' + CONVERT(varchar(8), isnull(DepTime,''), 114)) as [pp]" & _
             " from FlightSchedules where  Companyid = " & GintCompanyID & _
-            " and " & " DepFltDay='" & Addres & "' and ('" & Format(CDate(objfrmReservationDetails1.ugMasterGrid.Rows(objfrmReservationDetails1.ugMasterGrid.Rows.Count - 1).Cells(9).Value), "yyyy/MM/dd") & "' " & _
+            " and " & " DepFltDay='" & Addres & "' and ('" & Format(CDate(objfrmReservationDetails1.ugMasterGrid.Rows(intrwindx - 1).Cells(9).Value), "yyyy/MM/dd") & "' " & _
            " between ValidFrom    and   ValidTo  or ( ValidFrom is null or validTo is null) and  DepFltNo is not null ) order by pp"
             objclscommRes.PopulateComboMultipleTable(cmbDepFlightNo, Depdate)
 
