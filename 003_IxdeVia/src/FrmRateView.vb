@@ -249,7 +249,8 @@ Friend Class FrmRateView
                 FiesMsgBox.Show(" Rate not available for this period....", gstrMsgBoxCaption, CYButtons.CYOk, CYIcon.CYCritical)
                 Exit Sub
             End If
-		Catch
+		Catch ex As Exception
+			FiesMsgBox.Show(ex.Message, gstrMsgBoxCaption, CYButtons.CYOk, CYIcon.CYCritical)
 		End Try
 	End Sub
 	
@@ -357,7 +358,8 @@ Friend Class FrmRateView
 
             ' Binding always happens, so a market with no sheets clears the grid.
             ugItemDetails.DataSource = dt
-        Catch
+        Catch ex As Exception
+            FiesMsgBox.Show(ex.Message, gstrMsgBoxCaption, CYButtons.CYOk, CYIcon.CYCritical)
         End Try
 	End Sub
 	
@@ -398,6 +400,8 @@ Friend Class FrmRateView
 					lstMarket.FocusedItem.SubItems.Insert(2, New ListViewItem.ListViewSubItem(Nothing, ""))
 				End If
 			End If
+			lstMarket.SelectedItems.Clear()
+			LvwTmp.Selected = True
 			lstMarket_Click(lstMarket, New System.EventArgs())
 		Catch ex As Exception
 		End Try
@@ -440,6 +444,7 @@ Friend Class FrmRateView
 	
 	Private Sub CmdOK_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdOK.Click
         Dim Idx As Integer
+        Dim rateRow As Object
 
         Try
             ' Empty or unparseable dates close the form without writing anything back.
@@ -455,10 +460,7 @@ Friend Class FrmRateView
                 Me.Close()
                 Exit Sub
             End If
-            ' Dates are written back before the order check, so a departure earlier than arrival
-            ' is already stored when the message appears.
-            If DtpArr.Text <> Nothing Then objfrmReservationDetails1.arvDate = CDate(DtpArr.Text)
-            If DTPDep.Text <> Nothing Then objfrmReservationDetails1.dprDate = CDate(DTPDep.Text)
+            ' Dates are written back only after the order check passes.
             If IsDate(DtpArr.Text) And IsDate(DTPDep.Text) Then
                 If CDate(DTPDep.Text) < CDate(DtpArr.Text) Then
                     FiesMsgBox.Show(" Departure Date  should be greater than Arrival Date......", gstrMsgBoxCaption, CYButtons.CYOk, CYIcon.CYCritical)
@@ -467,12 +469,15 @@ Friend Class FrmRateView
                     Exit Sub
                 End If
             End If
+            If DtpArr.Text <> Nothing Then objfrmReservationDetails1.arvDate = CDate(DtpArr.Text)
+            If DTPDep.Text <> Nothing Then objfrmReservationDetails1.dprDate = CDate(DTPDep.Text)
             Try
-                ' The rate type comes from the last grid row, not the selected one. With an empty
-                ' grid, index -1 throws, and the Catch closes the form before the market, sheet
-                ' and special flag are written.
-                If Trim(ugItemDetails.Rows(ugItemDetails.Rows.Count - 1).Cells(2).Value.ToString) <> "" Then
-                    objfrmReservationDetails1.RateType = ugItemDetails.Rows(ugItemDetails.Rows.Count - 1).Cells(2).Value.ToString
+                ' The rate type comes from the active grid row, or the last row when none is
+                ' active. With an empty grid no rate type is written.
+                rateRow = ugItemDetails.ActiveRow
+                If rateRow Is Nothing AndAlso ugItemDetails.Rows.Count > 0 Then rateRow = ugItemDetails.Rows(ugItemDetails.Rows.Count - 1)
+                If rateRow IsNot Nothing AndAlso Trim(rateRow.Cells(2).Value.ToString) <> "" Then
+                    objfrmReservationDetails1.RateType = rateRow.Cells(2).Value.ToString
                 End If
                 If lstMarket.Items.Count > 0 Then
                     For Idx = 0 To (lstMarket.Items.Count - 1)
@@ -506,8 +511,8 @@ Friend Class FrmRateView
             End Try
             Try
                 ' A rate sheet is written only when the id is nonzero.
-                If Val(ugItemDetails.Rows(ugItemDetails.Rows.Count - 1).Cells(0).Value.ToString) Then
-                    objfrmReservationDetails1.intratesheet = ugItemDetails.Rows(ugItemDetails.Rows.Count - 1).Cells(0).Value
+                If rateRow IsNot Nothing AndAlso Val(rateRow.Cells(0).Value.ToString) Then
+                    objfrmReservationDetails1.intratesheet = rateRow.Cells(0).Value
                 End If
             Catch ex As Exception
             End Try
