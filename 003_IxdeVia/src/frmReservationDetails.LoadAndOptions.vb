@@ -283,12 +283,12 @@ meWaitDate.TextChanged
     End Sub
 	Private Sub mfgPAXDetails_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		If IsNothing(cmbTOName.Text) = True Then
-			Call FiesMessageBox.FiesMsgBox.Show(" Select the T/O and press Enter........", CStr(MsgBoxStyle.OkOnly + MsgBoxStyle.Information))
+			Call FiesMessageBox.FiesMsgBox.Show(" Select the T/O and press Enter........", gstrMsgBoxCaption)
 			cmbTOName.Enabled = True
 			cmbTOName.Focus()
 
 		ElseIf IsNothing(cmbResortName.Text) = True Then
-			Call FiesMessageBox.FiesMsgBox.Show(" Select the Resort and press Enter........", CStr(MsgBoxStyle.OkOnly + MsgBoxStyle.Information))
+			Call FiesMessageBox.FiesMsgBox.Show(" Select the Resort and press Enter........", gstrMsgBoxCaption)
 			cmbResortName.Enabled = True
 			cmbResortName.Focus()
 		Else
@@ -324,11 +324,11 @@ meWaitDate.TextChanged
 		If strAction = "V" Then
 			Exit Sub
 		End If
-		If IsNothing(cmbTOName.Text) = True Then
+		If String.IsNullOrEmpty(cmbTOName.Text) = True Then
 			MsgBox(" Select the T/O name....", MsgBoxStyle.Information)
 			cmbTOName.Enabled = True
 			cmbTOName.Focus()
-		ElseIf IsNothing(cmbResortName.Text) = True Then
+		ElseIf String.IsNullOrEmpty(cmbResortName.Text) = True Then
 			MsgBox(" Select the Resort name....", MsgBoxStyle.Information)
 			cmbResortName.Enabled = True
 			cmbResortName.Focus()
@@ -367,7 +367,7 @@ meWaitDate.TextChanged
 		If eventSender.Checked Then
             meWaitDate.Visible = True
             meWaitDate.Enabled = True
-            meWaitDate.Visible = False
+            meWaitDate.Visible = True
 
         Else
 			meWaitDate.Visible = False
@@ -459,8 +459,8 @@ meWaitDate.TextChanged
 		dt.Columns(12).ColumnName = "Free Nights"
 		dt.Columns.Add()
 		dt.Columns(13).ColumnName = "Extrax Child"
-		dt.Columns(18).ColumnName = "Bed Nights"
 		dt.Columns.Add()
+		dt.Columns(14).ColumnName = "Bed Nights"
 		ugMasterGrid.DataSource = dt
         ugMasterGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.None 'This will avoid the autofit.
     End Sub
