@@ -149,9 +149,8 @@ Public Class frmAlotmentChart
             Next intcntr
 
             ' Drops the trailing comma and quotes the list so the procedure gets one string, e.g.
-            ' 3,5, becomes '3,5'. With no qualifying row the list is empty and Mid gets length -1,
-            ' which raises an error before any query runs.
-            strroomdeactivate = Mid(strroomdeactivate, 1, Len(strroomdeactivate) - 1)
+            ' 3,5, becomes '3,5'. With no qualifying row the list stays empty and is sent as ''.
+            If Len(strroomdeactivate) > 0 Then strroomdeactivate = Mid(strroomdeactivate, 1, Len(strroomdeactivate) - 1)
             strroomdeactivate = "'" & strroomdeactivate & "'"
             Try
                 state()
@@ -161,6 +160,7 @@ Public Class frmAlotmentChart
                 dr = objclscommRes.fnReturnRecordset(strSQL)
             Catch ex As Exception
                 MsgBox(ex.Message)
+                Exit Sub
             End Try
             ' With no rows the tab control is disabled on the resort tab, so neither grid can be
             ' browsed.
@@ -313,7 +313,7 @@ Public Class frmAlotmentChart
                 End If
             Next intcntr
 
-            strroomdeactivate = Mid(strroomdeactivate, 1, Len(strroomdeactivate) - 1)
+            If Len(strroomdeactivate) > 0 Then strroomdeactivate = Mid(strroomdeactivate, 1, Len(strroomdeactivate) - 1)
             strroomdeactivate = "'" & strroomdeactivate & "'"
             Try
                 ' Same parameters as the resort procedure, plus the tour operator id last.
@@ -324,6 +324,7 @@ Public Class frmAlotmentChart
 
             Catch ex As Exception
                 MsgBox(ex.Message)
+                Exit Sub
             End Try
             ' With no rows only the T/O grid is hidden; the tabs stay enabled.
             If ldr.HasRows = False Then
