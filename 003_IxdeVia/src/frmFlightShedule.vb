@@ -44,7 +44,7 @@ Friend Class frmFlightShedule
     End Sub
     Private Sub cboDeptDay_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles cboDeptDay.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
-        If cboArrDay.SelectedIndex = -1 Then
+        If cboDeptDay.SelectedIndex = -1 Then
             Cancel = True
         End If
         eventArgs.Cancel = Cancel
@@ -153,8 +153,10 @@ Friend Class frmFlightShedule
         End If
 
         rsTmp = objclscommRes.fnReturnRecordset(str)
+        Dim dblRdc As Double = Val(rsTmp.GetValue(0))
+        rsTmp.Close()
         ' Any nonzero count means a matching schedule already exists for this company.
-        If Val(rsTmp.GetValue(0)) Then
+        If dblRdc Then
             MsgBox("Data Already exists.", MsgBoxStyle.Information, gstrMsgBoxCaption)
         Else
             If Trim(txtArrFlt.Text) = "" Then
@@ -197,11 +199,14 @@ Friend Class frmFlightShedule
         rsTmp = objclscommRes.fnReturnRecordset("SELECT Prefix FROM Prefix WHERE CompanyID = " & GintCompanyID & " AND InterfaceID = 1506")
         If rsTmp.Read Then
             varFltSheduleNo = rsTmp.GetValue(0)
+            rsTmp.Close()
             ' Removes the prefix length from the right before converting to a number. With prefix
             ' "FS", the number "FS12" gives 12, and the next number is "FS13".
-            rsTmp = objclscommRes.fnReturnRecordset("SELECT max(isnull(convert(int,right (FlightSheduleNo,len(FlightSheduleNo)-" & Len(varFltSheduleNo) & ")),0)) FROM  flightschedules WHERE companyid=" & GintCompanyID & " and FlightSheduleNo like '" & varFltSheduleNo & "%'")
+            rsTmp = objclscommRes.fnReturnRecordset("SELECT isnull(max(isnull(convert(int,right (FlightSheduleNo,len(FlightSheduleNo)-" & Len(varFltSheduleNo) & ")),0)),0) FROM  flightschedules WHERE companyid=" & GintCompanyID & " and FlightSheduleNo like '" & varFltSheduleNo & "%'")
             strMaxFlightSheduleNo = rsTmp.GetValue(0)
+            rsTmp.Close()
         Else
+            rsTmp.Close()
             varFltSheduleNo = Nothing
             ' Without a prefix, Len gives 0, so the whole value is converted, and only numeric
             ' schedule numbers are counted.
@@ -209,6 +214,7 @@ Friend Class frmFlightShedule
             If rsTmp.Read Then
                 strMaxFlightSheduleNo = rsTmp.GetValue(0)
             End If
+            rsTmp.Close()
         End If
 
         ' A maximum of "0" means no earlier number was found, so numbering starts at 1.
@@ -240,7 +246,7 @@ Friend Class frmFlightShedule
             If difday <> 0 Then
                 difday = difday + intchkval + 1
             Else
-                difday = difday + intchkval
+                difday = difday + intchkval + 1
             End If
             difday = difday - 1
         Else
