@@ -16,7 +16,14 @@ Friend Class frmRemarks
     Private Sub frmRemarks_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' A reservation that is not cancelled keeps the user remarks editable, and a cancelled one
         ' makes them read-only. This runs on every activation.
-        If objclscommRes.fnReturnRecordset("SELECT Cancelledbit FROM ReservationHeader WHERE (ReservationID = " & intReservationid & " ) AND (CompanyID = " & GintCompanyID & ")").GetValue(0) = 0 Then
+        Dim rsCancelled As SqlClient.SqlDataReader = objclscommRes.fnReturnRecordset("SELECT Cancelledbit FROM ReservationHeader WHERE (ReservationID = " & intReservationid & " ) AND (CompanyID = " & GintCompanyID & ")")
+        Dim objCancelled As Object = Nothing
+        Try
+            objCancelled = rsCancelled.GetValue(0)
+        Finally
+            rsCancelled.Close()
+        End Try
+        If objCancelled = 0 Then
             txtRemarks1.Focus()
             txtRemarks1.ReadOnly = False
         Else
@@ -28,16 +35,20 @@ Friend Class frmRemarks
     End Sub
 
     Private Sub frmRemarks_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        Dim rsResort As SqlClient.SqlDataReader = Nothing
         Try
             blnFirst = True
             ReservationDatabasepopulate()
-            Dim rsResort As SqlClient.SqlDataReader
             rsResort = objclscommRes.fnReturnRecordset("SELECT    InternalRemarks FROM ReservationHeader WHERE     (ReservationID = " & intReservationid & " ) AND (CompanyID = " & GintCompanyID & ")")
             If rsResort.Read Then
                 txtRemarks.Text = rsResort.Item("InternalRemarks")
             End If
         Catch ex As Exception
             FiesMessageBox.FiesMsgBox.Show(ex.Message)
+        Finally
+            If rsResort IsNot Nothing Then
+                rsResort.Close()
+            End If
         End Try
     End Sub
 
@@ -79,21 +90,25 @@ Friend Class frmRemarks
 
         mfgReservationDetails.DataSource = objclscommRes.fnReturnDataTable(" Select ReservationNo as [Res No],ResortRequestNo as [Resort Req. No] ,ReservationDate as [Res Date],ResortName as [Resort Name], TONAME as [T/O Name], PaxName as [Pax Name], arrDate as [Arr Date], depDate as [Dep Date] ,ReservationStatus as [Status] from vwbookings where companyid=" & GintCompanyID & " and Reservationid=" & intReservationid)
         rsReservationDetails = objclscommRes.fnReturnRecordset("select  InternalRemarks,UserRemarks  from ReservationHeader    where  ReservationID = " & intReservationid & " and CompanyId = " & GintCompanyID)
+        Try
 
-        ' The special-request change is logged only outside HISTORY mode.
-        If strHistorys <> "HISTORY" Then
-            If Trim(strSpecialRequest) <> Trim(objfrmReservationDetails1.txtSpecialRequest.Text) Then
-                strHistory = strHistory & " Special Request " & strSpecialRequest & " Changed to " & objfrmReservationDetails1.txtSpecialRequest.Text
+            ' The special-request change is logged only outside HISTORY mode.
+            If strHistorys <> "HISTORY" Then
+                If Trim(strSpecialRequest) <> Trim(objfrmReservationDetails1.txtSpecialRequest.Text) Then
+                    strHistory = strHistory & " Special Request " & strSpecialRequest & " Changed to " & objfrmReservationDetails1.txtSpecialRequest.Text
+                End If
             End If
-        End If
 
-        ' The user-name suffix is added only when something was logged.
-        If Trim(strHistory) <> "" Then
-            strHistory = strHistory & " Last Modified by : " & StrUserName & vbCrLf
-        End If
+            ' The user-name suffix is added only when something was logged.
+            If Trim(strHistory) <> "" Then
+                strHistory = strHistory & " Last Modified by : " & StrUserName & vbCrLf
+            End If
 
-        txtRemarks.Text = rsReservationDetails.Item("InternalRemarks").ToString() & strHistory
-        txtRemarks1.Text = rsReservationDetails.Item("UserRemarks").ToString()
+            txtRemarks.Text = rsReservationDetails.Item("InternalRemarks").ToString() & strHistory
+            txtRemarks1.Text = rsReservationDetails.Item("UserRemarks").ToString()
+        Finally
+            rsReservationDetails.Close()
+        End Try
         If strHistorys = "HISTORY" Then
             ' Snapshot of the stored user remarks, so OK can tell whether they were edited.
             strtmpHistorystring = txtRemarks1.Text
