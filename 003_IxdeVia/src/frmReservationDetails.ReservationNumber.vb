@@ -55,9 +55,9 @@ Partial Friend Class frmReservationDetails
         Dim strSql As String
         Dim strRes, strField As String
         MyDR = (objclscommRes.fnReturnRecordset("select isnull(dateinResno,0) dateinResno from settings where  companyid  = " & GintCompanyID))
-        ' This branches on whether a settings row exists for the company, not on the dateinResno
-        ' value.
-        If MyDR.HasRows = True Then
+        ' This branches on whether a settings row exists for the company and its dateinResno
+        ' value is set.
+        If MyDR.HasRows = True AndAlso CBool(MyDR.GetValue(0)) Then
             MyDR = (objclscommRes.fnReturnRecordset("select  isnull(nextresno,0)nextresno  from settings   WHERE   CompanyID = " & GintCompanyID))
             Dim SubResNo As String
             ' nextresno 7 gives SubResNo 8 and ResLastNo 9. The number printed is ResLastNo,
@@ -147,7 +147,7 @@ Partial Friend Class frmReservationDetails
 
     Private Function genResNo1() As String
 
-        ' Any exception is discarded, and the function then returns Nothing.
+        ' Any exception is passed on to the caller.
         Try
             Dim PreFix As String
             Dim strRes As String
@@ -198,7 +198,7 @@ Partial Friend Class frmReservationDetails
                 MyDR = objclscommRes.fnReturnRecordset(strSql)
                 ' Val stops at the first non-digit, so "0012/25" gives 12, and then 13 is appended
                 ' without padding.
-                strField = Val(MyDR.GetValue(0))
+                strField = Val(System.Text.RegularExpressions.Regex.Match(MyDR.GetValue(0).ToString(), "\d+(?=/)").Value)
                 If strField = "0" Then
                     strField = 1
                 Else
@@ -212,6 +212,7 @@ Partial Friend Class frmReservationDetails
             genResNo1 = strRes
 
         Catch ex As Exception
+            Throw
 
 
         End Try
@@ -236,6 +237,7 @@ Partial Friend Class frmReservationDetails
             generateReservationNo = strRes
 
         Catch ex As Exception
+            Throw
 
 
         End Try
