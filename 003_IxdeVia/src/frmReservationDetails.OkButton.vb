@@ -118,6 +118,7 @@ Partial Friend Class frmReservationDetails
             Dim intTOLastNo, intTOPrelast As Integer
             Dim intPreLastNumber As Integer
             Dim strTOUpdateSql As String
+            Dim strResortNoSql As String = Nothing
             Dim i3 As Integer
             Dim intRowIndex As Integer
 
@@ -974,7 +975,7 @@ Partial Friend Class frmReservationDetails
 
                         intTOLastNo = intPreLastNumber + 1
 
-                        objclscommRes.fnUpdateSelectedRecord("Update Resort set PreLastNumber=" & intTOLastNo & " where companyid=" & GintCompanyID & " and ResortId=" & cmbResortName.SelectedValue)
+                        strResortNoSql = "Update Resort set PreLastNumber=" & intTOLastNo & " where companyid=" & GintCompanyID & " and ResortId=" & cmbResortName.SelectedValue
 
                     End If
 
@@ -1053,8 +1054,11 @@ Partial Friend Class frmReservationDetails
                 ' A zero id means none was obtained, and the save stops before any header or
                 ' detail write.
                 If intReservationid = 0 Then
+                    Restrans.Rollback()
+                    Res.Close()
                     FiesMsgBox.Show(" Data inconsistancy couldnt save", gstrMsgBoxCaption, CYButtons.OK, CYIcon.CYWarning)
                     Me.Enabled = True
+                    Me.Cursor = System.Windows.Forms.Cursors.Default
                     Exit Sub
                 End If
 
@@ -1247,6 +1251,9 @@ Partial Friend Class frmReservationDetails
                              "'" & Trim(TxtResortRemarks.Text.Replace("'", "''")) & "' ," & intratesheet & " ," & GintUserID & " , " & GroupChk & ",'" & Replace(GroupNam, "'", "''") & "' ," & Marketing & " ,'" & cboResortStatus.Text.Replace("'", "''") & "','" & cboToStatus.Text.Replace("'", "''") & "'," & intdayuseId & ", " & "" & Val(cboClienthandling.SelectedValue) & " ," & clienthandling & " ," & WaitDate & " ,'" & Val(txtArrInvoice.Text) & "','" & Val(txtDepInvoice.Text) & "' ,  " & Val(txtPaytoResort.Text) & " , '" & Trim(txtAirport.Text.Replace("'", "''")) & "', " & "'" & Trim(txtAccountsRemarks.Text.Replace("'", "''")) & "',0," & bitResortin & "," & bitTOIN & "," & dblTotalPax & "," & dblTotalChild & " ," & GintUserID & ",'" & Trim(TXTCancellationNotes.Text.Replace("'", "''")) & "','" & Format(Date.Now, "yyyy/MM/dd HH:mm:ss") & "'," & dblTotalInfant & "," & intPaxBit & ")"
 
                     objclscommRes.TransactionfnInsertRecord(strResSql, Restrans, Res)
+                    If strResortNoSql <> vbNullString Then
+                        objclscommRes.TransactionfnUpdateSelectedRecord(strResortNoSql, Restrans, Res)
+                    End If
 
                 ElseIf strAction = "E" Then
 
@@ -1294,7 +1301,7 @@ Partial Friend Class frmReservationDetails
                                  " ReservationStatus='" & strReservationStatus & "' ,ConfirmChk=" & ConfirmChk & " , ResortRequestBit=" & ResortReqChk & " ,ResortConfirmBit=" & ResortConfirmChk & " ,RequestPrintBit=" & RequestPrintBit & "," & _
                                  " ConfirmPrintBit=" & ConfirmPrintBit & ", PayabletoResort =" & Val(txtPaytoResort.Text) & "   , RejectChk=" & RejectChk & " , WaitDate=" & TotalWaitlistDate & " ,ModeOfPayments =" & Me.CboPayment.SelectedValue & " ,ReservationDate ='" & Format(dtpSystemDate, "yyyy/MM/dd") & "' ,SpecialRequest='" & (txtSpecialRequest.Text.Replace("'", "''")) & "'," & _
                                  " TORemarks='" & Trim(TxtTORemarks.Text.Replace("'", "''")) & "'  , ResortRemarks='" & Trim(TxtResortRemarks.Text.Replace("'", "''")) & "'  ,RateSheetId=" & intratesheet & "  ,  UserId=" & GintUserID & "  ,GroupChk=" & GroupChk & "  ,GroupName='" & Replace(GroupNam, "'", "''") & "'  ,MarketID =" & Marketing & "  ," & _
-                                 " ResortStatus='" & cboResortStatus.Text.Replace("'", "''") & "', TOStatus='" & cboToStatus.Text.Replace("'", "''") & "'  , dayuseid=" & intdayuseId & "  , clienthandling=" & clienthandling & "  ,clienthandlingonly=" & Val(cboClienthandling.Text) & "  ,RequestDate=" & WaitDate & " ,FltArrinvoiceNo=" & Val(txtArrInvoice.Text) & ",FltDepinvoiceNo=" & Val(txtDepInvoice.Text) & " , " & _
+                                 " ResortStatus='" & cboResortStatus.Text.Replace("'", "''") & "', TOStatus='" & cboToStatus.Text.Replace("'", "''") & "'  , dayuseid=" & intdayuseId & "  , clienthandling=" & clienthandling & "  ,clienthandlingonly=" & Val(cboClienthandling.SelectedValue) & "  ,RequestDate=" & WaitDate & " ,FltArrinvoiceNo=" & Val(txtArrInvoice.Text) & ",FltDepinvoiceNo=" & Val(txtDepInvoice.Text) & " , " & _
                                  "Airportremaks =' " & Trim(txtAirport.Text.Replace("'", "''")) & "',AccountsRemarks =' " & Trim(txtAccountsRemarks.Text.Replace("'", "''")) & "',ResortAllot=" & bitResortin & " ,TOAllot=" & bitTOIN & " ,totalPax=" & dblTotalPax & ",totalchild=" & dblTotalChild & ",CancellationNotes =' " & Trim(TXTCancellationNotes.Text.Replace("'", "''")) & "',ModifiedDate='" & Format(Date.Now, "yyyy/MM/dd HH:mm:ss") & "',totalInfant=" & dblTotalInfant & ",PaxBit=" & intPaxBit & " where reservationid= " & intReservationid & "  and companyid= " & GintCompanyID
                     Else
 
@@ -1307,7 +1314,7 @@ Partial Friend Class frmReservationDetails
                                  " ReservationStatus='" & strReservationStatus & "' ,ConfirmChk=" & ConfirmChk & " , ResortRequestBit=" & ResortReqChk & " ,ResortConfirmBit=" & ResortConfirmChk & " ,RequestPrintBit=" & RequestPrintBit & "," & _
                                  " ConfirmPrintBit=" & ConfirmPrintBit & ", PayabletoResort =" & Val(txtPaytoResort.Text) & "   , RejectChk=" & RejectChk & " , WaitDate=" & TotalWaitlistDate & " ,ModeOfPayments =" & Me.CboPayment.SelectedValue & " ,ReservationDate ='" & Format(dtpSystemDate, "yyyy/MM/dd") & "' ,SpecialRequest='" & (txtSpecialRequest.Text.Replace("'", "''")) & "'," & _
                                  " TORemarks='" & Trim(TxtTORemarks.Text.Replace("'", "''")) & "'  , ResortRemarks='" & Trim(TxtResortRemarks.Text.Replace("'", "''")) & "'  ,RateSheetId=" & intratesheet & "  ,  UserId=" & GintUserID & "  ,GroupChk=" & GroupChk & "  ,GroupName='" & Replace(GroupNam, "'", "''") & "'  ,MarketID =" & Marketing & "  ," & _
-                                 " amend=1,ResortStatus='" & cboResortStatus.Text.Replace("'", "''") & "', TOStatus='" & cboToStatus.Text.Replace("'", "''") & "'  , dayuseid=" & intdayuseId & "  , clienthandling=" & clienthandling & "  ,clienthandlingonly=" & Val(cboClienthandling.Text) & "  ,RequestDate=" & WaitDate & " ,FltArrinvoiceNo=" & Val(txtArrInvoice.Text) & ", " & _
+                                 " amend=1,ResortStatus='" & cboResortStatus.Text.Replace("'", "''") & "', TOStatus='" & cboToStatus.Text.Replace("'", "''") & "'  , dayuseid=" & intdayuseId & "  , clienthandling=" & clienthandling & "  ,clienthandlingonly=" & Val(cboClienthandling.SelectedValue) & "  ,RequestDate=" & WaitDate & " ,FltArrinvoiceNo=" & Val(txtArrInvoice.Text) & ", " & _
                                  "FltDepinvoiceNo=" & Val(txtDepInvoice.Text) & " ,Airportremaks =' " & Trim(txtAirport.Text.Replace("'", "''")) & "',AccountsRemarks =' " & Trim(txtAccountsRemarks.Text.Replace("'", "''")) & "',ResortAllot=" & bitResortin & " ,TOAllot=" & bitTOIN & ",totalPax=" & dblTotalPax & ",totalchild=" & dblTotalChild & ",CancellationNotes =' " & Trim(TXTCancellationNotes.Text.Replace("'", "''")) & "',ModifiedDate='" & Format(Date.Now, "yyyy/MM/dd HH:mm:ss") & "',totalInfant=" & dblTotalInfant & ",PaxBit=" & intPaxBit & " where reservationid= " & intReservationid & "  and companyid= " & GintCompanyID
                     End If
                     objclscommRes.TransactionfnUpdateSelectedRecord(strResSql, Restrans, Res)
@@ -1577,6 +1584,9 @@ Partial Friend Class frmReservationDetails
             Catch ex As Exception
                 FiesMsgBox.Show(ex.Message)
                 Restrans.Rollback()
+                Me.Enabled = True
+                Me.Cursor = System.Windows.Forms.Cursors.Default
+                Exit Sub
             End Try
 
             ReDim CompleteDetails(100)
