@@ -27,9 +27,9 @@ Partial Friend Class frmReservationDetails
                 Exit Sub
             End If
             oraReader = objclscommRes.fnReturnRecordset("select EmailID  from resort  where resortid =" & cmbResortName.SelectedValue & " and companyID=" & GintCompanyID)
-            oraReader.GetValue(0)
             ' When the resort query returns no row, nothing is shown.
             If oraReader.HasRows = True Then
+                oraReader.GetValue(0)
                 Dim strEmail As String
                 Try
                     strEmail = ""
@@ -71,11 +71,11 @@ Partial Friend Class frmReservationDetails
         Dim iCount As Integer
         ' The upper bound of Count - 2 keeps the last row of each grid. With 1 row nothing is
         ' deleted, and with 5 rows indexes 0 to 3 are deleted.
-        For iCount = 0 To UltraSupplmtts.Rows.Count - 2
+        For iCount = UltraSupplmtts.Rows.Count - 2 To 0 Step -1
             ' Delete(False) removes the row without asking the user to confirm.
             UltraSupplmtts.Rows(iCount).Delete(False)
         Next
-        For iCount = 0 To ultraFecilites.Rows.Count - 2
+        For iCount = ultraFecilites.Rows.Count - 2 To 0 Step -1
             ultraFecilites.Rows(iCount).Delete(False)
         Next
     End Sub
@@ -151,8 +151,8 @@ Partial Friend Class frmReservationDetails
         Dim lngBillID As Long
         Dim fnadultbillrate As Double, fnadultresrate As Double
         Dim fndaysRes As Date, fndaysBill As Date
-        ' These flags are set once before the loop and never reset, so after one bill sets a flag,
-        ' every later bill in the loop is also marked altered.
+        ' These flags are reset at the start of each bill in the loop, so each bill is marked
+        ' altered only by its own checks.
         Dim bolAltered As Boolean
         Dim bolAlteredTrans As Boolean
         Dim bolAlteredFaci As Boolean
@@ -170,6 +170,10 @@ Partial Friend Class frmReservationDetails
                 lngBillID = oraReader.Item("billID")
                 fnadultbillrate = 0
                 fnadultresrate = 0
+                bolAltered = False
+                bolAlteredTrans = False
+                bolAlteredFaci = False
+                bolAlteredSupp = False
                 ' The bill amount is the sum of Rate plus TourLeaderRate times NoofTourLeader for
                 ' each row. For example, rates 100 and 120 plus one row with a tour leader rate of
                 ' 50 and 2 leaders gives 100 + 120 + 100 = 320.
