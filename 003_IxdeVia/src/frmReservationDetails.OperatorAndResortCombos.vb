@@ -68,7 +68,7 @@ Partial Friend Class frmReservationDetails
     End Sub
 
     Private Sub cmbTOName_KeyDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbTOName.KeyDown
-        If Asc(e.KeyValue) = 49 Then
+        If e.KeyCode = Keys.Enter Then
             If Trim(cmbTOName.Text) <> "" Then
                 cmbResortName.Focus()
             End If
@@ -92,8 +92,8 @@ Partial Friend Class frmReservationDetails
 
     ''' <summary>
     ''' Shows the chosen operator's credit limit and current balance for GintCompanyID. Nothing
-    ''' happens when no operator text is set. Any failure is swallowed and the labels keep their
-    ''' earlier values.
+    ''' happens when no operator text is set. Any failure is swallowed and both labels are
+    ''' cleared.
     ''' </summary>
     Private Sub CReditLimit()
 
@@ -101,14 +101,18 @@ Partial Friend Class frmReservationDetails
         Dim rsl As SqlDataReader
         Try
             If cmbTOName.Text = vbNullString Then Exit Sub
-            ' The credit limit label changes only when a row is found. Otherwise it keeps the
-            ' value of the previously chosen operator.
+            ' The credit limit label shows the value when a row is found. Otherwise it is
+            ' cleared.
             rsl = objclscommAcc.fnReturnRecordset("select Creditlimit from CustomerMaster where toid=" & cmbTOName.SelectedValue & " And companyid = " & GintCompanyID)
             If rsl.HasRows = True Then
                 lblcreditlimitval.Text = Format(rsl.GetValue(0), "0.00")
+            Else
+                lblcreditlimitval.Text = ""
             End If
+            rsl.Close()
             rsl = objclscommAcc.fnReturnRecordset("select CustomerID from customermaster where companyid = " & GintCompanyID & " and  toid =" & cmbTOName.SelectedValue)
             intcustmerid = rsl.GetValue(0)
+            rsl.Close()
             ' isnull turns an empty ledger into 0, so the balance shows 0.00 instead of failing.
             ' Example: invoices 1500.00 and payments 400.00 give a balance of 1100.00.
             rsl = objclscommAcc.fnReturnRecordset(" select isnull(sum(cinvamt),0),isnull(sum(cpmtamt),0) from vwcustomerledgerdetailed where customerid=" & intcustmerid & " And companyid = " & GintCompanyID)
@@ -123,7 +127,11 @@ Partial Friend Class frmReservationDetails
             Else
                 lblcurbalanceval.Text = Format(0, "0.00")
             End If
+            rsl.Close()
         Catch ex As Exception
+            If rsl IsNot Nothing AndAlso Not rsl.IsClosed Then rsl.Close()
+            lblcreditlimitval.Text = ""
+            lblcurbalanceval.Text = ""
         End Try
     End Sub
 
@@ -211,7 +219,7 @@ Partial Friend Class frmReservationDetails
     End Sub
 
     Private Sub cmbResortName_KeyDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbResortName.KeyDown
-        If Asc(e.KeyValue) = 49 Then
+        If e.KeyCode = Keys.Enter Then
             If cmbResortName.Text <> "" Then
                 OPen_File()
                 If ugMasterGrid.Rows.Count Then
@@ -360,6 +368,7 @@ Partial Friend Class frmReservationDetails
                     lblAgent.Visible = False
                     lblAgent.Text = ""
                 End If
+                rsl.Close()
                 ' Hotel bookings keep their transfer lists untouched.
                 If mReservation.blnHotel = False Then
 
@@ -513,10 +522,10 @@ Partial Friend Class frmReservationDetails
     End Sub
 
     Private Sub TpDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TpDelete.Click
-        ' A selection is required, but the row deleted is the active row.
+        ' A selection is required, and the first selected row is the one deleted.
         If UgpaxDetails.Selected.Rows.Count = 0 Then Exit Sub
         If FiesMessageBox.FiesMsgBox.Show("Are you sure you want to delete this record ?", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.YesNo, FiesMessageBox.FiesMsgBox.CYIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            UgpaxDetails.ActiveRow.Delete(False)
+            UgpaxDetails.Selected.Rows(0).Delete(False)
         End If
 
     End Sub
