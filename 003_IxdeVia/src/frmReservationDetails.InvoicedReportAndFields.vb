@@ -32,9 +32,9 @@ Partial Friend Class frmReservationDetails
                                                        "  where rh.Companyid = rha.Companyid " & _
                                                        " and rh.reservationid=rha.reservationid")
 
-            If rsTemp.HasRows Then
-                ' When the query returns rows, the earliest arrival date becomes the report's
-                ' start date and replaces the ten-year fallback.
+            If rsTemp.HasRows AndAlso Not rsTemp.IsDBNull(0) Then
+                ' When the query returns a non-null date, the earliest arrival date becomes the
+                ' report's start date and replaces the ten-year fallback.
                 dtfirstService = CDate(rsTemp.GetValue(0))
             End If
 
@@ -67,8 +67,9 @@ Partial Friend Class frmReservationDetails
             Cursor = Cursors.Default
             cmbTOName.Focus()
         Catch ex As Exception
-            ' On any failure the cursor is restored and no message is shown.
+            ' On any failure the cursor is restored and the error message is shown.
             Cursor = Cursors.Default
+            FiesMessageBox.FiesMsgBox.Show(ex.Message, gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Error)
         End Try
     End Sub
     Private Sub Timer1_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer1.Elapsed
