@@ -66,7 +66,7 @@ Partial Friend Class frmReservationDetails
             ' The rate view is created on every key but shown only on F5.
             Dim objRateView As New FrmRateView
 
-            Dim intkeycode As Short
+            Dim intkeycode As Integer
             Dim intShift As Short
             ' KeyData carries the modifier bits, so the key tests below match only unmodified
             ' keys: Shift+F5 is &H10074, not F5 (&H74).
