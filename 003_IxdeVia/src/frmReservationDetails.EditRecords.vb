@@ -110,7 +110,7 @@ Partial Friend Class frmReservationDetails
                 End If
 
                 If Not IsDBNull(Recordset("ResortStatus")) Then cboResortStatus.Text = Recordset("ResortStatus")
-                If Not IsDBNull(Recordset("TOStatus").ToString()) Then cboToStatus.Text = Recordset("TOStatus")
+                If Not IsDBNull(Recordset("TOStatus")) Then cboToStatus.Text = Recordset("TOStatus")
                 If IsDBNull(Recordset("dayuseid").ToString()) Then
                     intdayuseId = 0
                 Else
@@ -545,7 +545,7 @@ Partial Friend Class frmReservationDetails
             Next
             ' The arrival flight and arrival transfer shown for the booking come from the first
             ' pax. The departure values come from the last pax.
-            ArrFifgt = mrdsPaxDetail.Rows(0).Item(3)
+            If introwcntpaxdetail >= 0 Then ArrFifgt = mrdsPaxDetail.Rows(0).Item(3)
             Arrsql = " select FlightsheduleID,(DepFltNo  " & _
                                " +' ' + CONVERT(varchar(8), isnull(DepTime,''), 114)) as [pp] from FlightSchedules where  " & _
                                "Companyid = " & GintCompanyID & " and " & _
@@ -564,7 +564,7 @@ Partial Friend Class frmReservationDetails
                 Catch objException As Exception
                 End Try
             Next
-            Depifgt = mrdsPaxDetail.Rows(introwcntpaxdetail).Item(4)
+            If introwcntpaxdetail >= 0 Then Depifgt = mrdsPaxDetail.Rows(introwcntpaxdetail).Item(4)
             For loopcounterpaxdetail = 0 To introwcntpaxdetail
                 Try
                     Recordset = objclscommRes.fnReturnRecordset("SELECT     ResortCOde from Resort where (Companyid = " & GintCompanyID & " )" & _
@@ -587,7 +587,7 @@ Partial Friend Class frmReservationDetails
                 Catch objException As Exception
                 End Try
             Next
-            ArrTrnfer = mrdsPaxDetail.Rows(0).Item(5)
+            If introwcntpaxdetail >= 0 Then ArrTrnfer = mrdsPaxDetail.Rows(0).Item(5)
             For loopcounterpaxdetail = 0 To introwcntpaxdetail
                 Try
                     Recordset = objclscommRes.fnReturnRecordset("SELECT      dbo.TransferType.TransferDescription, dbo.ResortTransferTypes.ResortID " & _
@@ -599,7 +599,7 @@ Partial Friend Class frmReservationDetails
                 Catch objException As Exception
                 End Try
             Next
-            DepTranfer = mrdsPaxDetail.Rows(introwcntpaxdetail).Item(6)
+            If introwcntpaxdetail >= 0 Then DepTranfer = mrdsPaxDetail.Rows(introwcntpaxdetail).Item(6)
 
             For loopcounterpaxdetail = 0 To introwcntpaxdetail
                 ' TL is normalised to 0 or 1.
