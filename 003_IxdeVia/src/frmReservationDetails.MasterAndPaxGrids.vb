@@ -201,6 +201,7 @@ Partial Friend Class frmReservationDetails
                 FfrmResEntry.Tag = "new"
 
                 FfrmResEntry.ShowDialog()
+                FfrmResEntry.Dispose()
             Else
                 If cmbTOName.Text = Nothing Then
                     FiesMessageBox.FiesMsgBox.Show(" Select the T/O and press Enter........", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.Yes_No, FiesMessageBox.FiesMsgBox.CYIcon.Exclamation)
@@ -277,6 +278,8 @@ Partial Friend Class frmReservationDetails
         End If
         FfrmResEntry.Tag = "new"
         FfrmResEntry.ShowDialog()
+        FfrmResEntry.Dispose()
+        FfrmRateViewEx.Dispose()
 
     End Sub
 
@@ -366,7 +369,7 @@ Partial Friend Class frmReservationDetails
     Private Sub UgpaxDetails_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles UgpaxDetails.DoubleClick
 
         ' In edit mode, reselects the row last double-clicked, held in the index field.
-        If strAction = "E" Then 'Single Click Row Selection
+        If strAction = "E" AndAlso UgpaxDetails.Rows.Count > 0 Then 'Single Click Row Selection
             UgpaxDetails.Rows(index).Selected = True
         End If
 
@@ -494,9 +497,8 @@ Partial Friend Class frmReservationDetails
 
 
         rsResNo = objclscommRes.fnReturnRecordset("select isnull(dateinResno,0) dateinResno from settings where  companyid  = " & GintCompanyID)
-        ' This branch runs whenever the company has a settings row, whatever value dateinResno
-        ' holds.
-        If rsResNo.HasRows Then
+        ' This branch runs when the company has a settings row and its dateinResno flag is set.
+        If rsResNo.HasRows AndAlso CBool(rsResNo.GetValue(0)) Then
             rsResNo = objclscommRes.fnReturnRecordset("SELECT MaxResNo FROM settings WHERE CompanyID = " & GintCompanyID)
             strNextResNo = rsResNo.GetValue(0)
             intNextNo2 = CInt(strNextResNo)
