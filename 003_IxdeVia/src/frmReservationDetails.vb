@@ -172,7 +172,7 @@ Partial Friend Class frmReservationDetails
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information, gstrMsgBoxCaption)
         End Try
 
     End Sub
