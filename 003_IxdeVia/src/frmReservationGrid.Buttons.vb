@@ -49,6 +49,7 @@ L0:
         ' ShowDialog blocks until the remarks form closes. No owner and no booking are passed, so
         ' the selected grid row does not reach the remarks form through this call.
         objRemarks.ShowDialog()
+        objRemarks.Dispose()
     End Sub
 
 
