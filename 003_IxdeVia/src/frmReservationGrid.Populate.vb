@@ -13,8 +13,8 @@ Partial Friend Class frmReservationGrid
             End If
             blnFirstTime = False
         End If
+        Dim rsSingle As SqlDataReader = Nothing
         Try
-            Dim rsSingle As SqlDataReader
             ' Refreshes the arrival and departure dates from the accommodation view each time the
             ' form is activated.
             rsSingle = objclscommRes.fnReturnRecordset("select ArrDate,DepDate  from vwReservationAccomodationDetails where ReservationID =" & ugMasterGrid.Rows(intGridIndex).Cells(0).Value & "and CompanyID=" & GintCompanyID)
@@ -24,6 +24,8 @@ Partial Friend Class frmReservationGrid
             ugMasterGrid.Rows(intGridIndex).Cells(10).Value = rsSingle.GetValue(1)
         Catch ex As Exception
 
+        Finally
+            If rsSingle IsNot Nothing Then rsSingle.Close()
         End Try
         ' Focus always returns to the New button, even when the lookup fails.
         cmdnew.Focus()
@@ -308,6 +310,7 @@ Partial Friend Class frmReservationGrid
             End If
 
         End If
+        rsRights.Close()
     End Sub
     Sub frm_Load()
         blnFirstTime = True
@@ -318,10 +321,12 @@ Partial Friend Class frmReservationGrid
         rsSingle = objclscommRes.fnReturnRecordset("select multipleresort from  settings where  companyid=" & GintCompanyID & "")
         ' With no settings row for the company, the form loads without populating the grid.
         If rsSingle.HasRows = False Then
+            rsSingle.Close()
             Exit Sub
         End If
         ' The multipleresort setting chooses which of the two list queries below is used.
         blnMresort = rsSingle.GetValue(0)
+        rsSingle.Close()
         If blnHotel Then
             cmdHotelAmend.Visible = True
         End If
