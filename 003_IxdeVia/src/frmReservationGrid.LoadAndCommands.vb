@@ -51,6 +51,7 @@ Partial Friend Class frmReservationGrid
 
                 Loop While Rilist.Read
             End If
+            Rilist.Close()
             ' An empty grid exits here, so none of the status-based button states below are
             ' applied.
             If ugMasterGrid.Rows.Count <> 0 Then
@@ -257,8 +258,8 @@ Partial Friend Class frmReservationGrid
     End Sub
     Private Sub cmdnew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdnew.Click
         Dim objResort As SqlClient.SqlDataReader
-        Dim indexrow As Integer
-        ' Any error below jumps to ErrHandler and ends the handler without a message.
+        Dim indexrow As Integer = -1
+        ' Any error below jumps to ErrHandler, which shows the error and ends the handler.
         On Error GoTo ErrHandler
 
         If fnNoupdateMissing() Then
@@ -266,11 +267,13 @@ Partial Friend Class frmReservationGrid
             ' between the single-resort and multi-resort forms.
             objResort = objclscommRes.fnReturnRecordset("select multipleresort from  settings where  companyid=" & GintCompanyID)
             If objResort.HasRows = False Then
+                objResort.Close()
                 FiesMsgBox.Show("Please enter Reservation Settings", gstrMsgBoxCaption, FiesMsgBox.CYButtons.CYOK, FiesMsgBox.CYIcon.CYCritical)
                 Exit Sub
             Else
                 blnMresort = CType(objResort.GetValue(0), Boolean)
             End If
+            objResort.Close()
 
             objUserActivity.LogActivity(GintCompanyID, GintUserID, mReservation.GintInterfaceID, ClsCommonDB.Activity.New_, Me, "None", "None")
 
@@ -284,7 +287,7 @@ Partial Friend Class frmReservationGrid
 
             ' An id of 0 means nothing was saved, so there is nothing to select.
             If objfrmReservationDetails1.intReservationid = 0 Then Exit Sub
-            For i As Integer = 0 To ugMasterGrid.Rows.Count
+            For i As Integer = 0 To ugMasterGrid.Rows.Count - 1
                 ' Column 0 carries the reservation id; the matching row becomes the selected one.
                 If ugMasterGrid.Rows(i).Cells(0).Value = objfrmReservationDetails1.intReservationid Then
                     indexrow = i
@@ -292,10 +295,12 @@ Partial Friend Class frmReservationGrid
                 End If
             Next
 
-            ugMasterGrid.Rows(indexrow).Selected = True
+            If indexrow >= 0 Then ugMasterGrid.Rows(indexrow).Selected = True
             Exit Sub
         End If
+        Exit Sub
 ErrHandler:
+        FiesMsgBox.Show(Err.Description, gstrMsgBoxCaption, FiesMsgBox.CYButtons.CYOK, FiesMsgBox.CYIcon.CYCritical)
     End Sub
 
     Private Sub NEWCMD()
@@ -365,22 +370,6 @@ ErrHandler:
         If ugMasterGrid.Rows.Count = 0 Then
             Exit Sub
         End If
-        Dim strQuery As String
-        strQuery = "select ri.invoiceid from accounts.dbo.ResAccountsInvoice ri" _
-                   & " inner join accounts.dbo.ResAccomodationRates rr " _
-                   & " on ri.InvoiceId= rr.InvoiceId" & vbTab & "and ri.companyid=rr.companyid " _
-                   & " where rr.reservationid =" & Val(ugMasterGrid.ActiveRow.Cells(0).Value) & " and ri.companyid =  " & GintCompanyID _
-                   & " and ri.cancelled = 0 and ri.proforma = 0"
-
-        ' Any invoice that is neither cancelled nor proforma and is linked to this reservation
-        ' through its accommodation rates blocks reinstatement. Only a result that Val reads as 0
-        ' lets it continue. This check reads the active row, while the reservation actually
-        ' reinstated is taken from the selected rows below.
-        intinvoiceID = Val(objclscommRes.fnReturnField(strQuery))
-        If intinvoiceID <> 0 Then
-            FiesMsgBox.Show(" Cancellation invoice raised, cannot reinstate.", gstrMsgBoxCaption, FiesMsgBox.CYButtons.CYOK, FiesMsgBox.CYIcon.CYCritical)
-            Exit Sub
-        End If
         Dim ugr As UltraWinGrid.UltraGridRow
         Try
             ' With several rows selected, intRid ends up holding the last row's id. A cell that
@@ -394,6 +383,21 @@ ErrHandler:
             ' An id of 0 means there is no usable selection, so the button is switched off.
             If Val(intRid) = 0 Then
                 cmdReInstate.Enabled = False
+                Exit Sub
+            End If
+            Dim strQuery As String
+            strQuery = "select ri.invoiceid from accounts.dbo.ResAccountsInvoice ri" _
+                       & " inner join accounts.dbo.ResAccomodationRates rr " _
+                       & " on ri.InvoiceId= rr.InvoiceId" & vbTab & "and ri.companyid=rr.companyid " _
+                       & " where rr.reservationid =" & Val(intRid) & " and ri.companyid =  " & GintCompanyID _
+                       & " and ri.cancelled = 0 and ri.proforma = 0"
+
+            ' Any invoice that is neither cancelled nor proforma and is linked to this reservation
+            ' through its accommodation rates blocks reinstatement. Only a result that Val reads as 0
+            ' lets it continue. This check reads the same reservation that is reinstated below.
+            intinvoiceID = Val(objclscommRes.fnReturnField(strQuery))
+            If intinvoiceID <> 0 Then
+                FiesMsgBox.Show(" Cancellation invoice raised, cannot reinstate.", gstrMsgBoxCaption, FiesMsgBox.CYButtons.CYOK, FiesMsgBox.CYIcon.CYCritical)
                 Exit Sub
             End If
             ' Only a Yes answer writes to the database. On No, the code still falls through and
@@ -451,7 +455,9 @@ ErrHandler:
                 ugMasterGrid.Rows(intindex).Appearance.ForeColor = System.Drawing.Color.Red
 
             End If
-        Catch
+            objrs.Close()
+        Catch ex As Exception
+            FiesMsgBox.Show(ex.Message, gstrMsgBoxCaption, FiesMsgBox.CYButtons.CYOK, FiesMsgBox.CYIcon.CYCritical)
         End Try
 
     End Sub
