@@ -28,6 +28,7 @@ Partial Friend Class frmReservationGrid
                 For Each ugDown In .Rows
                     Try
                         tourkey = Val(ugDown.Cells(0).Value)
+                        RefRowIndex = ugDown.Index
                         strReservationNo = ugDown.Cells(11).Value
                     Catch ex
                     End Try
@@ -61,7 +62,7 @@ Partial Friend Class frmReservationGrid
                 strPath = Application.StartupPath
 
                 img = Image.FromFile(strPath & "/Confirm/can.gif")
-                xindex = ugMasterGrid.ActiveRow.Index
+                xindex = RefRowIndex
                 ugMasterGrid.Rows(xindex).Cells(11).Value = "Cancelled"
                 ugMasterGrid.Rows(xindex).Appearance.ForeColor = Color.Red
                 ugMasterGrid.Rows(xindex).Cells(17).Value = Microsoft.VisualBasic.Strings.Format(dtmProductDateR, "dd/MM/yyyy")
@@ -77,8 +78,8 @@ Partial Friend Class frmReservationGrid
                 CmdDelete.Enabled = False
             End If
 
-        Catch
-
+        Catch exCancel As Exception
+            FiesMessageBox.FiesMsgBox.Show(exCancel.Message, gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.Ok, FiesMessageBox.FiesMsgBox.CYIcon.Information)
         End Try
 
     End Sub
@@ -230,9 +231,12 @@ Partial Friend Class frmReservationGrid
 
                     rowcount = rowcount + 1
                 Loop While objdreader.Read
+                objdreader.Close()
                 objfrmmultipleresort.Tag = "edit"
                 objfrmmultipleresort.chkClientHandling.Enabled = False
                 objfrmmultipleresort.ShowDialog()
+            Else
+                objdreader.Close()
             End If
         Else
             If ugMasterGrid.Rows.Count = 0 Then
@@ -297,7 +301,7 @@ Partial Friend Class frmReservationGrid
             Case "edit"
                 Frm_Edit()
             Case "CancelBooking"
-                frm_CancelBooking()
+                CmdDelete_Click_1(sender, e)
             Case "Reinstate"
                 frm_Reinstate()
             Case "History"
@@ -323,7 +327,7 @@ Partial Friend Class frmReservationGrid
     End Sub
 
     Private Sub TCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TCancel.Click
-        frm_CancelBooking()
+        CmdDelete_Click_1(sender, e)
     End Sub
 
     Private Sub tstate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tstate.Click
@@ -343,9 +347,11 @@ Partial Friend Class frmReservationGrid
         objdreader = objclscommRes.fnReturnRecordset(" Select rh.reservationID,rh.ReservationNo,resort.name,rh.ResortConfirmDate, rh.ResortConfirmRefno, rad.arrdate,rad.depdate,rc.RoomCategoryDescription,  rt.RoomDescription , mp.MealDescription, rad.NoOfRooms from reservationheader rh,reservationaccomodationdetails rad,RoomCategory rc  ,RoomType rt,MealPlans mp,resort where rh.companyId=" & GintCompanyID & " and rh.reservationid=rad.reservationid  and  rh.companyid=rad.companyid and rad.RoomcategoryId=rc.RoomCategoryId and  rad.RoomTypeId=rt.RoomtypeId and rad.MealPlanId=mp.mealid and  Rh.resortid = resort.resortid And Rh.companyid = rc.companyid And Rh.companyid = rt.companyid  and  rh.companyid=mp.companyid  And rh.resortrequestbit = 1 And rh.cancelledbit = 0  order by Rh.ReservationID")
 
         If Not objdreader.HasRows Then
+            objdreader.Close()
             FiesMessageBox.FiesMsgBox.Show("No reservation pending for TO confirmation", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.Ok, FiesMessageBox.FiesMsgBox.CYIcon.Warning)
             Exit Sub
         Else
+            objdreader.Close()
             TOConfirm.ShowDialog()
         End If
     End Sub
