@@ -166,7 +166,7 @@ Partial Friend Class frmReservationGrid
         Dim gintWriteReport As Short
 
         ' Only the active row is printed; the grid selection is not consulted.
-        If Me.ugMasterGrid.ActiveRow.Index < 0 Then Exit Sub
+        If Me.ugMasterGrid.ActiveRow Is Nothing OrElse Me.ugMasterGrid.ActiveRow.Index < 0 Then Exit Sub
 
         objUserActivity.LogActivity(GintCompanyID, GintUserID, mReservation.GintInterfaceID, CommonModule.ClsCommonDB.Activity.PRINTING, Me, "None", "None")
         Dim objReport As New ReportDocument
@@ -188,6 +188,7 @@ Partial Friend Class frmReservationGrid
         ElseIf Dr("ReservationStatus") = "Confirmed" Then
             Msg = "' Please confirm the following Reservation(s).'"
         End If
+        Dr.Close()
         gintWriteReport = 1
         ' The template folder is chosen per company. A ReportTemplate of "Standard" gives <app
         ' folder>\Report\Reports\Standard\rptResortRequest.rpt.
@@ -198,6 +199,7 @@ Partial Friend Class frmReservationGrid
         If Dr.HasRows Then
             strUsername = Dr.GetValue(0)
         End If
+        Dr.Close()
         'Company Name
         Dr = objclscommRes.fnReturnRecordset("select companyname, companyaddress1,companyaddress2,companyaddress3 from company where companyid = " & GintCompanyID)
         If Dr.HasRows Then
@@ -207,6 +209,7 @@ Partial Friend Class frmReservationGrid
             Companyaddress2 = Dr.GetValue(2)
             Companyaddress3 = Dr.GetValue(3)
         End If
+        Dr.Close()
 
         ' Uses Crystal set syntax with one ID. Reservation 42 in company 3 gives
         ' "{vwResortReq.ReservationID} in [ 42 ] and {vwResortReq.CompanyID} =3".
@@ -216,14 +219,16 @@ Partial Friend Class frmReservationGrid
         ' Embedded single quotes are doubled so an address such as King's Road stays one Crystal
         ' string literal.
         objReport.DataDefinition.FormulaFields.Item("Address1").Text = "'" & Companyaddress1.Replace("'", "''") & "'"
-        objReport.DataDefinition.FormulaFields.Item("Address2").Text = "'" & Companyaddress2 & "'"
-        objReport.DataDefinition.FormulaFields.Item("Address3").Text = "'" & Companyaddress3 & "'"
-        objReport.DataDefinition.FormulaFields.Item("Company").Text = "'" & Companyname & "'"
-        objReport.DataDefinition.FormulaFields.Item("Username").Text = "'" & strUsername & "'"
+        objReport.DataDefinition.FormulaFields.Item("Address2").Text = "'" & Replace(Companyaddress2, "'", "''") & "'"
+        objReport.DataDefinition.FormulaFields.Item("Address3").Text = "'" & Replace(Companyaddress3, "'", "''") & "'"
+        objReport.DataDefinition.FormulaFields.Item("Company").Text = "'" & Replace(Companyname, "'", "''") & "'"
+        objReport.DataDefinition.FormulaFields.Item("Username").Text = "'" & Replace(strUsername, "'", "''") & "'"
         objReport.DataDefinition.FormulaFields.Item("Message").Text = ""
 
         ' ShowTO is switched on for the resort request layout. The tour operator reply sets no
         ' parameter.
+        paraValue = New CrystalDecisions.Shared.ParameterDiscreteValue
+        currValue = New CrystalDecisions.Shared.ParameterValues
         paraValue.Value = True
         currValue.Add(paraValue)
         objReport.DataDefinition.ParameterFields.Item("ShowTO").ApplyCurrentValues(currValue)
@@ -247,6 +252,9 @@ Partial Friend Class frmReservationGrid
         ' ShowDialog blocks until the viewer is closed, so the Refresh after it runs only then.
         ReportVoucher.ShowDialog()
         objReport.Refresh()
+        ReportVoucher.Dispose()
+        objReport.Close()
+        objReport.Dispose()
 
 
     End Sub
@@ -262,7 +270,7 @@ Partial Friend Class frmReservationGrid
         Dim strUsername As String
         Dim gintWriteReport As Short
 
-        If Me.ugMasterGrid.ActiveRow.Index < 0 Then Exit Sub
+        If Me.ugMasterGrid.ActiveRow Is Nothing OrElse Me.ugMasterGrid.ActiveRow.Index < 0 Then Exit Sub
 
 
         Dim objReport As New ReportDocument
@@ -286,6 +294,7 @@ Partial Friend Class frmReservationGrid
         If Dr.HasRows Then
             strUsername = Dr.GetValue(0)
         End If
+        Dr.Close()
         'Company Name
         Dr = objclscommRes.fnReturnRecordset("select companyname, companyaddress1,companyaddress2,companyaddress3 from company where companyid = " & GintCompanyID)
         If Dr.HasRows Then
@@ -294,6 +303,7 @@ Partial Friend Class frmReservationGrid
             Companyaddress2 = Dr.GetValue(2)
             Companyaddress3 = Dr.GetValue(3)
         End If
+        Dr.Close()
         Dim ReportPath As String
         ' Uses the same per-company template folder as the resort request, with rptTOreply.rpt.
         ReportPath = My.Application.Info.DirectoryPath & "\Report\Reports\" & objclscommRes.fnReturnField("select ReportTemplate from Settings where CompanyID= " & GintCompanyID)
@@ -301,10 +311,10 @@ Partial Friend Class frmReservationGrid
         ObjReportTO.DataDefinition.FormulaFields.Item("ReportHeading").Text = "'*  T/O Request * '"
 
         ObjReportTO.DataDefinition.FormulaFields.Item("Address1").Text = "'" & Companyaddress1.Replace("'", "''") & "'"
-        ObjReportTO.DataDefinition.FormulaFields.Item("Address2").Text = "'" & Companyaddress2 & "'"
-        ObjReportTO.DataDefinition.FormulaFields.Item("Address3").Text = "'" & Companyaddress3 & "'"
-        ObjReportTO.DataDefinition.FormulaFields.Item("Company").Text = "'" & Companyname & "'"
-        ObjReportTO.DataDefinition.FormulaFields.Item("Username").Text = "'" & strUsername & "'"
+        ObjReportTO.DataDefinition.FormulaFields.Item("Address2").Text = "'" & Replace(Companyaddress2, "'", "''") & "'"
+        ObjReportTO.DataDefinition.FormulaFields.Item("Address3").Text = "'" & Replace(Companyaddress3, "'", "''") & "'"
+        ObjReportTO.DataDefinition.FormulaFields.Item("Company").Text = "'" & Replace(Companyname, "'", "''") & "'"
+        ObjReportTO.DataDefinition.FormulaFields.Item("Username").Text = "'" & Replace(strUsername, "'", "''") & "'"
         ObjReportTO.DataDefinition.FormulaFields.Item("Message").Text = ""
 
         ObjReportTO.RecordSelectionFormula = strSelectFormula
@@ -326,6 +336,10 @@ Partial Friend Class frmReservationGrid
         ObjReportTO.Refresh()
         Cursor = Cursors.Default
         ObjReportTO.Refresh()
+        ReportVoucher.Dispose()
+        ObjReportTO.Close()
+        ObjReportTO.Dispose()
+        objReport.Dispose()
 
     End Sub
 
@@ -556,6 +570,7 @@ Partial Friend Class frmReservationGrid
             Loop While Dartr.Read
 
         End If
+        Dartr.Close()
         ' Activity is logged before the voucher form opens, so it is recorded however the form is
         ' closed.
         objUserActivity.LogActivity(GintCompanyID, GintUserID, mReservation.GintInterfaceID, CommonModule.ClsCommonDB.Activity.VOUCHERS, Me, "None", "None")
@@ -583,10 +598,12 @@ Partial Friend Class frmReservationGrid
 
 
     ''' <summary>
-    ''' paraValue and currValue are fields, so a value added here stays in currValue and is applied
-    ''' again by later calls. The ShowTO value from the resort request goes into the same currValue.
+    ''' paraValue and currValue are fields; each call starts them afresh, so only the given value
+    ''' is applied to the named parameter.
     ''' </summary>
     Public Sub SetParameters(ByVal value As Object, ByVal strField As String)
+        paraValue = New CrystalDecisions.Shared.ParameterDiscreteValue
+        currValue = New CrystalDecisions.Shared.ParameterValues
         paraValue.Value = value
         currValue.Add(paraValue)
         objReport.DataDefinition.ParameterFields.Item(strField).ApplyCurrentValues(currValue)
