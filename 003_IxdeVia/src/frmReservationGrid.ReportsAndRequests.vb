@@ -103,7 +103,8 @@ Partial Friend Class frmReservationGrid
             frm.ShowDialog()
 
         Catch ex As Exception
-
+            objEventLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceID, "", gstrMsgBoxCaption, ex, Err)
+            objEventLog.DisplayMessage(Err, gstrMsgBoxCaption)
         End Try
 
 
@@ -113,7 +114,7 @@ Partial Friend Class frmReservationGrid
         Dim mrecord As SqlDataReader
 
         ' An index below 0 means no data row is active, so there is no reservation to open.
-        If ugMasterGrid.ActiveRow.Index < 0 Then
+        If ugMasterGrid.ActiveRow Is Nothing OrElse ugMasterGrid.ActiveRow.Index < 0 Then
             'Show message if grid doesn't contain any row
             CaldanixMsgBox.Show("Please select a reservation", gstrMsgBoxCaption, CaldanixMsgBox.CYButtons.COK, CaldanixMsgBox.CYIcon.CINFORMATION)
             Exit Sub
@@ -206,8 +207,10 @@ Partial Friend Class frmReservationGrid
             ' Cell 0 holds the ReservationID. Cells 9 and 10 receive the arrival and departure
             ' dates read back from vwReservationAccomodationDetails.
             rec = objclscommRes.fnReturnRecordset("select ArrDate,DepDate  from vwReservationAccomodationDetails where ReservationID =" & ugMasterGrid.Rows(intGridIndex).Cells(0).Value & "and CompanyID=" & GintCompanyID)
-            ugMasterGrid.Rows(intGridIndex).Cells(9).Value = rec.GetValue(0)
-            ugMasterGrid.Rows(intGridIndex).Cells(10).Value = rec.GetValue(1)
+            If rec.HasRows = True Then
+                ugMasterGrid.Rows(intGridIndex).Cells(9).Value = rec.GetValue(0)
+                ugMasterGrid.Rows(intGridIndex).Cells(10).Value = rec.GetValue(1)
+            End If
 
         End If
 
@@ -303,14 +306,14 @@ Partial Friend Class frmReservationGrid
             Query = "select Resortid,Resortagentid from ReservationHeader where Reservationid=" & GintReservationID(0) & ""
             mrecord = objclscommRes.fnReturnRecordset(Query)
             _resortid = mrecord.Item(0)
-            _AgentID = mrecord.Item(1)
+            If mrecord.IsDBNull(1) = False Then _AgentID = mrecord.Item(1)
             ' strmailtype tells the mail code which kind of message is being prepared. It is set
             ' to "Resort" here and to "TO" for tour operator confirmations.
             strmailtype = "Resort"
 
             ' With no resort agent (a null or 0 agent id), the request goes to the resort's own
             ' address. Otherwise it goes to the agent's address.
-            If mrecord.IsDBNull(1) = True Or mrecord.Item(1) = 0 Then
+            If mrecord.IsDBNull(1) = True OrElse mrecord.Item(1) = 0 Then
                 mrecord = objclscommres1.fnReturnRecordset("select EmailID  from resort  where companyid=" & GintCompanyID & " and resortid =" & _resortid & "")
             Else
                 mrecord = objclscommres1.fnReturnRecordset("select EmailID  from resortagent  where companyid=" & GintCompanyID & " and  agentid =" & _AgentID & "")
@@ -425,7 +428,7 @@ Partial Friend Class frmReservationGrid
             Record = objclscommRes.fnReturnRecordset("select Email  from company  where companyId=" & GintCompanyID)
 
             ' The company's own address becomes the sender. Without one, no mail is prepared.
-            If Record.IsDBNull(0) = True Or Trim(Record.GetValue(0)) = "" Then
+            If Record.IsDBNull(0) = True OrElse Trim(Record.GetValue(0)) = "" Then
                 CaldanixMsgBox.Show("This Company does not have a valid Email address.", gstrMsgBoxCaption, CaldanixMsgBox.CYButtons.COK, CaldanixMsgBox.CYIcon.CINFORMATION)
                 Exit Sub
             End If
@@ -439,12 +442,12 @@ Partial Friend Class frmReservationGrid
             Query = "select Resortid,Resortagentid from ReservationHeader where Reservationid=" & GintReservationID(0)
             Record2 = objclscommRes.fnReturnRecordset(Query)
             _resortid = Record2.Item(0)
-            _AgentID = Record2.Item(1)
+            If Record2.IsDBNull(1) = False Then _AgentID = Record2.Item(1)
 
             ' For "TO" mails, both branches take the contact and fax number from the tour
             ' operator, so the agent id only matters for resort mails. For those, the agent's
             ' details replace the resort's.
-            If Record2.IsDBNull(1) = True Or Record2.Item(1) = 0 Then
+            If Record2.IsDBNull(1) = True OrElse Record2.Item(1) = 0 Then
                 If Type = "TO" Then
                     Query = "select toid from ReservationHeader where companyid=" & GintCompanyID & " and Reservationid=" & GintReservationID(0) & ""
                     _toid = objclscommRes.fnReturnField(Query)
