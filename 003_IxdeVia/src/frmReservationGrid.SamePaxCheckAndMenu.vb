@@ -63,6 +63,7 @@ Partial Class frmReservationGrid
                     t_SendTOConfirm.Enabled = True
                     TourOperatorToolStripMenuItem.Enabled = True
                 End If
+                SqlDs.Close()
             Else
                 ContextMenuStrip1.Enabled = False
             End If
