@@ -365,6 +365,7 @@ PROC_ERR:
             Me.Close()
 
         Catch ex
+            MsgBox(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, gstrMsgBoxCaption)
         End Try
     End Sub
 
