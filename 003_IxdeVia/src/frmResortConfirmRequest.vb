@@ -214,10 +214,10 @@ Friend Class frmResortConfirmRequest
                         ' decides below which date format every row of the list gets.
                         Strreservationid = "select count(*) from ReservationAccomodationDetails where reservationid=" & Val(rsGetResArr.Item("REservationid")) & " and companyid=" & GintCompanyID & ""
                         Reservationid = objclscommres1.fnReturnField(Strreservationid)
-                        dtmArrivalDate = Format(rsGetResArr.Item("arrDate"), "dd/MM/yyyy")
+                        dtmArrivalDate = rsGetResArr.Item("arrDate")
                     End If
                     If intArrRows = intI Then
-                        dtmDepartureDate = Format(rsGetResArr.Item("depDate"), "dd/MM/yyyy")
+                        dtmDepartureDate = rsGetResArr.Item("depDate")
                     End If
                     If rsGetResArr.Read Then
                         intI = intI + 1
@@ -812,6 +812,7 @@ Friend Class frmResortConfirmRequest
         End Try
     End Sub
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPreview.Click
+        Dim ReportName1 As ReportDocument = Nothing
 
         Try
             Dim rsClient As SqlClient.SqlDataReader
@@ -821,7 +822,7 @@ Friend Class frmResortConfirmRequest
             Dim intI As Short
             objUserActivity.LogActivity(GintCompanyID, GintUserID, mReservation.GintInterfaceID, CommonModule.ClsCommonDB.Activity.ActivateReportPreview, Me, "None", "None")
 
-            Dim ReportName1 As ReportDocument = New ReportDocument
+            ReportName1 = New ReportDocument
             Dim strText1 As String
             Dim strText2 As String
             Dim strText3 As String
@@ -894,7 +895,7 @@ Friend Class frmResortConfirmRequest
 
                 If Trim(Replace(txtComment.Text, vbCrLf, " ")) <> "" Then
 
-                    ReportName1.DataDefinition.FormulaFields().Item("Message").Text = Replace(txtComment.Text, vbCrLf, " ")
+                    ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "'" & Replace(Replace(txtComment.Text, vbCrLf, " "), "'", "''") & "'"
                 End If
             End If
 
@@ -902,7 +903,7 @@ Friend Class frmResortConfirmRequest
             If optCancel.Checked = True Then
                 ReportName1.DataDefinition.FormulaFields().Item("Details").Text = "' Please cancel the following reservation(s) .'"
                 If Trim(Replace(txtComment.Text, vbCrLf, " ")) <> "" Then
-                    ReportName1.DataDefinition.FormulaFields().Item("Message").Text = Replace(txtComment.Text, vbCrLf, " ")
+                    ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "'" & Replace(Replace(txtComment.Text, vbCrLf, " "), "'", "''") & "'"
                 End If
             End If
 
@@ -910,7 +911,7 @@ Friend Class frmResortConfirmRequest
             If OptAmend.Checked = True Then
                 ReportName1.DataDefinition.FormulaFields().Item("Details").Text = "' Please amend and confirm the following reservation(s) .'"
                 If Trim(Replace(txtComment.Text, vbCrLf, " ")) <> "" Then
-                    ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "Amendment: " & Replace(txtComment.Text, vbCrLf, " ")
+                    ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "'Amendment: " & Replace(Replace(txtComment.Text, vbCrLf, " "), "'", "''") & "'"
                 End If
             End If
 
@@ -920,7 +921,7 @@ Friend Class frmResortConfirmRequest
                 ReportName1.DataDefinition.FormulaFields().Item("Details").Text = "'Please provide the following services'"
 
                 If Trim(Replace(txtComment.Text, vbCrLf, " ")) <> "" Then
-                    ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "Cancellation " & Replace(txtComment.Text, vbCrLf, " ")
+                    ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "'Cancellation " & Replace(Replace(txtComment.Text, vbCrLf, " "), "'", "''") & "'"
                 End If
 
             End If
@@ -931,7 +932,9 @@ Friend Class frmResortConfirmRequest
             ReportName1.DataDefinition.FormulaFields().Item("Address3").Text = "'" & strText3 & "'"
             ReportName1.DataDefinition.FormulaFields().Item("Company").Text = "'" & strCompany & "'"
             ReportName1.DataDefinition.FormulaFields().Item("Username").Text = "'" & strText4 & "'"
-            ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "'" & txtComment.Text.ToString.Replace(vbCrLf, " ") & "'"
+            If Trim(Replace(txtComment.Text, vbCrLf, " ")) = "" Then
+                ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "'" & txtComment.Text.ToString.Replace(vbCrLf, " ") & "'"
+            End If
 
             ' paraValue and currValue are form fields reused across prints, so the collection is
             ' cleared first. Without this, each print would add another ShowTO value.
@@ -985,6 +988,11 @@ Friend Class frmResortConfirmRequest
             objEventLog.WriteEventLog(GintCompanyID, GintUserID, mReservation.GintInterfaceID, "", gstrMsgBoxCaption, excp, Err)
             objEventLog.DisplayMessage(Err, gstrMsgBoxCaption)
             Me.Close()
+        Finally
+            If ReportName1 IsNot Nothing Then
+                ReportName1.Close()
+                ReportName1.Dispose()
+            End If
         End Try
     End Sub
 
@@ -1000,11 +1008,12 @@ Friend Class frmResortConfirmRequest
         Try
             For int1 = 0 To lvwresDetails.Items.Count - 1
                 If lvwresDetails.Items(int1).Checked = True Then
-                    str1 = str1 & Val(lvwresDetails.Items(int1).SubItems(7)) & " , "
+                    str1 = str1 & Val(lvwresDetails.Items(int1).SubItems(7).Text) & " , "
                 End If
             Next
             ' Nothing is updated when no row is checked.
             If str1 <> "" Then
+                str1 = Strings.Left(str1, Len(str1) - 3)
 
 
                 objclscommRes.fnUpdateSelectedRecord("Update reservationheader set resortrequestbit =1 where companyid = " & GintCompanyID & " and reservationid in ( " & str1 & ")")
@@ -1127,7 +1136,7 @@ Friend Class frmResortConfirmRequest
             strsql = "select Resortid,Resortagentid from ReservationHeader where Reservationid=" & lvwresDetails.CheckedItems(0).SubItems(7).Text & ""
             rst = objclscommRes.fnReturnRecordset(strsql)
             ResortId = rst.Item(0)
-            resortagentid = rst.Item(1)
+            If Not rst.IsDBNull(1) Then resortagentid = rst.Item(1)
             strmailtype = "Resort"
 
             ' GintReservationID receives all checked IDs in list order. getmail and SendEmail both
@@ -1142,7 +1151,7 @@ Friend Class frmResortConfirmRequest
             Next
 
             GintReservationID = resultArray
-            If rst.IsDBNull(1) Or rst.Item(1) = 0 Then
+            If rst.IsDBNull(1) OrElse rst.Item(1) = 0 Then
                 rstemp = objclscommres1.fnReturnRecordset("select IsNull(EmailID,'')  from resort  where companyid=" & GintCompanyID & " and resortid =" & ResortId & "")
             Else
                 rstemp = objclscommres1.fnReturnRecordset("select IsNull(EmailID,'')  from resortagent  where companyid=" & GintCompanyID & " and  agentid =" & resortagentid & "")
@@ -1212,12 +1221,12 @@ Friend Class frmResortConfirmRequest
             strsql = "select Resortid,Resortagentid from ReservationHeader where Reservationid=" & GintReservationID(0) & ""
             rst = objclscommRes.fnReturnRecordset(strsql)
             ResortId = rst.Item(0)
-            ResortAgentid = rst.Item(1)
+            If Not rst.IsDBNull(1) Then ResortAgentid = rst.Item(1)
 
 
             ' Contact details come from the resort when Resortagentid is null or 0, otherwise from
             ' the agent. This matches how cmdmail_Click picks the recipient.
-            If rst.IsDBNull(1) Or rst.Item(1) = 0 Then
+            If rst.IsDBNull(1) OrElse rst.Item(1) = 0 Then
                 rstemp = objclscommRes3.fnReturnRecordset("select Name ,FaxNo,ContactPerson from  resort where companyId=" & GintCompanyID & "and ResortID=" & ResortId & "")
                 objmail.contactperson = rstemp.Item("ContactPerson")
                 objmail.faxno = rstemp.GetValue(1)
@@ -1286,8 +1295,8 @@ Friend Class frmResortConfirmRequest
             strsql = "select Resortid,Resortagentid from ReservationHeader where Reservationid=" & lvwresDetails.CheckedItems(0).SubItems(7).Text & ""
             rst = objclscommRes.fnReturnRecordset(strsql)
             ResortId = rst.Item(0)
-            ResortAgentid = rst.Item(1)
-            If rst.IsDBNull(1) Or rst.Item(1) = 0 Then
+            If Not rst.IsDBNull(1) Then ResortAgentid = rst.Item(1)
+            If rst.IsDBNull(1) OrElse rst.Item(1) = 0 Then
                 rstemp = objclscommRes.fnReturnRecordset("select Name ,FaxNo from  resort where companyId=" & GintCompanyID & "and ResortID=" & ResortId & "")
                 objmail.contactperson = rstemp.GetValue(0)
                 objmail.faxno = rstemp.GetValue(1)
