@@ -119,7 +119,7 @@ Friend Class frmResortConfirmRequest1
             With objclscommRes
                 ' Lists only resorts that have a ReservationHeader row for the current company
                 ' with both ResortConfirmBit and CancelledBit at 0.
-                .PopulateComboMultipleTable(cmbResortName, "SELECT DISTINCT Resort.ResortID, Resort.Name FROM Resort INNER JOIN         dbo.ReservationHeader ON Resort.CompanyID = ReservationHeader.CompanyID AND Resort.ResortID = dbo.ReservationHeader.ReservationID WHERE     (ReservationHeader.ResortConfirmBit = 0) AND (dbo.ReservationHeader.CancelledBit = 0) AND (Resort.CompanyID = " & GintCompanyID & ")")
+                .PopulateComboMultipleTable(cmbResortName, "SELECT DISTINCT Resort.ResortID, Resort.Name FROM Resort INNER JOIN         dbo.ReservationHeader ON Resort.CompanyID = ReservationHeader.CompanyID AND Resort.ResortID = dbo.ReservationHeader.ResortID WHERE     (ReservationHeader.ResortConfirmBit = 0) AND (dbo.ReservationHeader.CancelledBit = 0) AND (Resort.CompanyID = " & GintCompanyID & ")")
             End With
 			
             ' Combo events may act from here on.
@@ -396,7 +396,9 @@ Friend Class frmResortConfirmRequest1
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, gstrMsgBoxCaption)
+        Finally
+            If Not dr Is Nothing AndAlso Not dr.IsClosed Then dr.Close()
         End Try
 
     End Sub
@@ -699,11 +701,12 @@ Friend Class frmResortConfirmRequest1
         ' Fields are read without calling Read, so the reader must already be on the company row.
         If drCompany.HasRows = True Then
             strcompanyName = UCase(drCompany("companyname"))
-            strCompanyAddress1 = drCompany("companyaddress1")
-            strCompanyAddress2 = drCompany("companyaddress2")
-            strCompanyAddress3 = drCompany("companyaddress3")
+            strCompanyAddress1 = drCompany("companyaddress1").ToString()
+            strCompanyAddress2 = drCompany("companyaddress2").ToString()
+            strCompanyAddress3 = drCompany("companyaddress3").ToString()
 
         End If
+        drCompany.Close()
 
         For i As Integer = 0 To lstResvDetails.Items.Count - 1
             If lstResvDetails.Items(i).Checked Then
@@ -759,7 +762,7 @@ Friend Class frmResortConfirmRequest1
         objReport.DataDefinition.FormulaFields("Address2").Text = "'" & Replace(strCompanyAddress2, "'", "''") & "'"
         objReport.DataDefinition.FormulaFields("Address3").Text = "'" & Replace(strCompanyAddress3, "'", "''") & "'"
         objReport.DataDefinition.FormulaFields("Company").Text = "'" & Replace(strcompanyName, "'", "''") & "'"
-        objReport.DataDefinition.FormulaFields("Username").Text = "'" & gstrUserName & "'"
+        objReport.DataDefinition.FormulaFields("Username").Text = "'" & Replace(gstrUserName, "'", "''") & "'"
         objReport.RecordSelectionFormula = strStuff
         ' Logon, then the viewer; Refresh runs only after the modal viewer is closed.
         LogonTOServer()
