@@ -67,7 +67,7 @@ Friend Class frmTOConfirm
         Dim strresid As String
         Try
             strresid = vbNullString
-            For intcount = 1 To lvwresDetails.Items.Count()
+            For intcount = 0 To lvwresDetails.Items.Count() - 1
                 If lvwresDetails.Items(intcount).Checked = True Then
                     strresid = strresid & Val(lvwresDetails.Items(intcount).SubItems(6).Text) & " , "
                 End If
@@ -172,7 +172,7 @@ Friend Class frmTOConfirm
                         Dim rsReservation As SqlClient.SqlDataReader
                         Dim rsRoomFill As SqlClient.SqlDataReader
 
-                        strSqlRes = "select distinct rh.ReservationID, ReservationNo, ReservationStatus, r.resortcode, rpd.PaxName, t.tocode from reservationheader rh,  ReservationAccomodationDetails rad, ReservationPaxDetails rpd, touroperator t, Resort r Where rh.companyid = rad.companyid And rh.reservationid = rad.reservationid  and rh.companyid = rpd.companyid and rh.reservationid = rpd.reservationid and rpd.paxid = 1  and rh.companyid = t.companyid and rh.toid = t.toid and rh.companyid = r.companyid and rh.resortid = r.resortid  and rh.companyid = " & GintCompanyID & " and rh.reservationno = '" & Replace(Trim(txtResNo.Text), "'", "''") & "'"
+                        strSqlRes = "select distinct rh.ReservationID, ReservationNo, ReservationStatus, r.resortcode, rpd.PaxName, t.tocode from reservationheader rh,  ReservationAccomodationDetails rad, ReservationPaxDetails rpd, touroperator t, Resort r Where rh.companyid = rad.companyid And rh.reservationid = rad.reservationid  and rh.companyid = rpd.companyid and rh.reservationid = rpd.reservationid and rpd.paxid = 1  and rh.companyid = t.companyid and rh.toid = t.toid and rh.companyid = r.companyid and rh.resortid = r.resortid  and rh.companyid = " & GintCompanyID & " and rh.reservationno = '" & Replace(Trim(txtResNo.Text), "'", "''") & "' and rh.toid = " & cmbTOName.SelectedValue
                         strSqlRooms = "select  min(rad.arrDate) as arrdate , max(rad.depDate) as depdate from reservationheader rh,  ReservationAccomodationDetails rad, ReservationPaxDetails rpd, touroperator t, Resort r Where rh.companyid = rad.companyid And rh.reservationid = rad.reservationid  and rh.companyid = rpd.companyid and rh.reservationid = rpd.reservationid and rpd.paxid = 1  and rh.companyid = t.companyid and rh.toid = t.toid and rh.companyid = r.companyid and rh.resortid = r.resortid  and rh.companyid = " & GintCompanyID & " and rh.reservationno = '" & Replace(Trim(txtResNo.Text), "'", "''") & "'"
 
                         rsReservation = mReservation.objclscommres1.fnReturnRecordset(strSqlRes)
@@ -358,8 +358,12 @@ Friend Class frmTOConfirm
             If Asc(eventArgs.KeyChar) = 13 Then
                 d = "01/01/1980"
                 ' This reads meArrival, not meDeparture. If the arrival box does not hold a date,
-                ' CDate throws, and the catch logs the error and closes the form.
-                arrdate = CDate(Format(CDate(meArrival.Text), "yyyy/MM/dd"))
+                ' the check is skipped and the search runs on the departure date alone.
+                If IsDate(meArrival.Text) Then
+                    arrdate = CDate(Format(CDate(meArrival.Text), "yyyy/MM/dd"))
+                Else
+                    arrdate = d
+                End If
                 If arrdate < d Then
                     FiesMessageBox.FiesMsgBox.Show("Data Not Available In This Period", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.CYOK, FiesMessageBox.FiesMsgBox.CYIcon.CYExclamation)
                     meArrival.Focus()
@@ -697,9 +701,9 @@ Friend Class frmTOConfirm
             rsCompAddress = objclscommRes.fnReturnRecordset("select companyname, companyaddress1,companyaddress2,companyaddress3 from company where companyid = " & GintCompanyID)
             If rsCompAddress.HasRows Then
                 compname = UCase(rsCompAddress.GetValue(0))
-                CompAdd1 = rsCompAddress.GetValue(1)
-                CompAdd2 = rsCompAddress.GetValue(2)
-                CompAdd3 = rsCompAddress.GetValue(3)
+                CompAdd1 = rsCompAddress.GetValue(1).ToString()
+                CompAdd2 = rsCompAddress.GetValue(2).ToString()
+                CompAdd3 = rsCompAddress.GetValue(3).ToString()
             End If
 
             ' The template folder comes from Settings for the company. For a ReportTemplate value
@@ -935,6 +939,7 @@ Friend Class frmTOConfirm
             Dim strsql As String
             strsql = "select toid from ReservationHeader where Reservationid=" & GintReservationID(0) & " and companyid=" & GintCompanyID & ""
             intToID = objclscommRes.fnReturnField(strsql)
+            rsResortid = objclscommRes.fnReturnField("select resortid from ReservationHeader where Reservationid=" & GintReservationID(0) & " and companyid=" & GintCompanyID & "")
 
 
             rsTemp = objclscommRes.fnReturnRecordset("select TOName ,FaxNo from  TourOperator where companyId=" & GintCompanyID & "and TOID=" & intToID & "")
@@ -1007,6 +1012,7 @@ Friend Class frmTOConfirm
             strsql = "select toid from ReservationHeader where Reservationid=" & lvwresDetails.CheckedItems(0).SubItems(6).Text & " and companyid=" & GintCompanyID & ""
 
             intToID = objclscommRes.fnReturnField(strsql)
+            rsResortid = objclscommRes.fnReturnField("select resortid from ReservationHeader where Reservationid=" & lvwresDetails.CheckedItems(0).SubItems(6).Text & " and companyid=" & GintCompanyID & "")
 
             rsTemp = objclscommRes.fnReturnRecordset("select TOName ,FaxNo from  TourOperator where companyId=" & GintCompanyID & "and TOID=" & intToID & "")
 
