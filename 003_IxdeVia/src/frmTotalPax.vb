@@ -7,6 +7,10 @@ Public Class frmTotalPax
                 FiesMessageBox.FiesMsgBox.Show("Enter Pax number", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.YesNo, FiesMessageBox.FiesMsgBox.CYIcon.Information)
                 Exit Sub
             End If
+            If Val(txtTotalnoOfchild.Text) < 0 OrElse Val(txtTotalnoOfchild.Text) <> Int(Val(txtTotalnoOfchild.Text)) Then
+                FiesMessageBox.FiesMsgBox.Show("Enter Child number", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.YesNo, FiesMessageBox.FiesMsgBox.CYIcon.Information)
+                Exit Sub
+            End If
             objclscommRes.fnUpdateSelectedRecord("update reservationheader set totalpax=" & Val(txtTotalnoOfpax.Text) & ",totalchild= " & Val(txtTotalnoOfchild.Text) & "  where reservationid=" & inttempReservationid & " and companyid =" & GintCompanyID)
             ' Set only after the update returns; if it throws, the catch leaves these unchanged
             ' and the dialog stays open.
