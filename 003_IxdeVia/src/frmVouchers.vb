@@ -255,7 +255,7 @@ Friend Class frmVouchers
                     ' as non-zero. Otherwise the voucher is the settings prefix followed by the
                     ' booking number, e.g. prefix V and booking 1234 give V1234.
                     If intSepratevoucherno > 0 Then
-                        If Val(rs("voucherno")) <> 0 Then
+                        If Trim(rs("voucherno").ToString) <> "" AndAlso (Val(rs("voucherno")) <> 0 OrElse Not IsNumeric(rs("voucherno"))) Then
                             dtrow(7) = (rs("voucherno"))
                         End If
                     Else
@@ -380,7 +380,7 @@ Friend Class frmVouchers
             ' Numbers take the form N/yy, where the last three characters hold "/" and the
             ' two-digit product year. If the highest is 41/24 and the product year is 2024, the
             ' result is 42/24. Only numbers ending in the current year are counted.
-            rscommon = objclscommRes.fnReturnRecordset("select   cast( max(cast(rtrim(left(voucherno,len(voucherno)-3)) as int )) + 1  as varchar(10)) + '/" & Format(dtmProductDateR, "yy") & "' from reservationheader  where voucherno is not null and IsNumeric(RTrim(Left(voucherno, Len(voucherno) - 3))) = 1 " & " and companyid = " & GintCompanyID & " and voucherno like '%" & Format(dtmProductDateR, "yy") & "' ")
+            rscommon = objclscommRes.fnReturnRecordset("select   cast( isnull(max(cast(rtrim(left(voucherno,len(voucherno)-3)) as int )),0) + 1  as varchar(10)) + '/" & Format(dtmProductDateR, "yy") & "' from reservationheader  where voucherno is not null and IsNumeric(RTrim(Left(voucherno, Len(voucherno) - 3))) = 1 " & " and companyid = " & GintCompanyID & " and voucherno like '%" & Format(dtmProductDateR, "yy") & "' ")
             strvou = rscommon.GetValue(0)
             Return strvou
         Else
@@ -436,7 +436,7 @@ Friend Class frmVouchers
         Try
             If ugMasterGrid.Rows.Count = 0 Then Exit Sub
 
-            If ugMasterGrid.ActiveRow.HasExpansionIndicator = False Then
+            If ugMasterGrid.ActiveRow Is Nothing OrElse ugMasterGrid.ActiveRow.HasExpansionIndicator = False Then
 
                 Me.Cursor = Cursors.WaitCursor
                 ' Set before the refresh that Savevouchers triggers, so that refresh reselects row
@@ -455,6 +455,9 @@ Friend Class frmVouchers
                     If ugMasterGrid.Rows(i).Appearance.ForeColor = Color.Fuchsia Then
 
                         strtovoucher = ugMasterGrid.Rows(i).Cells(7).Value.ToString()
+                        If Trim(strtovoucher) = "" Then
+                            strtovoucher = Generatevoucherno()
+                        End If
                         strshowarrangement = ugMasterGrid.Rows(i).Cells(1).Value.ToString()
                         strreservationid = ugMasterGrid.Rows(i).Cells(0).Value.ToString()
 
@@ -582,7 +585,7 @@ Friend Class frmVouchers
                 crReportDocument.DataDefinition.FormulaFields("Address1").Text = "'" & Companyaddress1.Replace("'", "''") & "'"
                 crReportDocument.DataDefinition.FormulaFields("Address2").Text = "'" & Replace(Companyaddress2, "'", "''") & "'"
                 crReportDocument.DataDefinition.FormulaFields("Company").Text = "'" & Replace(Companyname, "'", "''") & "'"
-                crReportDocument.DataDefinition.FormulaFields("Username").Text = "'" & RsuserName.ToString & "'"
+                crReportDocument.DataDefinition.FormulaFields("Username").Text = "'" & Replace(RsuserName.ToString, "'", "''") & "'"
                 crReportDocument.DataDefinition.FormulaFields("Date").Text = "'" & dtmProductDateR.ToString & "'"
                 crReportDocument.DataDefinition.FormulaFields("Supplements").Text = "'" & Replace(fsSuppliments.ToString, "'", "''") & "'"
                 crReportDocument.DataDefinition.FormulaFields("Extra Charge").Text = "'" & Replace(fsFacilities.ToString, "'", "''") & "'"
