@@ -170,6 +170,7 @@ Friend Class frmmultipleresort
                 Dim iResortId, iRooms As Integer
 
                 If ugItemDetails.Rows.Count <> 0 Then
+                    i = ugItemDetails.ActiveRow.Index
                     If IsDBNull(ugItemDetails.Rows(i).Cells("Arr Date").Value) Or IsDBNull(ugItemDetails.Rows(i).Cells("Dep Date").Value) Then
                         Exit Sub
                     End If
@@ -452,7 +453,7 @@ Friend Class frmmultipleresort
 
             If ugItemDetails.Rows(icntdetail).Appearance.ForeColor = Color.Fuchsia Then
 
-            ElseIf Not (ugItemDetails.Rows(icntdetail).Cells(1).Text = Nothing) Or (ugItemDetails.Rows(icntdetail).Cells(1).Text = "") Then
+            ElseIf ugItemDetails.Rows(icntdetail).Cells(6).Text = "" And ugItemDetails.Rows(icntdetail).Cells(1).Text <> "" Then
                 ' Answering Yes puts the row's resort cell into edit mode and abandons OK.
                 ' Answering No moves on to the next row.
                 If FiesMessageBox.FiesMsgBox.Show(" Entered reservation is not saved , Do you want to select this Row ?", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.cyYesNo, FiesMessageBox.FiesMsgBox.CYIcon.cyQuestionIcon) = Windows.Forms.DialogResult.Yes Then
@@ -752,7 +753,7 @@ Friend Class frmmultipleresort
             End If
         Catch ex As Exception
             FiesMessageBox.FiesMsgBox.Show(ex.Message)
-            Restrans.Rollback()
+            If Restrans IsNot Nothing AndAlso Restrans.Connection IsNot Nothing Then Restrans.Rollback()
         End Try
         Return ReturnState
     End Function
@@ -829,7 +830,7 @@ Friend Class frmmultipleresort
 
             If ugItemDetails.ActiveCell.Column.Key = "Dep Time" Then
                 If e.KeyCode = Keys.Enter Then
-                    If ugItemDetails.Rows.Count > 0 Then
+                    If ugItemDetails.Rows.Count > 1 Then
                         ' Enter in Dep Time turns the delete item back on once more than one row
                         ' can exist.
                         MnuDelete.Enabled = True
@@ -1076,7 +1077,7 @@ Friend Class frmmultipleresort
             End If
             ' Each stay gets its own transaction. A failure rolls back only that stay's rates and
             ' market change, and the loop moves on. Stays committed earlier keep the new market,
-            ' so a booking can end up split across markets. The exception is dropped without a
+            ' so a booking can end up split across markets. The exception is shown in a
             ' message.
             Try
                 Restrans = Res.BeginTransaction
@@ -1089,6 +1090,7 @@ Friend Class frmmultipleresort
                 objclscommRes.TransactionfnUpdateSelectedRecord(strSql, Restrans, Res)
                 Restrans.Commit()
             Catch exp As Exception
+                FiesMessageBox.FiesMsgBox.Show(exp.Message, gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.cyOKOnly, FiesMessageBox.FiesMsgBox.CYIcon.cyWarningIcon)
                 Restrans.Rollback()
             End Try
         Next
@@ -1098,7 +1100,7 @@ Friend Class frmmultipleresort
     ''' <summary>
     ''' There is no rights check here. Load disables this item when the user lacks edit or delete
     ''' rights, and removals disable it when only one row is left. PaxBit and the grid reload run
-    ''' whatever the answers are, and exceptions are swallowed.
+    ''' whatever the answers are, and exceptions are shown in a message.
     ''' </summary>
     Private Sub MnuDelete_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDelete.Click
         Try
@@ -1131,6 +1133,7 @@ Friend Class frmmultipleresort
             PaxBit()
             objfrmreservationgrid.frm_Load()
         Catch exp As Exception
+            FiesMessageBox.FiesMsgBox.Show(exp.Message, gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.cyOKOnly, FiesMessageBox.FiesMsgBox.CYIcon.cyWarningIcon)
         End Try
     End Sub
     Private Sub MnuAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuAdd.Click
