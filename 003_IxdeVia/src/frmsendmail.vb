@@ -51,15 +51,16 @@ Public Class frmsendmail
             objmail.faxno = faxno
             objmail.toaddressinmail = toaddressinmail
             objmail.username = username
-            ' The result only chooses which message is shown. Both outcomes go on to set Tag, log
-            ' and close.
+            ' On failure the message is shown and the form stays open without setting Tag or
+            ' logging.
             If objmail.sendmessage = False Then
                 FiesMsgBox.Show("Sending email failed", gstrMsgBoxCaption, , FiesMsgBox.CYIcon.Warning)
+                Exit Sub
             Else
                 FiesMsgBox.Show("Sending email succeeded", gstrMsgBoxCaption, , FiesMsgBox.CYIcon.Warning)
             End If
         End If
-            ' This runs whether sending succeeded or failed, and even when ResevationFlag is not
+            ' This runs when sending succeeded, and even when ResevationFlag is not
             ' "Reservation".
             If strmailtype = "Resort" Then
                 Me.Tag = "Resortmailsend"
@@ -88,6 +89,7 @@ Public Class frmsendmail
             ' ShowDialog blocks, so Tag is set and the activity logged only after the preview is
             ' closed.
             FRM.ShowDialog()
+            FRM.Dispose()
         End If
         If strmailtype = "Resort" Then
             Me.Tag = "Resortmailview"
