@@ -96,7 +96,7 @@ Public Class frmviewmail
                 If Not (exceptionhandler.sendmessage()) Then
                     FiesMessageBox.FiesMsgBox.Show("Email sending failed.", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Error)
                 Else
-                    FiesMessageBox.FiesMsgBox.Show("Email sent successfully.", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Error)
+                    FiesMessageBox.FiesMsgBox.Show("Email sent successfully.", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Information)
                     If emailtype = "Resort" Then
                         objclscommRes.fnUpdateSelectedRecord("update reservationheader set ResortMail= 1  where ReservationID=" & reservationid)
                     ElseIf emailtype = "TO" Then
