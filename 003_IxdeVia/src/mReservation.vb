@@ -69,8 +69,8 @@ Module mReservation
                     Case "TextBox", "ComboBox"
                         .Controls(idx).Tag = .Controls(idx).Text
 
-                    Case "CheckBox", "OptionButton"
-                        .Controls(idx).Tag = .Controls(idx).Value
+                    Case "CheckBox", "RadioButton"
+                        .Controls(idx).Tag = .Controls(idx).Checked
 
                 End Select
 
