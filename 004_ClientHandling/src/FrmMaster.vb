@@ -46,7 +46,7 @@ Friend Class FrmMaster
             ' whenever a rights row was found.
             strUserRights = Trim(UCase(strUserRights))
             If strUserRights = "ADMIN" Then
-                Exit Function
+                Return True
             End If
             ' A right is any occurrence of its letter in the rights string. For "NE", "N" and "E"
             ' give True and "D" gives False. Falling through returns the default False.
@@ -251,6 +251,7 @@ Friend Class FrmMaster
                             CmdDelete.Enabled = True
                             CmdReInstate.Enabled = False
                         End If
+                        dr.Close()
                     End If
                 End If
             End If
@@ -466,7 +467,7 @@ Friend Class FrmMaster
             ' Left and Right move focus out of the grid to the New button.
             cmdnew.Focus()
         End If
-        If eventArgs.KeyCode = System.Windows.Forms.Keys.Delete Then
+        If eventArgs.KeyCode = System.Windows.Forms.Keys.Delete AndAlso CmdDelete.Enabled Then
 
             ' The Delete key goes through the same confirmation as the Delete button.
             Call CmdDelete_Click(CmdDelete, New System.EventArgs())
