@@ -319,13 +319,14 @@ Partial Friend Class frmClientHandling
     Private Sub GenerateClientNo()
         Try
             Dim dr As SqlClient.SqlDataReader
-            Dim sql As Short
+            Dim sql As Integer
             sql = 0
             Dim strNumber As String = ""
             dr = objClient.fnReturnRecordset("SELECT Prefix FROM Prefix WHERE CompanyID = " & intCompanyID & " AND InterfaceID = " & intInterfaceid)
 
             If dr.Read Then
                 strNumber = dr.GetValue(0)
+                dr.Close()
                 ' The suffix is everything after the first Len(prefix) characters, and only
                 ' numbers starting with the prefix are scanned. A matching number whose remainder
                 ' is not an integer makes the conversion fail, and the catch closes the form.
@@ -333,15 +334,15 @@ Partial Friend Class frmClientHandling
             Else
                 ' With no prefix row, strClientNo keeps whatever it held before. The result is
                 ' that value plus one with no prefix, which is "1" on a first call.
+                dr.Close()
                 strNumber = Nothing
             End If
 
             If Me.strClientNo = "0" Then
                 sql = 1
             Else
-                ' The counter is a Short. A suffix of 32767 or more makes CShort throw, and the
-                ' catch logs it and closes the form.
-                sql = CShort(Val(Me.strClientNo) + 1)
+                ' The counter is an Integer, matching the int conversion used in the query above.
+                sql = CInt(Val(Me.strClientNo) + 1)
             End If
 
             Me.strClientNo = strNumber & sql
