@@ -106,7 +106,9 @@ Partial Friend Class frmClientHandling
             '================================Commit Transaction==============================================
             Restrans.Commit()
         Catch Exp As Exception
-            Restrans.Rollback()
+            If Restrans IsNot Nothing AndAlso Restrans.Connection IsNot Nothing Then
+                Restrans.Rollback()
+            End If
             objLog.WriteEventLog(intCompanyID, intUserID, intInterfaceid, objfrmclinthan.Tag, "Albatross 2008", Exp, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
@@ -145,9 +147,7 @@ Partial Friend Class frmClientHandling
                 Next i
             End If
         Catch Exp As Exception
-            objLog.WriteEventLog(intCompanyID, intUserID, intInterfaceid, objfrmclinthan.Tag, "Albatross 2008", Exp, Err)
-            objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Throw
         End Try
     End Sub
     ''' <summary>
