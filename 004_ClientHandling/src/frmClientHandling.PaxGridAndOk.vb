@@ -250,11 +250,12 @@ Partial Friend Class frmClientHandling
                 ugMasterGrid.Selected.Rows(0).Cells(0).Value = objClient.fnReturnField("select resortcode from resort where companyid = " & intCompanyID & " and resortid = " & objpaxdet.cmbResortName.SelectedItem.row(1) & "")
 
                 ugMasterGrid.Selected.Rows(0).Cells(2).Value = .dtpArriDate.Value
-                ' An empty arrival flight clears the number in column 3 but keeps the id in column
+                ' An empty arrival flight clears the number in column 3 and the id in column
                 ' 21. An empty departure flight leaves columns 6 and 23 as they were.
                 If objpaxdet.cboArrFlight.Text = "" Then
 
                     ugMasterGrid.Selected.Rows(0).Cells(3).Value = ""
+                    ugMasterGrid.Selected.Rows(0).Cells(21).Value = DBNull.Value
 
                 Else
                     ugMasterGrid.Selected.Rows(0).Cells(3).Value = objClient.fnReturnField("select ArrFltNo from FlightSchedules where companyid = " & intCompanyID & " and flightsheduleID = " & objpaxdet.cboArrFlight.SelectedItem.row(1) & "")
@@ -350,8 +351,10 @@ Partial Friend Class frmClientHandling
                         ' The current record (id) is left out of the lookup so that saving an
                         ' unchanged reference does not match itself.
                         Dr = objClient.fnReturnRecordset("Select BookingRefNo From ClientHeader Where BookingRefNo='" & Replace(Trim(txtNo.Text), "'", "''") & "' And CompanyID=" & intCompanyID & " and clientheaderid <> " & id & "")
+                        Dim blnExists As Boolean = Dr.HasRows
+                        Dr.Close()
 
-                        If Dr.HasRows Then
+                        If blnExists Then
                             FiesMsgBox.Show("Reference Number " & Trim(txtNo.Text) & " Already Exists...", GStrMsgBoxCaption, FiesMsgBox.CYButtons.OK, FiesMsgBox.CYIcon.WarningIcon)
                             txtNo.Focus()
                             Exit Sub
@@ -375,8 +378,10 @@ Partial Friend Class frmClientHandling
 
                         Dim Dr As SqlClient.SqlDataReader
                         Dr = objClient.fnReturnRecordset("Select BookingRefNo From ClientHeader Where BookingRefNo='" & Replace(Trim(txtNo.Text), "'", "''") & "' And CompanyID=" & intCompanyID & "")
+                        Dim blnExists As Boolean = Dr.HasRows
+                        Dr.Close()
 
-                        If Dr.HasRows Then
+                        If blnExists Then
                             FiesMsgBox.Show("Reference Number " & Trim(txtNo.Text) & " Already Exists...", GStrMsgBoxCaption, FiesMsgBox.CYButtons.OK, FiesMsgBox.CYIcon.WarningIcon)
                             txtNo.Focus()
                             Exit Sub
