@@ -61,6 +61,7 @@ Friend Class frmReservationSearch
                 CaldanixMsgBox.Show("No reservation pending for TO confirmation", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.Ok, CaldanixMsgBox.CYIcon.Information)
                 Exit Sub
             End If
+            dr.Close()
             objfrmTOconrim.ShowDialog()
 
         Catch ex As Exception
@@ -68,6 +69,8 @@ Friend Class frmReservationSearch
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
 
+        Finally
+            If dr IsNot Nothing Then dr.Close()
         End Try
 
     End Sub
