@@ -67,9 +67,10 @@ Friend Class frmResortConfirmRequest
                     Exit Sub
                 End If
                 ' The reload is skipped when the newly selected resort equals the one recorded in
-                ' intResortId when the combo gained focus. Re-picking the same resort therefore
-                ' keeps the current list, ticks and comment.
+                ' intResortId when the combo gained focus or at the last reload. Re-picking the same
+                ' resort therefore keeps the current list, ticks and comment.
                 If intResortId = cmbResortName.SelectedValue Then Exit Sub
+                intResortId = cmbResortName.SelectedValue
                 lstResvDetails.Items.Clear()
                 txtResNo.Text = ""
                 txtComment.Text = ""
@@ -269,6 +270,7 @@ Friend Class frmResortConfirmRequest
             ' number and enables both date boxes. optRes_CheckedChanged does the reverse.
             If CBool(eventSender.Checked) Then
                 txtResNo.Enabled = False
+                txtResNo.Text = ""
                 meArrival.Enabled = True
                 meDeparture.Enabled = True
             End If
@@ -383,6 +385,8 @@ Friend Class frmResortConfirmRequest
             objLog.WriteEventLog(intCompanyID, intUserID, intInterfaceid, CStr(objfrmclinthan.Tag), "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
+        Finally
+            If Not dr Is Nothing Then dr.Close()
         End Try
     End Sub
 
@@ -406,6 +410,8 @@ Friend Class frmResortConfirmRequest
                 txtResNo.Enabled = True
                 meArrival.Enabled = False
                 meDeparture.Enabled = False
+                meArrival.Text = ""
+                meDeparture.Text = ""
                 txtResNo.Focus()
             End If
         Catch ex As Exception
@@ -699,6 +705,7 @@ Friend Class frmResortConfirmRequest
             strAddress2 = strAddress2.Replace("'", "''")
             strAddress3 = strAddress3.Replace("'", "''")
         End If
+        objDr.Close()
 
 
         ' Only ticked rows count, not highlighted ones. Each id is followed by a comma, and the
@@ -764,8 +771,8 @@ Friend Class frmResortConfirmRequest
 
 
             'Set the Formulae
-            objReport.DataDefinition.FormulaFields("Company").Text = "'" & strCompany & "'"
-            objReport.DataDefinition.FormulaFields("Username").Text = "'" & strUsername & "'"
+            objReport.DataDefinition.FormulaFields("Company").Text = "'" & Replace(strCompany, "'", "''") & "'"
+            objReport.DataDefinition.FormulaFields("Username").Text = "'" & Replace(strUsername, "'", "''") & "'"
             objReport.DataDefinition.FormulaFields("comments").Text = "'" & strComments & "'"
 
 
