@@ -49,6 +49,7 @@ Friend Class frmTOConfirm
             ElseIf lngToid = cmbTOName.SelectedItem.row(0) Then
                 Exit Sub
             Else
+                lngToid = cmbTOName.SelectedItem.row(0)
                 lstResvDetails.Items.Clear()
                 txtResNo.Text = ""
                 txtComment.Text = ""
@@ -90,6 +91,7 @@ Friend Class frmTOConfirm
             ElseIf lngToid = cmbTOName.SelectedItem.row(0) Then
                 Exit Sub
             Else
+                lngToid = cmbTOName.SelectedItem.row(0)
                 lstResvDetails.Items.Clear()
                 txtResNo.Text = ""
                 txtComment.Text = ""
@@ -106,7 +108,7 @@ Friend Class frmTOConfirm
     Private Sub cmbTOName_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbTOName.Enter
         Try
             If cmbTOName.SelectedIndex <> -1 Then
-                lngToid = lngToid = cmbTOName.SelectedItem.Row(0)
+                lngToid = cmbTOName.SelectedItem.Row(0)
             End If
             Exit Sub
         Catch ex As Exception
@@ -727,6 +729,7 @@ Friend Class frmTOConfirm
     End Sub
     Private Sub cmdprint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdprint.Click
         Dim path As String, i As Integer, strRes As String, dr As SqlDataReader, strUser As String, selflag As Integer
+        Try
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         objUserActivity.LogActivity(intCompanyID, intUserID, intInterfaceid, CommonModule.clscommondb.Activity.Print, Me, "None", "None")
         ' The template folder comes from the company's settings. With ReportTemplate "Std" the
@@ -740,9 +743,9 @@ Friend Class frmTOConfirm
             ' The company name is upper-cased for the letter; the address lines are used as
             ' stored.
             strCompany = UCase(dr("companyname"))
-            strAddress1 = dr("companyaddress1")
-            strAddress2 = dr("companyaddress2")
-            strAddress3 = dr("companyaddress3")
+            strAddress1 = dr("companyaddress1").ToString()
+            strAddress2 = dr("companyaddress2").ToString()
+            strAddress3 = dr("companyaddress3").ToString()
         End If
         For i = 0 To lstResvDetails.Items.Count - 1
             If lstResvDetails.Items.Item(i).Checked Then
@@ -809,6 +812,13 @@ Friend Class frmTOConfirm
             End If
             Exit Sub
         End If
+        Catch ex As Exception
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            objLog.WriteEventLog(intCompanyID, intUserID, intInterfaceid, objfrmclinthan.Tag, "Albatross 2008", ex, Err)
+            objLog.DisplayMessage(Err, GStrMsgBoxCaption)
+            Me.Close()
+            Exit Sub
+        End Try
     End Sub
     Sub LogonTOServer()
         conn_for_report = objClient.ConString() 'retrieving connection object
