@@ -105,7 +105,7 @@ Friend Class frmWaitResortConfirm
     Private Sub CmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdClose.Click
         Try
 
-            objUserActivity.LogActivity(intCompanyID, intUserID, intInterfaceid, CommonModule.ClsCommonDB.Activity.Opening, Me, "None", "None")
+            objUserActivity.LogActivity(intCompanyID, intUserID, intInterfaceid, CommonModule.ClsCommonDB.Activity.Close, Me, "None", "None")
             Me.Close()
 
         Catch ex As Exception
