@@ -45,6 +45,7 @@ Module Globals
         ' key is absent.
         strConnection = appsettings.GetValue("conacc", strConnection.GetType)
         connection = New SqlConnection(strConnection)
+        Try
         connection.Open()
         cmd = New SqlCommand
         cmd.Connection = connection
@@ -246,6 +247,10 @@ Module Globals
                     " " & vbCrLf & _
                     "</html>"
         Return strBody
+        Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
+            connection.Dispose()
+        End Try
 
     End Function
     ''' <summary>
@@ -268,6 +273,7 @@ Module Globals
             If iData.GetDataPresent(GetType(System.Drawing.Bitmap)) Then
                 bmpScreenCapture = CType(iData.GetData(GetType(System.Drawing.Bitmap)), System.Drawing.Bitmap)
                 bmpScreenCapture.Save(strPath, System.Drawing.Imaging.ImageFormat.Gif)
+                bmpScreenCapture.Dispose()
             Else
                 Return False
             End If
