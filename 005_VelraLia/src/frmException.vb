@@ -61,9 +61,9 @@ Public Class frmException
 
     Private Sub cmdSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSend.Click
         Dim intCounter As Integer
+        Dim message As MailMessage = New MailMessage
         Try
             Dim client As SmtpClient = New SmtpClient
-            Dim message As MailMessage = New MailMessage
             intCounter = 0
             ' Hidden, with a short pause, so the dialog is left out of the screenshot.
             Me.Visible = False
@@ -90,6 +90,8 @@ Public Class frmException
             Me.Close()
         Catch ex As Exception
             MsgBox(ex.Message & " Send Click")
+        Finally
+            message.Dispose()
         End Try
     End Sub
 
