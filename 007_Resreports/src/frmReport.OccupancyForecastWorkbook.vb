@@ -103,6 +103,7 @@ Partial Public Class frmReport
             stradd2 = rscompany.Item("companyaddress2")
             stradd3 = rscompany.Item("companyaddress3")
         End If
+        rscompany.Close()
         Dim strfirstquery As String
         Select Case strselectedtext
             Case "Occupancy Forecast Resort wise "
@@ -122,10 +123,12 @@ Partial Public Class frmReport
             ' Stops before Excel is started, so no empty workbook is opened.
             If noofrows = 0 Then
                 FiesMessageBox.FiesMsgBox.Show("Select Room category", GstrMsgboxCaption, FiesMessageBox.FiesMsgBox.CYButtons.CYOK, FiesMessageBox.FiesMsgBox.CYIcon.CYExclamation)
+                rs.Close()
                 Exit Sub
             End If
         Else
             FiesMessageBox.FiesMsgBox.Show("No records are available", GstrMsgboxCaption, FiesMessageBox.FiesMsgBox.CYButtons.CYOK, FiesMessageBox.FiesMsgBox.CYIcon.CYExclamation)
+            rs.Close()
             Exit Sub
         End If
         Dim oXL As Microsoft.Office.Interop.Excel.Application
@@ -322,6 +325,7 @@ Partial Public Class frmReport
 
             Loop Until rs.Read = False
         End If
+        rs.Close()
 
         oSheet.Cells(noofresort + k + 1, 1) = "Total"
         oSheet.Cells(noofresort + k + 1, 1).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
