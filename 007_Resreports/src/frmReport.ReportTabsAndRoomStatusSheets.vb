@@ -196,12 +196,14 @@ Partial Public Class frmReport
             strcompanyaddress2 = drreservation("companyaddress2")
             strcompanyaddress3 = drreservation("companyaddress3")
         End If
+        drreservation.Close()
         ' A period counts when it overlaps the range: it starts on or before the to date and ends
         ' after the from date. A stay that departs on the from date is left out. The outer
         ' distinct merges codes that appear in both allotments and confirmed bookings.
         drresortmonth = objclsres.fnReturnRecordset("select distinct tocode from ( select distinct tocode " & _
                               " from  vwtoroomcategoryalloment vw , touroperator t where vw.companyid = t.companyid " & _
                               " and vw.toid=t.toid and fromdate < = " & strtodate & " and todate  > " & " " & strfromdate & _
+                              " and vw.toid =" & cboresortname.SelectedValue & _
                               " and vw.companyid = " & Gintcompanyid & " Union All  select distinct tocode  from vwconfirmedbookings vw , " & _
                               " touroperator t where vw.companyid = t.companyid and vw.toid=t.toid and " & _
                               " arrdate < = " & strtodate & _
@@ -212,6 +214,7 @@ Partial Public Class frmReport
 
             FiesMessageBox.FiesMsgBox.Show("No records are available", GstrMsgboxCaption, FiesMessageBox.FiesMsgBox.CYButtons.Ok, FiesMessageBox.FiesMsgBox.CYIcon.Critical)
 
+            drresortmonth.Close()
             Exit Sub
         End If
 
@@ -237,6 +240,7 @@ Partial Public Class frmReport
 
             FiesMessageBox.FiesMsgBox.Show("No records are available", GstrMsgboxCaption, FiesMessageBox.FiesMsgBox.CYButtons.Ok, FiesMessageBox.FiesMsgBox.CYIcon.Critical)
 
+            drreservation.Close()
             Exit Sub
         End If
 
@@ -251,6 +255,7 @@ Partial Public Class frmReport
         objex.Cells(3, 1).Font.Size = 12
         objex.Cells(4, 1) = "   " & strcompanyaddress3
         objex.Cells(4, 1).Font.Size = 12
+        drreservation.Close()
     End Sub
 
 
