@@ -100,6 +100,7 @@ Partial Public Class frmReport
             strcompanyaddress2 = rsTmp.Item("companyaddress2")
             strcompanyaddress3 = rsTmp.Item("companyaddress3")
         End If
+        rsTmp.Close()
         ' The case strings, including their trailing space, must match strselectedtext exactly.
         Select Case strselectedtext
             Case "Occupancy Forecast Resort wise "
@@ -114,10 +115,12 @@ Partial Public Class frmReport
             colno = dtrrptdata.Item("noofRoomcategory")
             If colno = 0 Then
                 FiesMessageBox.FiesMsgBox.Show("Select Room category", GstrMsgboxCaption, FiesMessageBox.FiesMsgBox.CYButtons.YesNo, FiesMessageBox.FiesMsgBox.CYIcon.Exclamation)
+                dtrrptdata.Close()
                 Exit Sub
             End If
         Else
             FiesMessageBox.FiesMsgBox.Show("No records are available", GstrMsgboxCaption, FiesMessageBox.FiesMsgBox.CYButtons.YesNo, FiesMessageBox.FiesMsgBox.CYIcon.Exclamation)
+            dtrrptdata.Close()
             Exit Sub
         End If
 
@@ -262,5 +265,6 @@ Partial Public Class frmReport
             RecCnt = RwCnt + 1
 
         End If
+        dtrrptdata.Close()
     End Sub
 End Class
