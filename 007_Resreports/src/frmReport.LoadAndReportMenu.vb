@@ -350,6 +350,9 @@ Partial Public Class frmReport
                             blnOther = True
                             .Groups("Cother").Items.Add("CResNotBilled", "Reservations not Billed ")
                         Case 1817
+                            If Not blnOther Then .Groups.Add("Cother", "Others ")
+                            .Groups("Cother").Settings.AppearancesSmall.HeaderAppearance.Image = My.Resources.facilities
+                            .Groups("Cother").ItemSettings.AppearancesSmall.Appearance.Image = My.Resources.facilities
                             blnOther = True
 
                         ' Like 1821, this id adds no item and only makes sure the Others group
