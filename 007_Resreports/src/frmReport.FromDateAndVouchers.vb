@@ -164,9 +164,9 @@ Partial Public Class frmReport
             ' Only flights whose stored day text equals the weekday name of the From date are
             ' loaded. The stored day values must therefore use the same names that WeekdayName
             ' returns.
-            objclsres.PopulateCombo(cboFlight, "FlightSchedules", "ArrFltNo", "FlightSheduleID", "arrfltno is not null and Companyid=" & Gintcompanyid & " and ArrFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), , FirstDayOfWeek.System), "") & "'")
+            objclsres.PopulateCombo(cboFlight, "FlightSchedules", "ArrFltNo", "FlightSheduleID", "arrfltno is not null and Companyid=" & Gintcompanyid & " and ArrFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), , FirstDayOfWeek.Monday), "") & "'")
         ElseIf strselectedKey = "cShdDep" Then
-            objclsres.PopulateCombo(cboFlight, "FlightSchedules", "DepFltNo", "FlightSheduleID", "depfltno is not null and Companyid=" & Gintcompanyid & " and depFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), , FirstDayOfWeek.System), "") & "'")
+            objclsres.PopulateCombo(cboFlight, "FlightSchedules", "DepFltNo", "FlightSheduleID", "depfltno is not null and Companyid=" & Gintcompanyid & " and depFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), , FirstDayOfWeek.Monday), "") & "'")
         End If
     End Sub
 
