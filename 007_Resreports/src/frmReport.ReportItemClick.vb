@@ -254,8 +254,13 @@ Partial Public Class frmReport
                     fraCriteria.Visible = True
                     fraResOccupancy.Visible = True
                 Else
-                    objclsres.PopulateComboMultipleTableWithDisMem(cboFlight, "select distinct ArrFltNo from FlightSchedules where arrfltno is not null and companyid = " & Gintcompanyid & "")
-                    fraResOccupancy.Text = "Ticket Handling Departure List"
+                    If e.Item.Key = "CTicketArrList" Then
+                        objclsres.PopulateComboMultipleTableWithDisMem(cboFlight, "select distinct ArrFltNo from FlightSchedules where arrfltno is not null and companyid = " & Gintcompanyid & "")
+                        fraResOccupancy.Text = "Ticket Handling Arrival List"
+                    Else
+                        objclsres.PopulateComboMultipleTableWithDisMem(cboFlight, "select distinct DepFltNo from FlightSchedules where DepFltNo is not null and companyid = " & Gintcompanyid & "")
+                        fraResOccupancy.Text = "Ticket Handling Departure List"
+                    End If
                     txtMessage.Visible = True
                     lblFlt.Visible = True
                     cboFlight.Visible = True
@@ -269,7 +274,11 @@ Partial Public Class frmReport
                     dtpTo.Value = GdtProcessdate
                     lblTo.Visible = True
                     dtpTo.Visible = True
-                    lblfrom.Text = "Dep.dateFrom:"
+                    If e.Item.Key = "CTicketArrList" Then
+                        lblfrom.Text = "Arr.dateFrom:"
+                    Else
+                        lblfrom.Text = "Dep.dateFrom:"
+                    End If
                     fraResOccupancy.Visible = True
                     ChkTOwithRefNo.Visible = False
                 End If
@@ -334,15 +343,14 @@ Partial Public Class frmReport
                     fraResOccupancy.Text = "Scheduled Arrivals "
                     ' Flights are filtered by the weekday name of dtpFrom.Value, which at this
                     ' point is the processing date set above. Weekday with Monday first gives 1 to
-                    ' 7; for a Wednesday it returns 3. WeekdayName then reads that number against
-                    ' the system's first day of week, and the resulting name must match the text
-                    ' stored in ArrFltDay. The two name the same day only where the system week
-                    ' also starts on Monday.
-                    objclsres.PopulateCombo(cboFlight, "FlightSchedules", "ArrFltNo", "FlightSheduleID", "arrfltno is not null and Companyid=" & Gintcompanyid & " and ArrFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), , FirstDayOfWeek.System), "") & "'")
+                    ' 7; for a Wednesday it returns 3. WeekdayName then reads that number with
+                    ' Monday first as well, and the resulting name must match the text
+                    ' stored in ArrFltDay.
+                    objclsres.PopulateCombo(cboFlight, "FlightSchedules", "ArrFltNo", "FlightSheduleID", "arrfltno is not null and Companyid=" & Gintcompanyid & " and ArrFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), , FirstDayOfWeek.Monday), "") & "'")
                 Else
                     fraResOccupancy.Text = "Scheduled Departures"
                     ' Same weekday filter as the arrival branch, applied to DepFltDay.
-                    objclsres.PopulateCombo(cboFlight, "FlightSchedules", "DepFltNo", "FlightSheduleID", "depfltno is not null and Companyid=" & Gintcompanyid & " and depFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), , FirstDayOfWeek.System), "") & "'")
+                    objclsres.PopulateCombo(cboFlight, "FlightSchedules", "DepFltNo", "FlightSheduleID", "depfltno is not null and Companyid=" & Gintcompanyid & " and depFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), , FirstDayOfWeek.Monday), "") & "'")
                 End If
                 txtMessage.Visible = True
                 txtMessage.Location = New Point(7, 207)
