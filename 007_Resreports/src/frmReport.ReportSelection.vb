@@ -29,23 +29,26 @@ Partial Public Class frmReport
         ' as 0, which selects the unprefixed "<number>/<yy>" form.
         dtrgenvoucher = objclsres.fnReturnRecordset("select isnull(prefixneeded,0) prefixneeded from interfaces where  interfaceid = " & 1806)
         If Not CBool(dtrgenvoucher.GetValue(0)) Then
+            dtrgenvoucher.Close()
             ' Without a prefix, voucher numbers take the form "<number>/<yy>", where yy comes from
             ' GdtProcessdate rather than the system clock. The query strips the last three
             ' characters ("/yy"), takes the highest numeric part among numbers ending in those two
             ' digits, adds 1 and appends "/yy" again. For example, with a highest of "41/24" and a
             ' process year of 2024, the result is "42/24". This branch does not filter by
             ' CompanyID, so every company shares one sequence.
-            strvoucherno = objclsres.fnReturnField("select   cast( max(cast(rtrim(left(voucherno,len(voucherno)-3)) as int )) + 1  as varchar(10)) + '/" & Format(GdtProcessdate, "yy") & "' " & _
+            strvoucherno = objclsres.fnReturnField("select   cast( isnull(max(cast(rtrim(left(voucherno,len(voucherno)-3)) as int )),0) + 1  as varchar(10)) + '/" & Format(GdtProcessdate, "yy") & "' " & _
                                                     "from reservationheader  " & _
                                                     "where voucherno is not null and IsNumeric(RTrim(Left(voucherno, Len(voucherno) - 3))) = 1  " & _
                                                     "and voucherno like '%" & Format(GdtProcessdate, "yy") & "' ")
         Else
+            dtrgenvoucher.Close()
             ' If the company has no Prefix row, P_strprefix stays Nothing. Len then gives 0 and
             ' the concatenation adds nothing, so the whole voucher number must be numeric.
             dtrgenvoucher = objclsres.fnReturnRecordset("SELECT Prefix FROM Prefix WHERE CompanyID = " & CStr(Gintcompanyid) & " AND InterfaceID = 1806 ")
             If dtrgenvoucher.HasRows Then
                 P_strprefix = dtrgenvoucher("Prefix") & ""
             End If
+            dtrgenvoucher.Close()
             ' Only voucher numbers that start with the prefix and are all digits after it are
             ' counted. ISNULL turns "none found" into 0. Len is taken of the untrimmed prefix,
             ' while LIKE uses the trimmed one.
@@ -499,6 +502,7 @@ Partial Public Class frmReport
                 Else
                     strReportName = Dirpath & "\rptVouchers.rpt"
                 End If
+                dtrNoofVouchers.Close()
 
                 ' Dir returns an empty string when the chosen layout file is missing, so the
                 ' single layout is used instead.
