@@ -90,6 +90,7 @@ Partial Public Class frmReport
             strCompanyAddress2 = rsocccomp.Item("companyaddress2")
             strCompanyAddress3 = rsocccomp.Item("companyaddress3")
         End If
+        rsocccomp.Close()
 
         Dim strQuery As String
         ' The category list is sent as one quoted string with embedded quotes doubled.
@@ -101,10 +102,12 @@ Partial Public Class frmReport
             richildirrow = rsroomtype.Item("noofRoomtype")
             If richildirrow = 0 Then
                 FiesMessageBox.FiesMsgBox.Show("Select Room category", GstrMsgboxCaption, FiesMessageBox.FiesMsgBox.CYButtons.aOK, FiesMessageBox.FiesMsgBox.CYIcon.Information)
+                rsroomtype.Close()
                 Exit Sub
             End If
         Else
             FiesMessageBox.FiesMsgBox.Show("No records are available", GstrMsgboxCaption, FiesMessageBox.FiesMsgBox.CYButtons.aOK, FiesMessageBox.FiesMsgBox.CYIcon.Information)
+            rsroomtype.Close()
             Exit Sub
         End If
 
@@ -310,7 +313,11 @@ Partial Public Class frmReport
                 'For Altd
                 objSheet.Cells(ch2, tot + 3) = objSheet.Cells(ch2, tot + 3).value + rsroomtype.Item("rcalloted")
                 'For occpc
-                objSheet.Cells(ch2, tot + 4) = (objSheet.Cells(ch2, tot + 1).value / objSheet.Cells(ch2, tot + 3).value) * 100
+                If objSheet.Cells(ch2, tot + 3).value = 0 Then
+                    objSheet.Cells(ch2, tot + 4) = 0
+                Else
+                    objSheet.Cells(ch2, tot + 4) = (objSheet.Cells(ch2, tot + 1).value / objSheet.Cells(ch2, tot + 3).value) * 100
+                End If
                 ' The Tot cells above build up across room types by adding to what earlier types
                 ' left on the same row; an empty cell adds as 0. Tot Occ % is recomputed from the
                 ' running cells each time, so after the last type it covers all types for that
@@ -319,6 +326,7 @@ Partial Public Class frmReport
                 strroomtype = CStr(rsroomtype.Item("roomtype"))
             Loop While rsroomtype.Read
         End If
+        rsroomtype.Close()
 
         ' The loop writes a total only when the type changes, so the last type's total is written
         ' here.
