@@ -139,8 +139,8 @@ Partial Public Class frmReport
                     cbotoratesto.Focus()
                     Exit Sub
                 End If
-                If dtptoratefrom.Value < dtptorateto.Value Then
-                    CaldanixMsgBox.Show("From Date can not be less than todate", GstrMsgboxCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.Warning)
+                If dtptoratefrom.Value > dtptorateto.Value Then
+                    CaldanixMsgBox.Show("From Date can not be greater than todate", GstrMsgboxCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.Warning)
                     dtptorateto.Focus()
                     Exit Sub
                 End If
@@ -272,7 +272,7 @@ Partial Public Class frmReport
                         objReport.DataDefinition.FormulaFields("Caption").Text = """" & " * Arrival forecast  from " & Format(dtpFrom.Value, "dd/MM/yyyy") & " to  " & Format(dtpTo.Value, "dd/MM/yyyy") & " *-" & """"
                     End If
                 End If
-            Case "cDepartureForecast", "CClientDeparture", "CClientShdDeparture"
+            Case "Departure Forecast ", "cDepartureForecast", "CClientDeparture", "CClientShdDeparture"
                 If optTO.Checked = True Then
                     If dtpFrom.Value = dtpTo.Value Then
                         objReport.DataDefinition.FormulaFields("Caption").Text = """" & " * Departure forecast  on " & Format(dtpFrom.Value, "dd/MM/yyyy") & " *-Operator wise" & """"
@@ -341,9 +341,9 @@ Partial Public Class frmReport
             ' The flight list is filtered by the weekday name of dtpFrom at the moment of the
             ' click. Changing dtpFrom afterwards does not refresh the list until this option is
             ' clicked again.
-            objclsres.PopulateCombo(cboFlight, "FlightSchedules", "ArrFltNo", "FlightSheduleID", "arrfltno is not null and Companyid=" & Gintcompanyid & " and ArrFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), 0), "") & "'")
+            objclsres.PopulateCombo(cboFlight, "FlightSchedules", "ArrFltNo", "FlightSheduleID", "arrfltno is not null and Companyid=" & Gintcompanyid & " and ArrFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), 0, FirstDayOfWeek.Monday), "") & "'")
         ElseIf strselectedKey = "cShdDep" Then
-            objclsres.PopulateCombo(cboFlight, "FlightSchedules", "DepFltNo", "FlightSheduleID", "depfltno is not null and Companyid=" & Gintcompanyid & " and depFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), 0), "") & "'")
+            objclsres.PopulateCombo(cboFlight, "FlightSchedules", "DepFltNo", "FlightSheduleID", "depfltno is not null and Companyid=" & Gintcompanyid & " and depFltDay='" & Format(WeekdayName(Weekday(dtpFrom.Value, FirstDayOfWeek.Monday), 0, FirstDayOfWeek.Monday), "") & "'")
         End If
 
         cboPayment.Visible = False
