@@ -54,8 +54,9 @@ Public Class ChartLauncher
             dtmProductDateR = dtmProductDate
 
             ' Session values must be set before the chart is created, since it reads them.
-            Dim ObjForm As New frmChart
-            ObjForm.ShowDialog()
+            Using ObjForm As New frmChart
+                ObjForm.ShowDialog()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
