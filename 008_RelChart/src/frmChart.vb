@@ -115,6 +115,7 @@ Public Class frmChart
             dr = objclscommRes.fnReturnRecordset(sSql)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         ' The loop reads the current row before calling Read, so the reader must arrive already
@@ -223,6 +224,7 @@ Public Class frmChart
             ' lookup.
             For row = 0 To dt.Rows.Count - 1
                 dtFrom = dt.Rows(row).Item(0)
+                dr.Close()
                 dr = objclscommRes.fnReturnRecordset(" Select  Tc.ReleasePeriod  " & _
                      "from REsortContractHEader th ,ResortContractDetail tc  " & _
                       "where th.companyid=tc.companyId and th.ResContractId=tc.RescontractId and th.companyid = " & GintCompanyID & " and " & _
@@ -252,6 +254,7 @@ Public Class frmChart
 
 
             Next
+            dr.Close()
 
             mfgress.DataSource = dt
         End If
@@ -284,8 +287,8 @@ Public Class frmChart
         Call FillToAllotment()
         ' Column 1 carries the per-row occupied figure under the room type's name, so it is hidden
         ' in both grids.
-        Me.mfgTo.DisplayLayout.Bands(0).Columns(1).Hidden = True
-        Me.mfgress.DisplayLayout.Bands(0).Columns(1).Hidden = True
+        If Me.mfgTo.DisplayLayout.Bands(0).Columns.Count > 1 Then Me.mfgTo.DisplayLayout.Bands(0).Columns(1).Hidden = True
+        If Me.mfgress.DisplayLayout.Bands(0).Columns.Count > 1 Then Me.mfgress.DisplayLayout.Bands(0).Columns(1).Hidden = True
     End Sub
 
     ''' <summary>
@@ -337,6 +340,7 @@ Public Class frmChart
         Catch ex As Exception
 
             MsgBox(ex.Message)
+            Exit Sub
 
 
         End Try
@@ -450,6 +454,7 @@ Public Class frmChart
             dtFrom = dt.Rows(row).Item(0)
             ' The contract detail is matched on both the tour operator (header) and the resort
             ' (detail line).
+            dr.Close()
             dr = objclscommRes.fnReturnRecordset("Select   Tc.ReleasePeriod " & _
                     "from ToContractHEader th ,ToContractDetail tc  " & _
                         "where th.companyid=tc.companyId and th.ToContractId=tc.TocontractId and th.companyid = " & GintCompanyID & " And " & _
@@ -475,6 +480,7 @@ Public Class frmChart
             End If
 
         Next
+        dr.Close()
 
 
         mfgTo.DataSource = dt
