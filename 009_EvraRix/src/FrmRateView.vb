@@ -106,7 +106,7 @@ Friend Class FrmRateView
 
 
     ''' <summary>
-    ''' Activated fires each time the form regains focus, so these queries and SubItems appends run
+    ''' Activated fires each time the form regains focus, so these queries and the marker updates run
     ''' again on every activation.
     ''' </summary>
     Private Sub FrmRateView_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
@@ -123,14 +123,13 @@ Friend Class FrmRateView
                 StrSQL = "select distinct  top 1 isnull(marketid,0)  marketid , rh.invoiceid   from resaccomodationrates ra, ResAccountsInvoice rh  where ra.companyid = rh.companyid and ra.invoiceid = rh.invoiceid and  rh.Cancelled = 0 and ra.companyid = " & GintCompanyID & " and   ra.reservationid = " & Val(.Selected.Rows(0).Cells(0).Text) & " order by rh.invoiceid desc "
                 rs_font = mReservation.objcommacc.fnReturnRecordset(StrSQL)
                 If rs_font.HasRows Then default_market_res = rs_font.GetValue(0)
+                rs_font.Close()
                 If default_market_res > 0 Then
                     For i = 0 To lstMarket.Items.Count - 1
                         If Val(lstMarket.Items(i).SubItems(1).Text) = default_market_res Then
-                            ' SubItems.Add appends, so an "X" lands in whatever column follows the
-                            ' row's last subitem. A row holding only name and ID has two subitems,
-                            ' so adding "" then "X" puts the X at index 3, the Invoice column.
-                            lstMarket.Items(i).SubItems.Add("")
-                            lstMarket.Items(i).SubItems.Add("X")
+                            ' SetMarker pads the row with empty subitems as needed and puts the X
+                            ' at index 3, the Invoice column.
+                            SetMarker(lstMarket.Items(i), cinvoice)
                             K = 1
                             lstMarket.Items(i).Selected = True
                             Exit For
@@ -141,19 +140,14 @@ Friend Class FrmRateView
                 ' Same lookup against bills, newest non-cancelled bill first.
                 rs_font_Invoice = mReservation.objcommacc1.fnReturnRecordset("select distinct  top 1 isnull(marketid,0)  marketid , rh.billid   from resaccomodationbillrates ra, resaccountsbill rh  where ra.companyid = rh.companyid and ra.billid = rh.billid and  rh.Cancelled = 0 and ra.companyid = " & GintCompanyID & " and   ra.reservationid = " & Val(.Selected.Rows(0).Cells(0).Text) & " order by rh.billid desc ")
                 If rs_font_Invoice.HasRows Then default_market_invoice = rs_font_Invoice.GetValue(0)
+                rs_font_Invoice.Close()
                 If default_market_invoice > 0 Then
                     For i = 0 To lstMarket.Items.Count - 1
                         If Val(lstMarket.Items(i).SubItems(1).Text) = default_market_invoice Then
 
-                            ' K is 1 when any row was marked above, not necessarily this row. The
-                            ' single "X" then goes one past this row's current last subitem.
-                            If K = 1 Then
-                                lstMarket.Items(i).SubItems.Add("X")
-                            Else
-                                lstMarket.Items(i).SubItems.Add("")
-                                lstMarket.Items(i).SubItems.Add("")
-                                lstMarket.Items(i).SubItems.Add("X")
-                            End If
+                            ' The X goes at index 4, the Bill column, whichever row was marked
+                            ' above.
+                            SetMarker(lstMarket.Items(i), cBill)
                             Exit For
                         End If
                     Next
@@ -213,6 +207,12 @@ Friend Class FrmRateView
     Private Sub FrmRateView_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         System.GC.Collect()
     End Sub
+    Private Sub SetMarker(ByVal item As ListViewItem, ByVal index As Integer)
+        Do While item.SubItems.Count <= index
+            item.SubItems.Add("")
+        Loop
+        item.SubItems(index).Text = "X"
+    End Sub
     Private Sub FrmRateView_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim rs As SqlClient.SqlDataReader
         Try
@@ -225,12 +225,12 @@ Friend Class FrmRateView
                 chkSpecialRate.CheckState = System.Windows.Forms.CheckState.Checked
             Else : chkSpecialRate.CheckState = System.Windows.Forms.CheckState.Unchecked
             End If
+            rs.Close()
             ' Dates must be set before LoadRates because its query reads DTPArr and DTPDep. Both
             ' pickers are disabled, so they always show the booking's dates.
             DTPArr.Value = Format(mReservation.objfrmnorate.Ugreservationdetails.Selected.Rows(0).Cells(8).Value, "yyyy/MM/dd")
             DTPDep.Value = Format(mReservation.objfrmnorate.Ugreservationdetails.Selected.Rows(0).Cells(9).Value, "yyyy/MM/dd")
             LoadRates()
-            rs.Close()
             cmdOK.Focus()
             mReservation.objcommres.Init()
             mReservation.objcommres.GetOldValues(Me)
@@ -241,6 +241,7 @@ Friend Class FrmRateView
             End If
 
         Catch ex As Exception
+            If Not rs Is Nothing AndAlso Not rs.IsClosed Then rs.Close()
             mReservation.objLog.WriteEventLog(mReservation.GintCompanyID, mReservation.GintUserID, mReservation.GintInterfaceID, mReservation.straction, "Albatross 2008", ex, Err)
             mReservation.objLog.DisplayMessage(Err, mReservation.gstrMsgBoxCaption)
             Me.Close()
