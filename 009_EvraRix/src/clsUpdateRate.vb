@@ -75,6 +75,9 @@ Imports System.Runtime.InteropServices
         strProjectCode = strProjectKey
         dtmProductDateR = Format(dtmProductDate, "dd/MM/yyyy")
         ' GintInterfaceID keeps whatever value it already had.
+        If IsNothing(objfrmnorate) OrElse objfrmnorate.IsDisposed Then
+            objfrmnorate = New frmnorateres
+        End If
         objfrmnorate.ShowDialog()
     End Sub
 
