@@ -103,6 +103,7 @@ Friend Class frmnorateres
                         Else
                             RateSheetSelacted = False
                         End If
+                        strrdr.Close()
                         strrdr = Nothing
                     End With
                 Else
@@ -111,9 +112,13 @@ Friend Class frmnorateres
                     Exit Function
                 End If
             Catch ex As Exception
-                ' Any exception inside the inner Try is reported as a missing selection, including
-                ' a failure of the query itself. Only errors outside the inner Try reach the outer
-                ' handler, which closes the form.
+                ' An exception while no row is active or selected is reported as a missing
+                ' selection. Any other failure, such as the query itself, is passed to the outer
+                ' handler, which logs it and closes the form.
+                If Ugreservationdetails.ActiveRow IsNot Nothing AndAlso Ugreservationdetails.Selected.Rows.Count > 0 Then
+                    intselectrow = 1
+                    Throw
+                End If
                 CaldanixMessageBox.CaldanixMsgBox.Show("Please Select any detail", gstrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CYOK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
                 ' Tells the caller that a message has already been shown for this attempt.
                 intselectrow = 1
@@ -209,6 +214,7 @@ Friend Class frmnorateres
     ''' </summary>
     Private Sub cmdrate_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdrate.Click
         Try
+            If cmdrate.Enabled = False Then Exit Sub
             If Ugreservationdetails.Rows.FilteredInRowCount > 0 Then
                 If Ugreservationdetails.ActiveRow.IsGroupByRow = False Then
                     If RateSheetSelacted() <> True Then
@@ -550,7 +556,7 @@ Friend Class frmnorateres
         Try
             ' Rows(0) is the first row in data order, not the first row that passes the filters,
             ' so this can select a row that is filtered out.
-            If e.KeyCode = Keys.Down And Ugreservationdetails.ActiveRow.Index = -1 Then
+            If e.KeyCode = Keys.Down AndAlso (Ugreservationdetails.ActiveRow Is Nothing OrElse Ugreservationdetails.ActiveRow.Index = -1) Then
                 Ugreservationdetails.Rows(0).Activated = True
                 Ugreservationdetails.Rows(0).Selected = True
                 Exit Sub
@@ -752,8 +758,10 @@ Friend Class frmnorateres
 
         rs = objcommres.fnReturnRecordset("Select functionrights from UserRightsDetails where  companyid = " & GintCompanyID & " and userid = " & GintUserID & " and interfaceid= " & GintInterfaceID)
         If rs.HasRows() = True Then stradd = rs.GetValue(0)
+        rs.Close()
         rs = objcommres.fnReturnRecordset("Select FunctionRights from userrightsdetails where companyid = " & GintCompanyID & " and  userid = " & GintUserID & " and interfaceid = " & GintInterfaceID)
         strPass = rs.GetValue(0)
+        rs.Close()
         ' Only the "E" right is tested. Other letters in the rights string do not affect this
         ' screen.
         If InStr(1, strPass, "E") Then
