@@ -29,6 +29,7 @@ Module mReservation
             ' Zero means no matching row, the same as a stored code of 0.
             fnReturnCode = 0
         End If
+        MyRs.Close()
     End Function
 
     Public Function fnReturnName(ByRef TableName As String, ByRef FieldName As String, ByRef FieldCode As String, ByVal FieldValue As Int16) As String
@@ -43,6 +44,7 @@ Module mReservation
         Else
             fnReturnName = ""
         End If
+        MyRs.Close()
     End Function
 
 End Module
