@@ -90,6 +90,7 @@ Partial Public Class Reports
                 blnTicketing = False
             End If
         End If
+        objReader.Close()
         ' Rows come sorted by InterfaceID, so 1810 is always handled before 1821 and 1822. That is
         ' why 1810 can add the Occupancy group without checking blnOccpSet, while 1821 and 1822
         ' must check it.
@@ -285,6 +286,9 @@ Partial Public Class Reports
                             .Groups("Cother").Items.Add("CResNotBilled", "Reservations not Billed ")
 
                         Case 1817
+                            If blnOtherSet = False Then
+                                .Groups.Add("Cother", "Others ")
+                            End If
                             blnOtherSet = True
                         Case 1819
                             If blnOtherSet = False Then
@@ -303,6 +307,7 @@ Partial Public Class Reports
                 If Not objReader.Read Then Exit Do
             Loop
         End If
+        objReader.Close()
     End Sub
 
     Private Sub Reports_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
