@@ -260,7 +260,8 @@ Partial Public Class Reports
                             End If
                         End If
                     End If
-
+                Else
+                    strReportName = My.Application.Info.DirectoryPath & "\Reports\rptTickethandArrivallist.rpt"
                 End If
                 showReport()
             Case "CTicketArrList"
@@ -334,8 +335,8 @@ Partial Public Class Reports
                     cbotoratesto.Focus()
                     Exit Sub
                 End If
-                If dtptoratefrom.Value < dtptorateto.Value Then
-                    MsgBox("From Date can not be less than todate", MsgBoxStyle.Information, GstrMsgboxCaption)
+                If dtptoratefrom.Value > dtptorateto.Value Then
+                    MsgBox("From Date can not be greater than todate", MsgBoxStyle.Information, GstrMsgboxCaption)
                     dtptorateto.Focus()
                     Exit Sub
                 End If
