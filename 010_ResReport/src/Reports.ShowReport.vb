@@ -481,7 +481,7 @@ Partial Public Class Reports
                 strwhcond = strwhcond.Remove(Len(strwhcond) - 1, 1)
 
                 strwhcond = "{vwTOReplay.ReservationID} in [ " & strwhcond & " ] and {vwTOReplay.CompanyID} =" & Gintcompanyid
-                strwhcond = strwhcond & " and {vwTOReplay.TOId} = " & cboTouroperator.SelectedValue
+                If cboTouroperator.SelectedIndex > -1 Then strwhcond = strwhcond & " and {vwTOReplay.TOId} = " & cboTouroperator.SelectedValue
                 objReport.RecordSelectionFormula = strwhcond
                 objfrmreport.Text = "Operator Confirmation "
 
@@ -692,7 +692,7 @@ Partial Public Class Reports
                 End If
 
                 objReport.RecordSelectionFormula = strwhcond
-                objfrmreport.Text = "Scheduled Departures"
+                objfrmreport.Text = "Bookings"
                 LogonTOServer()
                 LoadReport()
 
@@ -712,7 +712,7 @@ Partial Public Class Reports
                 ' key.
                 If optMpwise.Checked = True Then
                     If strselectedKey = "cArrivalForecast" Then
-                        strwhcond = " {vwbookingsMpwise.Companyid} = " & Gintcompanyid & " and {vwbookingsMpwise.arrdate} >=date(" & Format(dtpFrom.Value, "yyyy/MM/dd") & ") and {vwbookingsMpwise.arrdate} <=date(" & Format(dtpTo.Value, "yyyy/MM/dd") & ") and {vwbookingsMpwise.cancelledbit} = False and {vwbookingsMpwise.confirmchk} = True"
+                        strwhcond = " {vwbookingsMpwise.Companyid} = " & Gintcompanyid & " and {vwbookingsMpwise.arrdate} >=date(" & Format(dtpFrom.Value, "yyyy,MM,dd") & ") and {vwbookingsMpwise.arrdate} <=date(" & Format(dtpTo.Value, "yyyy,MM,dd") & ") and {vwbookingsMpwise.cancelledbit} = False and {vwbookingsMpwise.confirmchk} = True"
                         If cboMp.SelectedIndex > -1 Then
                             strwhcond = strwhcond & " and {vwbookingsMpwise.mealcode} = " & FormulaText(cboMp.Text) & ""
                         End If
@@ -957,7 +957,7 @@ Partial Public Class Reports
 
                     End If
 
-                    If optResort.Checked = True And cboRoomcategory.SelectedIndex <> -1 Then strwhcond = strwhcond & " and {vwToReplay.roomcategoryid}=" & cboRoomcategory.SelectedValue
+                    If optResort.Checked = True And cboRoomcategory.SelectedIndex <> -1 And strselectedKey = "cDepartureForecast" Then strwhcond = strwhcond & " and {vwToReplay.roomcategoryid}=" & cboRoomcategory.SelectedValue
 
                     If strselectedKey = "CClientDeparture" Then
                         If dtpFrom.Value = dtpTo.Value Then
@@ -1232,7 +1232,6 @@ Partial Public Class Reports
                 Else
                     SetParameters(0, "@intresortid")
                 End If
-                objfrmreport.Text = "Nationality Wise Arrival"
 
                 ' strwhcond is still "" in this branch, so the formula is empty and filtering is
                 ' left to the parameters.
