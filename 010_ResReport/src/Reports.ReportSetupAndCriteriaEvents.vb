@@ -42,11 +42,13 @@ Partial Public Class Reports
             strAddress2 = dr.Item("companyaddress2")
             strAddress3 = dr.Item("companyaddress3")
         End If
+        dr.Close()
 
         dr = objclsres.fnReturnRecordset("Select username from userheader where userid = " & GintuserId & "")
         If dr.HasRows Then
             strusername = dr.Item("username")
         End If
+        dr.Close()
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
@@ -246,6 +248,7 @@ Partial Public Class Reports
                                 End If
                             Loop
                         End If
+                        dr.Close()
                     End If
                 Case "cResortOccupancyRc", "cResortRoomstatus", "cToOccupancyRc", "cToConfirm", "cToRoomstatus"
                     objclsres.fnInsertListView(lstRoomcategory, "select rc.RoomCategoryDescription,rc.RoomCategoryID from Roomcategory Rc, ResortRoomcategory rrc where rc.companyid = " & Gintcompanyid & " And rrc.resortid = " & cboresortname.SelectedValue & " And rc.companyid = rrc.companyid And rc.roomcategoryid = rrc.roomcategoryid", 2)
@@ -273,6 +276,7 @@ Partial Public Class Reports
                                 End If
                             Loop
                         End If
+                        dr.Close()
                     End If
                 Case "cToSpRate"
                     If cboTouroperator.SelectedIndex > -1 Then
