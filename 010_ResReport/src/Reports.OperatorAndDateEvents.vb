@@ -6,9 +6,17 @@ Partial Public Class Reports
 
     Private Sub cboTouroperator_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTouroperator.SelectedIndexChanged
         Dim P As New DataTable
-        ' Clearing the selection raises this event with index -1. Returning here keeps an empty
-        ' SelectedValue out of the queries below.
+        ' Clearing the selection raises this event with index -1. The lists for the current key
+        ' are emptied, and returning here keeps an empty SelectedValue out of the queries below.
         If cboTouroperator.SelectedIndex = -1 Then
+            If Not blnfirst = True Then
+                Select Case strselectedKey
+                    Case "cToConfirm"
+                        lstRoomcategory.Items.Clear()
+                    Case "CTorate", "cToSpRate"
+                        cboFlight.DataSource = P
+                End Select
+            End If
             Exit Sub
         End If
         ' While blnfirst is True, selection changes load nothing.
