@@ -776,7 +776,7 @@ Partial Class Reports
         Me.lbltoratetodate.Name = "lbltoratetodate"
         Me.lbltoratetodate.Size = New System.Drawing.Size(36, 13)
         Me.lbltoratetodate.TabIndex = 19
-        Me.lbltoratetodate.Text = "From :"
+        Me.lbltoratetodate.Text = "To :"
         '
         'dtptorateto
         '
