@@ -43,5 +43,6 @@ Imports VB = Microsoft.VisualBasic
 
             End Select
         End With
+        fReports.Dispose()
     End Sub
 End Class
