@@ -185,6 +185,7 @@ Partial Public Class Reports
                 lblfrom.Text = "Arrival Date:"
                 fraResOccupancy.Visible = True
             Case "cShdArr", "cShdDep"
+                dtpFrom.Value = GdtProcessdate
                 If e.Item.Key = "cShdArr" Then
                     fraResOccupancy.Text = "Scheduled Arrivals "
                     ' Weekday and WeekdayName both use FirstDayOfWeek.System, so the numbering
