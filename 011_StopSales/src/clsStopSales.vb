@@ -34,6 +34,7 @@ Public Class clsStopSales
         ' Each modal call builds a new master form and replaces the shared reference.
         objfrmmaster = New FrmMaster()
         objfrmmaster.ShowDialog()
+        objfrmmaster.Dispose()
     End Sub
     Public Sub edit()
         obj.initializeConnection(server, database, Userid, password)
