@@ -75,6 +75,7 @@ Friend Class FrmMaster
             Ugmastergrid.DataSource = objclsComnRes.fnReturnDataTable((strSql))
             GridDetailSettings()
             If Ugmastergrid.Rows.Count > 0 Then
+                If intIntialindex >= Ugmastergrid.Rows.Count Then intIntialindex = Ugmastergrid.Rows.Count - 1
                 Ugmastergrid.Rows(intIntialindex).Selected = True
                 Ugmastergrid.Rows(intIntialindex).Activated = True
                 Dim i As Integer
@@ -289,6 +290,7 @@ Friend Class FrmMaster
             objfrmTOResLst.txtSignedBy.Text = ""
             flagClose = False
             objfrmTOResLst.ShowDialog()
+            intIntialindex = 0
             LoadGridDetails()
         Catch ex As Exception
             objlog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceID, CStr(objfrmTOResLst.Tag), "Albatross 2008", ex, Err)
@@ -349,7 +351,7 @@ Friend Class FrmMaster
                     Ugmastergrid.ActiveRow.Expanded = True
                 Else
                     If Ugmastergrid.Rows.Count > 0 Then
-                        If CaldanixMessageBox.CaldanixMsgBox.Show("Do you want to cancel the contract No:" & Ugmastergrid.Selected.Rows(0).Cells(0).Text & " ?", GMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.YESNO, CaldanixMessageBox.CaldanixMsgBox.CYIcon.QUES) = Windows.Forms.DialogResult.Yes Then
+                        If CaldanixMessageBox.CaldanixMsgBox.Show("Do you want to cancel the contract No:" & Ugmastergrid.Selected.Rows(0).Cells(1).Text & " ?", GMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.YESNO, CaldanixMessageBox.CaldanixMsgBox.CYIcon.QUES) = Windows.Forms.DialogResult.Yes Then
                             ' Reset before the dialog so that an empty value afterwards means no
                             ' reason was given, and then no update runs.
                             strcancelreason = ""
@@ -396,8 +398,8 @@ Friend Class FrmMaster
 
     ''' <summary>
     ''' Re-reads Cancelled from the database for the selected contract and turns Edit and Delete off
-    ''' for a cancelled one and on otherwise. This only happens when rights contain D. Keyboard
-    ''' handlers call this too, so the buttons follow keyboard navigation.
+    ''' for a cancelled one and, as rights allow, on otherwise. This only happens when rights
+    ''' contain E or D. Keyboard handlers call this too, so the buttons follow keyboard navigation.
     ''' </summary>
     Private Sub Ugmastergrid_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Ugmastergrid.Click
         Dim oRow As Infragistics.Win.UltraWinGrid.UltraGridRow
@@ -411,9 +413,11 @@ Friend Class FrmMaster
                     intid = CInt(oRow.Cells(0).Value)
                 Next
                 If Ugmastergrid.Selected.Rows.Count = 1 Then
-                    If strRights.Contains("D") Then
+                    If strRights.Contains("E") Or strRights.Contains("D") Then
                         objDR = objclsComnRes.fnReturnRecordset("Select  Cancelled  from tocontractheader where companyID = " & GintCompanyID & " and toContractId = " & intid)
-                        If objDR.GetValue(0) = True Then
+                        Dim blnCancelled As Boolean = (objDR.GetValue(0) = True)
+                        objDR.Close()
+                        If blnCancelled = True Then
                             cmdedit.Enabled = False
                             ToolStripbtnEdit.Enabled = False
                             MenuEdit.Enabled = False
@@ -421,12 +425,12 @@ Friend Class FrmMaster
                             ToolStripbtndelete.Enabled = False
                             MenuDelete.Enabled = False
                         Else
-                            cmdedit.Enabled = True
-                            ToolStripbtnEdit.Enabled = True
-                            MenuEdit.Enabled = True
-                            CmdDelete.Enabled = True
-                            ToolStripbtndelete.Enabled = True
-                            MenuDelete.Enabled = True
+                            cmdedit.Enabled = strRights.Contains("E")
+                            ToolStripbtnEdit.Enabled = strRights.Contains("E")
+                            MenuEdit.Enabled = strRights.Contains("E")
+                            CmdDelete.Enabled = strRights.Contains("D")
+                            ToolStripbtndelete.Enabled = strRights.Contains("D")
+                            MenuDelete.Enabled = strRights.Contains("D")
                         End If
 
                     End If
@@ -442,7 +446,7 @@ Friend Class FrmMaster
 
     ''' <summary>
     ''' A double-click opens the editor only for a contract that is not cancelled, and only when
-    ''' rights contain D. Group-by rows are expanded instead.
+    ''' rights contain E. Group-by rows are expanded instead.
     ''' </summary>
     Private Sub Ugmastergrid_DoubleClickRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.DoubleClickRowEventArgs) Handles Ugmastergrid.DoubleClickRow
         Dim objDR As SqlDataReader
@@ -450,9 +454,11 @@ Friend Class FrmMaster
             If Ugmastergrid.ActiveRow.HasExpansionIndicator Then
                 Ugmastergrid.ActiveRow.Expanded = True
             Else
-                If strRights.Contains("D") Then
+                If strRights.Contains("E") Then
                     objDR = objclsComnRes.fnReturnRecordset("Select  Cancelled  from tocontractheader where companyID = " & GintCompanyID & " and toContractId = " & e.Row.Cells(0).Text)
-                    If objDR.GetValue(0) = False Then
+                    Dim blnCancelled As Boolean = (objDR.GetValue(0) = True)
+                    objDR.Close()
+                    If blnCancelled = False Then
                         flagClose = False
                         LoadDetailFromGrid()
                     Else
@@ -525,8 +531,10 @@ Friend Class FrmMaster
 
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripbtnPreview.Click
         Try
-            T_masterid = Ugmastergrid.Selected.Rows(0).Cells(0).Text
-            objfrmReport.ShowDialog()
+            If Ugmastergrid.Selected.Rows.Count > 0 Then
+                T_masterid = Ugmastergrid.Selected.Rows(0).Cells(0).Text
+                objfrmReport.ShowDialog()
+            End If
         Catch ex As Exception
             objlog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceID, CStr(objfrmTOResLst.Tag), "Albatross 2008", ex, Err)
             objlog.DisplayMessage(Err, GMsgBoxCaption)
@@ -536,8 +544,10 @@ Friend Class FrmMaster
 
     Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuPreView.Click
         Try
-            T_masterid = Ugmastergrid.Selected.Rows(0).Cells(0).Text
-            objfrmReport.ShowDialog()
+            If Ugmastergrid.Selected.Rows.Count > 0 Then
+                T_masterid = Ugmastergrid.Selected.Rows(0).Cells(0).Text
+                objfrmReport.ShowDialog()
+            End If
         Catch ex As Exception
             objlog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceID, CStr(objfrmTOResLst.Tag), "Albatross 2008", ex, Err)
             objlog.DisplayMessage(Err, GMsgBoxCaption)
@@ -566,8 +576,10 @@ Friend Class FrmMaster
                 ' rows whose value starts with "AB".
                 Ugmastergrid.DisplayLayout.Bands(0).ColumnFilters(cboSearch.SelectedIndex + 1).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, txtsearch.Text + "*")
                 If Ugmastergrid.Rows.FilteredInRowCount > 0 Then
-                    ' Activates the first visible row so Edit, Delete and Preview act on a row
-                    ' that passed the filter.
+                    ' Activates and selects the first visible row so Edit, Delete and Preview
+                    ' act on a row that passed the filter.
+                    Ugmastergrid.Selected.Rows.Clear()
+                    Ugmastergrid.Rows.GetRowAtVisibleIndex(0).Selected = True
                     Ugmastergrid.Rows.GetRowAtVisibleIndex(0).Activated = True
                 End If
             End If
