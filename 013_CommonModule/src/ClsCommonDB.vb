@@ -69,34 +69,43 @@ Public Class ClsCommonDB
         End If
         Tables = New String() {TableName}
         dt = New DataTable
+        Dim blnFilled As Boolean = False
         Try
             adpt = Mycon.createadapter(mySQL)
             adpt.Fill(dt)
+            blnFilled = True
 
         Catch ex As Exception
-
+            Throw
         Finally
-            ComboBoxName.DataSource = dt
-            ComboBoxName.DisplayMember = dt.Columns(0).Caption
-            ComboBoxName.ValueMember = dt.Columns(1).Caption
-            If ComboBoxName.SelectedIndex = 0 Then
-                ComboBoxName.SelectedIndex = -1
+            If blnFilled Then
+                ComboBoxName.DataSource = dt
+                ComboBoxName.DisplayMember = dt.Columns(0).Caption
+                ComboBoxName.ValueMember = dt.Columns(1).Caption
+                If ComboBoxName.SelectedIndex = 0 Then
+                    ComboBoxName.SelectedIndex = -1
+                End If
             End If
         End Try
     End Sub
     Public Sub PopulateComboMultipleTable(ByVal ComboBoxName As System.Windows.Forms.ComboBox, ByVal Query As String)
         Dim dt As DataTable
         dt = New DataTable
+        Dim blnFilled As Boolean = False
         Try
             adpt = Mycon.createadapter(Query)
             adpt.Fill(dt)
+            blnFilled = True
         Catch ex As Exception
+            Throw
         Finally
-            ComboBoxName.DataSource = dt
-            ComboBoxName.DisplayMember = dt.Columns(1).Caption
-            ComboBoxName.ValueMember = dt.Columns(0).Caption
-            If ComboBoxName.SelectedIndex = 0 Then
-                ComboBoxName.SelectedIndex = -1
+            If blnFilled Then
+                ComboBoxName.DataSource = dt
+                ComboBoxName.DisplayMember = dt.Columns(1).Caption
+                ComboBoxName.ValueMember = dt.Columns(0).Caption
+                If ComboBoxName.SelectedIndex = 0 Then
+                    ComboBoxName.SelectedIndex = -1
+                End If
             End If
         End Try
     End Sub
@@ -245,16 +254,21 @@ Public Class ClsCommonDB
     Public Sub PopulateComboMultipleTableWithDisMem(ByVal ComboBoxName As System.Windows.Forms.ComboBox, ByVal Query As String)
         Dim dt As DataTable
         dt = New DataTable
+        Dim blnFilled As Boolean = False
         Try
             adpt = Mycon.createadapter(Query)
             adpt.Fill(dt)
+            blnFilled = True
 
         Catch ex As Exception
+            Throw
         Finally
-            ComboBoxName.DataSource = dt
-            ComboBoxName.DisplayMember = dt.Columns(0).Caption
-            If ComboBoxName.SelectedIndex = 0 Then
-                ComboBoxName.SelectedIndex = -1
+            If blnFilled Then
+                ComboBoxName.DataSource = dt
+                ComboBoxName.DisplayMember = dt.Columns(0).Caption
+                If ComboBoxName.SelectedIndex = 0 Then
+                    ComboBoxName.SelectedIndex = -1
+                End If
             End If
         End Try
     End Sub
