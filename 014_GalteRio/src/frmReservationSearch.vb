@@ -144,16 +144,22 @@ Friend Class frmReservationSearch
         dt = objclsComnRes.fnReturnDataTable(strQuery)
         c = dt.Rows.Count
         recResvDet = objclsComnRes.fnReturnRecordset(strQuery)
-        If c > 1 Then
-            Call objclsComnRes.fnInsertListView(objfrmList.lvwResvDetails, strQuery, 7)
-            objfrmList.ShowDialog()
-        Else
-            If recResvDet.HasRows Then
-                ' Only the first row's id is used; it is set before the details dialog opens.
-                GintReservationID = recResvDet("reservationid")
-                objFormView.ShowDialog()
+        Try
+            If c > 1 Then
+                recResvDet.Close()
+                Call objclsComnRes.fnInsertListView(objfrmList.lvwResvDetails, strQuery, 7)
+                objfrmList.ShowDialog()
+            Else
+                If recResvDet.HasRows Then
+                    ' Only the first row's id is used; it is set before the details dialog opens.
+                    GintReservationID = recResvDet("reservationid")
+                    recResvDet.Close()
+                    objFormView.ShowDialog()
+                End If
             End If
-        End If
+        Finally
+            recResvDet.Close()
+        End Try
     End Sub
 
     ''' <summary>
