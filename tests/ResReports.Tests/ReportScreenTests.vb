@@ -65,6 +65,37 @@ Public Class ReportScreenTests
         End Try
     End Sub
 
+    ''' <summary>Separate voucher numbers without a prefix and no voucher yet this year: a booking with a blank voucher number gets the year's first number.</summary>
+    <Fact>
+    Public Sub FirstUnprefixedVoucherOfTheYearIsNumberOne()
+        Seed()
+        Try
+            Exec("update settings set seperatevoucherno = 1 where companyid = @p0", CompanyId)
+            Exec("update interfaces set prefixneeded = 0 where interfaceid = 1806")
+            Exec("update reservationheader set voucherno = '' where companyid = @p0 and reservationid = @p1", CompanyId, Id)
+            RunUi(Sub()
+                      StartArgument(LaunchArgument)
+                      Dim frm As New Resreports.frmReport
+                      frm.Show()
+                      Pump()
+                      Dim link As LinkLabel = FindLink(Find(frm, "UReports"), "Vouchers ")
+                      GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+                      Pump()
+                      For Each it As ListViewItem In CType(Find(frm, "lvwVoucher"), ListView).Items
+                          If it.SubItems(7).Text = CStr(Id) Then it.Checked = True
+                      Next
+                      Click(Find(frm, "btnOK"))
+                      Pump()
+                      frm.Close()
+                  End Sub, Nothing, 90)
+            Assert.Equal("1/26", CStr(Scalar("select voucherno from reservationheader where companyid = @p0 and reservationid = @p1", CompanyId, Id)))
+        Finally
+            Exec("update interfaces set prefixneeded = 1 where interfaceid = 1806")
+            Exec("update settings set seperatevoucherno = 0 where companyid = @p0", CompanyId)
+            Remove()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub OccupancyChartPaintsTheBookedRoom()
         Seed()
