@@ -335,4 +335,25 @@ Public Class ReportJobsTests
         End Try
     End Sub
 
+    ''' <summary>A user holding 1817 and then 1819 but none of 1811 to 1816: the report screen opens with the Others group.</summary>
+    <Fact>
+    Public Sub ExplorerOpensForOthersRightsWithoutRates()
+        Try
+            For Each interfaceId As Integer In New Integer() {1817, 1819}
+                Scalar("insert into userrightsdetails (companyid, userid, modulecode, interfaceid, functionrights) values (@p0, @p1, @p2, @p3, @p4)", CompanyId, FewRightsUser, "resR", interfaceId, "NEDCPVAU")
+            Next
+            Dim groups As New List(Of String)
+            RunUi(Sub()
+                      Dim frm As Resreports.frmReport = OpenReports(CompanyId & ":" & FewRightsUser & ":2026/12/14:CALDANIX/VB/PROJ/002")
+                      For Each g As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup In CType(Find(frm, "UReports"), Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar).Groups
+                          groups.Add(g.Text)
+                      Next
+                      frm.Close()
+                  End Sub, Nothing, 60)
+            Assert.Equal(New String() {"Others "}, groups.ToArray())
+        Finally
+            Scalar("delete from userrightsdetails where companyid = @p0 and userid = @p1", CompanyId, FewRightsUser)
+        End Try
+    End Sub
+
 End Class
