@@ -173,6 +173,45 @@ Public Class ReportScreenTests
         End Try
     End Sub
 
+    ''' <summary>Release chart with the to date before the from date: both grids find nothing, say so, and the chart stays usable.</summary>
+    <Fact>
+    Public Sub ReleaseChartWithoutDetailsSaysSo()
+        Seed()
+        Try
+            Dim failure As String = Nothing, clicked As Boolean = False
+            Dim boxes As List(Of String) = RunUi(
+                Sub()
+                    Dim chart As New RelChart.ChartLauncher With {
+                        .server = Server, .database = "reservation", .Rdatabase = "accounts", .userid = "sa", .password = "sa",
+                        .auserid = "sa", .apassword = "sa", .strMsgCaption = "Test", .intCompanyID = CompanyId, .intUserID = 1,
+                        .dtmProductDate = ProcessDate}
+                    chart.Show()
+                End Sub,
+                Sub(frm As Form)
+                    If frm.Name <> "frmChart" OrElse clicked Then Return
+                    clicked = True
+                    CType(Find(frm, "dtpFromDate"), DateTimePicker).Value = ProcessDate.AddDays(1)
+                    CType(Find(frm, "dtpToDate"), DateTimePicker).Value = ProcessDate
+                    CType(Find(frm, "cboResort"), ComboBox).SelectedValue = Id
+                    CType(Find(frm, "cboTouroperator"), ComboBox).SelectedValue = Id
+                    CType(Find(frm, "cboCategory"), ComboBox).SelectedValue = Id
+                    frm.BeginInvoke(New Action(
+                        Sub()
+                            Try
+                                Click(Find(frm, "cmdOK"))
+                            Catch ex As Exception
+                                failure = ex.GetBaseException().Message
+                            End Try
+                            frm.Close()
+                        End Sub))
+                End Sub, 60)
+            Assert.Null(failure)
+            Assert.Equal(2, boxes.Count)
+        Finally
+            Remove()
+        End Try
+    End Sub
+
     Private Shared Function Figures(ByVal row As DataRow) As String()
         Return Enumerable.Range(2, 6).Select(Function(i) Convert.ToString(row(i))).ToArray()
     End Function
