@@ -611,7 +611,7 @@ err_Handler:
         If objRecordSet.GetValue(0) Then
             ' This branch produces running number + "/" + two-digit year, with no prefix. For
             ' example, with 41/24 and 42/24 on file in year 24, the next is "43/24".
-            objRecordSet = objclscommRes.fnReturnRecordset("select   cast( max(cast(rtrim(left(voucherno,len(voucherno)-3)) as int )) + 1  as varchar(10)) + '/" & Format(dtmProductDateR, "yy") & "' from reservationheader " & _
+            objRecordSet = objclscommRes.fnReturnRecordset("select   cast( isnull(max(cast(rtrim(left(voucherno,len(voucherno)-3)) as int )),0) + 1  as varchar(10)) + '/" & Format(dtmProductDateR, "yy") & "' from reservationheader " & _
                                                         " where voucherno is not null and IsNumeric(RTrim(Left(voucherno, Len(voucherno) - 3))) = 1  and companyid = " & GintCompanyID & _
                                                           " and voucherno like '%" & Format(dtmProductDateR, "yy") & "' ")
 
