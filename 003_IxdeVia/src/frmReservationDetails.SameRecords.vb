@@ -56,7 +56,7 @@ Partial Friend Class frmReservationDetails
         If Not IsDBNull(rs("ResortStatus")) Then
             cboResortStatus.Text = rs("ResortStatus")
         End If
-        If Not IsDBNull(rs("TOStatus").ToString) Then
+        If Not IsDBNull(rs("TOStatus")) Then
             cboToStatus.Text = rs("TOStatus")
         End If
         If IsDBNull(rs("dayuseid").ToString) Then
