@@ -39,4 +39,16 @@ Public Class BookingEditorTests
         Assert.Equal(1, CInt(Scalar("select count(*) from reservationaccomodationdetails where companyid = @p0 and reservationid = @p1", CompanyID, 880031)))
     End Sub
 
+    <Fact>
+    Public Sub Amending_a_booking_without_a_TO_status_shows_its_number_and_payment()
+        Bookings.Create(880032, "TT/880032", "Confirmed", ProductDate.AddDays(22), 3, "Mr Rimmer")
+        Exec("update reservationheader set tostatus = null where companyid = @p0 and reservationid = 880032", CompanyID)
+        UiSession.Run(Sub(mdi) Launcher().Show(mdi),
+            Sub(s)
+                Dim frm As Form = s.Amend(880032)
+                Dim shown As String() = s.OnUi(Function() New String() {CStr(UiSession.Part(frm, "lblRes").Text), CStr(UiSession.Part(frm, "cboPayment").Text)})
+                Assert.Equal(New String() {"TT/880032", "Credit"}, shown)
+            End Sub)
+    End Sub
+
 End Class
