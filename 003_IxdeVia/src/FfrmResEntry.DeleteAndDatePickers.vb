@@ -235,7 +235,7 @@ Partial Friend Class FfrmResEntry
                 End If
             End If
 
-            If ugItemDetails.Rows.Count > -1 Then
+            If ugItemDetails.Rows.Count > 0 Then
 
                 ' The first grid row's Arr Date follows the header arrival date.
                 ugItemDetails.Rows(0).Cells("Arr Date").Value = DTPArrDate.Value
