@@ -41,14 +41,48 @@ Public Class BookingEditorTests
 
     <Fact>
     Public Sub Amending_a_booking_without_a_TO_status_shows_its_number_and_payment()
-        Bookings.Create(880032, "TT/880032", "Confirmed", ProductDate.AddDays(22), 3, "Mr Rimmer")
-        Exec("update reservationheader set tostatus = null where companyid = @p0 and reservationid = 880032", CompanyID)
+        Bookings.Create(880034, "TT/880034", "Confirmed", ProductDate.AddDays(22), 3, "Mr Rimmer")
+        Exec("update reservationheader set tostatus = null where companyid = @p0 and reservationid = 880034", CompanyID)
+        UiSession.Run(Sub(mdi) Launcher().Show(mdi),
+            Sub(s)
+                Dim frm As Form = s.Amend(880034)
+                Dim shown As String() = s.OnUi(Function() New String() {CStr(UiSession.Part(frm, "lblRes").Text), CStr(UiSession.Part(frm, "cboPayment").Text)})
+                Assert.Equal(New String() {"TT/880034", "Credit"}, shown)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Adults_added_to_a_room_line_get_guests_numbered_on_from_the_line_s_last_guest()
+        Bookings.Create(880032, "TT/880032", "Confirmed", ProductDate.AddDays(25), 4, "Mr Rimmer")
+        Exec("update reservationpaxdetails set roomslno = paxid where companyid = @p0 and reservationid = 880032", CompanyID)
         UiSession.Run(Sub(mdi) Launcher().Show(mdi),
             Sub(s)
                 Dim frm As Form = s.Amend(880032)
-                Dim shown As String() = s.OnUi(Function() New String() {CStr(UiSession.Part(frm, "lblRes").Text), CStr(UiSession.Part(frm, "cboPayment").Text)})
-                Assert.Equal(New String() {"TT/880032", "Credit"}, shown)
+                ' A double click on the room line opens its room entry; the line goes from two adults to four.
+                Dim roomLines As Object = UiSession.Part(frm, "ugMasterGrid")
+                s.Post(Sub() UiSession.DoubleClickRow(roomLines, roomLines.Rows(0)))
+                Dim rooms As Form = s.WaitForm("FfrmResEntry")
+                Dim items As Object = UiSession.Part(rooms, "ugItemDetails")
+                s.OnUi(Sub()
+                           items.Rows(0).Cells("Total Pax").Value = 4
+                           items.Rows(0).Cells("Adult").Value = 4
+                       End Sub)
+                s.Post(Sub() CType(UiSession.Part(rooms, "cmdOK"), Button).PerformClick())
+                Dim guests As Object = UiSession.Part(frm, "UgpaxDetails")
+                s.WaitUntil("the guests to be added", Function() Not rooms.Visible AndAlso guests.Rows.Count = 4)
+                s.Answer("Yes", "Yes", "Yes", "Yes")
+                s.Post(Sub() CType(UiSession.Part(frm, "cmdOK"), Button).PerformClick())
+                Dim history As Form = s.WaitForm("frmRemarks")
+                s.Post(Sub() CType(UiSession.Part(history, "cmdOK"), Button).PerformClick())
+                s.WaitUntil("the amendment to be stored", Function() CInt(Scalar("select count(*) from reservationpaxdetails where companyid = @p0 and reservationid = 880032", CompanyID)) = 4, 20)
             End Sub)
+        Try
+            ' Each added guest takes the next sharing number after the line's last guest (2).
+            Dim sharing As DataTable = Table("select roomslno from reservationpaxdetails where companyid = @p0 and reservationid = 880032 order by roomslno", CompanyID)
+            Assert.Equal(New Integer() {1, 2, 3, 4}, sharing.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("roomslno"))).ToArray())
+        Finally
+            Bookings.Remove(880032)
+        End Try
     End Sub
 
 End Class
