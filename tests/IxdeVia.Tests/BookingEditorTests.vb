@@ -85,4 +85,31 @@ Public Class BookingEditorTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Free_nights_typed_beyond_the_stay_of_a_one_line_room_entry_are_put_back_to_none()
+        Bookings.Create(880033, "TT/880033", "Confirmed", ProductDate.AddDays(25), 4, "Mr Rimmer")
+        Try
+            UiSession.Run(Sub(mdi) Launcher().Show(mdi),
+                Sub(s)
+                    Dim frm As Form = s.Amend(880033)
+                    Dim roomLines As Object = UiSession.Part(frm, "ugMasterGrid")
+                    s.Post(Sub() UiSession.DoubleClickRow(roomLines, roomLines.Rows(0)))
+                    Dim rooms As Form = s.WaitForm("FfrmResEntry")
+                    Dim items As Object = UiSession.Part(rooms, "ugItemDetails")
+                    ' Nine free nights are typed into the line of a four-night stay.
+                    s.OnUi(Sub()
+                               items.ActiveCell = items.Rows(0).Cells("Free Nights")
+                               items.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.EnterEditMode)
+                               Dim editor As TextBox = CType(CType(items, Control).Controls.Cast(Of Control)().Concat(CType(items, Control).Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.Cast(Of Control)())).First(Function(c) TypeOf c Is TextBox AndAlso c.Visible), TextBox)
+                               editor.Text = "9"
+                               items.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
+                           End Sub)
+                    Assert.Equal("0", s.OnUi(Function() CStr(items.Rows(0).Cells("Free Nights").Value)))
+                    s.Answer("No", "No")
+                End Sub)
+        Finally
+            Bookings.Remove(880033)
+        End Try
+    End Sub
+
 End Class
