@@ -60,10 +60,10 @@ Module mdlFlightSchudule
                         .Controls(lngLoop).Tag = .Controls(lngLoop).Text
                         '----------------Checkbox--------------
                     Case "CheckBox"
-                        .Controls(lngLoop).Tag = .Controls(lngLoop).Value
+                        .Controls(lngLoop).Tag = .Controls(lngLoop).Checked
                         '----------------Option Button--------------
-                    Case "OptionButton"
-                        .Controls(lngLoop).Tag = .Controls(lngLoop).Value
+                    Case "RadioButton"
+                        .Controls(lngLoop).Tag = .Controls(lngLoop).Checked
                         '----------------Date Time Picker--------------
                     Case "DTPicker"
                         ' A null picker value is stored as an empty string, not as DBNull.
