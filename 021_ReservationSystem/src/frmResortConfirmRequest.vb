@@ -706,10 +706,10 @@ error_Renamed:
 			End If
             ' A doubled single quote stays literal inside the quoted Crystal formula string.
             objReport.DataDefinition.FormulaFields("Address1").Text = "'" & strAddress1.Replace("'", "''") & "'"
-            objReport.DataDefinition.FormulaFields("Address2").Text = "'" & strAddress2 & "'"
-            objReport.DataDefinition.FormulaFields("Address3").Text = "'" & strAddress3 & "'"
-            objReport.DataDefinition.FormulaFields("Company").Text = "'" & strCompany & "'"
-            objReport.DataDefinition.FormulaFields("Username").Text = "'" & strUsername & "'"
+            objReport.DataDefinition.FormulaFields("Address2").Text = "'" & Replace(strAddress2, "'", "''") & "'"
+            objReport.DataDefinition.FormulaFields("Address3").Text = "'" & Replace(strAddress3, "'", "''") & "'"
+            objReport.DataDefinition.FormulaFields("Company").Text = "'" & Replace(strCompany, "'", "''") & "'"
+            objReport.DataDefinition.FormulaFields("Username").Text = "'" & Replace(strUsername, "'", "''") & "'"
 
 			If chkShowTo.Checked = True Then
 				Call SetParameters(True, "ShowTO")
