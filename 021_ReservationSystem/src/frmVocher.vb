@@ -413,10 +413,10 @@ Public Class frmVocher
             clsreport.DataDefinition.FormulaFields.Item("Address1").Text = "'" & strAddress1.Replace("'", "''") & "'"
 
 
-            clsreport.DataDefinition.FormulaFields.Item("Address2").Text = "'" & strAddress2 & "'"
+            clsreport.DataDefinition.FormulaFields.Item("Address2").Text = "'" & Replace(strAddress2, "'", "''") & "'"
 
-            clsreport.DataDefinition.FormulaFields.Item("Company").Text = "'" & strCompanyName & "'"
-            clsreport.DataDefinition.FormulaFields.Item("Username").Text = "'" & strUserName.ToString & "'"
+            clsreport.DataDefinition.FormulaFields.Item("Company").Text = "'" & Replace(strCompanyName, "'", "''") & "'"
+            clsreport.DataDefinition.FormulaFields.Item("Username").Text = "'" & Replace(strUserName.ToString, "'", "''") & "'"
             clsreport.DataDefinition.FormulaFields.Item("Date").Text = "'" & dtmProductDateR.ToString & "'"
             clsreport.DataDefinition.FormulaFields.Item("Supplements").Text = "'" & strSupDetails.ToString & "'"
             clsreport.DataDefinition.FormulaFields.Item("Extra Charge").Text = "'" & stExtCharge.ToString & "'"
