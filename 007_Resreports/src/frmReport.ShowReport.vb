@@ -1488,9 +1488,9 @@ Partial Public Class frmReport
                         strcondition = " {vwVoucher.ReservationID} in [ " & strcondition & " ] and {vwVoucher.CompanyID} =" & Gintcompanyid
                         objReport.RecordSelectionFormula = strcondition
                         objReport.DataDefinition.FormulaFields("Address1").Text = "'" & strAddress1.Replace("'", "''") & "'"
-                        objReport.DataDefinition.FormulaFields("Address2").Text = "'" & strAddress2 & "'"
-                        objReport.DataDefinition.FormulaFields("Company").Text = "'" & strCompany & "'"
-                        objReport.DataDefinition.FormulaFields("Username").Text = "'" & rstUsername.ToString & "'"
+                        objReport.DataDefinition.FormulaFields("Address2").Text = "'" & Replace(strAddress2, "'", "''") & "'"
+                        objReport.DataDefinition.FormulaFields("Company").Text = "'" & Replace(strCompany, "'", "''") & "'"
+                        objReport.DataDefinition.FormulaFields("Username").Text = "'" & Replace(rstUsername.ToString, "'", "''") & "'"
                         objReport.DataDefinition.FormulaFields("Date").Text = "'" & GdtProcessdate.ToString & "'"
                         LogonTOServer()
                         LoadReportTest(Objrpt)
