@@ -37,8 +37,10 @@ Friend Class frmResortConfirmRequest
 	End Sub
 	Public Sub SetParameters(ByVal value As Object, ByVal strField As String)
 
-		' paraValue and currValue are form fields, so each call adds the same value object to a
-		' collection kept from earlier calls before applying it to the named parameter.
+		' paraValue and currValue are form fields; each call starts them afresh, so only the given
+		' value is applied to the named parameter.
+		paraValue = New ParameterDiscreteValue
+		currValue = New ParameterValues
 		paraValue.Value = value
 		currValue.Add(paraValue)
 		objReport.DataDefinition.ParameterFields(strField).ApplyCurrentValues(currValue)
