@@ -434,7 +434,7 @@ ErrHandler:
             objrs = objclscommRes.fnReturnRecordset("select reservationstatus from  reservationheader where  companyid=" & GintCompanyID & " And reservationid = " & Val(intRid))
             Dim intindex As Integer
             Dim objImage, objImagerej As System.Drawing.Image
-            intindex = ugMasterGrid.ActiveRow.Index
+            intindex = ugMasterGrid.Selected.Rows(ugMasterGrid.Selected.Rows.Count - 1).Index
             ugMasterGrid.Rows(intindex).Cells(11).Value = objrs.GetValue(0)
             ' A booking that is not cancelled gets rrr.gif and blue text; a cancelled one gets
             ' can.gif and red text. Both images load from the Confirm folder under the startup
