@@ -79,4 +79,33 @@ Public Class ReservationListTests
         Assert.Equal("Cancelled", CStr(Bookings.Header(880003, "reservationstatus")))
     End Sub
 
+    <Fact>
+    Public Sub Cancel_from_the_menu_is_refused_for_a_booking_of_another_user_without_the_right()
+        Bookings.Create(880004, "TT/880004", "Booking  Request", ProductDate.AddDays(7), 2, "Mr Cat")
+        Exec("delete from userheader where companyid = @p0 and userid = 2", CompanyID)
+        Exec("insert into userheader (userid, username, userpwd, companyid, createdday, designation, firstname, lastname, active) values (2, 'clerk', '', @p0, @p1, '', '', '', 1)", CompanyID, ProductDate)
+        Exec("update reservationheader set createduser = 2 where companyid = @p0 and reservationid = @p1", CompanyID, 880004)
+        Exec("update settings set blockresediting = 1 where companyid = @p0", CompanyID)
+        Exec("update specialrights set functionrights = 'N' where companyid = @p0 and userid = @p1 and interfaceid = 1838", CompanyID, UserID)
+        Try
+            UiSession.Run(Sub(mdi) Launcher().Show(mdi),
+                Sub(s)
+                    Dim frm As Form = s.WaitForm("frmReservationGrid")
+                    Dim grid As Object = UiSession.Part(frm, "ugMasterGrid")
+                    s.WaitUntil("the booking in the list", Function() UiSession.RowOf(grid, 880004) IsNot Nothing)
+                    s.OnUi(Sub() UiSession.ClickRow(grid, UiSession.RowOf(grid, 880004), MouseButtons.Right))
+                    ' Were the cancellation asked for, it would be answered Yes, and not invoiced.
+                    s.Answer("Yes", "No")
+                    s.Post(Sub() UiSession.Part(frm, "TCancel").PerformClick())
+                    s.WaitUntil("the refusal", Function() s.Messages.Any(Function(m) m.Contains("right to delete")) OrElse Bookings.Flag(880004, "cancelledbit"))
+                End Sub)
+        Finally
+            Exec("update settings set blockresediting = 0 where companyid = @p0", CompanyID)
+            Exec("update specialrights set functionrights = 'Y' where companyid = @p0 and userid = @p1 and interfaceid = 1838", CompanyID, UserID)
+            Exec("delete from userheader where companyid = @p0 and userid = 2", CompanyID)
+        End Try
+        Assert.False(Bookings.Flag(880004, "cancelledbit"))
+        Assert.Equal("Booking  Request", CStr(Bookings.Header(880004, "reservationstatus")))
+    End Sub
+
 End Class
