@@ -41,4 +41,31 @@ Public Class VoucherTests
         Assert.Equal(CInt(Scalar("select max(voucherid) from vouchers where companyid = @p0", CompanyID)), CInt(v.Rows(0)("voucherid")))
     End Sub
 
+    <Fact>
+    Public Sub A_voucher_number_with_a_letter_prefix_is_shown_and_kept_when_printed_again()
+        Bookings.Create(880012, "TT/880012", "Confirmed", ProductDate.AddDays(1), 3, "Mr Kryten")
+        Exec("update reservationheader set voucherno = 'AV17', voucherchkbit = 1 where companyid = @p0 and reservationid = @p1", CompanyID, 880012)
+        Exec("update settings set seperatevoucherno = '1' where companyid = @p0", CompanyID)
+        Try
+            UiSession.Run(Sub(mdi) Launcher().ShowVoucher(mdi),
+                Sub(s)
+                    Dim frm As Form = s.WaitForm("frmVouchers")
+                    Dim grid As Object = UiSession.Part(frm, "ugMasterGrid")
+                    s.WaitUntil("the arrival in the list", Function() UiSession.RowOf(grid, 880012) IsNot Nothing)
+                    Assert.Equal("AV17", s.OnUi(Function() CStr(UiSession.RowOf(grid, 880012).Cells(7).Value)))
+                    s.OnUi(Sub()
+                               Dim r As Object = UiSession.RowOf(grid, 880012)
+                               grid.ActiveRow = r
+                               r.Selected = True
+                               grid.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {EventArgs.Empty})
+                           End Sub)
+                    s.Post(Sub() UiSession.Part(frm, "cmdPreview").PerformClick())
+                    s.WaitUntil("the voucher to be recorded", Function() CInt(Scalar("select count(*) from vouchers where companyid = @p0 and reservationid = @p1", CompanyID, 880012)) = 1)
+                End Sub)
+        Finally
+            Exec("update settings set seperatevoucherno = '0' where companyid = @p0", CompanyID)
+        End Try
+        Assert.Equal("AV17", CStr(Bookings.Header(880012, "voucherno")))
+    End Sub
+
 End Class
