@@ -165,7 +165,7 @@ Public Class frmVocher
                     ' With separate voucher numbers, the cell stays empty until a number is
                     ' stored. An empty cell is what makes cmdOK_Click generate a new one.
                     If intSepratevoucherno > 0 Then
-                        If Val(objRSResDetails.Item("voucherno")) <> 0 Then
+                        If Trim(objRSResDetails.Item("voucherno").ToString) <> "" AndAlso (Val(objRSResDetails.Item("voucherno")) <> 0 OrElse Not IsNumeric(objRSResDetails.Item("voucherno"))) Then
                             objDRow(7) = objRSResDetails.Item("voucherno")
                         End If
                     Else
@@ -547,7 +547,7 @@ Public Class frmVocher
                     objDRow(6) = objRSResDetails.Item("noOfrooms").ToString
 
                     If intSepratevoucherno > 0 Then
-                        If Val(objRSResDetails.Item("voucherno")) <> 0 Then
+                        If Trim(objRSResDetails.Item("voucherno").ToString) <> "" AndAlso (Val(objRSResDetails.Item("voucherno")) <> 0 OrElse Not IsNumeric(objRSResDetails.Item("voucherno"))) Then
                             objDRow(7) = objRSResDetails.Item("voucherno")
                         End If
                     Else
