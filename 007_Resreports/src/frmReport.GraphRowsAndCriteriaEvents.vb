@@ -106,7 +106,7 @@ Partial Public Class frmReport
                     lstview.SubItems.Add(Format(rs("depdate"), "dd-MM-yy"))
                     lstview.SubItems.Add(rs("paxname"))
                     If intSepratevoucherno > 0 Then
-                        If Val(rs("VoucherNo")) <> 0 Then
+                        If Trim(rs("VoucherNo").ToString) <> "" AndAlso (Val(rs("VoucherNo")) <> 0 OrElse Not IsNumeric(rs("VoucherNo"))) Then
                             lstview.SubItems.Add(rs("VoucherNo"))
                         Else
                             lstview.SubItems.Add("")
