@@ -534,6 +534,8 @@ Partial Friend Class frmReservationDetails
     ''' parameter of the loaded report.
     ''' </summary>
     Public Sub SetParameters(ByVal value As Object, ByVal strField As String)
+        paraValue = New CrystalDecisions.Shared.ParameterDiscreteValue
+        currValue = New CrystalDecisions.Shared.ParameterValues
         paraValue.Value = value
         currValue.Add(paraValue)
         objReport.DataDefinition.ParameterFields(strField).ApplyCurrentValues(currValue)
