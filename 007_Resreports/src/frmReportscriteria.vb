@@ -189,6 +189,8 @@ Partial Public Class frmReport
         objReport.DataSourceConnections.Item(0).SetLogon("reservation", "<reservation-password>")
     End Sub
     Public Sub SetParameters(ByVal value As Object, ByVal strField As String)
+        paraValue = New ParameterDiscreteValue
+        currValue = New ParameterValues
         paraValue.Value = value
         currValue.Add(paraValue)
         ' strField must match a parameter name in the loaded report exactly. The whole currValue
