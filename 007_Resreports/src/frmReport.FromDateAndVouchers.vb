@@ -251,7 +251,7 @@ Partial Public Class frmReport
                 ' blank. Otherwise the voucher number is the prefix plus the reservation number,
                 ' so prefix "V" with reservation 1234 gives "V1234".
                 If intSepratevoucherno > 0 Then
-                    If Val(dr("VoucherNo")) <> 0 Then
+                    If Trim(dr("VoucherNo").ToString) <> "" AndAlso (Val(dr("VoucherNo")) <> 0 OrElse Not IsNumeric(dr("VoucherNo"))) Then
                         voucherItem.SubItems.Add(dr("VoucherNo"))
                     Else
                         voucherItem.SubItems.Add("")
