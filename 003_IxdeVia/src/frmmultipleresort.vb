@@ -205,7 +205,6 @@ Friend Class frmmultipleresort
                     .password = TDsnPassword
                     .Userid = TDsnlogin
                     .dtProcessDate = dtmProductDateR
-                    objOccupancy.dtProcessDate = Now
                     objOccupancy.gintCompanyID = GintCompanyID
                     objOccupancy.gintUserID = GintUserID
                     objOccupancy.strMsgboxCaption = gstrMsgBoxCaption
