@@ -698,9 +698,9 @@ Friend Class frmResortConfirmRequest
         If objDr.HasRows Then
             ' The company name is upper-cased for the letter heading.
             strCompany = UCase(objDr("companyname"))
-            strAddress1 = objDr("companyaddress1")
-            strAddress2 = objDr("companyaddress2")
-            strAddress3 = objDr("companyaddress3")
+            strAddress1 = objDr("companyaddress1").ToString()
+            strAddress2 = objDr("companyaddress2").ToString()
+            strAddress3 = objDr("companyaddress3").ToString()
             strAddress1 = strAddress1.Replace("'", "''")
             strAddress2 = strAddress2.Replace("'", "''")
             strAddress3 = strAddress3.Replace("'", "''")
