@@ -884,9 +884,9 @@ Friend Class frmResortConfirmRequest
             rsClient = objclscommRes.fnReturnRecordset("select companyname, companyaddress1,companyaddress2,companyaddress3 from company where companyid = " & GintCompanyID)
             If rsClient.HasRows Then
                 strCompany = UCase(rsClient.GetValue(0))
-                strText1 = rsClient.GetValue(1)
-                strText2 = rsClient.GetValue(2)
-                strText3 = rsClient.GetValue(3)
+                strText1 = rsClient.GetValue(1).ToString()
+                strText2 = rsClient.GetValue(2).ToString()
+                strText3 = rsClient.GetValue(3).ToString()
             End If
             If optBooking.Checked = True Then
                 ' Crystal formula text must be a valid formula, so fixed text is wrapped in single
