@@ -188,10 +188,10 @@ Friend Class FrmMaster
             ' normalised the same way before it is matched.
             strRights = Trim(UCase(strRights))
             strUserRights = Trim(UCase(strUserRights))
-            ' A rights string of exactly "ADMIN" matches no case body, so the function returns
-            ' False for every letter.
+            ' A rights string of exactly "ADMIN" grants every letter.
             Select Case strUserRights
                 Case "ADMIN"
+                    fnUserRights = True
                 Case Else
                     ' This is a substring test on single letters. For example, FunctionRights
                     ' "NEDC" grants N, E, D and C, while "NE" grants New and Edit only. An empty
