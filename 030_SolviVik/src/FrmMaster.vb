@@ -77,7 +77,7 @@ Friend Class FrmMaster
             ' depend on that.
             strRights = Trim(UCase(strRights))
             strUserRights = Trim(UCase(strUserRights))
-            If strUserRights = "ADMIN" Then Exit Function
+            If strUserRights = "ADMIN" Then Return True
             If InStr(1, strUserRights, strRights) <> 0 Then fnUserRights = True
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceID, objfrmResContract.Tag, "Albatross 2008", ex, Err)
