@@ -44,4 +44,36 @@ Public Class ResortRequestTests
         Assert.Equal(CInt(Scalar("select max(amendid) from reservationamendments where companyid = @p0", CompanyID)), CInt(a.Rows(0)("amendid")))
     End Sub
 
+    <Fact>
+    Public Sub Mailing_the_request_of_a_booking_without_resort_agent_opens_the_mail_to_the_resort()
+        Bookings.Create(880042, "TT/880042", "Confirmed", ProductDate.AddDays(13), 4, "Mr Lister")
+        Exec("update reservationheader set amend = 1 where companyid = @p0 and reservationid = @p1", CompanyID, 880042)
+        Exec("update resort set emailid = 'reservations@testisland.example', contactperson = 'Ms Holly', faxno = '555' where companyid = @p0 and resortid = @p1", CompanyID, Bookings.ResortID)
+        UiSession.Run(Sub(mdi) Launcher().ShowResortConfirm(mdi),
+            Sub(s)
+                Dim frm As Form = s.WaitForm("frmResortConfirmRequest")
+                Dim list As ListView = CType(UiSession.Part(frm, "lvwresDetails"), ListView)
+                s.OnUi(Sub()
+                           CType(UiSession.Part(frm, "cmbResortName"), ComboBox).SelectedValue = Bookings.ResortID
+                           UiSession.Part(frm, "meArrival").Text = Format(ProductDate.AddDays(13), "dd/MM/yyyy")
+                           UiSession.Part(frm, "meDeparture").Text = Format(ProductDate.AddDays(13), "dd/MM/yyyy")
+                           CType(UiSession.Part(frm, "OptAmend"), RadioButton).Checked = True
+                       End Sub)
+                Dim listed As Boolean = s.OnUi(Function()
+                                                   For i As Integer = 0 To list.Items.Count - 1
+                                                       If list.Items(i).SubItems.Count > 7 AndAlso Val(list.Items(i).SubItems(7).Text) = 880042 Then
+                                                           list.Items(i).Checked = True
+                                                           Return True
+                                                       End If
+                                                   Next
+                                                   Return False
+                                               End Function)
+                Assert.True(listed, "the amended booking arriving that day is listed")
+                s.Post(Sub() CType(UiSession.Part(frm, "cmdmail"), Button).PerformClick())
+                s.WaitForm("frmviewmail")
+                Assert.True(s.IsOpen("frmResortConfirmRequest"), "the request screen stays open")
+                Assert.Empty(s.Messages)
+            End Sub)
+    End Sub
+
 End Class
