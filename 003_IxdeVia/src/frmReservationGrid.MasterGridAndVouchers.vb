@@ -205,9 +205,9 @@ Partial Friend Class frmReservationGrid
         If Dr.HasRows Then
             ' The company name is printed in upper case.
             Companyname = UCase(Dr.GetValue(0))
-            Companyaddress1 = Dr.GetValue(1)
-            Companyaddress2 = Dr.GetValue(2)
-            Companyaddress3 = Dr.GetValue(3)
+            Companyaddress1 = Dr.GetValue(1).ToString()
+            Companyaddress2 = Dr.GetValue(2).ToString()
+            Companyaddress3 = Dr.GetValue(3).ToString()
         End If
         Dr.Close()
 
@@ -299,9 +299,9 @@ Partial Friend Class frmReservationGrid
         Dr = objclscommRes.fnReturnRecordset("select companyname, companyaddress1,companyaddress2,companyaddress3 from company where companyid = " & GintCompanyID)
         If Dr.HasRows Then
             Companyname = UCase(Dr.GetValue(0))
-            Companyaddress1 = Dr.GetValue(1)
-            Companyaddress2 = Dr.GetValue(2)
-            Companyaddress3 = Dr.GetValue(3)
+            Companyaddress1 = Dr.GetValue(1).ToString()
+            Companyaddress2 = Dr.GetValue(2).ToString()
+            Companyaddress3 = Dr.GetValue(3).ToString()
         End If
         Dr.Close()
         Dim ReportPath As String
