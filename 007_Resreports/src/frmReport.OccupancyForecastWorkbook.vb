@@ -99,9 +99,9 @@ Partial Public Class frmReport
         rscompany = objclsres.fnReturnRecordset("select companyname, companyaddress1,companyaddress2,companyaddress3 from company where companyid = " & Gintcompanyid & "")
         If rscompany.HasRows = True Then
             strCompanyname = UCase(rscompany.Item("companyname"))
-            stradd1 = rscompany.Item("companyaddress1")
-            stradd2 = rscompany.Item("companyaddress2")
-            stradd3 = rscompany.Item("companyaddress3")
+            stradd1 = rscompany.Item("companyaddress1").ToString()
+            stradd2 = rscompany.Item("companyaddress2").ToString()
+            stradd3 = rscompany.Item("companyaddress3").ToString()
         End If
         rscompany.Close()
         Dim strfirstquery As String

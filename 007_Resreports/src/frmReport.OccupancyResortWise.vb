@@ -86,9 +86,9 @@ Partial Public Class frmReport
         ' If no company row is found, the four header lines stay blank.
         If rsocccomp.HasRows Then
             strCompanyName = UCase(rsocccomp.Item("companyname"))
-            strCompanyAddress1 = rsocccomp.Item("companyaddress1")
-            strCompanyAddress2 = rsocccomp.Item("companyaddress2")
-            strCompanyAddress3 = rsocccomp.Item("companyaddress3")
+            strCompanyAddress1 = rsocccomp.Item("companyaddress1").ToString()
+            strCompanyAddress2 = rsocccomp.Item("companyaddress2").ToString()
+            strCompanyAddress3 = rsocccomp.Item("companyaddress3").ToString()
         End If
         rsocccomp.Close()
 
