@@ -928,10 +928,10 @@ Friend Class frmResortConfirmRequest
 
             ' Each value is wrapped in single quotes to form a Crystal string literal.
             ReportName1.DataDefinition.FormulaFields().Item("Address1").Text = "'" & strText1.Replace("'", "''") & "'"
-            ReportName1.DataDefinition.FormulaFields().Item("Address2").Text = "'" & strText2 & "'"
-            ReportName1.DataDefinition.FormulaFields().Item("Address3").Text = "'" & strText3 & "'"
-            ReportName1.DataDefinition.FormulaFields().Item("Company").Text = "'" & strCompany & "'"
-            ReportName1.DataDefinition.FormulaFields().Item("Username").Text = "'" & strText4 & "'"
+            ReportName1.DataDefinition.FormulaFields().Item("Address2").Text = "'" & Replace(strText2, "'", "''") & "'"
+            ReportName1.DataDefinition.FormulaFields().Item("Address3").Text = "'" & Replace(strText3, "'", "''") & "'"
+            ReportName1.DataDefinition.FormulaFields().Item("Company").Text = "'" & Replace(strCompany, "'", "''") & "'"
+            ReportName1.DataDefinition.FormulaFields().Item("Username").Text = "'" & Replace(strText4, "'", "''") & "'"
             If Trim(Replace(txtComment.Text, vbCrLf, " ")) = "" Then
                 ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "'" & txtComment.Text.ToString.Replace(vbCrLf, " ") & "'"
             End If
