@@ -78,6 +78,8 @@ Partial Public Class Reports
 			If Not (components Is Nothing) Then
 				components.Dispose()
 			End If
+			objfrmreport.Dispose()
+			objReport.Dispose()
 		End If
 		' The base class must run in both cases so the window handle and child controls are
 		' released.
