@@ -686,7 +686,7 @@ Friend Class FrmMaster
     ''' </summary>
     Private Sub ugMasterGrid_KeyUp1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ugMasterGrid.KeyUp
         Try
-            If e.KeyCode = Keys.Down And ugMasterGrid.ActiveRow.Index = -1 Then
+            If e.KeyCode = Keys.Down AndAlso (ugMasterGrid.ActiveRow Is Nothing OrElse ugMasterGrid.ActiveRow.Index = -1) Then
                 If ugMasterGrid.Rows.Count > 0 Then
                     ugMasterGrid.Rows(0).Activated = True
                     ugMasterGrid.Rows(0).Selected = True
