@@ -288,7 +288,7 @@ Partial Public Class frmMaster
     Private Sub ugMasterGrid_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ugMasterGrid.KeyUp
         If ugMasterGrid.Rows.Count > 0 Then
             ' Pressing the down arrow with no active row puts the user on the first row.
-            If e.KeyCode = Keys.Down And ugMasterGrid.ActiveRow.Index = -1 Then
+            If e.KeyCode = Keys.Down AndAlso (ugMasterGrid.ActiveRow Is Nothing OrElse ugMasterGrid.ActiveRow.Index = -1) Then
                 ugMasterGrid.Rows(0).Activated = True
                 ugMasterGrid.Rows(0).Selected = True
                 Exit Sub
