@@ -403,7 +403,7 @@ Friend Class frmReservationSearch
             End If
             ' Enter with no real active row (index -1) activates and selects the first row
             ' instead.
-            If Asc(e.KeyChar) = 13 And UgClientHandlingGrid.ActiveRow.Index = -1 Then
+            If Asc(e.KeyChar) = 13 AndAlso (UgClientHandlingGrid.ActiveRow Is Nothing OrElse UgClientHandlingGrid.ActiveRow.Index = -1) Then
                 If UgClientHandlingGrid.Rows.Count > 0 Then
                     UgClientHandlingGrid.Rows(0).Activated = True
                     UgClientHandlingGrid.Rows(0).Selected = True
@@ -667,7 +667,7 @@ Friend Class frmReservationSearch
             If UgClientHandlingGrid.Rows.FilteredInRowCount > 0 Then
                 ' Down with no active row (index -1) starts navigation at the first row. Nothing
                 ' happens when the filters hide every row.
-                If e.KeyCode = Keys.Down And UgClientHandlingGrid.ActiveRow.Index = -1 Then
+                If e.KeyCode = Keys.Down AndAlso (UgClientHandlingGrid.ActiveRow Is Nothing OrElse UgClientHandlingGrid.ActiveRow.Index = -1) Then
                     If UgClientHandlingGrid.Rows.Count > 0 Then
                         UgClientHandlingGrid.Rows(0).Activated = True
                         UgClientHandlingGrid.Rows(0).Selected = True
