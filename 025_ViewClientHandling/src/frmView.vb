@@ -202,7 +202,7 @@ Friend Class frmView
         Try
             ' Enter with no active row activates and selects the first row instead of refreshing
             ' details.
-            If Asc(e.KeyChar) = 13 And ugRate.ActiveRow.Index = -1 Then
+            If Asc(e.KeyChar) = 13 AndAlso (ugRate.ActiveRow Is Nothing OrElse ugRate.ActiveRow.Index = -1) Then
                 If ugRate.Rows.Count > 0 Then
                     With ugRate.Rows(0)
                         .Activated = True
