@@ -321,12 +321,12 @@ Partial Friend Class frmRates
         If ugTourOprator.Rows.Count > 0 Then
             ' Down with no active row selects the first operator row, so the keyboard can enter
             ' the grid.
-            If ugTourOprator.ActiveRow.Index = -1 And e.KeyCode = Keys.Down Then
+            If e.KeyCode = Keys.Down AndAlso (ugTourOprator.ActiveRow Is Nothing OrElse ugTourOprator.ActiveRow.Index = -1) Then
                 ugTourOprator.Rows(0).Activated = True
                 ugTourOprator.Rows(0).Selected = True
                 Exit Sub
             End If
-            If ugTourOprator.ActiveRow.Index <> -1 Then
+            If ugTourOprator.ActiveRow IsNot Nothing AndAlso ugTourOprator.ActiveRow.Index <> -1 Then
                 If e.KeyCode = Keys.Enter Then
                     ' Lists tour operators with no rate sheet header yet for this RefNo (cell 0),
                     ' special-rate value and company. The mark-up form opens only if at least one
