@@ -32,6 +32,9 @@ Public Class clsClient
         Select Case strProjectKey
 
             Case "CALDANIX/VB/PROJ/002"
+                If IsNothing(startup) OrElse startup.IsDisposed Then
+                    startup = New FrmMaster()
+                End If
                 startup.ShowDialog()
 
 
