@@ -21,6 +21,9 @@ Public Class clsClientHandling
         ' Stored as a day-first text date whatever the machine culture, e.g. day 5 of month 3
         ' becomes "05/03/...".
         dtmProductDateR = Format(dtmProductDate, "dd/MM/yyyy")
+        If IsNothing(objfrmreservationsearch) OrElse objfrmreservationsearch.IsDisposed Then
+            objfrmreservationsearch = New frmReservationSearch
+        End If
         objfrmreservationsearch.ShowDialog()
     End Sub
 
