@@ -173,4 +173,129 @@ Public Class EvraRixTests
             clean()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The rate view marks the market of the booking's latest invoice in the Invoice column and the
+    ''' market of its latest bill in the Bill column, also when the two markets differ.
+    ''' </summary>
+    <Fact>
+    Public Sub InvoiceAndBillMarketsAreMarkedInTheirOwnColumns()
+        Const B As Integer = 9427
+        Dim clean As Action = Sub()
+                                  Exec("delete from accounts.dbo.resaccomodationrates where reservationid = @p0", B)
+                                  Exec("delete from accounts.dbo.resaccountsinvoice where invoiceid = @p0", B)
+                                  Exec("delete from accounts.dbo.resaccomodationbillrates where reservationid = @p0", B)
+                                  Exec("delete from accounts.dbo.resaccountsbill where billid = @p0", B)
+                                  Exec("delete from reservationaccomodationrates where reservationid = @p0", B)
+                                  Exec("delete from reservationaccomodationdetails where reservationid = @p0", B)
+                                  Exec("delete from reservationpaxdetails where reservationid = @p0", B)
+                                  Exec("delete from reservationheader where reservationid = @p0", B)
+                                  Exec("delete from ratesheetdetail where ratesheetid in (@p0, @p1)", B, B + 1)
+                                  Exec("delete from ratesheetheader where ratesheetid in (@p0, @p1)", B, B + 1)
+                                  Exec("delete from market where marketid in (@p0, @p1)", B, B + 1)
+                                  Exec("delete from roomcategory where roomcategoryid = @p0", B)
+                                  Exec("delete from touroperator where toid = @p0", B)
+                                  Exec("delete from resort where resortid = @p0", B)
+                                  Exec("delete from userrightsdetails where userid = @p0", B)
+                              End Sub
+        clean()
+        Exec("insert into resort (resortid, companyid, resortcode, name) values (@p0, 1, 'MKR', 'Marked Resort')", B)
+        Exec("insert into touroperator (toid, companyid, tocode, toname) values (@p0, 1, 'MKT', 'Marked Tours')", B)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'MKRC', 'Marked room')", B)
+        For Each m As Integer In New Integer() {B, B + 1}
+            Exec("insert into market (companyid, marketid, marketcode, marketname) values (1, @p0, @p1, @p1)", m, "Market " & m)
+            Exec("insert into ratesheetheader (companyid, ratesheetid, resortid, toid, marketid, sprate, verified, ratesheetcode, ratesheetdesc) values (1, @p0, @p1, @p1, @p0, 0, 1, @p2, 'Selling rates')", m, B, "RS-" & m)
+            Exec("insert into ratesheetdetail (companyid, ratesheetid, ratecodeperiodid, startdate, enddate) values (1, @p0, 1, '2024-02-01', '2024-02-29')", m)
+        Next
+        Exec("insert into reservationheader (reservationid, companyid, reservationno, resortid, toid, reservationdate, cancelledbit, rejectchk, confirmchk, reservationstatus, resortrequestno, toreqno) values (@p0, 1, 'MK-9427', @p0, @p0, '2024-01-15', 0, 0, 1, 'Confirmed', 'RR3', 'TR3')", B)
+        Exec("insert into reservationpaxdetails (reservationid, companyid, paxid, paxname) values (@p0, 1, 1, 'Marked Guest')", B)
+        Exec("insert into reservationaccomodationdetails (reservationid, companyid, resaccid, roomcategoryid, arrdate, depdate, noofrooms) values (@p0, 1, 1, @p0, '2024-02-10', '2024-02-17', 1)", B)
+        Exec("insert into reservationaccomodationrates (reservationid, companyid, adultrate, fromdate, todate) values (@p0, 1, 0, '2024-02-10', '2024-02-17')", B)
+        ' invoiced in the first market, billed in the second
+        Exec("insert into accounts.dbo.resaccountsinvoice (companyid, invoiceid, cancelled) values (1, @p0, 0)", B)
+        Exec("insert into accounts.dbo.resaccomodationrates (companyid, invoiceid, reservationid, marketid) values (1, @p0, @p0, @p0)", B)
+        Exec("insert into accounts.dbo.resaccountsbill (companyid, billid, cancelled) values (1, @p0, 0)", B)
+        Exec("insert into accounts.dbo.resaccomodationbillrates (companyid, billid, reservationid, marketid) values (1, @p0, @p0, @p1)", B, B + 1)
+        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1505, 'NEDP')", B)
+        Try
+            Dim c As EvraRix.clsUpdateRate = Launcher(B)
+            Dim hub As Form = Nothing
+            Dim list As Form = Nothing
+            Dim view As Form = Nothing
+            Run(Sub()
+                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                    hub.Show()
+                    c.Show(hub)
+                End Sub,
+                Function()
+                    list = VisibleForm("frmnorateres")
+                    If list Is Nothing Then Return False
+                    Assert.True(PickRow(Ctl(list, "Ugreservationdetails"), 0, B))
+                    Return Click(Ctl(list, "cmdrate"))
+                End Function,
+                Function()
+                    view = VisibleForm("FrmRateView")
+                    If view Is Nothing Then Return False
+                    ' the view gains the focus when it opens, and again when a window over it closes
+                    Raise(view, "OnActivated")
+                    Return Raise(view, "OnActivated")
+                End Function,
+                Function()
+                    Dim marks As New List(Of String)
+                    For Each item As ListViewItem In CType(Ctl(view, "lstMarket"), ListView).Items
+                        Dim cells As New List(Of String)
+                        For Each cell As ListViewItem.ListViewSubItem In item.SubItems
+                            cells.Add(cell.Text)
+                        Next
+                        marks.Add(String.Join(",", cells))
+                    Next
+                    ' name, market id, Res, Invoice, Bill
+                    Assert.Equal("Market 9427,9427,,X | Market 9428,9428,,,X", String.Join(" | ", marks))
+                    view.Close()
+                    Return True
+                End Function,
+                Function()
+                    If VisibleForm("FrmRateView") IsNot Nothing Then Return False
+                    list.Close()
+                    hub.Close()
+                    Return True
+                End Function)
+        Finally
+            clean()
+        End Try
+    End Sub
+
+    ''' <summary>A key released in the booking list while no row is active leaves the list open.</summary>
+    <Fact>
+    Public Sub KeyReleasedInTheListWithNoActiveRowKeepsItOpen()
+        Const U As Integer = 9437
+        Exec("delete from userrightsdetails where userid = @p0", U)
+        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1505, 'NEDP')", U)
+        Try
+            Dim c As EvraRix.clsUpdateRate = Launcher(U)
+            Dim hub As Form = Nothing
+            Dim list As Form = Nothing
+            Run(Sub()
+                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                    hub.Show()
+                    c.Show(hub)
+                End Sub,
+                Function()
+                    list = VisibleForm("frmnorateres")
+                    If list Is Nothing Then Return False
+                    Dim grid As Control = Ctl(list, "Ugreservationdetails")
+                    CObj(grid).ActiveRow = Nothing
+                    ' the Tab that brought the focus into the grid is released there
+                    Return Later(Sub() GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {New KeyEventArgs(Keys.Tab)}))
+                End Function,
+                Function()
+                    Assert.NotNull(VisibleForm("frmnorateres"))
+                    list.Close()
+                    hub.Close()
+                    Return True
+                End Function)
+        Finally
+            Exec("delete from userrightsdetails where userid = @p0", U)
+        End Try
+    End Sub
 End Class
