@@ -110,8 +110,13 @@ Partial Public Class Reports
                     fraCriteria.Visible = True
                     fraResOccupancy.Visible = True
                 Else
-                    objclsres.PopulateComboMultipleTableWithDisMem(cboFlight, "select distinct ArrFltNo from FlightSchedules where arrfltno is not null and companyid = " & Gintcompanyid & "")
-                    fraResOccupancy.Text = "Ticket Handling Departure List"
+                    If e.Item.Key = "CTicketArrList" Then
+                        objclsres.PopulateComboMultipleTableWithDisMem(cboFlight, "select distinct ArrFltNo from FlightSchedules where arrfltno is not null and companyid = " & Gintcompanyid & "")
+                        fraResOccupancy.Text = "Ticket Handling Arrival List"
+                    Else
+                        objclsres.PopulateComboMultipleTableWithDisMem(cboFlight, "select distinct DepFltNo from FlightSchedules where DepFltNo is not null and companyid = " & Gintcompanyid & "")
+                        fraResOccupancy.Text = "Ticket Handling Departure List"
+                    End If
                     txtMessage.Visible = True
                     lblFlt.Visible = True
                     cboFlight.Visible = True
@@ -125,7 +130,11 @@ Partial Public Class Reports
                     dtpTo.Value = GdtProcessdate
                     lblTo.Visible = True
                     dtpTo.Visible = True
-                    lblfrom.Text = "Dep.dateFrom:"
+                    If e.Item.Key = "CTicketArrList" Then
+                        lblfrom.Text = "Arr.dateFrom:"
+                    Else
+                        lblfrom.Text = "Dep.dateFrom:"
+                    End If
                     fraResOccupancy.Visible = True
                     ChkTOwithRefNo.Visible = False
                 End If
