@@ -520,9 +520,9 @@ Partial Public Class frmReport
                     Else
                         strcondition = "{vwToReplay.Companyid}=" & Gintcompanyid & " and {vwToReplay.depdate}  >=date(" & Format(dtpFrom.Value, "yyyy,MM,dd") & ")  And  {vwToReplay.depdate} <=   date(" & Format(dtpTo.Value, "yyyy,MM,dd") & ")"
                         objfrmreport.Text = "Departure List"
-                    End If
-                    If optResort.Checked = True And cboRoomcategory.SelectedIndex <> -1 Then
-                        strcondition = strcondition & " and {vwToReplay.roomcategoryid}=" & cboRoomcategory.SelectedValue
+                        If optResort.Checked = True And cboRoomcategory.SelectedIndex <> -1 Then
+                            strcondition = strcondition & " and {vwToReplay.roomcategoryid}=" & cboRoomcategory.SelectedValue
+                        End If
                     End If
                     If strselectedtext = "Client Departure Forecast" Then
                         If dtpFrom.Value = dtpTo.Value Then
