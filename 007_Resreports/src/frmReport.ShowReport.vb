@@ -1078,7 +1078,7 @@ Partial Public Class frmReport
                 End If
                 strcondition = strcondition.Remove(Len(strcondition) - 1, 1)
                 strcondition = "{vwTOReplay.ReservationID} in [ " & strcondition & " ] and {vwTOReplay.CompanyID} =" & Gintcompanyid
-                strcondition = strcondition & " and {vwTOReplay.TOId} = " & cboTouroperator.SelectedValue
+                If cboTouroperator.SelectedIndex > -1 Then strcondition = strcondition & " and {vwTOReplay.TOId} = " & cboTouroperator.SelectedValue
                 objReport.RecordSelectionFormula = strcondition
                 UtabReportViewer.Tabs(strselectedKey).ToolTipText = objReport.DataDefinition.FormulaFields("ReportHeading").Text
                 LogonTOServer()
