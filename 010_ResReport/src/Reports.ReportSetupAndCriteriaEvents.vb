@@ -16,6 +16,8 @@ Partial Public Class Reports
     End Sub
 
     Public Sub SetParameters(ByVal value As Object, ByVal strField As String)
+        paraValue = New ParameterDiscreteValue
+        currValue = New ParameterValues
         paraValue.Value = value
         currValue.Add(paraValue)
         objReport.DataDefinition.ParameterFields(strField).ApplyCurrentValues(currValue)
