@@ -40,9 +40,9 @@ Partial Public Class Reports
             ' The company name is upper-cased for report headers. The address lines are used as
             ' stored.
             strCompany = UCase(dr.Item("companyname"))
-            strAddress1 = dr.Item("companyaddress1")
-            strAddress2 = dr.Item("companyaddress2")
-            strAddress3 = dr.Item("companyaddress3")
+            strAddress1 = dr.Item("companyaddress1").ToString()
+            strAddress2 = dr.Item("companyaddress2").ToString()
+            strAddress3 = dr.Item("companyaddress3").ToString()
         End If
         dr.Close()
 
