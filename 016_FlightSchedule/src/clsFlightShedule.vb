@@ -42,6 +42,7 @@ Imports System.Windows.Forms
                 intGridIndex = 0
                 frmob = New FrmMaster
                 frmob.ShowDialog()
+                frmob.Dispose()
         End Select
     End Sub
     Sub Show(ByRef mdiparent As Form)
