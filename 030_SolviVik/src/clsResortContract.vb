@@ -37,6 +37,7 @@
         startup = New FrmMaster()
         ' ShowDialog blocks until the master form closes.
         startup.ShowDialog()
+        startup.Dispose()
     End Sub
     '--- For Edit Resort Contract from FlightSchedule DETAIL 
     Public Sub Edit()
