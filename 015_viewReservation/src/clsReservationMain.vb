@@ -42,6 +42,7 @@ Public Class clsReservationMain
         objfrmReservationSearch = New frmReservationSearch()
         ' Opens a new modal search form on every call and blocks until it closes.
         objfrmReservationSearch.ShowDialog()
+        objfrmReservationSearch.Dispose()
     End Sub
     Public Sub Show(ByRef mdiParent As Form)
         T_Reportpath = Reportpath
