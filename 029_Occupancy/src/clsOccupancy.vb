@@ -46,6 +46,7 @@ Public Class clsOccupancy
 
                 ' ShowDialog blocks the caller until the form closes.
                 objfrmmaster.ShowDialog()
+                objfrmmaster.Dispose()
             Case Else
         End Select
     End Sub
