@@ -81,6 +81,7 @@ Public Class clsSpecialRate
         End If
         Dim frmDialog As New frmMaster
         frmDialog.ShowDialog()
+        frmDialog.Dispose()
     End Sub
     ''' <summary>
     ''' Non-modal entry that hosts the master screen inside mdiParent and returns at once. mdiParent
