@@ -38,6 +38,7 @@ Public Class clsResortRoomMaxLimit
                 MsgBox("HAi")
                 ' Show this form as a dialog
                 objFrmMaster.ShowDialog()
+                objFrmMaster.Dispose()
         End Select
     End Sub
 
