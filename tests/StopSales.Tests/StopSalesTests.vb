@@ -129,4 +129,36 @@ Public Class StopSalesTests
             Cleanup()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ListOpensInTheHubAfterTheModalListWasClosed()
+        SeedReference()
+        Try
+            Dim hub As Form = Nothing
+            Dim shown As Boolean = False
+            Run(Sub()
+                    Launcher().show()
+                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                    hub.Show()
+                    Launcher().show(hub)
+                    shown = True
+                End Sub,
+                Function()
+                    Dim master As Form = VisibleForm("FrmMaster")
+                    If master Is Nothing Then Return False
+                    Return Click(Ctl(master, "cmdclose"))
+                End Function,
+                Function()
+                    If Not shown Then Return False
+                    Dim master As Form = VisibleForm("FrmMaster")
+                    Assert.NotNull(master)
+                    Assert.Same(hub, master.MdiParent)
+                    master.Close()
+                    hub.Close()
+                    Return True
+                End Function)
+        Finally
+            Cleanup()
+        End Try
+    End Sub
 End Class
