@@ -165,6 +165,30 @@ Public Class UserTests
     End Sub
 
     <Fact>
+    Public Sub ToolbarDelete_OfTheOnlyListedUser_KeepsTheListOpen()
+        StartAdmin()
+        Dim name As String = "single" & DateTime.Now.ToString("HHmmssfff")
+        AddUser(name, "pw1")
+        Dim id = UserId(name)
+        Dim stillOpen As Boolean = False, rows As Integer = -1
+        Dim outcome = Run(Function() mdlAdmin.objMaster,
+                          Sub(f)
+                              Dim master = CType(f, FrmMaster)
+                              master.TS_search.Text = name
+                              Raise(master, "TS_search_Click", EventArgs.Empty)
+                              Assert.Equal(1, master.ugMaster.Rows.Count)
+                              master.ToolStripButton4.PerformClick()
+                              stillOpen = master.Visible
+                              rows = master.ugMaster.Rows.Count
+                          End Sub,
+                          Function(text) If(text.StartsWith("Are you sure you want to delete the User"), "Yes", "OK"))
+        Assert.Equal(New String() {"Are you sure you want to delete the User : " & name & " ?"}, outcome.Messages.ToArray())
+        Assert.True(stillOpen)
+        Assert.Equal(0, rows)
+        Assert.Equal(0, CInt(Scalar("conacc", "select count(*) from users where userid = @p0 and companyid = 1", id)))
+    End Sub
+
+    <Fact>
     Public Sub EditOnTheAdminRow_ChangesThePassword()
         StartAdmin()
         Dim before = CStr(Scalar("conacc", "select userpwd from users where userid = 1 and companyid = 1"))
