@@ -108,6 +108,39 @@ Public Class ElriTecTests
     End Sub
 
     <Fact>
+    Public Sub ClickOnACancelledContractTurnsEditOffWithoutDeleteRights()
+        Seed()
+        Exec("update tocontractheader set cancelled = 1 where companyid = 1 and tocontractid = @p0", Id)
+        Exec("update userrightsdetails set functionrights = 'NEP' where companyid = 1 and userid = @p0 and interfaceid = 1502", Id)
+        Try
+            Dim hub As Form = Nothing
+            Dim master As Form = Nothing
+            Run(Sub()
+                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                    hub.Show()
+                    Launcher().show(hub)
+                End Sub,
+                Function()
+                    master = VisibleForm("FrmMaster")
+                    If master Is Nothing Then Return False
+                    Assert.True(Ctl(master, "cmdedit").Enabled)
+                    Dim grid As Object = Ctl(master, "Ugmastergrid")
+                    grid.Selected.Rows.Clear()
+                    Assert.True(PickRow(grid, 0, Id))
+                    Return Raise(CType(grid, Control), "OnClick")
+                End Function,
+                Function()
+                    Assert.False(Ctl(master, "cmdedit").Enabled)
+                    master.Close()
+                    hub.Close()
+                    Return True
+                End Function)
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EditFromSearchOpensTheOperatorsContracts()
         Seed()
         Try
