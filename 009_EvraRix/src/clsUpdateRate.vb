@@ -79,6 +79,7 @@ Imports System.Runtime.InteropServices
             objfrmnorate = New frmnorateres
         End If
         objfrmnorate.ShowDialog()
+        objfrmnorate.Dispose()
     End Sub
 
 End Class
