@@ -69,44 +69,33 @@ Public Class ClsCommonDB
         End If
         Tables = New String() {TableName}
         dt = New DataTable
-        Dim blnFilled As Boolean = False
         Try
             adpt = Mycon.createadapter(mySQL)
             adpt.Fill(dt)
-            blnFilled = True
-
+            ComboBoxName.DataSource = dt
+            ComboBoxName.DisplayMember = dt.Columns(0).Caption
+            ComboBoxName.ValueMember = dt.Columns(1).Caption
+            If ComboBoxName.SelectedIndex = 0 Then
+                ComboBoxName.SelectedIndex = -1
+            End If
         Catch ex As Exception
             Throw
-        Finally
-            If blnFilled Then
-                ComboBoxName.DataSource = dt
-                ComboBoxName.DisplayMember = dt.Columns(0).Caption
-                ComboBoxName.ValueMember = dt.Columns(1).Caption
-                If ComboBoxName.SelectedIndex = 0 Then
-                    ComboBoxName.SelectedIndex = -1
-                End If
-            End If
         End Try
     End Sub
     Public Sub PopulateComboMultipleTable(ByVal ComboBoxName As System.Windows.Forms.ComboBox, ByVal Query As String)
         Dim dt As DataTable
         dt = New DataTable
-        Dim blnFilled As Boolean = False
         Try
             adpt = Mycon.createadapter(Query)
             adpt.Fill(dt)
-            blnFilled = True
+            ComboBoxName.DataSource = dt
+            ComboBoxName.DisplayMember = dt.Columns(1).Caption
+            ComboBoxName.ValueMember = dt.Columns(0).Caption
+            If ComboBoxName.SelectedIndex = 0 Then
+                ComboBoxName.SelectedIndex = -1
+            End If
         Catch ex As Exception
             Throw
-        Finally
-            If blnFilled Then
-                ComboBoxName.DataSource = dt
-                ComboBoxName.DisplayMember = dt.Columns(1).Caption
-                ComboBoxName.ValueMember = dt.Columns(0).Caption
-                If ComboBoxName.SelectedIndex = 0 Then
-                    ComboBoxName.SelectedIndex = -1
-                End If
-            End If
         End Try
     End Sub
     Public Function fnReturnRecordset(ByVal sql As String) As SqlDataReader
@@ -254,22 +243,16 @@ Public Class ClsCommonDB
     Public Sub PopulateComboMultipleTableWithDisMem(ByVal ComboBoxName As System.Windows.Forms.ComboBox, ByVal Query As String)
         Dim dt As DataTable
         dt = New DataTable
-        Dim blnFilled As Boolean = False
         Try
             adpt = Mycon.createadapter(Query)
             adpt.Fill(dt)
-            blnFilled = True
-
+            ComboBoxName.DataSource = dt
+            ComboBoxName.DisplayMember = dt.Columns(0).Caption
+            If ComboBoxName.SelectedIndex = 0 Then
+                ComboBoxName.SelectedIndex = -1
+            End If
         Catch ex As Exception
             Throw
-        Finally
-            If blnFilled Then
-                ComboBoxName.DataSource = dt
-                ComboBoxName.DisplayMember = dt.Columns(0).Caption
-                If ComboBoxName.SelectedIndex = 0 Then
-                    ComboBoxName.SelectedIndex = -1
-                End If
-            End If
         End Try
     End Sub
 
