@@ -54,6 +54,8 @@ Public Class BookingEditorTests
     <Fact>
     Public Sub Adults_added_to_a_room_line_get_guests_numbered_on_from_the_line_s_last_guest()
         Bookings.Create(880032, "TT/880032", "Confirmed", ProductDate.AddDays(25), 4, "Mr Rimmer")
+        Bookings.EnsureResortRooms()
+        Bookings.EnsureResortContract(100)
         Exec("update reservationpaxdetails set roomslno = paxid where companyid = @p0 and reservationid = 880032", CompanyID)
         UiSession.Run(Sub(mdi) Launcher().Show(mdi),
             Sub(s)
