@@ -63,6 +63,12 @@ Friend Class frmView
         txtHistory.Text = Nothing
         txtTORef.Text = Nothing
         txtDayuse.Text = Nothing
+        txtOff.Text = Nothing
+        txtBookdate.Text = Nothing
+        txtPayment.Text = Nothing
+        ArrFlightNo = Nothing
+        DeptFlightNo = Nothing
+        UserID = 0
 
         ' The header, dates, statuses and remarks all come from this single vwBookingList row.
         dr = mReservation.objclsComnRes.fnReturnRecordset(" Select * from vwBookingList where companyID=" & mReservation.GintCompanyID & "  and  ReservationID=" & mReservation.GintReservationID)
@@ -98,7 +104,7 @@ Friend Class frmView
             If Not IsDBNull(dr("ResortStatus")) Then txtResortstatus.Text = dr("ResortStatus")
             ' Bed nights is the day count between arrival and departure. For example, arriving on
             ' 10/03 and departing on 14/03 gives 4.
-            txtBednights.Text = Val(DateDiff("d", dr("arrDate"), dr("depDate")))
+            If Not IsDBNull(dr("arrDate")) AndAlso Not IsDBNull(dr("depDate")) Then txtBednights.Text = Val(DateDiff("d", dr("arrDate"), dr("depDate")))
             If Not IsDBNull(dr("OffDays")) Then txtOff.Text = Val(dr("OffDays"))
 
             If Not IsDBNull(dr("ReservationDAte")) Then txtBookdate.Text = Format(dr("ReservationDAte"), "dd/MM/yyyy")
@@ -155,19 +161,24 @@ Friend Class frmView
                 End If
 
 
+            Else
+                lblArr.Text = "Arr Flight:"
+                txtArrFlight.Text = ArrFlightNo
+                lblDep.Text = "Dep Flight:"
+                txtDepFlight.Text = DeptFlightNo
             End If
             drInfo = mReservation.objclsComnRes.fnReturnRecordset("Select ArrTransferCompany,DepTransferCompany  from ReservationHeader where ReservationID=" & mReservation.GintReservationID & " and CompanyID=" & mReservation.GintCompanyID)
             If drInfo.HasRows Then
                 Dim intArrivalTransport As Integer
-                intArrivalTransport = drInfo("ArrTransferCompany")
+                If Not IsDBNull(drInfo("ArrTransferCompany")) Then intArrivalTransport = drInfo("ArrTransferCompany")
                 ' For transfer codes, 1 shows the current company's name, 2 shows " None", and any
                 ' other value shows "By Resort".
-                If drInfo("ArrTransferCompany") = 1 Then
+                If intArrivalTransport = 1 Then
 
                     drCompany = mReservation.objclsComnRes.fnReturnRecordset("Select CompanyName from Company where companyID=" & mReservation.GintCompanyID)
                     If Not IsDBNull(drCompany("CompanyName")) Then lblAArr.Text = drCompany("CompanyName")
                 Else
-                    If drInfo("ArrTransferCompany") = 2 Then
+                    If intArrivalTransport = 2 Then
                         lblAArr.Text = " None"
                     Else
                         lblAArr.Text = "By Resort"
@@ -207,6 +218,8 @@ Friend Class frmView
 
         ugmsfFac.DataSource = mReservation.objclsComnRes.fnReturnDataTable(" Select  s.FsDescription , rsd.NoOfTimes , isnull(rsd.FacilityRate,0) as FacilityRate , isnull(rsd.FacilityBillRate,0) as FacilityBillRate  from  Facilities s , REservationFacDetails rsd  where     rsd.CompanyId=s.CompanyId and rsd.FacilityID =  s.FSID and s.companyid = " & mReservation.GintCompanyID & " and rsd.REservationId=" & mReservation.GintReservationID)
 
+
+        ugmsfFac_settings()
 
         ' Setting this flag enables the reservation-number lookup in txtreservationno_TextChanged.
         mReservation.intFlag = 1
@@ -261,8 +274,8 @@ Friend Class frmView
     Private Sub ugmsfFac_settings()
         ugmsfFac.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Facilities"
         ugmsfFac.DisplayLayout.Bands(0).Columns(1).Header.Caption = "# Events"
-        ugmsfFac.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Inv Rate"
-        ugmsfFac.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Bill Rate"
+        ugmsfFac.DisplayLayout.Bands(0).Columns(2).Header.Caption = "Inv Rate"
+        ugmsfFac.DisplayLayout.Bands(0).Columns(3).Header.Caption = "Bill Rate"
 
     End Sub
 
