@@ -27,7 +27,7 @@ Public Class frmReport
             If strtemplate = "Template3" Then
                 ' Days from earliest arrival to earliest departure, e.g. arrival day 10, departure
                 ' day 13 gives 3. Val turns an empty or non-numeric result into 0.
-                strTotalBednights = Val(objclsComnRes.fnReturnField("select( datediff(day,min(arrdate), min(depdate))) from reservationaccomodationdetails where reservationid=" & GintReservationID & " group by offdays"))
+                strTotalBednights = Val(objclsComnRes.fnReturnField("select( datediff(day,min(arrdate), min(depdate))) from reservationaccomodationdetails where reservationid=" & GintReservationID))
                 ' Formula text must be a quoted string literal, hence the surrounding double
                 ' quotes.
                 rpt.DataDefinition.FormulaFields("totalbednights").Text = """" & strTotalBednights & """"
@@ -56,6 +56,12 @@ Public Class frmReport
     Private Sub frmReport_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' 27 is the Escape key code.
         If Asc(e.KeyChar) = 27 Then Me.Close()
+    End Sub
+    Private Sub frmReport_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        CrystalReportViewer.ReportSource = Nothing
+        rpt.Close()
+        rpt.Dispose()
+        rpt = New ReportDocument
     End Sub
     Private Sub frmReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
