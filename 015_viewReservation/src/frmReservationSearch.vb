@@ -289,10 +289,13 @@ Public Class frmReservationSearch
                 End If
 
 
-                ' With exactly one match the detail dialog opens at once. ShowDialog blocks, so
+                ' With exactly one match, and the view right, the detail dialog opens at once. ShowDialog blocks, so
                 ' cmdOK_Click reaches SecurityCheck and the field clearing only after that dialog
                 ' closes.
                 If ugMasterGrid.Rows.Count = 1 Then
+                    Call SecurityCheck(GintInterfaceID)
+                End If
+                If ugMasterGrid.Rows.Count = 1 AndAlso cmdView.Enabled Then
                     ' GintReservationID is assigned before a new frmView is created, the same
                     ' order used by every other path that opens the details.
                     GintReservationID = ugMasterGrid.Rows(0).Cells(0).Value
@@ -627,7 +630,7 @@ Public Class frmReservationSearch
             End If
 
             ' Enter on an active row opens the details in the same way as View.
-            If e.KeyCode = Keys.Enter And ugMasterGrid.ActiveRow.Index > -1 Then
+            If e.KeyCode = Keys.Enter And ugMasterGrid.ActiveRow.Index > -1 And cmdView.Enabled Then
                 intFlag = 0
                 If IsNothing(objFormView) = False Then
                     If Not objFormView.IsDisposed Then
@@ -736,10 +739,12 @@ Public Class frmReservationSearch
         If reader.HasRows Then
             strSecrights = reader.GetValue(0)
         End If
+        reader.Close()
 
         reader = objclsComnRes.fnReturnRecordset("Select FunctionRights from userrightsdetails where companyid = " & GintCompanyID & " and" & _
                                                   "  userid = " & GintUserID & " and interfaceid = " & GintInterfaceID)
         strrights = reader.GetValue(0)
+        reader.Close()
         ' InStr returns the 1-based position of the match or 0 when there is none. Any occurrence
         ' counts, for example position 3 in a rights string.
         If InStr(1, strrights, "P") <> 0 Then
