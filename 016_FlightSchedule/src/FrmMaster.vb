@@ -134,13 +134,13 @@ Friend Class FrmMaster
 
                         ' A schedule used by client or reservation records is kept. Both checks
                         ' run before anything is deleted.
-                        dr = objclsComnRes.fnReturnRecordset("SELECT * FROM ClientDetails WHERE CompanyID = " & GintCompanyID & " AND ArrivalFlightID = " & flightid & " OR DepflightID= " & flightid)
+                        dr = objclsComnRes.fnReturnRecordset("SELECT * FROM ClientDetails WHERE CompanyID = " & GintCompanyID & " AND (ArrivalFlightID = " & flightid & " OR DepflightID= " & flightid & ")")
                         If dr.HasRows Then
                             FiesMessageBox.FiesMsgBox.Show("Data in use cannot delete", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.MsgbOK, FiesMessageBox.FiesMsgBox.CYIcon.MsgbExclamation)
                             Exit Sub
                         End If
 
-                        dr = objclsComnRes.fnReturnRecordset("SELECT * FROM ReservationPaxDetails WHERE CompanyID = " & GintCompanyID & " AND Arrflightno = " & flightid & " OR Depflightno= " & flightid)
+                        dr = objclsComnRes.fnReturnRecordset("SELECT * FROM ReservationPaxDetails WHERE CompanyID = " & GintCompanyID & " AND (Arrflightno = " & flightid & " OR Depflightno= " & flightid & ")")
                         If dr.HasRows Then
                             FiesMessageBox.FiesMsgBox.Show("Data in use cannot delete", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.MsgbOK, FiesMessageBox.FiesMsgBox.CYIcon.MsgbExclamation)
                             Exit Sub
@@ -162,7 +162,7 @@ Friend Class FrmMaster
                             ' FlightSheduleID, so the combo items must stay in grid column order;
                             ' "Arrival Flight" (index 1) filters column 2. The "*" makes this a
                             ' prefix match, so "EK" matches "EK123".
-                            Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(cboSearch.SelectedIndex + 1).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, Me.txtsearch.Text.Replace("'", "''") & "*")
+                            Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(cboSearch.SelectedIndex + 1).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, Me.txtsearch.Text & "*")
                             If Me.ugMasterGrid.Rows.FilteredInRowCount > 0 Then
                                 Me.ugMasterGrid.Rows.GetRowAtVisibleIndex(0).Activated = True
                                 Me.ugMasterGrid.Rows.GetRowAtVisibleIndex(0).Selected = True
@@ -191,7 +191,7 @@ Friend Class FrmMaster
         Try
             objUserActivity.LogActivity(GintCompanyID, GintUserID, GintInterfaceid, CommonModule.ClsCommonDB.Activity.UserEdited, Me, "None", "None")
 
-            If Me.ugMasterGrid.ActiveRow.HasExpansionIndicator Then
+            If Me.ugMasterGrid.ActiveRow IsNot Nothing AndAlso Me.ugMasterGrid.ActiveRow.HasExpansionIndicator Then
                 Me.ugMasterGrid.ActiveRow.Expanded = True
             Else
                 If Me.ugMasterGrid.Rows.FilteredInRowCount > 0 Then
@@ -203,7 +203,7 @@ Friend Class FrmMaster
                         Exit Sub
                     End If
                     Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters.ClearAllFilters() 'to avoid InvalidOperation Exception 
-                    Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(cboSearch.SelectedIndex + 1).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, Me.txtsearch.Text.Replace("'", "''") & "*")
+                    Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(cboSearch.SelectedIndex + 1).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, Me.txtsearch.Text & "*")
                     UltraLblCount2.Text = Me.ugMasterGrid.Rows.FilteredInRowCount
                     ' intSelIndex is the position saved by the last grid click.
                     UltraLblCount1.Text = CStr(intSelIndex)
@@ -449,7 +449,8 @@ Friend Class FrmMaster
             If Me.ugMasterGrid.Rows.Count > 0 Then
                 ' Reselects the row editGrid last stored in intGridIndex, so the same schedule
                 ' stays selected after a reload.
-                Me.ugMasterGrid.Rows.GetRowAtVisibleIndex(intGridIndex).Activated = True
+                intGridIndex = Math.Max(0, Math.Min(intGridIndex, Me.ugMasterGrid.Rows.Count - 1))
+                Me.ugMasterGrid.Rows(intGridIndex).Activated = True
                 Me.ugMasterGrid.Rows(intGridIndex).Selected = True
             End If
 
@@ -457,7 +458,7 @@ Friend Class FrmMaster
             UltraLblCount1.Text = CStr(intGridIndex + 1)
             UltraLblCount2.Text = CStr(Me.ugMasterGrid.Rows.FilteredInRowCount)
         Catch ex As Exception
-
+            FiesMessageBox.FiesMsgBox.Show(ex.Message, GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.MsgbOK, FiesMessageBox.FiesMsgBox.CYIcon.MsgbError)
         End Try
 
     End Sub
@@ -504,7 +505,7 @@ Friend Class FrmMaster
             ' The search combo is a DropDownList, so non-empty Text means a column is selected.
             If cboSearch.Text <> "" Then
                 Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters.ClearAllFilters() 'to avoid InvalidOperation Exception 
-                Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(cboSearch.SelectedIndex + 1).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, txtsearch.Text.Replace("'", "''") & "*")
+                Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(cboSearch.SelectedIndex + 1).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, txtsearch.Text & "*")
                 If Me.ugMasterGrid.Rows.FilteredInRowCount > 0 Then
                     Me.ugMasterGrid.Rows.GetRowAtVisibleIndex(0).Activated = True
                     Me.ugMasterGrid.Rows.GetRowAtVisibleIndex(0).Selected = True
@@ -525,7 +526,7 @@ Friend Class FrmMaster
     Private Sub ugMasterGrid_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ugMasterGrid.Click
         Try
             If Me.ugMasterGrid.Rows.FilteredInRowCount > 0 Then
-                UltraLblCount1.Text = CStr(Me.ugMasterGrid.ActiveRow.VisibleIndex)
+                UltraLblCount1.Text = CStr(Me.ugMasterGrid.ActiveRow.VisibleIndex + 1)
                 intSelIndex = UltraLblCount1.Text
                 intGridIndex = UltraLblCount1.Text - 1
                 If Me.ugMasterGrid.ActiveRow.HasParent Then
@@ -551,7 +552,7 @@ Friend Class FrmMaster
                             Exit Sub
                         End If
                         Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters.ClearAllFilters() 'to avoid InvalidOperation Exception 
-                        Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(cboSearch.SelectedIndex + 1).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, Me.txtsearch.Text.Replace("'", "''") & "*")
+                        Me.ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(cboSearch.SelectedIndex + 1).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, Me.txtsearch.Text & "*")
                         UltraLblCount2.Text = Me.ugMasterGrid.Rows.FilteredInRowCount
                         UltraLblCount1.Text = CStr(intSelIndex)
                     End If
