@@ -36,6 +36,7 @@ Friend Class frmFlightShedule
     ''' </summary>
     Dim blnOk As Boolean
     Dim blnCheck As Boolean
+    Dim blnSaved As Boolean
     Private Sub cboArrDay_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboArrDay.KeyDown
         Dim KeyCode As Integer = eventArgs.KeyCode
 
@@ -386,9 +387,7 @@ Friend Class frmFlightShedule
     End Sub
     Private Sub UpdateRecords()
 
-        ' Cleared first because the Me.Close at the end re-enters FormClosing. A set flag there
-        ' would prompt to save a second time.
-        fomkeypressed = False
+        blnSaved = False
 
         ' On a duplicate, nothing is written and the form stays open.
         If duplicateCheck() Then
@@ -493,13 +492,17 @@ Friend Class frmFlightShedule
                 Next j
             End If
             Restrans.Commit()
+            blnSaved = True
         Catch Excep As Exception
             Restrans.Rollback()
             FiesMsgBox.Show("Error in transaction.Please re-enter", GStrMsgBoxCaption, OK, CRITICAL)
         End Try
-        ' Runs after both commit and rollback. fomkeypressed was cleared at the top of this
-        ' method, so FormClosing does not prompt again.
-        Me.Close()
+        ' Runs only after a commit. fomkeypressed is cleared first because the Me.Close re-enters
+        ' FormClosing. A set flag there would prompt to save a second time.
+        If blnSaved Then
+            fomkeypressed = False
+            Me.Close()
+        End If
 
 
     End Sub
@@ -541,7 +544,7 @@ Friend Class frmFlightShedule
             If intval > intchkval Then
                 intCount = 7 - intval
                 If intCount <> 0 Then
-                    intCount = intCount + intchkval + 1
+                    intCount = intCount + intchkval
                 Else
                     intCount = intCount + intchkval
                 End If
@@ -576,7 +579,7 @@ Friend Class frmFlightShedule
             If intCount <> 0 Then
                 intCount = intCount + intchkval + 1
             Else
-                intCount = intCount + intchkval
+                intCount = intCount + intchkval + 1
             End If
             intCount = intCount - 1
         Else
@@ -630,7 +633,7 @@ Friend Class frmFlightShedule
             ' both flight numbers are blank.
             If Trim(txtArrFlt.Text) = "" Then
                 If FiesMsgBox.Show("Save Depature flight only?", GStrMsgBoxCaption, YESNO, ICONQUESTION) = Windows.Forms.DialogResult.No Then
-                    txtDeptFlt.Focus()
+                    txtArrFlt.Focus()
                     Exit Sub
                 End If
             End If
@@ -666,6 +669,7 @@ Friend Class frmFlightShedule
             End If
 
             UpdateRecords()
+            If Not blnSaved Then Exit Sub
 
             If Me.Tag = "new" Then
                 intGridIndex = 0
