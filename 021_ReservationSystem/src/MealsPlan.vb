@@ -89,7 +89,6 @@ Public Class MealsPlan
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Try
             objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, CommonModule.ClsCommonDB.Activity.Closed, Me, "None", "None")
-            Me.Close()
         Catch ex As Exception
 
         End Try
