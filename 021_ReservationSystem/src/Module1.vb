@@ -154,7 +154,7 @@ Module Module1
             Arrdata = strCmdLine.Split(":")
             intCompanyID = Arrdata(0)
             intUserID = Arrdata(1)
-            gdtProcessDate = Format(Convert.ToDateTime(Arrdata(2)), "dd/MM/yyyy")
+            gdtProcessDate = Convert.ToDateTime(Arrdata(2)).Date
             strProjectCode = Arrdata(3)
             GintCompanyID = intCompanyID
             GintUserID = intUserID
