@@ -35,7 +35,7 @@ Public Class RoomType
           
            
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
