@@ -50,7 +50,7 @@ Partial Public Class frmAlert
             ' date are counted, and only NoOfAdults is summed. The date goes into the query as
             ' yyyy/MM/dd text.
             ugResArrToday.DataSource = objclscommRes.fnReturnDataTable("Select ToName,sum(NoOfAdults) as [No] from vwToReplay where arrdate='" & Format(gdtProcessDate, "yyyy/MM/dd") & "'" & _
-                                " and Companyid= " & intCompanyID & " and confirmchk=1 and cancelledbit=0 group by ToName, NoOfAdults ")
+                                " and Companyid= " & intCompanyID & " and confirmchk=1 and cancelledbit=0 group by ToName ")
             ' Captions are set after binding because the band's columns come from the bound table.
             ' Columns(0) and Columns(1) follow the select list order.
             ugResArrToday.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Tour Operator"
@@ -62,7 +62,7 @@ Partial Public Class frmAlert
             ' The TourOperator alias never appears on screen, since the caption set below replaces
             ' the header text.
             ugResDepToday.DataSource = objclscommRes.fnReturnDataTable("Select ToName as TourOperator,sum(NoOfAdults) as [No] from vwToReplay where depdate='" & Format(gdtProcessDate, "yyyy/MM/dd") & "'" & _
-                                " and Companyid= " & intCompanyID & " and confirmchk=1 and cancelledbit=0 group by ToName, NoOfAdults")
+                                " and Companyid= " & intCompanyID & " and confirmchk=1 and cancelledbit=0 group by ToName")
             ugResDepToday.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Tour Operator"
             ugResDepToday.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Number of Pax"
 
@@ -73,9 +73,9 @@ Partial Public Class frmAlert
             ' month and year ends.
             idate = gdtProcessDate.AddDays(1)
             ugResArrTommorow.DataSource = objclscommRes.fnReturnDataTable("Select ToName as TourOperator,sum(NoOfAdults) as [No] from vwToReplay where arrdate='" & Format(idate, "yyyy/MM/dd") & "'" & _
-                                " and Companyid= " & intCompanyID & " and confirmchk=1 and cancelledbit=0 group by ToName, NoOfAdults")
+                                " and Companyid= " & intCompanyID & " and confirmchk=1 and cancelledbit=0 group by ToName")
             ugResDepTommorow.DataSource = objclscommRes.fnReturnDataTable("Select ToName as TourOperator,sum(NoOfAdults) as [No] from vwToReplay where depdate='" & Format(idate, "yyyy/MM/dd") & "'" & _
-                                " and Companyid= " & intCompanyID & " and confirmchk=1 and cancelledbit=0 group by ToName, NoOfAdults")
+                                " and Companyid= " & intCompanyID & " and confirmchk=1 and cancelledbit=0 group by ToName")
             ugResArrTommorow.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Tour Operator"
             ugResArrTommorow.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Number of Pax"
             ugResDepTommorow.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Tour Operator"
@@ -134,6 +134,7 @@ Partial Public Class frmAlert
             Else
                 Me.LblStatusvalue.Text = 0
             End If
+            rsTemp.Close()
 
         Catch ex As Exception
             ' Any failed query or caption change logs the error, shows it, and closes the alert
