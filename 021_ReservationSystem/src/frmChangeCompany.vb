@@ -7,7 +7,7 @@ Public Class frmChangeCompany
         listcompany()
     End Sub
     Private Sub listcompany()
-        Dim objcmd As SqlClient.SqlDataReader
+        Dim objcmd As SqlClient.SqlDataReader = Nothing
         Dim strCompanyId As String
         Dim strQuery As String
         Try
@@ -43,9 +43,13 @@ Public Class frmChangeCompany
                 Me.Close()
             End If
         Catch ex As Exception
-            objLog.WriteEventLog(intCompanyID, intUserID, intInterfaceid, "None", " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(intCompanyID, intUserID, intInterfaceid, "None", GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
+        Finally
+            If objcmd IsNot Nothing Then
+                objcmd.Close()
+            End If
         End Try
     End Sub
 
