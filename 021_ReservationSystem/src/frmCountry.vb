@@ -98,7 +98,7 @@ Public Class frmCountry
             cboRegion.Focus()
             cboRegion.Text = ""
             keyprv = False
-            blnOk = False
+            blnOk = True
             ' Logged only when no validation or duplicate check exited early.
             objclsUserActivity.LogActivity(GintCompanyID, GintUserID, intInterfaceid, CommonModule.ClsCommonDB.Activity.SavedRecord, Me, "None", "None")
         Catch ex As Exception
