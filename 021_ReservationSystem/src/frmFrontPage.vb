@@ -74,6 +74,7 @@ Public Class frmFrontPage
         End If
         ' With nothing saved, the Select Resorts tab stays in front and no status query runs.
         If lvwResort.CheckedItems.Count > 0 Then
+            objclscommRes.fnDeleteSelectedRecord("userResortStatus", "userid= " & GintUserID & " and companyid=" & GintCompanyID & "")
             fillResortRoomStatus()
             ugResortTab.Tabs(1).Selected = True
         End If
@@ -89,13 +90,13 @@ Public Class frmFrontPage
         Dim strStopSalesSQl As String
         ' A header without detail rows falls back to its own dates through isnull. The grouping
         ' then takes the earliest from date and the latest to date per header. The conditions
-        ' inside the join only choose which detail rows attach. The closing HAVING confirmed=1 is
-        ' what drops unconfirmed headers.
+        ' inside the join only choose which detail rows attach; the inner WHERE keeps confirmed,
+        ' uncancelled headers of this company. The closing HAVING confirmed=1 repeats that check.
         strStopSalesSQl = " select  min(frmdate) as frmdate ,max(todate) as todate, StopSalesID, resortid ,TourOperatorID ,StopSalesNo,StopSalesDate,confirmed  " _
                         & "from" _
                         & " (select sh.StopSalesID,SH.resortid ,SH.TourOperatorID,SH.StopSalesNo,isnull(st.FromDate,sh.FromDate) frmdate" _
                         & " ,isnull(st.ToDate,sh.Todate)todate,SH.StopSalesDate,sh.confirmed from stopsalesheader sh left outer  join stopsalesdetails st" _
-                        & "  on sh.Companyid= st.Companyid  and sh.StopSalesID=st.StopSalesHeadId and sh.confirmed=1 and sh.cancelled=0 and sh.companyid=" & GintCompanyID & ")v1 where (v1.frmdate between '" & Format(gdtProcessDate, "yyyyMMdd") & "' and '" & Format(gdtProcessDate.AddDays(15), "yyyyMMdd") & "') or" _
+                        & "  on sh.Companyid= st.Companyid  and sh.StopSalesID=st.StopSalesHeadId where sh.confirmed=1 and sh.cancelled=0 and sh.companyid=" & GintCompanyID & ")v1 where (v1.frmdate between '" & Format(gdtProcessDate, "yyyyMMdd") & "' and '" & Format(gdtProcessDate.AddDays(15), "yyyyMMdd") & "') or" _
                         & " (v1.todate between '" & Format(gdtProcessDate, "yyyyMMdd") & "' and  '" & Format(gdtProcessDate.AddDays(15), "yyyyMMdd") & "')" _
                         & "group by StopSalesID, resortid ,TourOperatorID ,StopSalesNo,StopSalesDate,confirmed having confirmed=1"
         i = 0
