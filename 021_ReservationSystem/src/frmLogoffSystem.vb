@@ -8,11 +8,13 @@ Public Class frmLogoffSystem
         Try
             blnUnload = True
             If optLogOff.Checked = True Then
+                objclsUserActivity.LogActivity(GintCompanyID, GintUserID, intInterfaceid, ClsCommonDB.Activity.cLogOff, Me, "None", "None")
                 Me.Close()
                 ' End stops the process at once, so nothing after this branch runs.
                 objfrmMain.Nikon.Dispose()
                 End
             ElseIf optChgUser.Checked = True Then
+                objclsUserActivity.LogActivity(GintCompanyID, GintUserID, intInterfaceid, ClsCommonDB.Activity.cLogOff, Me, "None", "None")
                 ' The new instance is started before this one ends, so it opens at the sign-in.
                 System.Diagnostics.Process.Start(fnExePath("\Main.exe"))
                 Me.Close()
@@ -49,7 +51,7 @@ Public Class frmLogoffSystem
             ' Reached only on the change-date path, since the other two branches end the program.
             objclsUserActivity.LogActivity(GintCompanyID, GintUserID, intInterfaceid, ClsCommonDB.Activity.cLogOff, Me, "None", "None")
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
