@@ -513,28 +513,28 @@ Partial Public Class frmmain
     'stre the database result to respective position in array
     Private Sub stiretoarraysearchresult(ByVal result As String, ByVal transaction As String)
         ' Each transaction name has its own aa slot, with entries ending in "-". The duplicate
-        ' check is by substring: with "123-" already held, "12" is not appended. Names not listed
-        ' here are ignored.
+        ' check matches whole entries: with "123-" already held, "12" is still appended. Names not
+        ' listed here are ignored.
         Select Case transaction
 
             Case "Flight Schedule"
-                If Not aa(0).Contains(result) Then aa(0) = aa(0) & result & "-"
+                If Not ("-" & aa(0)).Contains("-" & result & "-") Then aa(0) = aa(0) & result & "-"
             Case "Rates"
-                If Not aa(1).Contains(result) Then aa(1) = aa(1) & result & "-"
+                If Not ("-" & aa(1)).Contains("-" & result & "-") Then aa(1) = aa(1) & result & "-"
             Case "Special Offer"
-                If Not aa(2).Contains(result) Then aa(2) = aa(2) & result & "-"
+                If Not ("-" & aa(2)).Contains("-" & result & "-") Then aa(2) = aa(2) & result & "-"
             Case "Stop Sales"
-                If Not aa(3).Contains(result) Then aa(3) = aa(3) & result & "-"
+                If Not ("-" & aa(3)).Contains("-" & result & "-") Then aa(3) = aa(3) & result & "-"
             Case "Resort Contracts"
-                If Not aa(4).Contains(result) Then aa(4) = aa(4) & result & "-"
+                If Not ("-" & aa(4)).Contains("-" & result & "-") Then aa(4) = aa(4) & result & "-"
             Case "To Contracts"
-                If Not aa(5).Contains(result) Then aa(5) = aa(5) & result & "-"
+                If Not ("-" & aa(5)).Contains("-" & result & "-") Then aa(5) = aa(5) & result & "-"
             Case "Reservation"
-                If Not aa(6).Contains(result) Then aa(6) = aa(6) & result & "-"
+                If Not ("-" & aa(6)).Contains("-" & result & "-") Then aa(6) = aa(6) & result & "-"
             Case "Client Handling"
-                If Not aa(7).Contains(result) Then aa(7) = aa(7) & result & "-"
+                If Not ("-" & aa(7)).Contains("-" & result & "-") Then aa(7) = aa(7) & result & "-"
             Case "Ticket Handling"
-                If Not aa(8).Contains(result) Then aa(8) = aa(8) & result & "-"
+                If Not ("-" & aa(8)).Contains("-" & result & "-") Then aa(8) = aa(8) & result & "-"
         End Select
     End Sub
     'send the transaction name and get the image
