@@ -17,7 +17,7 @@ Partial Public Class frmMaster
                 fnEdit()
             End If
         Catch ex As Exception
-            Call objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            Call objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -35,11 +35,11 @@ Partial Public Class frmMaster
     End Sub
 
     ''' <summary>
-    ''' The grid reloads only once the first arrival text parses as a date, so partial input leaves
+    ''' The grid reloads only once the first arrival box is full and parses as a date, so partial input leaves
     ''' the rows as they are.
     ''' </summary>
-    Private Sub mskArr1_ModifiedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskArr1.ModifiedChanged
-        If Not IsDate(mskArr1.Text) Then
+    Private Sub mskArr1_ModifiedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskArr1.TextChanged
+        If Not mskArr1.MaskFull OrElse Not IsDate(mskArr1.Text) Then
 
             Exit Sub
         Else
