@@ -39,8 +39,8 @@ Partial Public Class frmMaster
                 straccdate1 = straccdate1 + " and TicketConfirmDate  <= '" & Format(CDate(mskArr2.Text), "yyyy/MM/dd") & "'"
             End If
             ' The form is disabled while the query runs so no second load or edit starts
-            ' meanwhile. The Catch block re-enables it and swallows the error, leaving the grid as
-            ' it was.
+            ' meanwhile. The Catch block re-enables it, logs and shows the error, and clears the
+            ' grid.
             Me.Enabled = False
 
             ' If neither box holds a valid date, both filter strings stay Nothing, which VB treats
@@ -97,6 +97,9 @@ Partial Public Class frmMaster
             Me.Enabled = True
         Catch ex As Exception
             Me.Enabled = True
+            ugMasterGrid.DataSource = Nothing
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
+            objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
         End Try
 
     End Sub
