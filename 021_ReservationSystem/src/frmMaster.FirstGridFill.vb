@@ -22,6 +22,10 @@ Partial Public Class frmMaster
 
         Catch ex As Exception
 
+        Finally
+            If objrs IsNot Nothing Then
+                objrs.Close()
+            End If
         End Try
 
         If InStr(1, EdRytsS, "N") <> 0 Then
