@@ -273,7 +273,7 @@ Partial Public Class frmMaster
             Call fnNew()
         Catch ex As Exception
             ' Any failure while opening a dialog is logged and shown, and then this screen closes.
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
