@@ -17,8 +17,8 @@ Partial Public Class frmMaster
 			' The first row is activated and selected only when the filter left rows, so the
 			' keyboard acts on it.
 			If ugMasterGrid.Rows.FilteredInRowCount > 0 Then
-				ugMasterGrid.Rows.GetRowAtVisibleIndex(1).Activated = True
-				ugMasterGrid.Rows.GetRowAtVisibleIndex(1).Selected = True
+				ugMasterGrid.Rows.GetRowAtVisibleIndex(0).Activated = True
+				ugMasterGrid.Rows.GetRowAtVisibleIndex(0).Selected = True
 			End If
 			
 		Catch ex As Exception
@@ -46,7 +46,9 @@ Partial Public Class frmMaster
         End If
 
         objSecurity = objclscommRes.fnReturnRecordset("Select FunctionRights from userrightsdetails where companyid = " & intCompanyID & " and  userid = " & intUserID & " and interfaceid = " & intInterfaceid)
-        strSecurity = objSecurity.GetValue(0)
+        If objSecurity.HasRows Then
+            strSecurity = objSecurity.GetValue(0)
+        End If
         ' InStr returns the match position, and any nonzero position counts as True.
         If InStr(1, strSecurity, "N") Then
             cmdNew.Enabled = True
