@@ -253,6 +253,11 @@ Partial Public Class frmMaster
                     End Try
                     If IsDBNull(Currtickrec) Or Currtickrec = "" Then
                         objRSHAesder = objclscommRes.fnReturnRecordset("select  DepflightID  from Clientdetails where ClientHeaderID=" + ClientHeaderId + " and companyid = " + CStr(intCompanyID) + " and ClientDetailID= " + Cliendetaild)
+                        Try
+                            CurrtickDepfli = Val(objRSHAesder.GetValue(0).ToString)
+                        Catch ex As Exception
+
+                        End Try
                     Else
                         CurrtickDepfli = Currtickrec
                     End If
@@ -413,12 +418,12 @@ Partial Public Class frmMaster
                     objfrmContacts.Tag = "EditContact"
                     objfrmContacts.Text = "Edit Contacts"
                     objfrmContacts.id = MasterID
-                    objfrmContact.Icon = My.Resources.contracts1
+                    objfrmContacts.Icon = My.Resources.contracts1
                     objfrmContacts.ShowDialog()
             End Select
 
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -432,7 +437,7 @@ Partial Public Class frmMaster
         Try
             Call LoadDetailFromGrid()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
 
             Me.Close()
