@@ -81,6 +81,9 @@ Public Class frmPayment
                          " where CompanyID= " & intCompanyID & " and  ModeId=" & id)
                     keyprv = False
                     Me.Close()
+                Else
+                    CaldanixMsgBox.Show("Payment Mode already exists", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.Ok, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Stop1)
+                    Exit Sub
                 End If
 
             End If
