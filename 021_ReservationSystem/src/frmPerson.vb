@@ -27,8 +27,7 @@ Public Class frmPerson
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Try
-            ' Reset first so that any validation exit below leaves it False. Of the four modes,
-            ' only the supplement edit path sets it back to True.
+            ' Reset first so that any validation exit below leaves it False.
             blnOK = False
             Dim intNewID, intID As Integer
             Dim strType As String = Nothing
@@ -68,6 +67,8 @@ Public Class frmPerson
                     intNewID = objclscommRes.fnGetNextMaxNo("PersonType", "PersonTypeID", " companyID=" & intCompanyID)
 
                     objclscommRes.fnInsertRecord("Insert into  PersonType(CompanyID,PersonTypeID,PersonTypeCode,PersonTypeDetails,Type,HandlingRate) values( " & intCompanyID & "," & intNewID & ",'" & Replace(txtcode.Text, "'", "''") & "','" & Replace(txtdescription.Text, "'", "''") & "' , '" & strType.ToString & "','" & inthandlingrate & "')")
+                    keyprv = False
+                    blnOK = True
 
                     objfrmMasterPerson.GridFill()
                 Else
@@ -86,6 +87,7 @@ Public Class frmPerson
                     objclscommRes.fnUpdateSelectedRecord("Update PersonType set PersonTypeCode='" & Replace(txtcode.Text, "'", "''") & "', PersonTypeDetails='" & Replace(txtdescription.Text, "'", "''") & "' ,  Type='" & strType & "'  where CompanyID= " & intCompanyID & " and PersonTypeID =" & id)
                     objfrmMasterPerson.GridFill()
                     ' Cleared before Close so FormClosing does not prompt a second time.
+                    blnOK = True
                     keyprv = False
                     Me.Close()
                 Else
@@ -162,7 +164,7 @@ Public Class frmPerson
 
         Catch ex As Exception
             ' Any error is logged with the mode tag as context, and the form is then closed.
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
