@@ -33,7 +33,7 @@ Public Class frmPrefix
                 cmdOK.Enabled = True
             End If
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -42,7 +42,7 @@ Public Class frmPrefix
     Sub SecurityCheck()
         'Purpose: Checking for right and disable
         Dim strTemp As String
-        Dim rsCheckRights As SqlClient.SqlDataReader
+        Dim rsCheckRights As SqlClient.SqlDataReader = Nothing
         Try
             strTemp = Nothing
             rsCheckRights = objclscommRes.fnReturnRecordset("select FunctionRights from UserRightsDetails where companyid = " & intCompanyID & " and userid = " & intUserID & " and interfaceid = " & ConstintInterfaceid & "")
@@ -56,9 +56,15 @@ Public Class frmPrefix
             Else
                 ugMasterGrid.Enabled = False
                 cmdOK.Enabled = False
+                strDisable = "N"
             End If
         Catch ex As Exception
+            ugMasterGrid.Enabled = False
+            cmdOK.Enabled = False
+            strDisable = "N"
             CaldanixMessageBox.CaldanixMsgBox.Show(ex.Message, GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CYOk, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
+        Finally
+            If rsCheckRights IsNot Nothing Then rsCheckRights.Close()
         End Try
     End Sub
 
