@@ -27,14 +27,14 @@ Partial Public Class frmResort
 
     ''' <summary>
     ''' Enables cmdEditRT when any item is both checked and selected, only once intBtnFlag is 1 and
-    ''' in room type mode. The counter i is a form field also used by loops that change the
-    ''' selection.
+    ''' in room type mode. The counter i here is local, apart from the form field used by loops
+    ''' that change the selection.
     ''' </summary>
     Private Sub lstRoomcategory_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles lstRoomcategory.ItemSelectionChanged
         Try
             If intBtnFlag = 1 Then
                 If OptRoomType.Checked = True Then
-                    For i = 0 To lstRoomcategory.Items.Count - 1
+                    For i As Integer = 0 To lstRoomcategory.Items.Count - 1
                         If lstRoomcategory.Items(i).Checked = True And lstRoomcategory.Items(i).Selected = True Then
                             cmdEditRT.Enabled = True
                             Exit For
