@@ -130,7 +130,7 @@ Partial Public Class frmResort
 
         ' Only the last row of the usage grid is checked: if its name cell (1) is filled, its rate
         ' cell (3) must be filled too.
-        If UltraGridResortUse.Rows(intRowCnt - 1).Cells(1).Text <> vbNullString Then
+        If intRowCnt > 0 AndAlso UltraGridResortUse.Rows(intRowCnt - 1).Cells(1).Text <> vbNullString Then
             If UltraGridResortUse.Rows(intRowCnt - 1).Cells(3).Text = vbNullString Then
                 CaldanixMessageBox.CaldanixMsgBox.Show("Enter rate for " + UltraGridResortUse.Rows(intRowCnt - 1).Cells(1).Value, GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.Button_OK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Icon_Exclamation)
                 Exit Sub
@@ -200,6 +200,7 @@ Partial Public Class frmResort
             Next
         Catch ex As Exception
             MsgBox(ex.Message)
+            validateViewOrder = True
         End Try
     End Function
     ''' <summary>
