@@ -139,27 +139,27 @@ Partial Public Class frmResort
         ' Only the first matching row is used. With no row, every field keeps its current value.
         dr = objclscommRes.fnReturnRecordset("select * from resort where resortid=" & MasterID & " and companyid=" & GintCompanyID & "")
         If (dr.HasRows()) Then
-            txtCode.Text = dr("resortcode")
-            txtName.Text = dr("name")
-            txtAddress1.Text = dr("address1")
-            txtAtoll.Text = dr("atoll")
-            txtTelePhone.Text = dr("phoneno")
-            txtFaxNo.Text = dr("faxno")
-            txtEmail.Text = dr("emailid")
-            txtWebSite.Text = dr("website")
-            txtContactPerson.Text = dr("contactperson")
-            txtComments.Text = dr("comments")
-            txtNoofRooms.Text = dr("noofrooms")
-            txtPrefix.Text = dr("prefix")
-            txtNextNo.Text = dr("prelastnumber")
+            txtCode.Text = dr("resortcode").ToString()
+            txtName.Text = dr("name").ToString()
+            txtAddress1.Text = dr("address1").ToString()
+            txtAtoll.Text = dr("atoll").ToString()
+            txtTelePhone.Text = dr("phoneno").ToString()
+            txtFaxNo.Text = dr("faxno").ToString()
+            txtEmail.Text = dr("emailid").ToString()
+            txtWebSite.Text = dr("website").ToString()
+            txtContactPerson.Text = dr("contactperson").ToString()
+            txtComments.Text = dr("comments").ToString()
+            txtNoofRooms.Text = dr("noofrooms").ToString()
+            txtPrefix.Text = dr("prefix").ToString()
+            txtNextNo.Text = dr("prelastnumber").ToString()
 
-            If (dr("validatepax") = True) Then
+            If (Not IsDBNull(dr("validatepax")) AndAlso dr("validatepax") = True) Then
                 chkValidatePax.Checked = True
             Else
                 chkValidatePax.Checked = False
             End If
 
-            If (dr("BlockResort") = True) Then
+            If (Not IsDBNull(dr("BlockResort")) AndAlso dr("BlockResort") = True) Then
                 chkBlockResort.Checked = True
             Else
                 chkBlockResort.Checked = False
