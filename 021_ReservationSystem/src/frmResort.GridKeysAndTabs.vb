@@ -178,12 +178,12 @@ Partial Public Class frmResort
         End If
         'Condition added to accept only numbers for dayrate (single and double)
         '------------------------------------------------------------------------------
-        If Me.UltraGridResortUse.ActiveRow.Cells(3).IsActiveCell Then
+        If Me.UltraGridResortUse.ActiveRow IsNot Nothing AndAlso Me.UltraGridResortUse.ActiveRow.Cells(3).IsActiveCell Then
             objclscommGen.IsDataNumeric(e)
         End If
         'Condition added to accept only numbers for NE dayrate (single and double)
         '------------------------------------------------------------------------------
-        If Me.UltraGridResortUse.ActiveRow.Cells(5).IsActiveCell Then
+        If Me.UltraGridResortUse.ActiveRow IsNot Nothing AndAlso Me.UltraGridResortUse.ActiveRow.Cells(5).IsActiveCell Then
             objclscommGen.IsDataNumeric(e)
         End If
     End Sub
@@ -245,7 +245,7 @@ Partial Public Class frmResort
             SendKeys.Send("{F2}")
         End If
         ' Arrow and Enter navigation applies only in column 3, the editable order column.
-        If UltraGridViewOrder.ActiveCell.Column.Index = 3 Then
+        If UltraGridViewOrder.ActiveCell IsNot Nothing AndAlso UltraGridViewOrder.ActiveCell.Column.Index = 3 Then
             Select Case e.KeyValue
                 Case Keys.Up
                     UltraGridViewOrder.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode, False, False)
