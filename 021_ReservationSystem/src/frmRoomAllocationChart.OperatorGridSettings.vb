@@ -85,12 +85,13 @@ Partial Public Class frmRoomAllocationChart
 
                 dr = objclscommRes.fnReturnRecordset(sql)
                 strRoomCatId = ""
+                strCate = ""
+                If ChkRC.Checked = False Then
+                    ugTourOperator.DisplayLayout.Bands(0).Columns.Add(0, "Date")
+                    ugTourOperator.DisplayLayout.Bands(0).Columns(0).Width = 75
+                    j = 1
+                End If
                 If dr.HasRows = True Then
-                    If ChkRC.Checked = False Then
-                        ugTourOperator.DisplayLayout.Bands(0).Columns.Add(0, "Date")
-                        ugTourOperator.DisplayLayout.Bands(0).Columns(0).Width = 75
-                        j = 1
-                    End If
                     If ChkRC.Checked = True Then
                         ' This empty leading group becomes Groups(0), which later holds the Date
                         ' column.
