@@ -438,8 +438,8 @@ Partial Public Class frmRoomAllocationChart
                 ugTourOperator.Rows(intRowCnt - 1).Cells(intGridColCount - 1).Appearance.FontData.Bold = DefaultableBoolean.True
 
 
+                ugTourOperator.Rows(intRowCnt - 1).Appearance.ForeColor = Color.Blue
             End If
-            ugTourOperator.Rows(intRowCnt - 1).Appearance.ForeColor = Color.Blue
         End If
 
 
