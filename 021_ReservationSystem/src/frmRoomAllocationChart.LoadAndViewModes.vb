@@ -41,7 +41,7 @@ Partial Public Class frmRoomAllocationChart
         ' Held at 0 while both combos fill, so the SelectedIndexChanged handlers, which act only
         ' on 1, ignore selection changes raised by population.
         strComboFlag = 0
-        objclscommRes.PopulateComboMultipleTable(cboTouroperator, "SELECT DISTINCT TOID, TOName, StopSales, CompanyID FROM dbo.TourOperator  WHERE (StopSales = 0) AND (TOID > 0) AND (CompanyID = " & GintCompanyID & ") OR (StopSales IS NULL) order by toname")
+        objclscommRes.PopulateComboMultipleTable(cboTouroperator, "SELECT DISTINCT TOID, TOName, StopSales, CompanyID FROM dbo.TourOperator  WHERE ((StopSales = 0) OR (StopSales IS NULL)) AND (TOID > 0) AND (CompanyID = " & GintCompanyID & ") order by toname")
         objclscommRes.PopulateComboMultipleTable(cboResort, "SELECT DISTINCT ResortID, Name FROM Resort where companyid =  " & GintCompanyID & "order by name")
         strComboFlag = 1
     End Sub
@@ -340,6 +340,7 @@ Partial Public Class frmRoomAllocationChart
         dta.Columns(1).ColumnName = "companyid"
         dta.Columns.Add()
         dta.Columns(2).ColumnName = "Date"
+        dta.Columns(2).DataType = GetType(Date)
         dta.Columns.Add()
         dta.Columns(3).ColumnName = "Occupied"
         dta.Columns.Add()
@@ -354,6 +355,7 @@ Partial Public Class frmRoomAllocationChart
         Dim strResortSql As String
         strResortSql = "select resortid from resort where companyid=" & GintCompanyID
         dr = objclscommRes.fnReturnRecordset(strResortSql)
+        Try
         If dr.HasRows Then
             Do
                 ' The list view is reused to hold each resort's categories, because
@@ -382,8 +384,8 @@ Partial Public Class frmRoomAllocationChart
                         row = dta.NewRow()
                         row(0) = dt1.Rows(j).Item(0)
                         row(1) = dt1.Rows(j).Item(1)
-                        ' Written back as dd/MM/yyyy text, so 5 March 2024 shows as 05/03/2024.
-                        row(2) = Format(dt1.Rows(j).Item(2), "dd/MM/yyyy")
+                        ' Kept as a date value and shown as dd/MM/yyyy, so 5 March 2024 shows as 05/03/2024.
+                        row(2) = dt1.Rows(j).Item(2)
                         row(3) = dt1.Rows(j).Item(4)
                         row(4) = dt1.Rows(j).Item(5)
                         row(5) = dt1.Rows(j).Item(6)
@@ -397,7 +399,11 @@ Partial Public Class frmRoomAllocationChart
                 End If
             Loop While dr.Read
         End If
+        Finally
+            dr.Close()
+        End Try
         ugResortStatus.DataSource = dta
+        ugResortStatus.DisplayLayout.Bands(0).Columns("Date").Format = "dd/MM/yyyy"
         ' Hides columns by index, so this relies on companyid and Resortid staying at positions 1
         ' and 0 in the table built above.
         ugResortStatus.DisplayLayout.Bands(0).Columns(1).Hidden = True 'companyid
