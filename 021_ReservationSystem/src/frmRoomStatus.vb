@@ -70,8 +70,8 @@ Public Class frmRoomStatus
             objfrmAllotmentChart.ugStatusTab.Tabs(1).Visible = True
             intExitflag = 0
             Call populateGrid()
-            ' The operator had no resorts; a message was already shown, so the chart is not
-            ' opened.
+            ' The operator had no resorts or the layout failed; a message was already shown, so
+            ' the chart is not opened.
             If intExitflag = 1 Then
                 Exit Sub
             Else
@@ -543,6 +543,7 @@ Public Class frmRoomStatus
                 dr = objclscommRes.fnReturnRecordset(sql)
 
                 strRoomCatId = ""
+                strCate = ""
                 ''Loop for getting All room category
                 If dr.HasRows Then
 
@@ -807,6 +808,7 @@ Public Class frmRoomStatus
                                     ' column.
                                     objfrmAllotmentChart.ugTourOperator.DisplayLayout.Bands(0).Columns.Add(j, intRoomCode)
                                     objfrmAllotmentChart.ugTourOperator.DisplayLayout.Bands(0).Columns(j).Width = 40
+                                    j = j + 1
 
                                 End If
                                 intRoomId = dr("roomcatid")
@@ -816,7 +818,6 @@ Public Class frmRoomStatus
                                     Exit Do
 
                                 End If
-                                j = j + 1
 
                             Loop
                         End If
@@ -859,6 +860,7 @@ Public Class frmRoomStatus
                                 If intRoomId <> dr("roomcatid") Then
                                     objfrmAllotmentChart.ugTourOperator.DisplayLayout.Bands(0).Columns.Add(j, intRoomCode)
                                     objfrmAllotmentChart.ugTourOperator.DisplayLayout.Bands(0).Columns(j).Width = 40
+                                    j = j + 1
 
                                 End If
                                 intRoomId = dr("roomcatid")
@@ -868,7 +870,6 @@ Public Class frmRoomStatus
                                     Exit Do
 
                                 End If
-                                j = j + 1
 
                             Loop
                         End If
@@ -892,9 +893,10 @@ Public Class frmRoomStatus
                 objfrmAllotmentChart.ugTourOperator.DisplayLayout.Bands(0).Columns(j + 4).Width = 40
             End If
         Catch ex As Exception
-            ' The message is shown and the error goes no further. intExitflag is not set here, so
-            ' populateGrid still fills whatever layout was built.
+            ' The message is shown and the error goes no further. intExitflag is set here, so
+            ' populateGrid skips the fill and the chart is not opened.
             MsgBox(ex.Message)
+            intExitflag = 1
         End Try
 
     End Sub
@@ -1868,7 +1870,7 @@ Public Class frmRoomStatus
         ' filling neither load categories nor set chart labels. It is set to 1 afterwards.
         strComboFlag = 0
         objclscommRes.PopulateComboMultipleTable(Me.cboTouroperator, "SELECT DISTINCT TOID, TOName, StopSales, CompanyID FROM " & _
-         "dbo.TourOperator  WHERE (StopSales = 0) AND (TOID > 0) AND (CompanyID = " & GintCompanyID & ") OR (StopSales IS NULL) order by toname")
+         "dbo.TourOperator  WHERE ((StopSales = 0) OR (StopSales IS NULL)) AND (TOID > 0) AND (CompanyID = " & GintCompanyID & ") order by toname")
 
         objclscommRes.PopulateComboMultipleTable(Me.cboResort, "SELECT DISTINCT ResortID, Name FROM Resort where companyid =  " & GintCompanyID & "order by name")
         strComboFlag = 1
