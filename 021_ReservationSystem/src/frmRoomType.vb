@@ -85,12 +85,13 @@ Public Class frmRoomType
                 End If
                 ' A clash on either code or description rejects the new row. Quotes are doubled
                 ' for the SQL literal, so O'NEIL becomes O''NEIL.
-                dr = objclscommRes.fnReturnRecordset("select * from RoomType where companyID=" & intCompanyID & "and ( roomtypecode = '" & Replace(txtcode.Text, "'", "''") & "' or RoomDescription='" & Replace(txtdescription.Text, "'", "''") & "')")
+                dr.Close()
+                dr = objclscommRes.fnReturnRecordset("select * from RoomType where companyID=" & intCompanyID & "and ( roomtypecode = '" & Replace(Trim(txtcode.Text), "'", "''") & "' or RoomDescription='" & Replace(Trim(txtdescription.Text), "'", "''") & "')")
                 If Not dr.HasRows Then
 
                     ' The new ID is computed within this company only.
                     introomTypeid = objclscommRes.fnGetNextMaxNo("RoomType", "RoomTypeID", "  Companyid =" & intCompanyID)
-                    ' Code and description are trimmed here but not in the duplicate check above.
+                    ' Code and description are trimmed here, as in the duplicate check above.
                     objclscommRes.fnInsertRecord("Insert into  RoomType(Companyid,RoomTypeID,RoomTypeCode,RoomDescription,NoOfPAx,NoOfAdult,dorder) values( " & intCompanyID & "," & introomTypeid & ",'" & Replace(Trim(txtcode.Text), "'", "''") & "','" & Replace(Trim(txtdescription.Text), "'", "''") & "' , " & Val(Trim(txtNoofPax.Text)) & "," & Val(Trim(txtNoofAdult.Text)) & "," & Val(txtvwOrder.Text) & ")")
 
                 Else
@@ -110,10 +111,11 @@ Public Class frmRoomType
                 End If
                 ' Same exclusion as the view order check, so an unchanged code or description does
                 ' not count as a duplicate.
+                dr.Close()
                 dr = objclscommRes.fnReturnRecordset("select * from RoomType where companyID=" & intCompanyID & "and  ( roomtypecode = '" & Replace(txtcode.Text, "'", "''") & "' or RoomDescription='" & Replace(txtdescription.Text, "'", "''") & "') and RoomTypeID <>" & id & "")
                 If Not dr.HasRows Then
 
-                    objclscommRes.fnUpdateSelectedRecord("Update RoomType set RoomTypeCode='" & Replace(txtcode.Text, "'", "''") & " ', RoomDescription='" & Replace(txtdescription.Text, "'", "''") & "' ,  NoOfPAx=" & Val(Trim(txtNoofPax.Text)) & ", dorder=" & Val(txtvwOrder.Text) & ", NoOfAdult = " & Val(Trim(txtNoofAdult.Text)) & " where Companyid= " & intCompanyID & " and RoomTypeID =" & id & "")
+                    objclscommRes.fnUpdateSelectedRecord("Update RoomType set RoomTypeCode='" & Replace(txtcode.Text, "'", "''") & "', RoomDescription='" & Replace(txtdescription.Text, "'", "''") & "' ,  NoOfPAx=" & Val(Trim(txtNoofPax.Text)) & ", dorder=" & Val(txtvwOrder.Text) & ", NoOfAdult = " & Val(Trim(txtNoofAdult.Text)) & " where Companyid= " & intCompanyID & " and RoomTypeID =" & id & "")
                     ' Cleared before Close so FormClosing does not ask to save again.
                     keyprv = False
                     Me.Close()
@@ -138,6 +140,8 @@ Public Class frmRoomType
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         End Try
     End Sub
 #End Region 'Private Sub cmdOK_Click
