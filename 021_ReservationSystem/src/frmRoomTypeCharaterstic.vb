@@ -78,7 +78,7 @@ Public Class frmRoomTypeCharaterstic
                 Exit Sub
             End If
 
-            If strModeResort = "new" Then
+            If strModeResort = "new" And intCheckBox <> 1 Then
                 ' A new category is taken to be the last node under the root, and its room types
                 ' go under that node's first child.
                 intNodeCount = objfrmResorts.TreDetails.Nodes(0).Nodes.Count
