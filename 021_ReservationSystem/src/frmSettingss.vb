@@ -90,6 +90,11 @@ Public Class frmSettingss
                 Else
                     chkMultiresort.Checked = dr("multipleresort")
                 End If
+                If IsDBNull(dr("multipleclientEntry")) Then
+                    chkMultipleClinethandling.Checked = False
+                Else
+                    chkMultipleClinethandling.Checked = CBool(dr("multipleclientEntry"))
+                End If
 
                 ' Stop-sales codes are 0 for no check, 1 for check and 2 for warning only, the
                 ' same codes cmdok_Click saves. Any other value leaves the designer default of No
@@ -145,8 +150,8 @@ Public Class frmSettingss
                     chkCrystal.CheckState = CheckState.Checked
                 End If
 
-                ' Any non-null value ticks this box. Only null leaves it unchecked.
-                If Not IsDBNull(dr("dateInresNO")) Then
+                ' Any non-zero value ticks this box. Null or zero leaves it unchecked.
+                If Not IsDBNull(dr("dateInresNO")) AndAlso CBool(dr("dateInresNO")) Then
                     chkDateinReservationNo.CheckState = CheckState.Checked
                 End If
 
@@ -261,7 +266,7 @@ Public Class frmSettingss
         Catch ex As Exception
             ' On any load error the form logs, shows the message and closes, so a half-filled
             ' dialog is never left open for saving.
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -512,7 +517,7 @@ Public Class frmSettingss
             End If
             Me.Close()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
