@@ -103,11 +103,13 @@ Retry:
             Me.ugResortStatus.DisplayLayout.Bands(0).Columns(0).Group = Me.ugResortStatus.DisplayLayout.Bands(0).Groups(0)
             ' With 3 categories, the category columns are 1–12, Pax is 13 and the totals are
             ' 14–17. 17 = 12 + 5 is the last column index.
+            ' Group 0 (Date) and TOTAL are the only groups that are not categories.
+            intRoomCnt = Me.ugResortStatus.DisplayLayout.Bands(0).Groups.Count - 2
             intsubHeadCnt = intRoomCnt * 4
             intsubTotalHeadCnt = intsubHeadCnt + 5
             intCol = 1
             k = 1
-            ' This assumes exactly intRoomCnt category groups were added above. Groups(k) for each
+            ' intRoomCnt now equals the number of category groups added above. Groups(k) for each
             ' category and Groups(k) for TOTAL afterwards both depend on that count.
             For i = 1 To intRoomCnt
                 Me.ugResortStatus.DisplayLayout.Bands(0).Columns.Add(intCol, "Altd")
