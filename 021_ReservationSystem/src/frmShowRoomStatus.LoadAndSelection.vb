@@ -31,7 +31,7 @@ Partial Public Class frmShowRoomStatus
         dtpToDate.Value = gdtProcessDate
         lstRoomcategory.Items.Clear()
         strComboFlag = 0 ' This flag is used to change the ComboBox_SelectedIndexChanged Event When formLoad
-        objclscommRes.PopulateComboMultipleTable(cboTouroperator, "SELECT DISTINCT TOID, TOName, StopSales, CompanyID FROM dbo.TourOperator  WHERE (StopSales = 0) AND (TOID > 0) AND (CompanyID = " & GintCompanyID & ") OR (StopSales IS NULL) order by toname")
+        objclscommRes.PopulateComboMultipleTable(cboTouroperator, "SELECT DISTINCT TOID, TOName, StopSales, CompanyID FROM dbo.TourOperator  WHERE ((StopSales = 0) OR (StopSales IS NULL)) AND (TOID > 0) AND (CompanyID = " & GintCompanyID & ") order by toname")
         objclscommRes.PopulateComboMultipleTable(cboResort, "SELECT DISTINCT ResortID, Name FROM Resort where companyid =  " & GintCompanyID & "order by name")
         strComboFlag = 1 'Strcomboflag is changed to 1 so that the ComboBox_Selectedindexedchanged event will raised
     End Sub
