@@ -411,12 +411,14 @@ Partial Class frmShowRoomStatus
         '
         'UltraTabPageControl3
         '
+        Me.UltraTabPageControl3.Controls.Add(Me.ugResortStatus)
         Me.UltraTabPageControl3.Location = New System.Drawing.Point(1, 23)
         Me.UltraTabPageControl3.Name = "UltraTabPageControl3"
         Me.UltraTabPageControl3.Size = New System.Drawing.Size(750, 589)
         '
         'UltraTabPageControl4
         '
+        Me.UltraTabPageControl4.Controls.Add(Me.ugTourOperator)
         Me.UltraTabPageControl4.Location = New System.Drawing.Point(-10000, -10000)
         Me.UltraTabPageControl4.Name = "UltraTabPageControl4"
         Me.UltraTabPageControl4.Size = New System.Drawing.Size(750, 589)
