@@ -61,7 +61,7 @@ Friend Class frmTOConfirm
         objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Marked_as_Processed, Me, "None", "None")
         Dim iList As Short
         Dim iText As String = Nothing
-        For iList = 1 To lvwresDetails.Items.Count
+        For iList = 0 To lvwresDetails.Items.Count - 1
             If lvwresDetails.Items.Item(iList).Checked = True Then
                 iText = iText & Val(lvwresDetails.Items.Item(iList).SubItems(6).Text) & " , "
 
@@ -86,7 +86,7 @@ Friend Class frmTOConfirm
         Dim strsql As String
         strLDQry = ""
         lvwresDetails.Items.Clear()
-        If IsDate(meArrival) = False And IsDate(meDeparture) = False And txtResNo.Text = "" Then
+        If IsDate(meArrival.Text) = False And IsDate(meDeparture.Text) = False And txtResNo.Text = "" Then
             Exit Sub
         End If
         If optConfirmed.Checked = True Then
