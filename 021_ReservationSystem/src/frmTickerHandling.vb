@@ -87,7 +87,6 @@ Partial Public Class frmTickerHandling
             Me.Close()
         Catch ex As Exception
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
         End Try
 
     End Sub
@@ -101,7 +100,7 @@ Partial Public Class frmTickerHandling
             Call saveToTag()
             txtContactperson.Focus()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -115,7 +114,7 @@ Partial Public Class frmTickerHandling
         Else
             Call objclscommRes.fnUpdateSelectedRecord("update  ReservationTicketHandling  set   Ticketconfirmno='" & Replace(Trim(txtConfirmNo.Text), "'", "''") & "', TicketConfirmDate =  '" & Format(dtpDepDate.Value, "yyyy/MM/dd") & "',depFltid='" & Replace(CStr(cboDepFlt.SelectedValue), "'", "''") & "' ,  Status ='" & Replace(Trim(cboStatus.Text), "'", "''") & "',contactperson='" & Replace(txtContactperson.Text, "'", "''") & "' , Remarks='" & Replace(txtRemarks.Text, "'", "''") & "'  where THID=" & Val(id) & " and companyid= " & intCompanyID & " and ClientHeaderID= " & Val(RSix))
             ' Val turns an empty result into 0, which skips the client detail update below.
-            Dim intClientDtl As Integer = Val(objclscommRes.fnReturnField("select ClientDetailID from ReservationTicketHandling where companyid=" & intCompanyID & " and ClientHeaderID= " & Val(RSix) & ""))
+            Dim intClientDtl As Integer = Val(objclscommRes.fnReturnField("select ClientDetailID from ReservationTicketHandling where THID=" & Val(id) & " and companyid=" & intCompanyID & " and ClientHeaderID= " & Val(RSix) & ""))
             If intClientDtl > 0 Then
                 ' The client detail departure date changes only when the company settings flag
                 ' UpdateChDepdate is true.
