@@ -79,6 +79,7 @@ Public Class frmcity
                 txtAreaCode.Text = dr.Item("AreaCode")
                 txtZipCodeFrom.Text = dr.Item("ZipCodeFrom")
                 txtZipCodeTo.Text = dr.Item("ZipCodeTo")
+                dr.Close()
             End If
             ' Loading raises no key events, so the form starts unchanged. Closing it without
             ' typing does not prompt.
@@ -89,7 +90,7 @@ Public Class frmcity
             objclsUserActivity.GetOldValues(Me)
         Catch exp As Exception
             ' Any load failure is logged, shown, and closes the form.
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", exp, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, exp, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -127,6 +128,7 @@ Public Class frmcity
                 dr = objclscommRes.fnReturnRecordset("select * from City where CompanyId=" & intCompanyID & " and  (CityCode = '" & Replace(txtCityCode.Text, "'", "''") & "' or CityName='" & Replace(txtCityName.Text, "'", "''") & "')")
 
                 If Not dr.HasRows Then
+                    dr.Close()
                     ' The new CityId is numbered within the current company.
                     intCityID = objclscommRes.fnGetNextMaxNo("City", "CityId", "CompanyId=" & intCompanyID)
                     ' No column list is given, so the values must follow the table's column order:
@@ -136,6 +138,7 @@ Public Class frmcity
                     objclsUserActivity.GetNewValues(Me)
                     objclsUserActivity.LogActivityDetail(GintCompanyID, GintUserID, intInterfaceid, CommonModule.ClsCommonDB.Activity.InsertRecord, Me, "None", "None", "None")
                 Else
+                    dr.Close()
                     CaldanixMsgBox.Show("Code or Description Already Exists", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.I)
                     cbocountry.Focus()
                     Exit Sub
@@ -146,6 +149,7 @@ Public Class frmcity
                 ' not a clash.
                 dr = objclscommRes.fnReturnRecordset("select * from City where  CompanyId=" & intCompanyID & "and  ( CityCode = '" & Replace(txtCityCode.Text, "'", "''") & "' or CityName='" & Replace(txtCityName.Text, "'", "''") & "') and  CityId <> " & id)
                 If Not dr.HasRows Then
+                    dr.Close()
                     objclscommRes.fnUpdateSelectedRecord("Update City set CountryID=" & cbocountry.SelectedValue & ",CityCode='" & Replace(txtCityCode.Text, "'", "''") & "', CityName='" & Replace(txtCityName.Text, "'", "''") & "' ,  AreaCode='" & Replace(txtAreaCode.Text, "'", "''") & "' ,  ZipCodeFrom='" & Replace(txtZipCodeFrom.Text, "'", "''") & "' ,  ZipCodeTo='" & Replace(txtZipCodeTo.Text, "'", "''") & "' where CompanyID= " & intCompanyID & " and CityId =" & id)
                     ' Cleared before Close so FormClosing does not ask to save again.
                     keyprv = False
@@ -153,6 +157,7 @@ Public Class frmcity
                     objclsUserActivity.LogActivityDetail(GintCompanyID, GintUserID, intInterfaceid, CommonModule.ClsCommonDB.Activity.InsertRecord, Me, "None", "None", "None")
                     Me.Close()
                 Else
+                    dr.Close()
                     CaldanixMsgBox.Show("Code or Description Already Exists", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.I)
                     cbocountry.Focus()
                     Exit Sub
@@ -166,7 +171,7 @@ Public Class frmcity
             blnOk = True
             keyprv = False
         Catch exp As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", exp, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, exp, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
