@@ -62,7 +62,7 @@ Partial Public Class frmmain
             TS_market()
 
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, CStr(Me.Tag), " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, CStr(Me.Tag), GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             ' Close raises FormClosing, so the logoff prompt can still appear after a failure
             ' here.
