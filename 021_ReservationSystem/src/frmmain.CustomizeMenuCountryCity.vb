@@ -287,6 +287,7 @@ Partial Public Class frmmain
 
             Loop While Rs1.Read
         End If
+        Rs1.Close()
 
     End Sub
 
@@ -341,7 +342,7 @@ Partial Public Class frmmain
             ' closed rather than just the country screen.
             TS_country()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Close()
         End Try
@@ -390,7 +391,7 @@ Partial Public Class frmmain
             ' As with the country screen, an exception here ends in closing this main window.
             TS_city()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Close()
         End Try
