@@ -57,7 +57,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             ' A failure while opening the screen is logged and shown. Then the main window itself
             ' is closed, and its MDI children close with it.
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
