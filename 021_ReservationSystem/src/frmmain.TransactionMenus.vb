@@ -309,9 +309,9 @@ Partial Public Class frmmain
         Me.Cursor = Cursors.WaitCursor
         Dim obj As New SpecialRate.clsSpecialRate
         With obj
-            ' The report path is absolute, so rptRates.rpt has to exist at that location on every
-            ' machine that runs this.
-            .Reportpath = "D:\Albatross2008\Net\Reservation\SPECIAL RATES\report\rptRates.rpt"
+            ' The report is looked up under Report\Reports in the executable's folder, so
+            ' rptRates.rpt has to be deployed there.
+            .Reportpath = My.Application.Info.DirectoryPath & "\" & "Report\Reports\rptRates.rpt"
             ' The report login reuses the session's res credentials.
             .Dsnlogin = resuserid
             .DsnPassword = respassword
@@ -352,7 +352,7 @@ Partial Public Class frmmain
         ' allows. A misspelled member fails only when this runs, not at compile time.
         Dim obj As Object = New SpecialRate.clsSpecialRate
         With obj
-            .Reportpath = "D:\Albatross2008\Net\Reservation\SPECIAL RATES\report\rptRates.rpt"
+            .Reportpath = My.Application.Info.DirectoryPath & "\" & "Report\Reports\rptRates.rpt"
             .Dsnlogin = resuserid
             .DsnPassword = respassword
             .DsnServer = server
