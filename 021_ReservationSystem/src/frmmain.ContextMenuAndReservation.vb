@@ -16,11 +16,11 @@ Partial Public Class frmmain
         Try
             TS_mealsplan()
         Catch ex As Exception
-            ' Every handler below follows the same pattern: log the error, show it, then close
-            ' this form. Closing an MDI parent also closes every child window open inside it.
+            ' Handlers that open a screen log the error, show it, then reset the cursor and keep
+            ' this form open. Closing an MDI parent also closes every child window open inside it.
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -30,7 +30,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -40,7 +40,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -50,7 +50,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -60,7 +60,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -70,7 +70,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -80,7 +80,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -90,7 +90,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -108,7 +108,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -118,7 +118,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -128,7 +128,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -138,7 +138,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -148,7 +148,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -158,7 +158,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -168,7 +168,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -178,7 +178,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -188,7 +188,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -198,7 +198,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -225,7 +225,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -317,7 +317,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -331,7 +331,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -375,7 +375,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -385,7 +385,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -523,7 +523,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
