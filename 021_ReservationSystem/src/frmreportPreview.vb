@@ -72,7 +72,7 @@ Public Class frmreportPreview
         System.Array.Sort(dirs)
         Dim reg As Int16 = 1
         For i As Int16 = 0 To dirs.GetUpperBound(0)
-            If dirs.GetValue(i).ToString.Substring(dirs.GetValue(i).ToString.LastIndexOf("\")).Remove(0, 1).Substring(0, 7) = "Invoice" Then
+            If dirs.GetValue(i).ToString.Substring(dirs.GetValue(i).ToString.LastIndexOf("\")).Remove(0, 1).StartsWith("Invoice", StringComparison.Ordinal) Then
                 lblName = New Label
                 lblName.Size = New Point(163, 30)
                 lblName.Parent = pList
@@ -104,11 +104,13 @@ Public Class frmreportPreview
                 DirectCast(pList.Controls(i), System.Windows.Forms.Label).Image = My.Resources.Label
             End If
         Next
+        Dim oldImage As Image = picPreview.Image
         If System.IO.File.Exists(Application.StartupPath + strReportPath + CType(sender, Label).Name + "\" + "Preview.jpg") = True Then
             picPreview.Image = Bitmap.FromFile(Application.StartupPath + strReportPath + CType(sender, Label).Name + "\" + "Preview.jpg")
         Else
             picPreview.Image = My.Resources.Preview
         End If
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
     End Sub
 
@@ -151,12 +153,13 @@ Public Class frmreportPreview
             Dim strConnectionString As String = ""
             ' The connection string comes from the "conres" app setting.
             strConnectionString = appSet.GetValue("conres", strConnectionString.GetType()).ToString()
-            Dim cmd As SqlClient.SqlCommand
+            Dim cmd As SqlClient.SqlCommand = Nothing
             Dim conn As SqlClient.SqlConnection
-            Dim da As SqlClient.SqlDataAdapter
+            Dim da As SqlClient.SqlDataAdapter = Nothing
             Dim ds As DataSet
             Dim strpath As String
             conn = New SqlClient.SqlConnection(strConnectionString)
+            Try
             conn.Open()
             cmd = New SqlClient.SqlCommand
 
@@ -177,13 +180,18 @@ Public Class frmreportPreview
                     cmd.Parameters.AddWithValue("@Path", strReportPath & strLabel)
                     cmd.Parameters.AddWithValue("@CompanyID", GintCompanyID)
                     cmd.Connection = conn
-                    cmd.ExecuteNonQuery()
+                    If strLabel <> "" Then cmd.ExecuteNonQuery()
                 Else
                     MsgBox("Not Invoice or Voucher...")
                 End If
             End If
-            ' This label gets the folder name whether or not a row was updated.
-            frmmain.objFrmSetting.lblVoucher.Text = strLabel
+            Finally
+                If da IsNot Nothing Then da.Dispose()
+                If cmd IsNot Nothing Then cmd.Dispose()
+                conn.Dispose()
+            End Try
+            ' The voucher label gets the folder name whether or not a row was updated.
+            If Me.Tag = "Voucher" Then frmmain.objFrmSetting.lblVoucher.Text = strLabel
             Dispose()
         Catch ex As Exception
             ' On any error the message is shown and the form stays open.
