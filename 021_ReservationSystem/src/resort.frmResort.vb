@@ -62,6 +62,7 @@ Partial Public Class frmResort
 
         Catch ec As Exception
             MsgBox(ec.Message)
+            Exit Sub
         End Try
         ' State 1 is ConnectionState.Open. An open connection is closed and reopened so the
         ' transaction starts on a freshly opened connection.
@@ -79,6 +80,7 @@ Partial Public Class frmResort
 
         ' Resort and accounting data live on separate connections, each with its own
         ' transaction. They are committed one after the other at the end.
+        Try
         Restrans = Res.BeginTransaction
         Acctrans = Acc.BeginTransaction
 
@@ -341,13 +343,26 @@ Partial Public Class frmResort
             ' Cell 6 feeds the active column, cell 4 feeds percentagebill and cell 5 feeds
             ' ratepercentbill, so the grid column order does not follow the insert column
             ' order.
-            sql = "insert into resortdayuserate(dayuseid,resortid,companyid,criteria,ratepercent,percentage,active,percentagebill,ratepercentbill)values(" & intDayuseId & "," & resortid & "," & GintCompanyID & ",'" & strCriteria.Replace("'", "''") & "'," & strPercent & "," & intPercentage & "," & intHandlingcode & "," & intCancel & "," & strCancel & ")"
+            sql = "insert into resortdayuserate(dayuseid,resortid,companyid,criteria,ratepercent,percentage,active,percentagebill,ratepercentbill)values(" & intDayuseId & "," & resortid & "," & GintCompanyID & ",'" & strCriteria.Replace("'", "''") & "'," & strPercent.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & intPercentage & "," & intHandlingcode & "," & intCancel & "," & strCancel.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
             objclscommRes.TransactionfnInsertRecord(sql, Restrans, Res)
 NextloopHi:
         Next
         ' The resort transaction commits before the accounting one.
         Restrans.Commit()
         Acctrans.Commit()
+        Catch ex As Exception
+            Try
+                Restrans.Rollback()
+            Catch
+            End Try
+            Try
+                Acctrans.Rollback()
+            Catch
+            End Try
+            Res.Close()
+            Acc.Close()
+            Throw
+        End Try
         clearNodes()
         clearViewOrderGrid()
         cmdEditRT.Enabled = False
