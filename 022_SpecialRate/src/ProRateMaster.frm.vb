@@ -195,6 +195,9 @@ Partial Friend Class frmMaster
                 End If
                 ' Nothing is selected when no row passes the current filter.
                 If ugMasterGrid.Rows.FilteredInRowCount > 0 Then
+                    If intGridIndex >= ugMasterGrid.Rows.Count Then
+                        intGridIndex = ugMasterGrid.Rows.Count - 1
+                    End If
 
                     ugMasterGrid.Rows(intGridIndex).Selected = True
                     SetRowColor()
@@ -382,7 +385,7 @@ Partial Friend Class frmMaster
                 ' Only one filter is in force at a time. The trailing * makes it a prefix match,
                 ' so "Pa" keeps rows whose value starts with "Pa".
                 ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters.ClearAllFilters()
-                ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(intCol).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, txtsearch.Text.Replace("'", "''") & "*")
+                ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(intCol).FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, txtsearch.Text & "*")
                 If ugMasterGrid.Rows.FilteredInRowCount > 0 Then
                     ' The first visible match becomes the active row, so the counters and the
                     ' delete state follow it.
@@ -459,6 +462,7 @@ Partial Friend Class frmMaster
             Call populateGrid()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             FiesMessageBox.FiesMsgBox.Show(ex.Message, GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.cyOKOnly)
         End Try
     End Sub
