@@ -33,7 +33,7 @@ Public Class frmDate
                     ' Bounds are inclusive, so touching periods clash. With an existing
                     ' 01/05/2024-31/05/2024, a new 31/05/2024-10/06/2024 is rejected, and so is
                     ' 01/04/2024-30/06/2024, which covers it completely.
-                    If (dtpFrmDt.Value >= CDate(StrUpdFrmDate) And dtpToDt.Value <= CDate(StrUpdToDate)) Or (dtpFrmDt.Value >= CDate(StrUpdFrmDate) And dtpFrmDt.Value <= CDate(StrUpdToDate)) Or (dtpToDt.Value >= CDate(StrUpdFrmDate) And dtpToDt.Value <= CDate(StrUpdToDate)) Or (dtpFrmDt.Value < CDate(StrUpdFrmDate) And dtpToDt.Value > CDate(StrUpdToDate)) Then
+                    If (dtpFrmDt.Value.Date >= CDate(StrUpdFrmDate) And dtpToDt.Value.Date <= CDate(StrUpdToDate)) Or (dtpFrmDt.Value.Date >= CDate(StrUpdFrmDate) And dtpFrmDt.Value.Date <= CDate(StrUpdToDate)) Or (dtpToDt.Value.Date >= CDate(StrUpdFrmDate) And dtpToDt.Value.Date <= CDate(StrUpdToDate)) Or (dtpFrmDt.Value.Date < CDate(StrUpdFrmDate) And dtpToDt.Value.Date > CDate(StrUpdToDate)) Then
                         FiesMsgBox.Show(("Period " & StrUpdFrmDate & "-" & StrUpdToDate & " already selected"), GStrMsgBoxCaption, FiesMsgBox.CYButtons.OK, FiesMsgBox.CYIcon.ERR)
                         Exit Sub
                     End If
