@@ -213,10 +213,10 @@ Public Class frmDuplicateRate
 
             '-----------------------------------------------CANCELLATION-----------------------------------------------------------
             intCount = objfrmRates.ugCancellationGrid.Rows.Count - 1
-            ' Cell 11 of the new rows continues from the last row of the grid, so the grid must
-            ' hold at least one row. If the last row holds 4, every row copied in this run gets 5,
+            ' Cell 11 of the new rows continues from the last row of the grid; an empty grid has
+            ' no rows to copy. If the last row holds 4, every row copied in this run gets 5,
             ' because the number is worked out once before the loop.
-            intSuppCount = CInt(objfrmRates.ugCancellationGrid.Rows(intCount).Cells(11).Value)
+            If intCount >= 0 Then intSuppCount = CInt(objfrmRates.ugCancellationGrid.Rows(intCount).Cells(11).Value)
             intSuppCount = intSuppCount + 1
             For intRow = 0 To objfrmRates.ugCancellationGrid.Rows.Count - 1
                 If objfrmRates.ugCancellationGrid.Rows(intRow).Cells(12).Value = dteFrom And objfrmRates.ugCancellationGrid.Rows(intRow).Cells(13).Value = dteTo Then
