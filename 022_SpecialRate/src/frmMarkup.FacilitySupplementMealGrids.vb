@@ -38,7 +38,7 @@ Partial Friend Class frmMarkup
                     intcCount = ugTourFacilityRate.ActiveCell.Column.Index
                     ' Reformat only when the digits after the last "." are empty or zero. For
                     ' example "25." or "25.0" becomes "25.00", while "25.5" stays as typed.
-                    If Val(ugTourFacilityRate.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(ugTourFacilityRate.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                    If ugTourFacilityRate.Rows(intrCount).Cells(intcCount).Text.ToString.Contains(".") AndAlso Val(ugTourFacilityRate.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(ugTourFacilityRate.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
                         ugTourFacilityRate.Rows(intrCount).Cells(intcCount).Value = Format(Val(ugTourFacilityRate.Rows(intrCount).Cells(intcCount).Text), "###.00")
                     End If
                 End If
@@ -70,6 +70,8 @@ Partial Friend Class frmMarkup
                                     ugMealPlanMarkup.Rows(0).Cells(2).Activated = True
                                     System.Windows.Forms.SendKeys.Send("{F2}")
                                     blnFirst = False
+                                Else
+                                    chkVerified.Focus()
                                 End If
                             Else
                                 chkVerified.Focus()
@@ -113,9 +115,13 @@ Partial Friend Class frmMarkup
                                 ugTourSuppRate.Rows(0).Cells(2).Activated = True
                                 System.Windows.Forms.SendKeys.Send("{F2}")
                             ElseIf ugMealPlanMarkup.Visible = True Then
-                                ugMealPlanMarkup.Focus()
-                                ugMealPlanMarkup.Rows(0).Cells(2).Activated = True
-                                System.Windows.Forms.SendKeys.Send("{F2}")
+                                If ugMealPlanMarkup.Rows.Count > 0 Then
+                                    ugMealPlanMarkup.Focus()
+                                    ugMealPlanMarkup.Rows(0).Cells(2).Activated = True
+                                    System.Windows.Forms.SendKeys.Send("{F2}")
+                                Else
+                                    chkVerified.Focus()
+                                End If
 
                             Else
                                 chkVerified.Focus()
@@ -190,6 +196,8 @@ Partial Friend Class frmMarkup
                                     ugMealPlanMarkup.Focus()
                                     ugMealPlanMarkup.Rows(0).Cells(2).Activated = True
                                     System.Windows.Forms.SendKeys.Send("{F2}")
+                                Else
+                                    chkVerified.Focus()
                                 End If
                             Else
                                 chkVerified.Focus()
