@@ -35,6 +35,7 @@ Partial Friend Class frmMarkup
             If lvwTourOp.Items.Count > 0 Then
                 For i = 0 To lvwTourOp.Items.Count - 1
                     If lvwTourOp.Items(i).Checked = True Then
+                        ResTrans = conn.BeginTransaction()
                         ' Sub-item 1 holds the tour operator id as text and is converted
                         ' implicitly. Text that is not numeric throws.
                         intToID = lvwTourOp.Items(i).SubItems(1).Text
@@ -47,6 +48,7 @@ Partial Friend Class frmMarkup
                         ' facility, supplement or cancellation rows, which all refer to
                         ' intRateSheetID.
                         cmd = New SqlCommand("spUpdateToHeadDetail", conn)
+                        cmd.Transaction = ResTrans
                         cmd.CommandType = CommandType.StoredProcedure
                         cmd.Parameters.Add("@rsheetid", SqlDbType.Int)
                         cmd.Parameters("@rsheetid").Value = refID
@@ -65,6 +67,7 @@ Partial Friend Class frmMarkup
                         If ugTourRoomRate.Rows.Count > 0 Then
                             For j = 0 To ugTourRoomRate.Rows.Count - 1
                                 cmd = New SqlCommand("spUpdateToAcco", conn)
+                                cmd.Transaction = ResTrans
                                 cmd.CommandType = CommandType.StoredProcedure
                                 intRoomCatID = ugTourRoomRate.Rows(j).Cells(0).Value
                                 ' Val reads only the leading number of the cell text. For example,
@@ -107,6 +110,7 @@ Partial Friend Class frmMarkup
                         If ugTourTransRate.Rows.Count > 0 Then
                             For j = 0 To ugTourTransRate.Rows.Count - 1
                                 cmd = New SqlCommand("spUpdateFTS", conn)
+                                cmd.Transaction = ResTrans
                                 cmd.CommandType = CommandType.StoredProcedure
                                 cmd.Parameters.Add("@rsheetid", SqlDbType.Int)
                                 cmd.Parameters("@rsheetid").Value = refID
@@ -142,6 +146,7 @@ Partial Friend Class frmMarkup
                         If ugTourFacilityRate.Rows.Count > 0 Then
                             For j = 0 To ugTourFacilityRate.Rows.Count - 1
                                 cmd = New SqlCommand("spUpdateFTS", conn)
+                                cmd.Transaction = ResTrans
                                 cmd.CommandType = CommandType.StoredProcedure
                                 cmd.Parameters.Add("@rsheetid", SqlDbType.Int)
                                 cmd.Parameters("@rsheetid").Value = refID
@@ -174,6 +179,7 @@ Partial Friend Class frmMarkup
                         If ugTourSuppRate.Rows.Count > 0 Then
                             For j = 0 To ugTourSuppRate.Rows.Count - 1
                                 cmd = New SqlCommand("spUpdateFTS", conn)
+                                cmd.Transaction = ResTrans
                                 cmd.CommandType = CommandType.StoredProcedure
                                 cmd.Parameters.Add("@rsheetid", SqlDbType.Int)
                                 cmd.Parameters("@rsheetid").Value = refID
@@ -203,6 +209,7 @@ Partial Friend Class frmMarkup
                         ' The cancellation policy is copied from the resort sheet refID to the
                         ' operator's new sheet after all rates are in place.
                         cmd = New SqlCommand("spTOCancellationPolicy", conn)
+                        cmd.Transaction = ResTrans
                         cmd.CommandType = CommandType.StoredProcedure
                         cmd.Parameters.Add("@ResortRateSheetId", SqlDbType.Int)
                         cmd.Parameters("@ResortRateSheetId").Value = refID
@@ -211,11 +218,12 @@ Partial Friend Class frmMarkup
                         cmd.Parameters.Add("@PeriodID", SqlDbType.Int)
                         cmd.Parameters("@PeriodID").Value = 0
                         cmd.ExecuteNonQuery()
+                        ResTrans.Commit()
                     End If
                 Next
             End If
         Catch ex As Exception
-            ResTrans.Rollback()
+            If Not ResTrans Is Nothing AndAlso Not ResTrans.Connection Is Nothing Then ResTrans.Rollback()
             ' The error is logged with the company, user and interface ids before the message is
             ' shown.
             objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceid, " ", "Albatross 2008", ex, Err)
