@@ -120,6 +120,7 @@ Partial Friend Class frmMarkup
         Catch ex As Exception
             objLog.WriteEventLog(CInt(GintCompanyID), CInt(GintUserID), CInt(GintInterfaceid), " ", "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
+            Return True
         End Try
     End Function
 #End Region
