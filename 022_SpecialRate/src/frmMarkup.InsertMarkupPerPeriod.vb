@@ -260,11 +260,10 @@ Partial Friend Class frmMarkup
 
                             For shtRow = 0 To ugTourRoomRate.Rows.Count - 1
                                 For iRow = 0 To ugMealPlanMarkup.Rows.Count - 1
-                                    ' Only the last six characters are compared, so cell text must
-                                    ' be at least six characters long, because Remove throws on a
-                                    ' negative count. For example, "BB-CHILD" keeps "-CHILD" and
-                                    ' counts as a child markup; anything else counts as adult.
-                                    If ugMealPlanMarkup.Rows(iRow).Cells(1).Text.Remove(0, ugMealPlanMarkup.Rows(iRow).Cells(1).Text.Length - 6) = "-CHILD" Then
+                                    ' Only the last six characters are compared. For example,
+                                    ' "BB-CHILD" ends with "-CHILD" and counts as a child markup;
+                                    ' anything else, including shorter text, counts as adult.
+                                    If ugMealPlanMarkup.Rows(iRow).Cells(1).Text.EndsWith("-CHILD", StringComparison.Ordinal) Then
                                         strChildAdult = "Child"
                                     Else
                                         strChildAdult = "Adult"
@@ -334,7 +333,7 @@ Partial Friend Class frmMarkup
                                                             ' two markup rows with the same meal plan ID add
                                                             ' their markups together.
                                                             dblExistChildRate = dblExistChildRate + intNewChildRate
-                                                            objclsComnRes.fnUpdateSelectedRecord("Update ratesheetAccodetail set ChildRate = " & dblExistChildRate & " where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & CLng(ugMealPlanMarkup.Rows(iRow).Cells(0).Value) & " and RoomCategoryID = " & intRoomCategoryID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intSheetPeriodID)
+                                                            objclsComnRes.fnUpdateSelectedRecord("Update ratesheetAccodetail set ChildRate = " & dblExistChildRate.ToString(System.Globalization.CultureInfo.InvariantCulture) & " where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & CLng(ugMealPlanMarkup.Rows(iRow).Cells(0).Value) & " and RoomCategoryID = " & intRoomCategoryID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intSheetPeriodID)
 
                                                         ElseIf strChildAdult = "Adult" Then
 
@@ -354,7 +353,7 @@ Partial Friend Class frmMarkup
                                                             ' taking a Rate of 100 to 120.
                                                             intNewChildRate = ugMealPlanMarkup.Rows(iRow).Cells(2).Text * intNoOfAdult
                                                             dblExistChildRate = dblExistChildRate + intNewChildRate
-                                                            objclsComnRes.fnUpdateSelectedRecord("Update ratesheetAccodetail set Rate = " & dblExistChildRate & " where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & CLng(ugMealPlanMarkup.Rows(iRow).Cells(0).Value) & " and RoomCategoryID = " & intRoomCategoryID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intSheetPeriodID)
+                                                            objclsComnRes.fnUpdateSelectedRecord("Update ratesheetAccodetail set Rate = " & dblExistChildRate.ToString(System.Globalization.CultureInfo.InvariantCulture) & " where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & CLng(ugMealPlanMarkup.Rows(iRow).Cells(0).Value) & " and RoomCategoryID = " & intRoomCategoryID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intSheetPeriodID)
 
                                                         End If
 
@@ -383,7 +382,9 @@ Partial Friend Class frmMarkup
         Catch ex As Exception
             ' Only the transaction of the operator being processed is rolled back here. Operators
             ' committed earlier keep their new sheets.
-            Call ResTrans.Rollback()
+            If ResTrans IsNot Nothing AndAlso ResTrans.Connection IsNot Nothing Then
+                Call ResTrans.Rollback()
+            End If
             objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceid, " ", "Albatross 2008", ex, Err)
             Call objLog.DisplayMessage(Err, GStrMsgBoxCaption)
         End Try
