@@ -138,10 +138,10 @@ Partial Friend Class frmMarkup
                     If ugTourRoomRate.ActiveCell.Column.Index = 3 Then
                         ' The text after the last "." is tested. "12.00" gives "00", which is 0,
                         ' so the cell is rewritten as 12.00. "12.5" gives "5" and is left as
-                        ' typed. Text with no "." makes Substring throw, and the Catch then
-                        ' silently ends this handler. With "###.00" a zero becomes ".00", with no
+                        ' typed. Text with no "." is rewritten the same way, so "12" becomes
+                        ' 12.00. With "###.00" a zero becomes ".00", with no
                         ' leading digit.
-                        If Val(ugTourRoomRate.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(ugTourRoomRate.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If ugTourRoomRate.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".") < 0 OrElse Val(ugTourRoomRate.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(ugTourRoomRate.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
                             ugTourRoomRate.Rows(intrCount).Cells(intcCount).Value = Format(Val(ugTourRoomRate.Rows(intrCount).Cells(intcCount).Text), "###.00")
                         End If
                     Else
@@ -295,12 +295,28 @@ Partial Friend Class frmMarkup
                                 System.Windows.Forms.SendKeys.Send("{F2}")
                             End If
                         Else
-                            ' This assumes the child grid has a row 0. If it is empty, the
-                            ' exception is swallowed and the cursor stays where it is.
-                            ugTourRoomRateChild.Focus()
+                            ' The first non-empty grid is entered in the same order as for
+                            ' Enter. If all are empty, focus goes to OK.
+                            If ugTourRoomRateChild.Rows.Count > 0 Then
+                                ugTourRoomRateChild.Focus()
 
-                            ugTourRoomRateChild.Rows(0).Cells(2).Activated = True
-                            System.Windows.Forms.SendKeys.Send("{F2}")
+                                ugTourRoomRateChild.Rows(0).Cells(2).Activated = True
+                                System.Windows.Forms.SendKeys.Send("{F2}")
+                            ElseIf ugTourTransRate.Rows.Count > 0 Then
+                                ugTourTransRate.Rows(0).Cells(2).Activated = True
+                                System.Windows.Forms.SendKeys.Send("{F2}")
+                            ElseIf ugTourTransChildRate.Rows.Count > 0 Then
+                                ugTourTransChildRate.Rows(0).Cells(2).Activated = True
+                                System.Windows.Forms.SendKeys.Send("{F2}")
+                            ElseIf ugTourFacilityRate.Rows.Count > 0 Then
+                                ugTourFacilityRate.Rows(0).Cells(2).Activated = True
+                                System.Windows.Forms.SendKeys.Send("{F2}")
+                            ElseIf ugTourSuppRate.Rows.Count > 0 Then
+                                ugTourSuppRate.Rows(0).Cells(2).Activated = True
+                                System.Windows.Forms.SendKeys.Send("{F2}")
+                            Else
+                                cmdOk.Focus()
+                            End If
                         End If
                     Else
                         If Val(ugTourRoomRate.ActiveCell.Text.ToString.Substring(ugTourRoomRate.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
