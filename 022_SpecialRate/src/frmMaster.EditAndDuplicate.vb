@@ -33,15 +33,15 @@ Partial Friend Class frmMaster
 
 
             editGrid()
-
+            objfrmRates.Dispose()
 
             populateGrid()
             ' populateGrid reloads the grid and drops the user's filter, so the last search is put
-            ' back on column intCol. Quotes are doubled and a trailing "*" makes it a prefix
-            ' match, so O'Neil becomes O''Neil*.
+            ' back on column intCol. A trailing "*" makes it a prefix
+            ' match, so O'Neil becomes O'Neil*.
             If searchText <> "" And cboSearch.SelectedIndex <> -1 Then
                 ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters.ClearAllFilters()
-                ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(intCol).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text.Replace("'", "''") & "" & "*")
+                ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(intCol).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text & "" & "*")
                 UltraLblCount2.Text = ugMasterGrid.Rows.FilteredInRowCount
                 ' This puts back the one-based position saved by the last grid click, not the row
                 ' that was edited.
@@ -387,11 +387,11 @@ Partial Friend Class frmMaster
             objfrmRates = New frmRates
             objfrmRates.blnFormRateFirst = True
             editGrid()
-
+            objfrmRates.Dispose()
             populateGrid()
             If searchText <> "" And cboSearch.SelectedIndex <> -1 Then
                 ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters.ClearAllFilters()
-                ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(intCol).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text.Replace("'", "''") & "" & "*")
+                ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(intCol).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text & "" & "*")
                 UltraLblCount2.Text = ugMasterGrid.Rows.FilteredInRowCount
 
                 UltraLblCount1.Text = intSelIndex
