@@ -159,6 +159,7 @@ Partial Friend Class frmMaster
             If Restrans IsNot Nothing AndAlso Restrans.Connection IsNot Nothing Then
                 Restrans.Rollback()
             End If
+            Me.Cursor = Cursors.Default
             FiesMessageBox.FiesMsgBox.Show(ex.Message, GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYOk, FiesMessageBox.FiesMsgBox.CYWarning)
         End Try
     End Sub
@@ -209,6 +210,7 @@ Partial Friend Class frmMaster
                         End If
                     Loop
                 End If
+                LocalReportDtr.Close()
             Else
                 strMultipleID = MasterID
             End If
@@ -226,6 +228,10 @@ Partial Friend Class frmMaster
                 ReportURL = RTrim(ReportURL) + "&CompanyId=" & GintCompanyID
                 ReportURL = RTrim(ReportURL) + "&User=" & strUserName
                 ReportURL = RTrim(ReportURL) + "&rs:Format=Excel"
+            Else
+                FiesMessageBox.FiesMsgBox.Show("No data available to preview", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYOk, FiesMessageBox.FiesMsgBox.CYWarning)
+                txtsearch.Focus()
+                Exit Sub
             End If
             ' Opens the URL with the shell's default handler, so the Excel file is produced
             ' outside this process.
