@@ -8,6 +8,7 @@ Partial Friend Class frmMaster
     Inherits System.Windows.Forms.Form
 
     Public Sub Excelpreview_Old()
+        Dim objxls As Object = Nothing
 
 
         Try   '<-----------------------select for excel 
@@ -17,7 +18,7 @@ Partial Friend Class frmMaster
             Dim intnoofDefaulttransfertype As Integer
             Dim strwhere, strtransfersql As String
             findRateSheetID()
-            Dim objxls, objwb, objws
+            Dim objwb, objws
             objxls = CreateObject("Excel.Application")  '>>> create new object
             objwb = objxls.Workbooks.Add()      '>>> open WorkBooK object
             objws = objwb.Worksheets(1)
@@ -195,7 +196,9 @@ Partial Friend Class frmMaster
                 objws.Cells(intper, intcolumn) = ("Transfer Adult")
                 objws.Cells(intper, intcolumn).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
                 objws.Cells(intper, intcolumn).HorizontalAlignment = Excel.Constants.xlCenter
-                objws.Range(objws.Cells(intper, intcolumn), objws.Cells(intper, intcolumn + intnoofDefaulttransfertype - 1)).MergeCells = True
+                If intnoofDefaulttransfertype > 0 Then
+                    objws.Range(objws.Cells(intper, intcolumn), objws.Cells(intper, intcolumn + intnoofDefaulttransfertype - 1)).MergeCells = True
+                End If
 
                 dr = objclsComnRes.fnReturnRecordset(strtransfersql)
                 If dr.HasRows Then
@@ -362,11 +365,11 @@ Partial Friend Class frmMaster
                 objws.Cells(intper + 1, 3).EntireColumn.HorizontalAlignment = Excel.Constants.xlCenter
 
                 '*********************************FIND THE COLUMN FOR BORDER
-                For intlines = 1 To (6 + intnoofroomtypecode + intnoofDefaulttransfertype - 1)
+                For intlines = 1 To (6 + intnoofroomtypecode + intnoofDefaulttransfertype + intnoofChildtransfertype - 1)
                     objws.Cells(lngendrow, intlines).Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
                 Next
 
-                For intlines = 1 To (6 + intnoofroomtypecode + intnoofDefaulttransfertype - 1)
+                For intlines = 1 To (6 + intnoofroomtypecode + intnoofDefaulttransfertype + intnoofChildtransfertype - 1)
                     objws.Cells(intper, intlines).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
                 Next
 
@@ -417,12 +420,18 @@ Partial Friend Class frmMaster
             Else
                 ' This message is shown only when sqlCmn returns no rows for this company and rate
                 ' sheet.
+                objxls.DisplayAlerts = False
+                objxls.Quit()
                 FiesMessageBox.FiesMsgBox.Show("No records are available", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.BSOk, FiesMessageBox.FiesMsgBox.CYIcon.BSInformation)
 
                 Exit Sub '<---------------------End if dr
             End If
         Catch ex As Exception
             ' Any failure during the build is shown as a message box, and the sub exits.
+            If objxls IsNot Nothing Then
+                objxls.DisplayAlerts = False
+                objxls.Quit()
+            End If
             MsgBox(ex.Message)
             Exit Sub
         End Try
