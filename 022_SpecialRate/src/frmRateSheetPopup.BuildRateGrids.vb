@@ -257,6 +257,7 @@ Partial Friend Class frmRateSheetPopup
                     Loop While dr.Read
                 End If
                 objfrmRates.ugFacilityDetails.DisplayLayout.Bands(0).Columns(2).ValueList = vFaclList
+                dr.Close()
 
                 objfrmRates.ugCancellationGrid.DisplayLayout.Bands(0).Columns(5).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList
                 Dim VLcomb As ValueList
@@ -439,7 +440,7 @@ Partial Friend Class frmRateSheetPopup
                             ' to ignore row and column activation. Matching is by caption, so a
                             ' cell is marked only where a column with that meal code exists.
                             If lvwMealPlans.Items(intMealIdx).Checked = False Then
-                                For intColIdx = 5 To objfrmRates.ugRoomRateMstr.DisplayLayout.Bands(0).Columns.Count - 3
+                                For intColIdx = 5 To 5 + lvwMealPlans.Items.Count - 1
                                     mlplanText = lvwMealPlans.Items(intMealIdx).Text
                                     mealplan = objclsComnRes.fnReturnField("select mealcode from MealPlans where mealdescription='" & Replace(mlplanText, "'", "''") & "' and companyId=" & GintCompanyID & "")
 
@@ -683,6 +684,7 @@ Partial Friend Class frmRateSheetPopup
             ' rows are built.
             objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceid, " ", "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
+            If Not dr Is Nothing AndAlso Not dr.IsClosed Then dr.Close()
         End Try
     End Sub
 #End Region
