@@ -206,9 +206,11 @@ sk1:                            If intChkedFlag = 0 Then
 
                 'Child Rates
                 j = 0
-                ' blnFirstTime is already False when the room grid had rows of this period, so
-                ' every matching child row updates intEndIndex and the last one wins. intIndex
-                ' separately keeps the first child row of the period as the colour source.
+                blnFirstTime = True
+                intEndIndex = 0
+                ' The start and end are found again from the child grid's own rows; the last
+                ' matching row sets intEndIndex. intIndex separately keeps the first child row of
+                ' the period as the colour source.
                 For i = 0 To objfrmRates.ugChildRateMstr.Rows.Count - 1
                     strCheckPeriod = CStr(objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value)
                     If roomType = strCheckPeriod Then
@@ -226,6 +228,11 @@ sk1:                            If intChkedFlag = 0 Then
                         blnFirstTime = False
                     End If
                 Next
+                ' With no child rows of the period, new rows go at the end of the grid.
+                If j = 0 Then
+                    intStartIndex = objfrmRates.ugChildRateMstr.Rows.Count - 1
+                    intIndex = intStartIndex + 1
+                End If
                 If intEndIndex = 0 Then
                     intEndIndex = intStartIndex
                 End If
