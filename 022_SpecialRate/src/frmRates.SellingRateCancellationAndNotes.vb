@@ -94,8 +94,7 @@ Partial Friend Class frmRates
             count = 0
             dr5 = objclsComnRes1.fnReturnRecordset("select refno,toid from RateSheetHeader where companyid=" & GintCompanyID & " and ratesheetid=" & MasterID & "")
             If dr5.HasRows Then
-                ' Counts headers sharing this sheet's refno and toid; when more than one, the date
-                ' lookup below drops the period filter.
+                ' Counts headers sharing this sheet's refno and toid.
                 ratecodeperiodid = objclsComnRes.fnReturnField("select count(*) from RateSheetHeader h where h.companyid=" & GintCompanyID & " and exists (select 1 from RateSheetHeader s where s.refno=h.refno and s.toid=h.toid and s.companyid=" & GintCompanyID & " and s.ratesheetid=" & MasterID & ")")
             Else
                 ratecodeperiodid = 0
@@ -115,14 +114,16 @@ Partial Friend Class frmRates
                     ' of one period reuse dr2 and the saved dates.
                     If count <> ratesheetid Then
                         If ratecodeperiodid > 1 Then
-                            dr2 = objclsComnRes1.fnReturnRecordset("select startdate,enddate from ratesheetdetail where companyid=" & GintCompanyID & " and ratesheetid=" & MasterID & "")
+                            dr2 = objclsComnRes1.fnReturnRecordset("select startdate,enddate from ratesheetdetail where companyid=" & GintCompanyID & " and ratecodeperiodid = " & ratesheetid & " and ratesheetid=" & MasterID & "")
                         Else
                             dr2 = objclsComnRes1.fnReturnRecordset("select startdate,enddate from ratesheetdetail where companyid=" & GintCompanyID & " and ratecodeperiodid = " & ratesheetid & " and ratesheetid=" & MasterID & "")
                         End If
                         If dr2.HasRows Then
                             strStartDat = dr2.Item("startdate")
                             strEndDat = dr2.Item("enddate")
-
+                        Else
+                            strStartDat = Nothing
+                            strEndDat = Nothing
                         End If
                         count = ratesheetid
                     End If
