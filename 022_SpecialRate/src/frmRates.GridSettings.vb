@@ -80,13 +80,13 @@ Partial Friend Class frmRates
                         ' Cells(3) to Cells(10) require at least 11 columns. With fewer, the
                         ' exception handler stops the method here.
                         For j = 3 To 10
+                            ugCancellationGrid.Rows(i).Cells(j).Column.CellActivation = Activation.AllowEdit
                             If ugCancellationGrid.Rows(i).Cells(j).Appearance.BackColor = System.Drawing.Color.PeachPuff Then
-                                ' CellActivation is set on the whole column, not the cell. After
-                                ' the loop, each column 3 to 10 follows the colour of its cell in
-                                ' the last row.
-                                ugCancellationGrid.Rows(i).Cells(j).Column.CellActivation = Activation.NoEdit
+                                ' Activation is set on each cell, so every cell in columns 3 to
+                                ' 10 follows its own colour.
+                                ugCancellationGrid.Rows(i).Cells(j).Activation = Activation.NoEdit
                             Else
-                                ugCancellationGrid.Rows(i).Cells(j).Column.CellActivation = Activation.AllowEdit
+                                ugCancellationGrid.Rows(i).Cells(j).Activation = Activation.AllowEdit
                             End If
                         Next
                     Next i
