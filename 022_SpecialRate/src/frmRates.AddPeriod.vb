@@ -76,8 +76,10 @@ Partial Friend Class frmRates
                 Strmode = "Next new period"
             End If
 
-            ' True means an overlap was found and already reported to the user.
+            ' True means an overlap was found, or the check could not be completed, and this was
+            ' already reported to the user.
             If griddateValidation() = True Then Exit Sub
+            If objfrmRatesheetPopup IsNot Nothing Then objfrmRatesheetPopup.Dispose()
             objfrmRatesheetPopup = New frmRateSheetPopup
             ' This is set before ShowDialog so the popup sees it when it loads.
             objfrmRatesheetPopup.blnRateSheetPopupFirst = True
@@ -123,6 +125,7 @@ Partial Friend Class frmRates
                 Next
             End If
         Catch ex As Exception
+            griddateValidation = True
             objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceid, " ", "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
         End Try
