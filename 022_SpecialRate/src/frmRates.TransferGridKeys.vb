@@ -71,7 +71,7 @@ Partial Friend Class frmRates
                         ' Only a zero fraction is rewritten. "12.0" and "12." become "12.00",
                         ' while "12.5" is kept as typed. "###.00" gives no leading zero, so 0
                         ' shows as ".00".
-                        If Val(ugTransferDetails.ActiveCell.Text.ToString.Substring(ugTransferDetails.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If HasZeroFraction(ugTransferDetails.ActiveCell.Text.ToString) Then
                             ugTransferDetails.ActiveCell.Value = Format(Val(Me.ugTransferDetails.ActiveCell.Text), "###.00")
                         End If
                         ugTransferDetails.PerformAction(UltraGridAction.ExitEditMode, False, False)
@@ -89,7 +89,7 @@ Partial Friend Class frmRates
                             SendKeys.Send("{F2}")
                             Exit Sub
                         Else
-                            If Val(ugTransferDetails.ActiveCell.Text.ToString.Substring(ugTransferDetails.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                            If HasZeroFraction(ugTransferDetails.ActiveCell.Text.ToString) Then
                                 ugTransferDetails.ActiveCell.Value = Format(Val(Me.ugTransferDetails.ActiveCell.Text), "###.00")
                             End If
                             ugTransferDetails.PerformAction(UltraGridAction.ExitEditMode, False, False)
@@ -140,7 +140,7 @@ Partial Friend Class frmRates
                     Else
                         intrCount = ugTransferDetails.ActiveCell.Row.Index
                         intcCount = ugTransferDetails.ActiveCell.Column.Index
-                        If Val(Me.ugTransferDetails.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(Me.ugTransferDetails.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If HasZeroFraction(Me.ugTransferDetails.Rows(intrCount).Cells(intcCount).Text.ToString) Then
                             Me.ugTransferDetails.Rows(intrCount).Cells(intcCount).Value = Format(Val(Me.ugTransferDetails.Rows(intrCount).Cells(intcCount).Text), "###.00")
                         End If
                         If intrCount <> Me.ugTransferDetails.Rows.Count - 1 Then
@@ -149,7 +149,7 @@ Partial Friend Class frmRates
                             ' is added instead.
                             If strPeriod = Me.ugTransferDetails.Rows(intrCount + 1).Cells(1).Value Then
                                 If flag <> 1 Then
-                                    If Val(ugTransferDetails.ActiveCell.Text.ToString.Substring(ugTransferDetails.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                                    If HasZeroFraction(ugTransferDetails.ActiveCell.Text.ToString) Then
                                         ugTransferDetails.ActiveCell.Value = Format(Val(Me.ugTransferDetails.ActiveCell.Text), "###.00")
                                     End If
                                     ugTransferDetails.PerformAction(UltraGridAction.ExitEditMode, False, False)
@@ -167,7 +167,7 @@ Partial Friend Class frmRates
                                 TypeRowCount = ugTransferDetails.Rows.Count
                                 ' The queued F4 is processed only after this handler returns, so
                                 ' it reaches the cell after the rows have been shifted.
-                                ugTransferDetails.Rows(intrCount + 1).Cells(1).Activated = True
+                                ugTransferDetails.Rows(intrCount + 1).Cells(2).Activated = True
                                 SendKeys.Send("{F4}")
                                 For i = TypeRowCount - 1 To intrCount + 1 Step -1
                                     ugTransferDetails.Rows(i).Cells(1).Value = ugTransferDetails.Rows(i - 1).Cells(1).Value
@@ -237,10 +237,10 @@ Partial Friend Class frmRates
                 End If
             End If
             If e.KeyCode = Keys.Tab Then
-                If ugTransferDetails.ActiveCell.Column.Index >= 3 Then
+                If ugTransferDetails.ActiveCell.Column.Index >= 3 AndAlso ugTransferDetails.ActiveCell.Column.Index <> 5 AndAlso ugTransferDetails.ActiveCell.Column.Index <> 6 Then
                     intrCount = ugTransferDetails.ActiveCell.Row.Index
                     intcCount = ugTransferDetails.ActiveCell.Column.Index
-                    If Val(Me.ugTransferDetails.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(Me.ugTransferDetails.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                    If HasZeroFraction(Me.ugTransferDetails.Rows(intrCount).Cells(intcCount).Text.ToString) Then
                         Me.ugTransferDetails.Rows(intrCount).Cells(intcCount).Value = Format(Val(Me.ugTransferDetails.Rows(intrCount).Cells(intcCount).Text), "###.00")
                     End If
                 End If
@@ -257,9 +257,9 @@ Partial Friend Class frmRates
                                 Me.ugTransferDetails.Rows(ugTransferDetails.ActiveRow.Index + 1).Cells(2).Activated = True
                             End If
                         Else
-                            If ugTransferDetails.ActiveRow.Cells(2).Value = Nothing Then
+                            If ugTransferDetails.ActiveRow.Cells(2).Value = Nothing And ugTransferDetails.Rows.Count > 1 Then
                                 ' On the last row, Tab from column 7 drops the row if its type is
-                                ' empty, then moves to tab 4.
+                                ' empty and it is not the only row, then moves to tab 4.
                                 Me.ugTransferDetails.Rows(ugTransferDetails.Rows.Count - 1).Delete(False)
                             End If
                             ugMstrTab.Tabs(4).Selected = True
@@ -274,7 +274,7 @@ Partial Friend Class frmRates
                         ' Arrow keys in columns 3 and above tidy the amount and stay in edit mode
                         ' on the cell below or above. The arrow is marked handled.
                         Case Keys.Down
-                            If Val(ugTransferDetails.ActiveCell.Text.ToString.Substring(ugTransferDetails.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                            If ugTransferDetails.ActiveCell.Column.Index <> 5 AndAlso ugTransferDetails.ActiveCell.Column.Index <> 6 AndAlso HasZeroFraction(ugTransferDetails.ActiveCell.Text.ToString) Then
                                 ugTransferDetails.ActiveCell.Value = Format(Val(Me.ugTransferDetails.ActiveCell.Text), "###.00")
                             End If
                             ugTransferDetails.PerformAction(UltraGridAction.ExitEditMode, False, False)
@@ -282,7 +282,7 @@ Partial Friend Class frmRates
                             e.Handled = True
                             ugTransferDetails.PerformAction(UltraGridAction.EnterEditMode, False, False)
                         Case Keys.Up
-                            If Val(ugTransferDetails.ActiveCell.Text.ToString.Substring(ugTransferDetails.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                            If ugTransferDetails.ActiveCell.Column.Index <> 5 AndAlso ugTransferDetails.ActiveCell.Column.Index <> 6 AndAlso HasZeroFraction(ugTransferDetails.ActiveCell.Text.ToString) Then
                                 ugTransferDetails.ActiveCell.Value = Format(Val(Me.ugTransferDetails.ActiveCell.Text), "###.00")
                             End If
                             ugTransferDetails.PerformAction(UltraGridAction.ExitEditMode, False, False)
@@ -307,6 +307,14 @@ Partial Friend Class frmRates
             e.Cancel = True
         End If
     End Sub
+
+    Private Function HasZeroFraction(ByVal strText As String) As Boolean
+        Dim intDot As Integer = strText.LastIndexOf(".")
+        If intDot < 0 Then
+            Return strText.Trim <> ""
+        End If
+        Return Val(strText.Substring(intDot + 1)) = 0
+    End Function
 #End Region
 
 End Class
