@@ -78,7 +78,7 @@ Partial Friend Class frmRates
                                 ' Text after the last "." is read as a number. When it is zero,
                                 ' the amount is rewritten with two decimals, so "125.0" becomes
                                 ' "125.00", while "125.5" is left as typed.
-                                If Val(ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                                If Not ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text.ToString.Contains(".") OrElse Val(ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
                                     ugFacilityDetails.Rows(intrCount).Cells(intcCount).Value = Format(Val(ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text), "###.00")
                                 End If
                                 If Not intrCount = ugFacilityDetails.Rows.Count - 1 Then
@@ -185,7 +185,7 @@ Partial Friend Class frmRates
                         intrCount = ugFacilityDetails.ActiveCell.Row.Index
                         intcCount = ugFacilityDetails.ActiveCell.Column.Index
 
-                        If Val(ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If Not ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text.ToString.Contains(".") OrElse Val(ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
                             ugFacilityDetails.Rows(intrCount).Cells(intcCount).Value = Format(Val(ugFacilityDetails.Rows(intrCount).Cells(intcCount).Text), "###.00")
                         End If
                         If Not e.Shift Then
@@ -232,7 +232,7 @@ Partial Friend Class frmRates
                     If ugFacilityDetails.ActiveCell.Column.Index = 3 Then
                         Select Case e.KeyValue
                             Case Keys.Up
-                                If Val(ugFacilityDetails.ActiveCell.Text.ToString.Substring(ugFacilityDetails.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                                If Not ugFacilityDetails.ActiveCell.Text.ToString.Contains(".") OrElse Val(ugFacilityDetails.ActiveCell.Text.ToString.Substring(ugFacilityDetails.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
                                     ugFacilityDetails.ActiveCell.Value = Format(Val(ugFacilityDetails.ActiveCell.Text), "###.00")
                                 End If
                                 ugFacilityDetails.PerformAction(UltraGridAction.CommitRow)
@@ -240,7 +240,7 @@ Partial Friend Class frmRates
                                 e.Handled = True
                                 ugFacilityDetails.PerformAction(UltraGridAction.ExitEditMode)
                             Case Keys.Down
-                                If Val(ugFacilityDetails.ActiveCell.Text.ToString.Substring(ugFacilityDetails.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                                If Not ugFacilityDetails.ActiveCell.Text.ToString.Contains(".") OrElse Val(ugFacilityDetails.ActiveCell.Text.ToString.Substring(ugFacilityDetails.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
                                     ugFacilityDetails.ActiveCell.Value = Format(Val(ugFacilityDetails.ActiveCell.Text), "###.00")
                                 End If
                                 ugFacilityDetails.PerformAction(UltraGridAction.CommitRow)
