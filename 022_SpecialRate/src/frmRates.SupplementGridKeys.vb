@@ -91,12 +91,12 @@ Partial Friend Class frmRates
                             ' Tidies the amount only when the part after the last "." is worth
                             ' zero. Example: "150.0" becomes "150.00", while "150.5" is kept as
                             ' typed.
-                            If Val(ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text.ToString().Substring(ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text.ToString().LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                            If ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text.ToString().LastIndexOf(".") >= 0 AndAlso Val(ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text.ToString().Substring(ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text.ToString().LastIndexOf(".")).Remove(0, 1)) = 0 Then
                                 ugSuppleDetails.Rows(intrCount).Cells(intcCount).Value = Format(Val(ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text), "###.00")
                             End If
                             If Not intrCount = ugSuppleDetails.Rows.Count - 1 Then
                                 If strPeriod = ugSuppleDetails.Rows(intrCount + 1).Cells(1).Value Then
-                                    If Val(ugSuppleDetails.ActiveCell.Text.ToString().Substring(ugSuppleDetails.ActiveCell.Text.ToString().LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                                    If ugSuppleDetails.ActiveCell.Text.ToString().LastIndexOf(".") >= 0 AndAlso Val(ugSuppleDetails.ActiveCell.Text.ToString().Substring(ugSuppleDetails.ActiveCell.Text.ToString().LastIndexOf(".")).Remove(0, 1)) = 0 Then
                                         ugSuppleDetails.ActiveCell.Value = Format(Val(ugSuppleDetails.ActiveCell.Text), "###.00")
                                     End If
                                     ' Leaves edit mode before moving so the tidied value is
@@ -195,7 +195,7 @@ Partial Friend Class frmRates
                     If ugSuppleDetails.ActiveCell.Column.Index = 3 Then
                         intrCount = ugSuppleDetails.ActiveCell.Row.Index
                         intcCount = ugSuppleDetails.ActiveCell.Column.Index
-                        If Val(ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text.ToString().Substring(ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text.ToString().LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text.ToString().LastIndexOf(".") >= 0 AndAlso Val(ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text.ToString().Substring(ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text.ToString().LastIndexOf(".")).Remove(0, 1)) = 0 Then
                             ugSuppleDetails.Rows(intrCount).Cells(intcCount).Value = Format(Val(ugSuppleDetails.Rows(intrCount).Cells(intcCount).Text), "###.00")
                         End If
                         ' Shift+Tab gets only the amount tidying. Forward Tab continues below.
@@ -238,7 +238,7 @@ Partial Friend Class frmRates
                     If ugSuppleDetails.ActiveCell.Column.Index = 3 Then
                         Select Case e.KeyValue
                             Case Keys.Up
-                                If Val(ugSuppleDetails.ActiveCell.Text.ToString().Substring(ugSuppleDetails.ActiveCell.Text.ToString().LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                                If ugSuppleDetails.ActiveCell.Text.ToString().LastIndexOf(".") >= 0 AndAlso Val(ugSuppleDetails.ActiveCell.Text.ToString().Substring(ugSuppleDetails.ActiveCell.Text.ToString().LastIndexOf(".")).Remove(0, 1)) = 0 Then
                                     ugSuppleDetails.ActiveCell.Value = Format(Val(ugSuppleDetails.ActiveCell.Text), "###.00")
                                 End If
                                 ' Up and Down in the amount column commit the tidied value, move
@@ -249,7 +249,7 @@ Partial Friend Class frmRates
                                 e.Handled = True
                                 ugSuppleDetails.PerformAction(UltraGridAction.PrevCellByTab, False, False)
                             Case Keys.Down
-                                If Val(ugSuppleDetails.ActiveCell.Text.ToString().Substring(ugSuppleDetails.ActiveCell.Text.ToString().LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                                If ugSuppleDetails.ActiveCell.Text.ToString().LastIndexOf(".") >= 0 AndAlso Val(ugSuppleDetails.ActiveCell.Text.ToString().Substring(ugSuppleDetails.ActiveCell.Text.ToString().LastIndexOf(".")).Remove(0, 1)) = 0 Then
                                     ugSuppleDetails.ActiveCell.Value = Format(Val(ugSuppleDetails.ActiveCell.Text), "###.00")
                                 End If
                                 ugSuppleDetails.PerformAction(UltraGridAction.ExitEditMode, False, False)
