@@ -48,14 +48,14 @@ Partial Friend Class frmRates
             ' to pick a type first.
             If ugTransferDetails.Rows.Count > 0 Then
                 If ugTransferDetails.ActiveRow.Cells(3).IsActiveCell Then
-                    If ugTransferDetails.ActiveRow.Cells(2).Text = Nothing And Not ugTransferDetails.ActiveRow.Cells(3).Text = " " Then
+                    If ugTransferDetails.ActiveRow.Cells(2).Text = Nothing And Not ugTransferDetails.ActiveRow.Cells(3).Text = "" Then
                         CaldanixMessageBox.CaldanixMsgBox.Show("Please select Transfer type", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.OK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.iInformation)
                         ugTransferDetails.ActiveRow.Cells(3).Value = ""
                         Exit Sub
                     End If
                 End If
                 If ugTransferDetails.ActiveRow.Cells(4).IsActiveCell Then
-                    If ugTransferDetails.ActiveRow.Cells(2).Value = Nothing And Not ugTransferDetails.ActiveRow.Cells(4).Text = " " Then
+                    If ugTransferDetails.ActiveRow.Cells(2).Value = Nothing And Not ugTransferDetails.ActiveRow.Cells(4).Text = "" Then
                         CaldanixMessageBox.CaldanixMsgBox.Show("Please select Transfer type", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.OK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.iInformation)
                         ugTransferDetails.ActiveRow.Cells(4).Value = ""
                         ' Focus goes back to the type cell with its dropdown open, ready for a
