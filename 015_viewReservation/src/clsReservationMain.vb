@@ -87,7 +87,7 @@ Public Class clsReservationMain
         gstrMsgBoxCaption = strMsgCaption
         GintCompanyID = intCompanyID
         GintUserID = intUserID
-        ' GintInterfaceID is not assigned here, so it keeps the value from an earlier Show call.
+        GintInterfaceID = intInterfaceId
         strProjectCode = strProjectKey
         dtmProductDateR = Format(dtmProductDate, "yyyy/MM/dd")
         ' This reservation ID drives the view form and the booking report's record selection.
