@@ -132,6 +132,7 @@ Imports System.Windows.Forms
                 objFlight = New frmFlightShedule
                 objFlight.Tag = "new"
                 objFlight.ShowDialog()
+                objFlight.Dispose()
         End Select
     End Sub
 End Class
