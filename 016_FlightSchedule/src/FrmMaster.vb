@@ -485,6 +485,7 @@ Friend Class FrmMaster
             objFlight = New frmFlightShedule
             objFlight.Tag = "new" 'flight schedule object
             objFlight.ShowDialog()
+            objFlight.Dispose()
             Call PopulateFlights()
         Catch ex As Exception
             MsgBox(ex.Message)
