@@ -56,9 +56,7 @@ Public Class frmView
         Dim ArrAirpotradio, DepAirpotradio As Integer
         Try
             ' Fields are cleared so that null columns in the next reservation do not show old
-            ' values. txtOff, txtBookdate, txtPayment, txtAirportRemarks, txtAccRemarks and
-            ' txtreservationno are not cleared here. The form-level ArrFlightNo, DeptFlightNo,
-            ' UserID and strVoucherNo also keep earlier values when the new row has nulls.
+            ' values. txtreservationno is not cleared here.
             txtResort.Text = Nothing
             txtAgent.Text = Nothing
             txtTO.Text = Nothing
@@ -82,6 +80,13 @@ Public Class frmView
             txtHistory.Text = Nothing
             txtTORef.Text = Nothing
             txtDayuse.Text = Nothing
+            txtBookdate.Text = Nothing
+            txtPayment.Text = Nothing
+            txtAirportRemarks.Text = Nothing
+            txtAccRemarks.Text = Nothing
+            ArrFlightNo = Nothing
+            DeptFlightNo = Nothing
+            UserID = 0
 
             dr = objclsComnRes.fnReturnRecordset(" Select voucherprefix from settings where companyID=" & GintCompanyID)
             If dr.HasRows = True Then
@@ -197,7 +202,9 @@ Public Class frmView
                 If IsDBNull(dr2.GetValue(1)) = False Then
                     txtDepDate.Text = Format(dr2.GetValue(1), "dd/MM/yyyy")
                 End If
-                txtBednights.Text = Val(DateDiff("d", dr2.GetValue(0), dr2.GetValue(1)))
+                If IsDBNull(dr2.GetValue(0)) = False And IsDBNull(dr2.GetValue(1)) = False Then
+                    txtBednights.Text = Val(DateDiff("d", dr2.GetValue(0), dr2.GetValue(1)))
+                End If
             End If
             dr2 = objclsComnRes.fnReturnRecordset("Select UserName from UserHeader where UserID=" & UserID & " and companyid=" & GintCompanyID)
             If dr2.HasRows = True Then
@@ -205,8 +212,7 @@ Public Class frmView
             End If
             ' Only the pax row the reader is on decides this. A non-zero ArrREsortID or
             ' DepREsortID means the guest transfers from or to another resort, so its code is
-            ' shown in place of a flight. If there are no pax rows, both labels keep their
-            ' previous text.
+            ' shown in place of a flight. If there are no pax rows, the flight numbers are shown.
             dr3 = objclsComnRes1.fnReturnRecordset("Select * from ReservationPaxDetails where REservationId=" & GintReservationID & " and companyId=" & GintCompanyID)
             If dr3.HasRows = True Then
                 ' The flags are reset on every load so a previous reservation's resort transfer
@@ -244,6 +250,11 @@ Public Class frmView
                     lblDep.Text = "Dep Flight:"
                     txtDepFlight.Text = DeptFlightNo
                 End If
+            Else
+                lblArr.Text = "Arr Flight:"
+                txtArrFlight.Text = ArrFlightNo
+                lblDep.Text = "Dep Flight:"
+                txtDepFlight.Text = DeptFlightNo
             End If
             dr4 = objclsComnRes.fnReturnRecordset(" Select * from reservationaccomodationdetails where companyID=" & GintCompanyID & "  and  ReservationID=" & GintReservationID)
             If dr4.HasRows = True Then
@@ -293,8 +304,8 @@ Public Class frmView
             End Try
             dr2 = objclsComnRes.fnReturnRecordset("Select ArrTransferCompany,DepTransferCompany  from ReservationHeader where ReservationID=" & GintReservationID & " and CompanyID=" & GintCompanyID)
             If dr2.HasRows = True Then
-                ArrAirpotradio = Val(dr2("ArrTransferCompany"))
-                DepAirpotradio = Val(dr2("DepTransferCompany"))
+                ArrAirpotradio = Val(dr2("ArrTransferCompany").ToString())
+                DepAirpotradio = Val(dr2("DepTransferCompany").ToString())
 
                 'arr trasfer
 
