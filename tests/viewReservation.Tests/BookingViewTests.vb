@@ -179,4 +179,27 @@ Public Class BookingViewTests
         End Try
     End Sub
 
+    ''' <summary>Typing the next booking's number reloads the view; that booking has no payment mode.</summary>
+    <Fact>
+    Public Sub TypingAnotherNumberShowsThatBooking()
+        Seed()
+        Try
+            Dim shown As String = Nothing, stage As Integer = 0
+            Dim boxes As List(Of String) = RunUi(
+                Sub() Launcher().edit(),
+                Sub(frm)
+                    If frm.Name = "frmView" AndAlso stage = 0 Then
+                        Find(frm, "txtreservationno").Text = "R" & (Id + 1)
+                        shown = Find(frm, "txtPax").Text & "|" & Find(frm, "txtPayment").Text
+                        stage = 1
+                        ClickLater(Find(frm, "cmdClose"))
+                    End If
+                End Sub, 60)
+            Assert.True(boxes.Count = 0, String.Join(" | ", boxes))
+            Assert.Equal("Test Otherguest|", shown)
+        Finally
+            Remove()
+        End Try
+    End Sub
+
 End Class
