@@ -121,4 +121,34 @@ Public Class FlightScheduleTests
             Cleanup()
         End Try
     End Sub
+
+    ''' <summary>Schedule ids are counted per company: another company's booking on the same id leaves this one free.</summary>
+    <Fact>
+    Public Sub ListDeletesAFlightWhoseIdOnlyAnotherCompanyUses()
+        Cleanup()
+        Try
+            Exec("insert into flightschedules (CompanyID, FlightSheduleID, ValidFrom, ValidTo, ArrFltNo, ArrFltDay, DepFltNo, DepFltDay) values (1, @p0, '2024-01-01', '2024-12-31', 'TK94-FREE', 'Tuesday', '', '')", Free)
+            Exec("insert into reservationpaxdetails (reservationid, companyid, paxid, paxname, arrflightno, depflightno) values (@p0, 2, 1, 'Other Company Pax', '0', @p1)", InUse, CStr(Free))
+            Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1506, 'NED')", InUse)
+            Dim master As Form = Nothing
+            Run(Sub() Launcher().Show(),
+                Function()
+                    master = VisibleForm("FrmMaster")
+                    If master Is Nothing Then Return False
+                    Assert.True(PickRow(Ctl(master, "ugMasterGrid"), 0, Free))
+                    Return Click(Ctl(master, "CmdDelete"))
+                End Function,
+                Function() Answer("Yes"),
+                Function()
+                    If Answer("OK") Then Return False
+                    master.Close()
+                    Return True
+                End Function)
+            Assert.DoesNotContain("Data in use cannot delete", String.Join(" | ", Messages))
+            Assert.Equal(0, CInt(Scalar("select count(*) from flightschedules where companyid = 1 and flightsheduleid = @p0", Free)))
+        Finally
+            Exec("delete from flightschedules where companyid = 1 and flightsheduleid = @p0", Free)
+            Cleanup()
+        End Try
+    End Sub
 End Class
