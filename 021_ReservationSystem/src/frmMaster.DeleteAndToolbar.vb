@@ -17,7 +17,7 @@ Partial Public Class frmMaster
         Try
             fnEdit()
         Catch ex As Exception
-            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             MODULE1.objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -158,6 +158,7 @@ Partial Public Class frmMaster
                 GridFill()
             End If
         Catch ex As Exception
+            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             CaldanixMsgBox.Show("Data in Use", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.OK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Warning)
         End Try
     End Sub
@@ -170,7 +171,7 @@ Partial Public Class frmMaster
         Try
             Delete()
         Catch ex As Exception
-            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             MODULE1.objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -192,7 +193,7 @@ Partial Public Class frmMaster
                     Me.Close()
             End Select
         Catch ex As Exception
-            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             MODULE1.objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -201,7 +202,7 @@ Partial Public Class frmMaster
         Try
             fnNew()
         Catch ex As Exception
-            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             MODULE1.objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -210,7 +211,7 @@ Partial Public Class frmMaster
         Try
             fnEdit()
         Catch ex As Exception
-            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             MODULE1.objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -219,7 +220,7 @@ Partial Public Class frmMaster
         Try
             Delete()
         Catch ex As Exception
-            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             MODULE1.objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -238,7 +239,7 @@ Partial Public Class frmMaster
             Next
             ID = ID + 1
         Catch ex As Exception
-            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             MODULE1.objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -255,7 +256,7 @@ Partial Public Class frmMaster
             If Not cmdEdit.Enabled Then Exit Sub
             fnEdit()
         Catch ex As Exception
-            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            MODULE1.objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             MODULE1.objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -273,7 +274,7 @@ Partial Public Class frmMaster
                 If Asc(e.KeyChar) = Keys.Enter Then
                     ' When Enter is pressed with no active row, the first row is activated and
                     ' selected so that the edit has a row to open.
-                    If ugMasterGrid.ActiveRow.Index = -1 Then
+                    If ugMasterGrid.ActiveRow Is Nothing OrElse ugMasterGrid.ActiveRow.Index = -1 Then
                         ugMasterGrid.Rows(0).Activated = True
                         ugMasterGrid.Rows(0).Selected = True
                     End If
