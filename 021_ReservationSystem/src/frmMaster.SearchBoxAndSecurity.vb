@@ -22,7 +22,7 @@ Partial Public Class frmMaster
 			End If
 			
 		Catch ex As Exception
-            Call objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            Call objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             Call objLog.DisplayMessage(Err, GStrMsgBoxCaption)
 			' Any search error is logged and shown, then the screen closes.
 			Me.Close()
@@ -96,7 +96,7 @@ Partial Public Class frmMaster
 			txtsearch.Text = ""
 			Search()
 		Catch ex As Exception
-            Call objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            Call objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             Call objLog.DisplayMessage(Err, GStrMsgBoxCaption)
 			Me.Close()
         End Try

@@ -113,7 +113,7 @@ Partial Public Class frmMaster
         Catch ex As Exception
             ' Any failure while loading the form is logged and shown, and then the form closes
             ' rather than opening half-filled.
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
