@@ -12,7 +12,7 @@ Partial Public Class frmmain
         Try
             Call TS_Clienthandling()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -50,7 +50,7 @@ Partial Public Class frmmain
         Try
             Call TS_flightschedule()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -88,7 +88,7 @@ Partial Public Class frmmain
         Try
             Call TS_Stopsales()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -126,7 +126,7 @@ Partial Public Class frmmain
         Try
             Call TS_UpdateRates()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -165,7 +165,7 @@ Partial Public Class frmmain
         Try
             Call TS_viewbooking()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -178,7 +178,7 @@ Partial Public Class frmmain
         Try
             Me.LayoutMdi(System.Windows.Forms.MdiLayout.Cascade)
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -187,7 +187,7 @@ Partial Public Class frmmain
         Try
             Me.LayoutMdi(MdiLayout.TileVertical)
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -196,7 +196,7 @@ Partial Public Class frmmain
         Try
             Me.LayoutMdi(MdiLayout.TileHorizontal)
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -228,7 +228,7 @@ Partial Public Class frmmain
         Try
             Call TS_Viewclienthandling()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -267,7 +267,7 @@ Partial Public Class frmmain
             Call TS_Tocontract()
 
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -341,7 +341,7 @@ Partial Public Class frmmain
         Try
             Call TS_rates()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -382,7 +382,7 @@ Partial Public Class frmmain
         Try
             Call TS_Specialoffer()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -400,7 +400,7 @@ Partial Public Class frmmain
         Try
             Call TS_prefix()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -441,7 +441,7 @@ Partial Public Class frmmain
         Try
             Call TS_TicketHandling()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -455,7 +455,7 @@ Partial Public Class frmmain
         Try
             Call TS_market()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -464,7 +464,7 @@ Partial Public Class frmmain
         Try
             Call TS_country()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -473,7 +473,7 @@ Partial Public Class frmmain
         Try
             Call TS_city()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -482,7 +482,7 @@ Partial Public Class frmmain
         Try
             Call TS_persontype()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -491,7 +491,7 @@ Partial Public Class frmmain
         Try
             Call TS_roomcategory()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -500,7 +500,7 @@ Partial Public Class frmmain
         Try
             Call TS_roomtype()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Me.Close()
         End Try
