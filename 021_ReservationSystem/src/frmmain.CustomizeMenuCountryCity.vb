@@ -338,13 +338,12 @@ Partial Public Class frmmain
     Private Sub CountryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CountryToolStripMenuItem.Click
         Try
             intIntialindex = 0
-            ' Any exception from TS_country is logged and shown, and then this main window is
-            ' closed rather than just the country screen.
+            ' Any exception from TS_country is logged and shown, and the cursor is reset.
             TS_country()
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Close()
+            Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -388,12 +387,12 @@ Partial Public Class frmmain
     Private Sub CityToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CityToolStripMenuItem.Click
         Try
             intIntialindex = 0
-            ' As with the country screen, an exception here ends in closing this main window.
+            ' As with the country screen, an exception here is logged and shown.
             TS_city()
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Close()
+            Cursor = Cursors.Default
         End Try
     End Sub
 #End Region

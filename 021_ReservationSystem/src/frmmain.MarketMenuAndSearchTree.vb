@@ -64,9 +64,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, CStr(Me.Tag), GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            ' Close raises FormClosing, so the logoff prompt can still appear after a failure
-            ' here.
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 

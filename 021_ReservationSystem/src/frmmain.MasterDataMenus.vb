@@ -55,11 +55,10 @@ Partial Public Class frmmain
             intIntialindex = 0
             TS_persontype()
         Catch ex As Exception
-            ' A failure while opening the screen is logged and shown. Then the main window itself
-            ' is closed, and its MDI children close with it.
+            ' A failure while opening the screen is logged and shown, and the cursor is reset.
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region
@@ -102,7 +101,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region
@@ -146,11 +145,10 @@ Partial Public Class frmmain
             intIntialindex = 0
             TS_roomtype()
         Catch ex As Exception
-            ' As in the other menu handlers, any error closes the main window after it is logged
-            ' and shown.
+            ' As in the other menu handlers, any error is logged and shown.
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region
@@ -192,7 +190,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region
@@ -235,7 +233,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region
@@ -278,7 +276,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region
@@ -328,7 +326,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
@@ -384,7 +382,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region
@@ -463,7 +461,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region
@@ -506,7 +504,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region
@@ -555,7 +553,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region

@@ -9,11 +9,11 @@ Partial Public Class frmmain
         Try
             TS_resort()
         Catch ex As Exception
-            ' Logs first, then shows the error. Any failure while opening the resort screen closes
-            ' this main window. The other TS_ wrappers follow the same pattern.
+            ' Logs first, then shows the error and resets the cursor. The other TS_ wrappers follow
+            ' the same pattern.
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -23,7 +23,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -38,7 +38,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -94,7 +94,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
@@ -269,7 +269,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 

@@ -6,7 +6,7 @@ Partial Public Class frmmain
 
     ''' <summary>
     ''' Every menu handler here recovers the same way. It logs the exception with the current Err
-    ''' details, shows the message and then closes this main window.
+    ''' details, shows the message and resets the cursor (the window layout items close this window).
     ''' </summary>
     Private Sub mnuClientHandling_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClientHandling.Click
         Try
@@ -14,7 +14,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
@@ -52,7 +52,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
@@ -90,7 +90,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
@@ -128,7 +128,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
@@ -167,7 +167,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
@@ -230,7 +230,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -269,7 +269,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -343,7 +343,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     Public Sub TS_Specialoffer()
@@ -384,7 +384,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -402,7 +402,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
@@ -443,12 +443,12 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
     ''' <summary>
-    ''' The master data handlers follow the same log, message and close pattern as the module
+    ''' The master data handlers follow the same log, message and cursor pattern as the module
     ''' handlers above.
     ''' </summary>
     Private Sub CMS_Market_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_Market.Click
@@ -457,7 +457,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub CMS_Country_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_Country.Click
@@ -466,7 +466,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub CMS_City_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_City.Click
@@ -475,7 +475,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub CMS_PersonType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_PersonType.Click
@@ -484,7 +484,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub CMS_RoomCategory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_RoomCategory.Click
@@ -493,7 +493,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub CMS_RoomType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMS_RoomType.Click
@@ -502,7 +502,7 @@ Partial Public Class frmmain
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
-            Me.Close()
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 End Class
