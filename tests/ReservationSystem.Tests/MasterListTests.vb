@@ -107,4 +107,34 @@ Public Class MasterListTests
             clean()
         End Try
     End Sub
+
+    ''' <summary>A search that leaves one country in the list selects that row and keeps the list open.</summary>
+    <Fact>
+    Public Sub SearchLeavingOneRowSelectsIt()
+        Dim clean As Action = Sub() Exec("delete from country where companyid = 1 and countrycode in ('ZQ3', 'ZQ4')")
+        clean()
+        Exec("insert into country (companyid, countryid, marketid, countrycode, countryname, countrytelephonecode, nationality) values (1, 3, 1, 'ZQ3', 'Zequa Low', '1', 'Zq'), (1, 4, 1, 'ZQ4', 'Zequa High', '1', 'Zq')")
+        Try
+            Dim list As Form = Nothing
+            OpenTool("country",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "country" Then Return False
+                    Dim cbo As ComboBox = CType(Ctl(list, "cboSearch"), ComboBox)
+                    cbo.SelectedIndex = cbo.FindStringExact("Country Name")
+                    Ctl(list, "txtsearch").Text = "Zequa L"
+                    Return True
+                End Function,
+                Function()
+                    Assert.Same(list, VisibleForm("frmMaster"))
+                    Dim grid As Object = Ctl(list, "ugMasterGrid")
+                    Assert.Equal(1, CInt(grid.Rows.FilteredInRowCount))
+                    Assert.Equal("Zequa Low", CStr(grid.ActiveRow.Cells(3).Text))
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+        Finally
+            clean()
+        End Try
+    End Sub
 End Class
