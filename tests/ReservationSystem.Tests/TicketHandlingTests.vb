@@ -61,4 +61,31 @@ Public Class TicketHandlingTests
             Booking.Remove()
         End Try
     End Sub
+
+    ''' <summary>A full date typed into the first arrival box reloads the list from that date on.</summary>
+    <Fact>
+    Public Sub FromDateReloadsTheList()
+        Booking.Seed()
+        Exec("update reservationpaxdetails set resaccid = 1 where companyid = 1 and reservationid = @p0", Booking.Id)
+        Exec("insert into reservationtickethandling (paxid, thid, companyid, reservationid) values (1, @p0, 1, @p0)", Booking.Id)
+        Try
+            Dim list As Form = Nothing
+            OpenTool("Ticket Handling",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "TikerHandle" Then Return False
+                    If Not SelectRow(Ctl(list, "ugMasterGrid"), 2, "Zora Quill") Then Return False
+                    Ctl(list, "mskArr1").Text = "15/12/2026"
+                    Return True
+                End Function,
+                Function()
+                    Assert.False(SelectRow(Ctl(list, "ugMasterGrid"), 2, "Zora Quill"))
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+        Finally
+            Exec("delete from reservationtickethandling where companyid = 1 and reservationid = @p0", Booking.Id)
+            Booking.Remove()
+        End Try
+    End Sub
 End Class
