@@ -137,4 +137,29 @@ Public Class MasterListTests
             clean()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Resort Agent, which the resort right (1001) enables, opens for a user without the market
+    ''' right (1013) that the list reads for its buttons: the list shows with New, Edit and Delete off.
+    ''' </summary>
+    <Fact>
+    Public Sub ResortAgentListOpensWithoutItsRightsRow()
+        Run(AddressOf StartHub)
+        Dim rights As Object = Scalar("select functionrights from userrightsdetails where userid = 1 and companyid = 1 and interfaceid = 1013")
+        Exec("delete from userrightsdetails where userid = 1 and companyid = 1 and interfaceid = 1013")
+        Try
+            OpenTool("Resort Agent",
+                Function()
+                    Dim list As Form = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "Resortagent" Then Return False
+                    Assert.False(Ctl(list, "cmdNew").Enabled)
+                    Assert.False(Ctl(list, "cmdEdit").Enabled)
+                    Assert.False(Ctl(list, "cmdDelete").Enabled)
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+        Finally
+            Exec("insert into userrightsdetails (UserID, CompanyID, ModuleCode, InterfaceID, FunctionRights) values (1, 1, 'res', 1013, @p0)", rights)
+        End Try
+    End Sub
 End Class
