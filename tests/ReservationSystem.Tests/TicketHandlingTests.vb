@@ -88,4 +88,42 @@ Public Class TicketHandlingTests
             Booking.Remove()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A client-services ticket with no flight of its own opens with the departure flight of the
+    ''' client's stay.
+    ''' </summary>
+    <Fact>
+    Public Sub ClientTicketShowsTheStaysDepartureFlight()
+        Dim clean As Action = Sub()
+                                  Exec("delete from reservationtickethandling where companyid = 1 and thid = @p0", Booking.Id)
+                                  Exec("delete from clientdetails where companyid = 1 and clientheaderid = @p0", Booking.Id)
+                                  Exec("delete from clientheader where companyid = 1 and clientheaderid = @p0", Booking.Id)
+                                  Exec("delete from flightschedules where companyid = 1 and flightsheduleid = @p0", Booking.Id)
+                              End Sub
+        clean()
+        Exec("insert into clientheader (companyid, clientheaderid, clienthandlingno, toid, cancelled) values (1, @p0, 'ZC/9701', 1, 0)", Booking.Id)
+        Exec("insert into clientdetails (companyid, clientheaderid, clientdetailid, paxname, arrivaldate, depdate, depflightid) values (1, @p0, 1, 'Zia Quill', '2026-12-14', '2026-12-15', @p0)", Booking.Id)
+        Exec("insert into reservationtickethandling (thid, companyid, clientheaderid, clientdetailid, contactperson, ticketconfirmdate) values (@p0, 1, @p0, 1, 'Zia Quill', '2026-12-15')", Booking.Id)
+        Exec("insert into flightschedules (companyid, flightsheduleid, depfltno, depfltday, deptime) values (1, @p0, 'ZQ901', 'Tuesday', '1900-01-01 10:30:00')", Booking.Id)
+        Try
+            Dim list As Form = Nothing
+            OpenTool("Ticket Handling",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "TikerHandle" Then Return False
+                    Return SelectRow(Ctl(list, "ugMasterGrid"), 1, "ZC/9701") AndAlso Click(Ctl(list, "btnticketEdit"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmTickerHandling")
+                    If f Is Nothing Then Return False
+                    Assert.StartsWith("ZQ901", Ctl(f, "cboDepFlt").Text)
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function() VisibleForm("frmTickerHandling") Is Nothing AndAlso Click(Ctl(list, "cmdClose")),
+                Function() VisibleForm("frmMaster") Is Nothing)
+        Finally
+            clean()
+        End Try
+    End Sub
 End Class
