@@ -110,7 +110,7 @@ error_Renamed:
 		' The list is cleared before any early exit, so a rejected search leaves it empty.
 		lvwresDetails.Items.Clear()
 
-		If IsDate(meArrival) = False And IsDate(meDeparture) = False And txtResNo.Text = "" Then
+		If IsDate(meArrival.Text) = False And IsDate(meDeparture.Text) = False And txtResNo.Text = "" Then
 			Exit Sub
 		End If
 
@@ -128,12 +128,12 @@ error_Renamed:
 		End If
 
 		If IsDate(meArrival.Text) = True Then
-			strLDQry = strLDQry & " and rad.arrdate>= '" & Format(meArrival.Text, "yyyy/MM/dd") & "'"
+			strLDQry = strLDQry & " and rad.arrdate>= '" & Format(CDate(meArrival.Text), "yyyy/MM/dd") & "'"
 		End If
 		' Both bounds apply to rad.arrdate, matching the "Arrival Date From ... To" labels, so
 		' meDeparture is the upper bound on arrival.
 		If IsDate(meDeparture.Text) = True Then
-			strLDQry = strLDQry & " and rad.arrdate<= '" & Format(meDeparture.Text, "yyyy/MM/dd") & "'"
+			strLDQry = strLDQry & " and rad.arrdate<= '" & Format(CDate(meDeparture.Text), "yyyy/MM/dd") & "'"
 		End If
 
 		If cmbResortName.SelectedIndex > -1 Then
@@ -235,8 +235,8 @@ error_Renamed:
 	Private Sub frmResortConfirmRequest_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
 
 		' Runs every time the form is activated, including after the report dialog closes, and
-		' refills the combo with resorts whichever option is checked.
-		optResort_CheckedChanged(optResort, New System.EventArgs())
+		' refills the combo with resorts unless the agent option is checked.
+		If Not optResAgent.Checked Then optResort_CheckedChanged(optResort, New System.EventArgs())
 
 	End Sub
 	Private Sub frmResortConfirmRequest_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -248,7 +248,7 @@ error_Renamed:
 
 	End Sub
 	Private Sub optResort_Click()
-		objclscommRes.PopulateComboMultipleTable(cmbResortName, "SELECT DISTINCT Resort.ResortID, Resort.Name FROM Resort INNER JOIN         dbo.ReservationHeader ON Resort.CompanyID = ReservationHeader.CompanyID AND Resort.ResortID = dbo.ReservationHeader.ReservationID WHERE     (ReservationHeader.ResortConfirmBit = 0) AND (dbo.ReservationHeader.CancelledBit = 0) AND (Resort.CompanyID = " & GintCompanyID & ")")
+		objclscommRes.PopulateComboMultipleTable(cmbResortName, "SELECT DISTINCT Resort.ResortID, Resort.Name FROM Resort INNER JOIN         dbo.ReservationHeader ON Resort.CompanyID = ReservationHeader.CompanyID AND Resort.ResortID = dbo.ReservationHeader.ResortID WHERE     (ReservationHeader.ResortConfirmBit = 0) AND (dbo.ReservationHeader.CancelledBit = 0) AND (Resort.CompanyID = " & GintCompanyID & ")")
 	End Sub
 	Private Sub optResAgent_Click()
         ' Unlike the resort list, agents are not limited by confirm or cancel state.
@@ -583,7 +583,7 @@ error_Renamed:
 				lamendid = objclscommRes.fnGetNextMaxNo("REservationAmendments", "AmendID", "companyid = " & GintCompanyID)
 				strresstatus = "Request"
 
-				Call objclscommRes.fnInsertRecord("insert into  REservationAmendments" & "(companyid,AmendID,REservationid,ResortAmendmentdetail,TOAmendmentdetail," & "ResortStatus,TOStatus,UserID,RequestDate)" & " values (" & GintCompanyID & " ," & lamendid & "," & Val(lvwresDetails.Items(i).SubItems(7).Text) & ", '" & Replace(Trim(txtComment.Text), "'", "''") & "' ,'" & Replace(Trim(txtComment.Text), "'", "''") & "', '" & strresstatus & "','" & strresstatus & "','" & GintUserID & "'," & GintUserID & ")")
+				Call objclscommRes.fnInsertRecord("insert into  REservationAmendments" & "(companyid,AmendID,REservationid,ResortAmendmentdetail,TOAmendmentdetail," & "ResortStatus,TOStatus,UserID,RequestDate)" & " values (" & GintCompanyID & " ," & lamendid & "," & Val(lvwresDetails.Items(i).SubItems(7).Text) & ", '" & Replace(Trim(txtComment.Text), "'", "''") & "' ,'" & Replace(Trim(txtComment.Text), "'", "''") & "', '" & strresstatus & "','" & strresstatus & "','" & GintUserID & "','" & Format(dtmProductDateR, "yyyy/MM/dd") & "')")
 
 			End If
 
@@ -613,7 +613,7 @@ error_Renamed:
     End Sub
 #End Region
 	Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPreview.Click
-		' Every failure while building the report is swallowed without a message.
+		' Any failure while building the report is shown in a message.
 		Try
 
 			Dim strAddress1, strAddress2, strAddress3, strCompany, strResno, strUsername As String
@@ -682,32 +682,32 @@ error_Renamed:
 				' Line breaks become spaces. A comment made only of blanks or line breaks leaves
 				' Message unset.
 				If Trim(Replace(txtComment.Text, vbCrLf, Space(1))) <> "" Then
-					objReport.DataDefinition.FormulaFields("Message").Text = Replace(txtComment.Text, vbCrLf, Space(1))
+					objReport.DataDefinition.FormulaFields("Message").Text = "'" & Replace(Replace(txtComment.Text, vbCrLf, Space(1)), "'", "''") & "'"
 				End If
 			End If
 			If optCancel.Checked Then
 				objReport.DataDefinition.FormulaFields("ReportHeading").Text = "'*  Booking Cancellation * '"
 				objReport.DataDefinition.FormulaFields("Details").Text = "' Please cancel the following reservation(s) .'"
 				If Trim(Replace(txtComment.Text, vbCrLf, Space(1))) <> "" Then
-					objReport.DataDefinition.FormulaFields("Message").Text = Replace(txtComment.Text, vbCrLf, Space(1))
+					objReport.DataDefinition.FormulaFields("Message").Text = "'" & Replace(Replace(txtComment.Text, vbCrLf, Space(1)), "'", "''") & "'"
 				End If
 			End If
 			If OptAmend.Checked Then
                 objReport.DataDefinition.FormulaFields("ReportHeading").Text = "'* Booking  Amendments * '"
                 objReport.DataDefinition.FormulaFields("Details").Text = "' Please amend the following reservation(s) .'"
                 If Trim(Replace(txtComment.Text, vbCrLf, Space(1))) <> "" Then
-                    objReport.DataDefinition.FormulaFields("Message").Text = "Amendment: " & Replace(txtComment.Text, vbCrLf, Space(1))
+                    objReport.DataDefinition.FormulaFields("Message").Text = "'Amendment: " & Replace(Replace(txtComment.Text, vbCrLf, Space(1)), "'", "''") & "'"
                 End If
 			End If
 			If optSpecialRequest.Checked Then
                 objReport.DataDefinition.FormulaFields("ReportHeading").Text = "'* Booking  Special Request *'"
                 objReport.DataDefinition.FormulaFields("Details").Text = "'Please provide the following srevices'"
                 If Trim(Replace(txtComment.Text, vbCrLf, Space(1))) <> "" Then
-                    objReport.DataDefinition.FormulaFields("Message").Text = "Cancellation " & Replace(txtComment.Text, vbCrLf, Space(1))
+                    objReport.DataDefinition.FormulaFields("Message").Text = "'Special Request: " & Replace(Replace(txtComment.Text, vbCrLf, Space(1)), "'", "''") & "'"
                 End If
 			End If
             ' A doubled single quote stays literal inside the quoted Crystal formula string.
-            objReport.DataDefinition.FormulaFields("Address1").Text = "'" & strAddress1.Replace("'", "''") & "'"
+            objReport.DataDefinition.FormulaFields("Address1").Text = "'" & Replace(strAddress1, "'", "''") & "'"
             objReport.DataDefinition.FormulaFields("Address2").Text = "'" & Replace(strAddress2, "'", "''") & "'"
             objReport.DataDefinition.FormulaFields("Address3").Text = "'" & Replace(strAddress3, "'", "''") & "'"
             objReport.DataDefinition.FormulaFields("Company").Text = "'" & Replace(strCompany, "'", "''") & "'"
@@ -744,6 +744,7 @@ error_Renamed:
 			objclsUserActivity.LogActivity(GintCompanyID, GintUserID, intInterfaceid, ClsCommonDB.Activity.PREVIEW, Me, "None", "None")
 
 		Catch ex As Exception
+			MsgBox(ex.Message, MsgBoxStyle.Critical, GStrMsgBoxCaption)
 		End Try
 	End Sub
 
@@ -756,11 +757,11 @@ error_Renamed:
 		Dim strcheck As String
 		For i = 0 To lvwresDetails.Items.Count - 1
 			If lvwresDetails.Items(i).Checked = True Then
-				strcheck = strcheck & Val(lvwresDetails.Items(i).SubItems(7)) & " , "
+				strcheck = strcheck & Val(lvwresDetails.Items(i).SubItems(7).Text) & " , "
 			End If
 		Next
 		If strcheck <> "" Then
-			objclscommRes.fnUpdateSelectedRecord("Update reservationheader set confirmprintbit =1 where companyid = " & GintCompanyID & " and reservationid in ( " & strcheck & ")")
+			objclscommRes.fnUpdateSelectedRecord("Update reservationheader set confirmprintbit =1 where companyid = " & GintCompanyID & " and reservationid in ( " & Microsoft.VisualBasic.Left(strcheck, Len(strcheck) - 3) & ")")
 			Load_Lists()
 		End If
 	End Sub
