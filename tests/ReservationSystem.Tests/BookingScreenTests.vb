@@ -174,4 +174,52 @@ Public Class BookingScreenTests
             Booking.Remove()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Tray menu, resort request by arrival dates: with the resort chosen and a range typed, the
+    ''' amendment letter lists the resort's booking arriving in it; its amendment is stored with
+    ''' the process date as request date and the letter's message is the quoted comment.
+    ''' </summary>
+    <Fact>
+    Public Sub TrayResortRequestListsTheResortsBookingsByArrivalDates()
+        Booking.Seed()
+        Exec("delete from reservationamendments where companyid = 1 and reservationid = @p0", Booking.Id)
+        Try
+            Dim letter As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
+            Run(Sub() StartHub())
+            Run(Sub() MainForm.CMS_ResortRequest.PerformClick(),
+                Function()
+                    Dim f As Form = VisibleForm("frmResortConfirmRequest")
+                    If f Is Nothing Then Return False
+                    Assert.True(Pick(f, "cmbResortName", "Zeta Bay Resort"))
+                    CType(Ctl(f, "optArrival"), RadioButton).Checked = True
+                    Ctl(f, "meArrival").Text = "14/12/2026"
+                    Ctl(f, "meDeparture").Text = "14/12/2026"
+                    CType(Ctl(f, "OptAmend"), RadioButton).Checked = True
+                    Dim lst As ListView = CType(Ctl(f, "lvwresDetails"), ListView)
+                    Assert.Equal(1, lst.Items.Count)
+                    Assert.Equal(CStr(Booking.Id), lst.Items(0).SubItems(7).Text)
+                    lst.Items(0).Checked = True
+                    Ctl(f, "txtComment").Text = "Late check-out please"
+                    Return Click(Ctl(f, "cmdPreview"))
+                End Function,
+                Function()
+                    Dim v As Form = VisibleForm("frmReportVoucher")
+                    If v Is Nothing Then Return False
+                    letter = CType(CType(Ctl(v, "CrystalReportViewer1"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+                    v.Close()
+                    Return True
+                End Function,
+                Function()
+                    If VisibleForm("frmReportVoucher") IsNot Nothing Then Return False
+                    Return Click(Ctl(VisibleForm("frmResortConfirmRequest"), "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmResortConfirmRequest") Is Nothing)
+            Assert.Equal("'Amendment: Late check-out please'", letter.DataDefinition.FormulaFields("Message").Text)
+            Assert.Equal("2026-12-14|Late check-out please", RowText("select requestdate, resortamendmentdetail from reservationamendments where companyid = 1 and reservationid = @p0", Booking.Id))
+        Finally
+            Exec("delete from reservationamendments where companyid = 1 and reservationid = @p0", Booking.Id)
+            Booking.Remove()
+        End Try
+    End Sub
 End Class
