@@ -921,7 +921,7 @@ Friend Class frmResortConfirmRequest
                 ReportName1.DataDefinition.FormulaFields().Item("Details").Text = "'Please provide the following services'"
 
                 If Trim(Replace(txtComment.Text, vbCrLf, " ")) <> "" Then
-                    ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "'Cancellation " & Replace(Replace(txtComment.Text, vbCrLf, " "), "'", "''") & "'"
+                    ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "'Special Request: " & Replace(Replace(txtComment.Text, vbCrLf, " "), "'", "''") & "'"
                 End If
 
             End If
