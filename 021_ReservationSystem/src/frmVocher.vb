@@ -196,7 +196,9 @@ Public Class frmVocher
             ugMasterGrid.DisplayLayout.Bands(0).Columns(5).Header.Caption = "Pax Name"
             ugMasterGrid.DisplayLayout.Bands(0).Columns(6).Header.Caption = "Rooms"
             ugMasterGrid.DisplayLayout.Bands(0).Columns(7).Header.Caption = "Voucher"
-        Catch
+        Catch exp As Exception
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, ("& GStrMsgBoxCaption &"), exp, Err)
+            objLog.DisplayMessage(Err, GStrMsgBoxCaption)
         End Try
     End Sub
     Private Sub dtpCurrentDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpCurrentDate.KeyPress
@@ -277,7 +279,7 @@ Public Class frmVocher
             strSelectFormula = ""
             Component = "" ''to avoid error in savingvouchers
             ' An empty voucher cell means no number exists yet for this booking.
-            If Trim(vocher_no) = "" Then
+            If Trim(Convert.ToString(vocher_no)) = "" Then
                 vocher_no = Generatevoucherno()
             End If
 
@@ -358,7 +360,7 @@ Public Class frmVocher
 
             Try
                 Do
-                    stExtCharge = stExtCharge & objRecordSet.Item("FsDescription").ToString
+                    stExtCharge = stExtCharge & objRecordSet.Item("FsDescription").ToString & ","
 
                 Loop Until objRecordSet.Read = False
             Catch ex As Exception
@@ -418,8 +420,8 @@ Public Class frmVocher
             clsreport.DataDefinition.FormulaFields.Item("Company").Text = "'" & Replace(strCompanyName, "'", "''") & "'"
             clsreport.DataDefinition.FormulaFields.Item("Username").Text = "'" & Replace(strUserName.ToString, "'", "''") & "'"
             clsreport.DataDefinition.FormulaFields.Item("Date").Text = "'" & dtmProductDateR.ToString & "'"
-            clsreport.DataDefinition.FormulaFields.Item("Supplements").Text = "'" & strSupDetails.ToString & "'"
-            clsreport.DataDefinition.FormulaFields.Item("Extra Charge").Text = "'" & stExtCharge.ToString & "'"
+            clsreport.DataDefinition.FormulaFields.Item("Supplements").Text = "'" & Replace(strSupDetails.ToString, "'", "''") & "'"
+            clsreport.DataDefinition.FormulaFields.Item("Extra Charge").Text = "'" & Replace(stExtCharge.ToString, "'", "''") & "'"
 
             ' This runs before the report is shown, so every preview adds a Vouchers row.
             ' Savevouchers also rebinds the grid, which clears the selection.
@@ -434,6 +436,9 @@ Public Class frmVocher
             frmrptVoucher.CrystalReportViewer1.ReportSource = clsreport
             ' The dialog is modal, so the form waits until the report window closes.
             frmrptVoucher.ShowDialog()
+            frmrptVoucher.Dispose()
+            clsreport.Close()
+            clsreport.Dispose()
         End If
     End Sub
     Private Sub ugMasterGrid_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles ugMasterGrid.InitializeLayout
@@ -569,7 +574,9 @@ Public Class frmVocher
             ugMasterGrid.DisplayLayout.Bands(0).Columns(5).Header.Caption = "Pax Name"
             ugMasterGrid.DisplayLayout.Bands(0).Columns(6).Header.Caption = "Rooms"
             ugMasterGrid.DisplayLayout.Bands(0).Columns(7).Header.Caption = "Voucher"
-        Catch
+        Catch exp As Exception
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, ("& GStrMsgBoxCaption &"), exp, Err)
+            objLog.DisplayMessage(Err, GStrMsgBoxCaption)
         End Try
 
     End Sub
