@@ -174,7 +174,7 @@ Public Class frmreportPreview
                     cmd.Parameters.AddWithValue("@Path", strReportPath & strLabel)
                     cmd.Parameters.AddWithValue("@CompanyID", GintCompanyID)
                     cmd.Connection = conn
-                    cmd.ExecuteNonQuery()
+                    If strLabel <> "" Then cmd.ExecuteNonQuery()
                 ElseIf Me.Tag = "Invoice" Then
                     cmd.CommandText = "Update Settings Set InvoicePath=@Path Where CompanyID=@CompanyID"
                     cmd.Parameters.AddWithValue("@Path", strReportPath & strLabel)
@@ -190,8 +190,8 @@ Public Class frmreportPreview
                 If cmd IsNot Nothing Then cmd.Dispose()
                 conn.Dispose()
             End Try
-            ' The voucher label gets the folder name whether or not a row was updated.
-            If Me.Tag = "Voucher" Then frmmain.objFrmSetting.lblVoucher.Text = strLabel
+            ' The voucher label gets the chosen folder name whether or not a row was updated.
+            If Me.Tag = "Voucher" AndAlso strLabel <> "" Then frmmain.objFrmSetting.lblVoucher.Text = strLabel
             Dispose()
         Catch ex As Exception
             ' On any error the message is shown and the form stays open.
