@@ -459,7 +459,7 @@ Partial Public Class frmResort
 
     Private Sub UltraGridViewOrder_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UltraGridViewOrder.KeyPress
         ' Only column 3 of the view-order grid is restricted to numbers.
-        If UltraGridViewOrder.ActiveCell.Column.Index = 3 Then
+        If UltraGridViewOrder.ActiveCell IsNot Nothing AndAlso UltraGridViewOrder.ActiveCell.Column.Index = 3 Then
             objclscommGen.IsDataNumeric(e)
         End If
     End Sub
