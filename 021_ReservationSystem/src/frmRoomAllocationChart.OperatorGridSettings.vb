@@ -322,8 +322,10 @@ Partial Public Class frmRoomAllocationChart
             Exit Sub
 
         Catch e As Exception
-            ' Any failure is only shown as a message, so the grid may be left partly built.
+            ' Any failure is shown as a message, and the flag keeps the fill from running on a
+            ' partly built grid.
             MsgBox(e.Message)
+            intExitflag = 1
         End Try
     End Sub
 End Class

@@ -261,6 +261,7 @@ Partial Public Class frmShowRoomStatus
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            intExitflag = 1
         End Try
 
     End Sub
