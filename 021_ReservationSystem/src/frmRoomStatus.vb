@@ -544,18 +544,17 @@ Public Class frmRoomStatus
 
                 strRoomCatId = ""
                 strCate = ""
+                ' The flat layout gets its Date column now. The grouped layout adds Date
+                ' later, into group 0.
+                If ChkRC.Checked = False Then
+                    ''adding date 
+                    objfrmAllotmentChart.ugTourOperator.DisplayLayout.Bands(0).Columns.Add(0, "Date")
+                    objfrmAllotmentChart.ugTourOperator.DisplayLayout.Bands(0).Columns(0).Width = 75
+
+                    j = 1
+                End If
                 ''Loop for getting All room category
                 If dr.HasRows Then
-
-                    ' The flat layout gets its Date column now. The grouped layout adds Date
-                    ' later, into group 0.
-                    If ChkRC.Checked = False Then
-                        ''adding date 
-                        objfrmAllotmentChart.ugTourOperator.DisplayLayout.Bands(0).Columns.Add(0, "Date")
-                        objfrmAllotmentChart.ugTourOperator.DisplayLayout.Bands(0).Columns(0).Width = 75
-
-                        j = 1
-                    End If
                     ' Group 0, with a blank header, for the Date column in the no-resort case.
                     ' When a resort is chosen, it is added further down instead.
                     If ChkRC.Checked = True Then

@@ -61,12 +61,13 @@ Partial Public Class frmShowRoomStatus
                 dr = objclscommRes.fnReturnRecordset(sql)
 
                 strRoomCatId = ""
+                strCate = ""
+                If ChkRC.Checked = False Then
+                    ugTourOperator.DisplayLayout.Bands(0).Columns.Add(0, "Date")
+                    ugTourOperator.DisplayLayout.Bands(0).Columns(0).Width = 75
+                    j = 1
+                End If
                 If dr.HasRows Then
-                    If ChkRC.Checked = False Then
-                        ugTourOperator.DisplayLayout.Bands(0).Columns.Add(0, "Date")
-                        ugTourOperator.DisplayLayout.Bands(0).Columns(0).Width = 75
-                        j = 1
-                    End If
                     If ChkRC.Checked = True Then
                         ugTourOperator.DisplayLayout.Bands(0).Groups.Add("")
                     End If
