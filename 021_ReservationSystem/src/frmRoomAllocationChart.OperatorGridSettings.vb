@@ -198,6 +198,7 @@ Partial Public Class frmRoomAllocationChart
                 ugTourOperator.DisplayLayout.Bands(0).Columns(0).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(0)
                 ' Each category gets four columns: Altd, Occ, Avl and Occ%. For example, 3
                 ' categories give 12 sub-columns, and 12 + 5 total columns gives 17.
+                intRoomCnt = ugTourOperator.DisplayLayout.Bands(0).Groups.Count - 2
                 intsubHeadCnt = intRoomCnt * 4
                 intsubTotalHeadCnt = intsubHeadCnt + 5
                 intColNo = 1
@@ -236,8 +237,7 @@ Partial Public Class frmRoomAllocationChart
 
                 ugTourOperator.DisplayLayout.Bands(0).Columns.Add(i, "Pax")
                 ugTourOperator.DisplayLayout.Bands(0).Columns(i).Width = 40
-                ' After the loop, k is intRoomCnt + 1. This is the TOTAL group only when exactly
-                ' one group was added for each counted category.
+                ' After the loop, k is intRoomCnt + 1, the TOTAL group.
                 ugTourOperator.DisplayLayout.Bands(0).Columns(i).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(k)
 
 

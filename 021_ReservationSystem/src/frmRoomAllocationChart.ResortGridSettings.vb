@@ -102,6 +102,7 @@ Partial Public Class frmRoomAllocationChart
             ' Worked example with 3 categories. Columns 1–12 are category columns, Pax starts at
             ' 13, and the last total column is 17 (intsubTotalHeadCnt). Groups run 0 blank, 1–3
             ' categories, 4 TOTAL.
+            intRoomCnt = ugResortStatus.DisplayLayout.Bands(0).Groups.Count - 2
             intsubHeadCnt = intRoomCnt * 4
             intsubTotalHeadCnt = intsubHeadCnt + 5
             Dim count As Integer

@@ -259,8 +259,8 @@ Public Class frmRoomStatus
 
             End If
 
-            ' The TOTAL group's index is intRoomCnt + 1 only when the procedure gave exactly one
-            ' group per counted category. The k used at the Pax column relies on this.
+            ' TOTAL follows the category groups, so its index is intRoomCnt + 1, the k used at the
+            ' Pax column.
             objfrmAllotmentChart.ugResortStatus.DisplayLayout.Bands(0).Groups.Add("TOTAL")
 
             ''adding date to total columns
@@ -272,6 +272,7 @@ Public Class frmRoomStatus
 
             ' Example with 3 categories: 12 category columns (1 to 12), Pax at 13, Altd to Occ% at
             ' 14 to 17, 18 columns in all. intsubTotalHeadCnt is then 17, the last column index.
+            intRoomCnt = objfrmAllotmentChart.ugResortStatus.DisplayLayout.Bands(0).Groups.Count - 2
             intsubHeadCnt = intRoomCnt * 4
             intsubTotalHeadCnt = intsubHeadCnt + 5
 
@@ -702,6 +703,7 @@ Public Class frmRoomStatus
 
                 ' Same arithmetic as the resort grid. With 2 categories: 8 category columns, Pax
                 ' at 9, totals at 10 to 13, 14 columns in all.
+                intRoomCnt = objfrmAllotmentChart.ugTourOperator.DisplayLayout.Bands(0).Groups.Count - 2
                 intsubHeadCnt = intRoomCnt * 4
                 intsubTotalHeadCnt = intsubHeadCnt + 5
 

@@ -152,6 +152,7 @@ Partial Public Class frmShowRoomStatus
                 ugTourOperator.DisplayLayout.Bands(0).Columns.Add(0, "Date")
                 ugTourOperator.DisplayLayout.Bands(0).Columns(0).Width = 75
                 ugTourOperator.DisplayLayout.Bands(0).Columns(0).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(0)
+                intRoomCnt = ugTourOperator.DisplayLayout.Bands(0).Groups.Count - 2
                 intsubHeadCnt = intRoomCnt * 4
                 intsubTotalHeadCnt = intsubHeadCnt + 5
                 Dim c As Integer = 1
