@@ -171,7 +171,7 @@ Partial Public Class frmRoomAllocationChart
                         For i = 0 To intRoomCnt - 1
                             strRoomCatId = strRoomCatId & lstRoomcategory.Items(i).SubItems(1).Text & ","
                         Next
-                        strRoomCatId = strRoomCatId.Remove((Len(strRoomCatId) - 1), 1)
+                        If strRoomCatId <> "" Then strRoomCatId = strRoomCatId.Remove((Len(strRoomCatId) - 1), 1)
                         sql = "spToRoomStatusDupForQualaLor '" & Format(dtpFromDate.Value, "yyyy/MM/dd") & "','" & Format(dtpToDate.Value, "yyyy/MM/dd") & "'," & _
                               cboResort.SelectedValue & " ," & GintCompanyID & ",'" & strRoomCatId & "'," & cboTouroperator.SelectedValue & ""
                         dr = objclscommRes.fnReturnRecordset(sql)
@@ -284,7 +284,7 @@ Partial Public Class frmRoomAllocationChart
                     For i = 0 To intRoomCnt - 1
                         strRoomCatId = strRoomCatId & lstRoomcategory.Items(i).SubItems(1).Text & ","
                     Next
-                    strRoomCatId = strRoomCatId.Remove((Len(strRoomCatId) - 1), 1)
+                    If strRoomCatId <> "" Then strRoomCatId = strRoomCatId.Remove((Len(strRoomCatId) - 1), 1)
                 End If
                 sql = "spToRoomStatus '" & Format(dtpFromDate.Value, "yyyy/MM/dd") & "','" & Format(dtpToDate.Value, "yyyy/MM/dd") & "'," & _
                       cboResort.SelectedValue & " ," & GintCompanyID & ",'" & strRoomCatId & "'," & cboTouroperator.SelectedValue & ""

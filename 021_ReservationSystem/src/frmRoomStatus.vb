@@ -660,7 +660,7 @@ Public Class frmRoomStatus
 
                             strRoomCatId = strRoomCatId & lstRoomcategory.Items(i).SubItems(1).Text & ","
                         Next
-                        strRoomCatId = strRoomCatId.Remove((Len(strRoomCatId) - 1), 1)
+                        If strRoomCatId <> "" Then strRoomCatId = strRoomCatId.Remove((Len(strRoomCatId) - 1), 1)
 
 
                         sql = "spToRoomStatusDupForQualaLor '" & Format(dtpFromDate.Value, "yyyy/MM/dd") & "','" & Format(dtpToDate.Value, "yyyy/MM/dd") & "'," & cboResort.SelectedValue & " ,"
@@ -834,7 +834,7 @@ Public Class frmRoomStatus
 
                             strRoomCatId = strRoomCatId & lstRoomcategory.Items(i).SubItems(1).Text & ","
                         Next
-                        strRoomCatId = strRoomCatId.Remove((Len(strRoomCatId) - 1), 1)
+                        If strRoomCatId <> "" Then strRoomCatId = strRoomCatId.Remove((Len(strRoomCatId) - 1), 1)
 
 
                         sql = "spToRoomStatus '" & Format(dtpFromDate.Value, "yyyy/MM/dd") & "','" & Format(dtpToDate.Value, "yyyy/MM/dd") & "'," & cboResort.SelectedValue & " ,"
