@@ -13,6 +13,7 @@ Public Class ResortTests
     Const Cat2 As Integer = 9712
     Const RoomType2 As Integer = 9712
     Const OrderResort As Integer = 9714
+    Const BareResort As Integer = 9715
 
     Private Shared Sub SeedMasters()
         Cleanup()
@@ -27,7 +28,7 @@ Public Class ResortTests
     End Sub
 
     Private Shared Sub Cleanup()
-        Dim ids As DataTable = Table("select resortid from resort where companyid = 1 and (resortcode in ('ZRS', 'ZRU', 'ZRD', 'ZRO') or resortid = @p0)", UsedResort)
+        Dim ids As DataTable = Table("select resortid from resort where companyid = 1 and (resortcode in ('ZRS', 'ZRU', 'ZRD', 'ZRO', 'ZRB') or resortid = @p0)", UsedResort)
         For Each r As DataRow In ids.Rows
             For Each t As String In New String() {"resortroomcategory", "resortroomtype", "resortmealplans", "resorttransfertypes", "resortdayuserate", "resortcontactperson", "resort"}
                 Exec("delete from " & t & " where companyid = 1 and resortid = @p0", r(0))
@@ -299,6 +300,45 @@ Public Class ResortTests
             Dim sql As String = "select rrt.roomtypeid from resortroomtype rrt inner join resortroomcategory rrc on rrc.rrcid = rrt.rrcid and rrc.resortid = rrt.resortid and rrc.companyid = rrt.companyid where rrt.companyid = 1 and rrt.resortid = @p0 and rrc.roomcategoryid = @p1"
             Assert.Equal(RoomType, CInt(Scalar(sql, OrderResort, Cat)))
             Assert.Equal(RoomType2, CInt(Scalar(sql, OrderResort, Cat2)))
+        Finally
+            Cleanup()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A resort row with only its code and name (no fax, website, comments, flags...) opens for
+    ''' edit with its values and its room tree, and no message.
+    ''' </summary>
+    <Fact>
+    Public Sub ResortWithEmptyOptionalColumnsOpensForEdit()
+        SeedMasters()
+        Exec("insert into resort (companyid, resortid, resortcode, name) values (1, @p0, 'ZRB', 'Zeta Bare Resort')", BareResort)
+        Exec("insert into resortroomcategory (companyid, resortid, roomcategoryid, rrcid, dorder, active, noofrooms) values (1, @p0, @p1, 1, 1, 1, 5)", BareResort, Cat)
+        Try
+            Dim list As Form = Nothing
+            OpenTool("Resort",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
+                    Return SelectRow(Ctl(list, "ugMasterGrid"), 1, "ZRB") AndAlso Click(Ctl(list, "cmdEdit"))
+                End Function,
+                Function()
+                    If AnswerBox("OK") Then Return False
+                    Dim resort As Form = VisibleForm("frmResort")
+                    If resort Is Nothing Then Return False
+                    Assert.Equal("ZRB", Ctl(resort, "txtCode").Text)
+                    Assert.Equal("Zeta Bare Resort", Ctl(resort, "txtName").Text)
+                    Assert.Equal("", Ctl(resort, "txtFaxNo").Text)
+                    Dim tree As TreeView = CType(Ctl(resort, "TreDetails"), TreeView)
+                    Assert.Equal("Zeta Reef Villa", tree.Nodes(0).Nodes(0).Text)
+                    Return Click(Ctl(resort, "cmdCancel"))
+                End Function,
+                Function()
+                    If VisibleForm("frmResort") IsNot Nothing Then Return False
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+            Assert.Empty(Messages)
         Finally
             Cleanup()
         End Try
