@@ -343,4 +343,35 @@ Public Class ResortTests
             Cleanup()
         End Try
     End Sub
+
+    ''' <summary>A new resort: a key pressed in the view-order grid while it has no rows does nothing.</summary>
+    <Fact>
+    Public Sub KeyInTheEmptyViewOrderGridDoesNothing()
+        Dim list As Form = Nothing
+        OpenTool("Resort",
+            Function()
+                list = VisibleForm("frmMaster")
+                If list Is Nothing OrElse list.Tag <> "resort" Then Return False
+                Return Click(Ctl(list, "cmdNew"))
+            End Function,
+            Function()
+                Dim resort As Form = VisibleForm("frmResort")
+                If resort Is Nothing Then Return False
+                CObj(Ctl(resort, "ugMasterTab")).Tabs(2).Selected = True
+                Dim grid As Object = Ctl(resort, "UltraGridViewOrder")
+                Assert.Equal(0, CInt(grid.Rows.Count))
+                ' Raised here rather than through Press, so that an error in the handlers fails the step.
+                Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                GetType(Control).GetMethod("OnKeyDown", flags).Invoke(grid, New Object() {New KeyEventArgs(Keys.Down)})
+                GetType(Control).GetMethod("OnKeyPress", flags).Invoke(grid, New Object() {New KeyPressEventArgs("1"c)})
+                Return True
+            End Function,
+            Function() Click(Ctl(VisibleForm("frmResort"), "cmdCancel")),
+            Function()
+                If VisibleForm("frmResort") Is Nothing Then Return Click(Ctl(list, "cmdClose"))
+                Answer("No")
+                Return False
+            End Function,
+            Function() VisibleForm("frmMaster") Is Nothing)
+    End Sub
 End Class
