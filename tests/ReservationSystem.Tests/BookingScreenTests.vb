@@ -54,6 +54,28 @@ Public Class BookingScreenTests
         End Try
     End Sub
 
+    ''' <summary>Room Status lists the company's tour operators only, not another company's one without a stop-sales flag.</summary>
+    <Fact>
+    Public Sub RoomStatusListsOnlyTheCompanysTourOperators()
+        Booking.Seed()
+        Exec("insert into touroperator (companyid, toid, tocode, toname, stopsales) values (2, @p0, 'ZFT', 'Zeta Foreign Tours', null)", Booking.Id + 1)
+        Try
+            OpenTool("Room Status",
+                Function()
+                    Dim f As Form = VisibleForm("frmRoomAllocationChart")
+                    If f Is Nothing Then Return False
+                    Dim cbo As ComboBox = CType(Ctl(f, "cboTouroperator"), ComboBox)
+                    Assert.True(cbo.FindStringExact("Zeta Bay Tours") >= 0)
+                    Assert.Equal(-1, cbo.FindStringExact("Zeta Foreign Tours"))
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function() VisibleForm("frmRoomAllocationChart") Is Nothing)
+        Finally
+            Exec("delete from touroperator where companyid = 2 and toid = @p0", Booking.Id + 1)
+            Booking.Remove()
+        End Try
+    End Sub
+
     ''' <summary>Alerts: today's arrivals and tomorrow's departures list the tour operator's pax.</summary>
     <Fact>
     Public Sub AlertListsTodaysArrivalsAndTomorrowsDepartures()
