@@ -54,6 +54,47 @@ Public Class BookingScreenTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Room Status, not category-wise, for a resort whose room categories are not set yet, with its
+    ''' tour operator: the chart opens on the T/O tab with the Date and total columns and no rows.
+    ''' </summary>
+    <Fact>
+    Public Sub RoomStatusOpensTheOperatorChartOfAResortWithoutRoomCategories()
+        Booking.Seed()
+        Exec("delete from resortroomcategory where companyid = 1 and resortid = @p0", Booking.Id)
+        Try
+            Dim tab As Control = Nothing
+            Dim grid As Object = Nothing
+            OpenTool("Room Status",
+                Function()
+                    Dim f As Form = VisibleForm("frmRoomAllocationChart")
+                    If f Is Nothing Then Return False
+                    Assert.True(Pick(f, "cboResort", "Zeta Bay Resort"))
+                    Assert.Equal(0, CType(Ctl(f, "lstRoomcategory"), ListView).Items.Count)
+                    Assert.True(Pick(f, "cboTouroperator", "Zeta Bay Tours"))
+                    CType(Ctl(f, "ChkRC"), CheckBox).Checked = False
+                    tab = Ctl(f, "ugStatusTab")
+                    grid = Ctl(f, "ugTourOperator")
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function()
+                    If AnswerBox("OK") Then Return False
+                    If Not tab.Visible Then Return False
+                    Dim heads As New List(Of String)
+                    For Each c As Object In grid.DisplayLayout.Bands(0).Columns
+                        heads.Add(CStr(c.Header.Caption))
+                    Next
+                    Assert.Equal("Date|Total Pax|Altd|Occ|Avl|Occ%", String.Join("|", heads))
+                    Assert.Equal(0, CInt(grid.Rows.Count))
+                    Return Click(Ctl(VisibleForm("frmRoomAllocationChart"), "cmdCancel"))
+                End Function,
+                Function() VisibleForm("frmRoomAllocationChart") Is Nothing)
+            Assert.Empty(Messages)
+        Finally
+            Booking.Remove()
+        End Try
+    End Sub
+
     ''' <summary>Room Status lists the company's tour operators only, not another company's one without a stop-sales flag.</summary>
     <Fact>
     Public Sub RoomStatusListsOnlyTheCompanysTourOperators()
