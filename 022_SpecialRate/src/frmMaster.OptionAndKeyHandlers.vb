@@ -18,7 +18,7 @@ Partial Friend Class frmMaster
         End If
         ' An active row with index -1 is not a data row, so Down or Enter moves the selection onto
         ' the first data row.
-        If (e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter) AndAlso (ugMasterGrid.ActiveRow Is Nothing OrElse ugMasterGrid.ActiveRow.Index = -1) Then
+        If (e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter) AndAlso (ugMasterGrid.ActiveRow Is Nothing OrElse ugMasterGrid.ActiveRow.Index = -1) AndAlso ugMasterGrid.Rows.Count > 0 Then
             ugMasterGrid.Rows(0).Activated = True
             ugMasterGrid.Rows(0).Selected = True
         End If
