@@ -32,7 +32,7 @@ Public Class frmDuplicateRate
                 ' an existing row, with both bounds counted. With 01/Feb–31/Mar present,
                 ' 31/Mar–30/Jun is refused because it shares the end day. 01/Jan–30/Apr is refused
                 ' because it encloses the row. 01/Apr–30/Jun passes.
-                If (dtpFrmDt.Value >= dteFrom And dtpToDt.Value <= dteTo) Or (dtpFrmDt.Value >= dteFrom And dtpFrmDt.Value <= dteTo) Or (dtpToDt.Value >= dteFrom And dtpToDt.Value <= dteTo) Or ((dtpFrmDt.Value < dteFrom) And (dtpToDt.Value > dteTo)) Then
+                If (dtpFrmDt.Value.Date >= dteFrom And dtpToDt.Value.Date <= dteTo) Or (dtpFrmDt.Value.Date >= dteFrom And dtpFrmDt.Value.Date <= dteTo) Or (dtpToDt.Value.Date >= dteFrom And dtpToDt.Value.Date <= dteTo) Or ((dtpFrmDt.Value.Date < dteFrom) And (dtpToDt.Value.Date > dteTo)) Then
                     CaldanixMessageBox.CaldanixMsgBox.Show("Period" & CStr(dteFrom) & "-" & CStr(dteTo) & "already selected", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.OK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
                     ' The check runs before any row is added, so a refused period leaves every
                     ' grid untouched. Only the room grid's periods are tested, and the selected
