@@ -243,6 +243,8 @@ Partial Friend Class frmMarkup
                                     ugMealPlanMarkup.Focus()
                                     ugMealPlanMarkup.Rows(0).Cells(2).Activated = True
                                     System.Windows.Forms.SendKeys.Send("{F2}")
+                                Else
+                                    chkVerified.Focus()
                                 End If
                             Else
                                 chkVerified.Focus()
