@@ -67,6 +67,8 @@ Partial Class frmMarkup
                                 SendKeys.Send("{F2}")
 
                                 blnFirst = False
+                            Else
+                                cmdOk.Focus()
                             End If
                         Else
                             cmdOk.Focus()
@@ -208,6 +210,8 @@ Partial Class frmMarkup
                                     Me.ugMealPlanMarkup.Focus()
                                     Me.ugMealPlanMarkup.Rows(0).Cells(2).Activated = True
                                     SendKeys.Send("{F2}")
+                                Else
+                                    Me.chkVerified.Focus()
                                 End If
                             Else
                                 ' Down past the last grid ends at Verified, while Enter in the
@@ -244,6 +248,8 @@ Partial Class frmMarkup
                                     Me.ugMealPlanMarkup.Focus()
                                     Me.ugMealPlanMarkup.Rows(0).Cells(2).Activated = True
                                     SendKeys.Send("{F2}")
+                                Else
+                                    Me.chkVerified.Focus()
                                 End If
                             Else
                                 Me.chkVerified.Focus()
