@@ -229,7 +229,9 @@ Partial Friend Class frmMaster
                 objws.Cells(intper, intcolumn) = ("Transfer Child")
                 objws.Cells(intper, intcolumn).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
                 objws.Cells(intper, intcolumn).HorizontalAlignment = Excel.Constants.xlCenter
-                objws.Range(objws.Cells(intper, intcolumn), objws.Cells(intper, intcolumn + intnoofDefaulttransfertype - 1)).MergeCells = True
+                If intnoofDefaulttransfertype > 0 Then
+                    objws.Range(objws.Cells(intper, intcolumn), objws.Cells(intper, intcolumn + intnoofDefaulttransfertype - 1)).MergeCells = True
+                End If
 
                 dr = objclsComnRes.fnReturnRecordset(sql)
                 If dr.HasRows Then
