@@ -114,7 +114,7 @@ Public Class frmMaster
         If e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Then
             cmdnew.Focus()
         End If
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso ugMasterGrid.Rows.Count > 0 Then
             editGrid()
         End If
     End Sub
