@@ -332,17 +332,15 @@ Partial Public Class frmMaster
                 ' grid unfiltered, while the other tags keep whatever filter was already applied.
                 ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters.ClearAllFilters()
                 If cboSearch.Text = "Reservation No" Then
-                    ' Only this tag doubles single quotes in the typed text before building the
-                    ' pattern. Every other tag passes the text unchanged.
-                    ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(1).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text.Replace("'", "''") & "*")
+                    ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(1).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text & "*")
                 ElseIf cboSearch.Text = "PaxName" Then
-                    ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(2).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text.Replace("'", "''") & "*")
+                    ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(2).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text & "*")
                 ElseIf cboSearch.Text = "ArrDate" Then
                     ' The date captions use the same Like prefix pattern as the text fields, so
                     ' the typed start has to line up with how the cell value is compared.
-                    ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(3).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text.Replace("'", "''") & "*")
+                    ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(3).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text & "*")
                 ElseIf cboSearch.Text = "DepDate" Then
-                    ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(4).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text.Replace("'", "''") & "*")
+                    ugMasterGrid.DisplayLayout.Bands(0).ColumnFilters(4).FilterConditions.Add(FilterComparisionOperator.Like, txtsearch.Text & "*")
                 End If
         End Select
     End Sub
