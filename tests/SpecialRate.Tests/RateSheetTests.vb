@@ -101,4 +101,24 @@ Public Class RateSheetTests
         Assert.Equal(New Boolean() {False, True}, okEnabled.ToArray())
         Assert.Equal(New Boolean() {True, False}, descLocked.ToArray())
     End Sub
+
+    <Fact>
+    Public Sub SearchWithAnApostropheListsTheSheet()
+        Seed.Reference()
+        Seed.Sheet(9204, "TI-O'NEIL", False)
+        Dim listed As New List(Of Integer)
+        Dim ui As New Ui
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Dim m As Form = Ui.Master(hub)
+                   Dim search As ComboBox = Ui.Find(Of ComboBox)(m, "cboSearch")
+                   search.SelectedIndex = search.FindStringExact("Rate Sheet Code")
+                   Ui.Find(Of TextBox)(m, "txtsearch").Text = "TI-O'N"
+                   For Each row As UltraGridRow In Ui.Find(Of UltraGrid)(m, "ugMasterGrid").Rows
+                       If Not row.IsFilteredOut Then listed.Add(CInt(row.Cells(0).Value))
+                   Next
+               End Sub)
+        Assert.Empty(ui.Messages)
+        Assert.Equal(New Integer() {9204}, listed.ToArray())
+    End Sub
 End Class
