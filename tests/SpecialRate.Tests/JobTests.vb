@@ -233,6 +233,37 @@ Public Class JobTests
         Assert.Equal("1|9201|25.0000;2|9201|25.0000", Seed.Rows("select ratesheetperiodid,transferid,rate from ratesheettransferdetail where companyid=1 and ratesheetid=@p0 order by ratesheetperiodid", 9231))
     End Sub
 
+    ''' <summary>A duplicate whose first day is the last day of the sheet's period is refused; the picker keeps the time of day it was opened at.</summary>
+    <Fact>
+    Public Sub DuplicateStartingOnThePeriodsLastDayIsRefused()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2037)
+        Seed.Sheet(9232, "RT-DUPDAY", False, fromDate:="2037-01-01", toDate:="2037-06-30")
+        Ui.Exec("insert into ratesheettransferdetail(companyid,ratesheetid,ratesheetperiodid,transferid,rate,childrate,infantrate) values(1,9232,1,9201,25,10,0)")
+        ui.OnForm("frmRates", Sub(f)
+                                  Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                  rooms.ActiveCell = rooms.Rows(0).Cells(5)
+                                  CType(f.GetType().GetProperty("DuplicateGridPeriod", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), ToolStripMenuItem).PerformClick()
+                              End Sub)
+        ui.OnForm("frmDuplicateRate", Sub(d)
+                                          Ui.Find(Of DateTimePicker)(d, "dtpFrmDt").Value = New Date(2037, 6, 30, 10, 15, 0)
+                                          Ui.Find(Of DateTimePicker)(d, "dtpToDt").Value = New Date(2037, 12, 31, 10, 15, 0)
+                                          Ui.Find(Of Button)(d, "cmdOk").PerformClick()
+                                          If d.Visible Then d.Close()
+                                          ui.OnForm("frmRates", AddressOf Save)
+                                      End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Dim m As Form = Ui.Master(hub)
+                   Assert.True(Ui.Pick(Ui.Find(Of UltraGrid)(m, "ugMasterGrid"), 0, 9232))
+                   Ui.Find(Of Button)(m, "CmdEdit").PerformClick()
+               End Sub)
+        Assert.Equal(1, ui.Messages.Count)
+        Assert.Contains("already selected", ui.Messages(0))
+        Assert.Equal("1|2037-01-01|2037-06-30", Seed.Rows("select ratecodeperiodid,date_format(startdate,'%Y-%m-%d'),date_format(enddate,'%Y-%m-%d') from ratesheetdetail where companyid=1 and ratesheetid=@p0 order by ratecodeperiodid", 9232))
+    End Sub
+
     ''' <summary>
     ''' The search pane opens a sheet after the user has started (and dropped) a new special offer
     ''' in its list: the sheet saves (its own period is no overlap) and the user's Rate Sheet
