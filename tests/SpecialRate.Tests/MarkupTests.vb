@@ -147,4 +147,53 @@ Public Class MarkupTests
         Assert.NotNull(copy)
         Assert.Equal(150D, Value("select rate from ratesheetaccodetail", CInt(copy)))
     End Sub
+
+    ''' <summary>New markup for two operators at once writes a selling sheet of its own for each.</summary>
+    <Fact>
+    Public Sub MarkupForTwoOperatorsWritesASheetForEach()
+        Const Resort As Integer = 9289, Second As Integer = 9274
+        Dim errors As New List(Of Exception)
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Ui.Exec("delete from touroperator where companyid=1 and toid=@p0", Second)
+        Ui.Exec("insert into touroperator(companyid,toid,toname,tocode) values(1,@p0,'Second Tours','ST')", Second)
+        ClearSelling(Resort)
+        Seed.Sheet(Resort, "TI-TWO-TO", True)
+        ui.OnForm("frmRates", Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    Ui.Find(Of ComboBox)(f, "cboToResort").SelectedValue = Seed.Resort
+                    Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourOprator")
+                    For Each row As UltraGridRow In grid.Rows
+                        row.Selected = (CInt(row.Cells(0).Value) = Resort)
+                        If row.Selected Then grid.ActiveRow = row
+                    Next
+                    Ui.Find(Of Button)(f, "cmdToOk").PerformClick()
+                Catch ex As Exception
+                    errors.Add(ex)
+                Finally
+                    f.Close()
+                End Try
+            End Sub)))
+        ui.OnForm("frmMarkup", Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    For Each item As ListViewItem In Ui.Find(Of ListView)(f, "lvwTourOp").Items
+                        item.Checked = (item.SubItems(1).Text = CStr(Seed.TourOp) OrElse item.SubItems(1).Text = CStr(Second))
+                    Next
+                    Ui.Find(Of UltraGrid)(f, "ugTourRoomRate").Rows(0).Cells(3).Value = "25"
+                    Ui.Find(Of UltraGrid)(f, "ugTourRoomRateChild").Rows(0).Cells(2).Value = "10"
+                    Ui.Find(Of Button)(f, "cmdOk").PerformClick()
+                Catch ex As Exception
+                    errors.Add(ex)
+                    f.Close()
+                End Try
+            End Sub)))
+        RunList(ui, 0, "cmdnew")
+        Assert.Empty(errors)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.Equal(Seed.TourOp & ";" & Second, Seed.Rows("select toid from ratesheetheader where companyid=1 and refno=@p0 order by toid", Resort))
+        Assert.Equal("2", Seed.Rows("select count(distinct ratesheetid) from ratesheetheader where companyid=1 and refno=@p0", Resort))
+        Assert.Equal("175.0000;175.0000", Seed.Rows("select rate from ratesheetaccodetail where companyid=1 and ratesheetid in (select ratesheetid from ratesheetheader where companyid=1 and refno=@p0)", Resort))
+    End Sub
 End Class
