@@ -121,4 +121,21 @@ Public Class RateSheetTests
         Assert.Empty(ui.Messages)
         Assert.Equal(New Integer() {9204}, listed.ToArray())
     End Sub
+
+    ''' <summary>Down in the list when no sheet is valid on the process date.</summary>
+    <Fact>
+    Public Sub DownInAnEmptyListKeepsTheList()
+        Dim rows As Integer = -1
+        Dim ui As New Ui
+        ui.Run(Sub(hub)
+                   Dim launcher As SpecialRate.clsSpecialRate = Ui.Launcher(0)
+                   launcher.dtProcessDate = New Date(2099, 1, 1)
+                   launcher.Show(hub)
+                   Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(Ui.Master(hub), "ugMasterGrid")
+                   Ui.Press(grid, Keys.Down)
+                   rows = grid.Rows.Count
+               End Sub)
+        Assert.Empty(ui.Messages)
+        Assert.Equal(0, rows)
+    End Sub
 End Class
