@@ -196,4 +196,71 @@ Public Class MarkupTests
         Assert.Equal("2", Seed.Rows("select count(distinct ratesheetid) from ratesheetheader where companyid=1 and refno=@p0", Resort))
         Assert.Equal("175.0000;175.0000", Seed.Rows("select rate from ratesheetaccodetail where companyid=1 and ratesheetid in (select ratesheetid from ratesheetheader where companyid=1 and refno=@p0)", Resort))
     End Sub
+
+    '''
+    ''' Detailed sheets with a separate meal-plan markup, per period: the adult markup of a meal plan with
+    ''' a two-letter name is added per adult on top of the room markup.
+    '''
+    <Fact>
+    Public Sub MealPlanMarkupOfAShortMealPlanIsAdded()
+        Const Resort As Integer = 9288
+        Dim errors As New List(Of Exception)
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Ui.Exec("delete from mealplans where mealid=9202 and companyid=1")
+        Ui.Exec("insert into mealplans(companyid,mealid,mealcode,mealdescription,dorder) values(1,9202,'RTBB','BB',2)")
+        ClearSelling(Resort)
+        Seed.Sheet(Resort, "TI-MEAL", True)
+        Ui.Exec("update ratesheetaccodetail set mealplanid=9202 where companyid=1 and ratesheetid=@p0", Resort)
+        Ui.Exec("delete from resortroommaxlimit where companyid=1 and resortid=@p0", Seed.Resort)
+        Ui.Exec("insert into resortroommaxlimit(companyid,maxlimitid,resortid,marketid,roomcatid,maximumrate) values(1,9288,@p0,@p1,9201,100)", Seed.Resort, Seed.Market)
+        ui.OnForm("frmRates", Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    Ui.Find(Of ComboBox)(f, "cboToResort").SelectedValue = Seed.Resort
+                    Ui.Find(Of RadioButton)(f, "optSeperate").Checked = True
+                    Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourOprator")
+                    For Each row As UltraGridRow In grid.Rows
+                        row.Selected = (CInt(row.Cells(0).Value) = Resort)
+                        If row.Selected Then grid.ActiveRow = row
+                    Next
+                    Ui.Find(Of Button)(f, "cmdToOk").PerformClick()
+                Catch ex As Exception
+                    errors.Add(ex)
+                Finally
+                    f.Close()
+                End Try
+            End Sub)))
+        ui.OnForm("frmMarkup", Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    For Each item As ListViewItem In Ui.Find(Of ListView)(f, "lvwTourOp").Items
+                        item.Checked = (item.SubItems(1).Text = CStr(Seed.TourOp))
+                    Next
+                    Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourRoomRate")
+                    rooms.Rows(0).Cells(2).Value = 10
+                    rooms.Rows(0).Cells(3).Value = "25"
+                    Ui.Find(Of UltraGrid)(f, "ugTourRoomRateChild").Rows(0).Cells(2).Value = "10"
+                    Dim meals As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugMealPlanMarkup")
+                    For Each row As UltraGridRow In meals.Rows
+                        row.Cells(2).Value = "5"
+                    Next
+                    Ui.Find(Of Button)(f, "cmdOk").PerformClick()
+                Catch ex As Exception
+                    errors.Add(ex)
+                    f.Close()
+                End Try
+            End Sub)))
+        Dim detailed As Object = Ui.Scalar("select detailedratesheet from settings where companyid=1")
+        Dim separate As Object = Ui.Scalar("select seperatemealplanmarkup from settings where companyid=1")
+        Ui.Exec("update settings set detailedratesheet=1, seperatemealplanmarkup=1 where companyid=1")
+        Try
+            RunList(ui, 0, "cmdnew")
+        Finally
+            Ui.Exec("update settings set detailedratesheet=@p0, seperatemealplanmarkup=@p1 where companyid=1", detailed, separate)
+        End Try
+        Assert.Empty(errors)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.Equal("185.0000", Seed.Rows("select a.rate from ratesheetaccodetail a inner join ratesheetheader h on h.companyid=a.companyid and h.ratesheetid=a.ratesheetid where h.companyid=1 and h.refno=@p0", Resort))
+    End Sub
 End Class
