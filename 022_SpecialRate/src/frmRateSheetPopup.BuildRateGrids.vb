@@ -393,7 +393,7 @@ Partial Friend Class frmRateSheetPopup
                     For intMealIdx = 0 To lvwMealPlans.Items.Count - 1
                         ' A meal plan left unchecked is shaded on this category's child row.
                         If lvwMealPlans.Items(intMealIdx).Checked = False Then
-                            For intColIdx = 3 To objfrmRates.ugChildRateMstr.DisplayLayout.Bands(0).Columns.Count - 3
+                            For intColIdx = 3 To 3 + lvwMealPlans.Items.Count - 1
                                 mlplanText = lvwMealPlans.Items(intMealIdx).Text
                                 mealplan = objclsComnRes.fnReturnField("select mealcode from MealPlans where mealdescription='" & Replace(mlplanText, "'", "''") & "' and companyId=" & GintCompanyID & "")
 
