@@ -101,7 +101,7 @@ Partial Friend Class frmRates
                                             ' This count is read after AddNew, so it includes the
                                             ' new row.
                                             TypeRowCount = ugFacilityDetails.Rows.Count
-                                            ugFacilityDetails.Rows(intrCount + 1).Cells(1).Activated = True
+                                            ugFacilityDetails.Rows(intrCount + 1).Cells(2).Activated = True
                                             SendKeys.Send("{F4}")
                                             ' AddNew appends at the bottom, so this loop walks up
                                             ' from the end and copies each row one slot down. That
