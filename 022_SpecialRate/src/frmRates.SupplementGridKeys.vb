@@ -114,7 +114,7 @@ Partial Friend Class frmRates
                                         ' period. Tour-operator mode never adds rows.
                                         ugSuppleDetails.DisplayLayout.Bands(0).AddNew()
                                         TypeRowCount = ugSuppleDetails.Rows.Count
-                                        ugSuppleDetails.Rows(intrCount + 1).Cells(1).Activated = True
+                                        ugSuppleDetails.Rows(intrCount + 1).Cells(2).Activated = True
                                         ' Queued keystrokes are processed only after this handler
                                         ' returns, so the cell values set below are already in
                                         ' place when F4 arrives.
