@@ -258,6 +258,7 @@ Partial Friend Class frmRates
             If ugRoomRateMstr.ActiveCell.Column.Index > 1 Then
 
                 intAccoFlag = 2
+                If objfrmRatesheetPopup IsNot Nothing Then objfrmRatesheetPopup.Dispose()
                 objfrmRatesheetPopup = New frmRateSheetPopup
 
 
