@@ -335,6 +335,7 @@ Partial Friend Class frmRates
                 intAccoFlag = 2
                 Dim objFrmRateSheetPopup As New frmRateSheetPopup
                 objFrmRateSheetPopup.ShowDialog()
+                objFrmRateSheetPopup.Dispose()
             End If
         Catch ex As Exception
             ' With no active cell, reading ActiveCell.Column throws and lands here, so the user is
