@@ -43,7 +43,7 @@ Partial Friend Class frmRates
                     If ugRoomRateMstr.ActiveCell.Appearance.BackColor <> CellColor Then
                         ' Looks only at the digits after the last "." and reformats when they are
                         ' zero, so "150.0" becomes "150.00", while "150.5" is left as typed.
-                        If Val(ugRoomRateMstr.ActiveCell.Text.ToString.Substring(ugRoomRateMstr.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If HasZeroFraction(ugRoomRateMstr.ActiveCell.Text.ToString) Then
                             ugRoomRateMstr.ActiveCell.Value = Format(Val(ugRoomRateMstr.ActiveCell.Text), "###.00")
                         End If
                     End If
@@ -188,7 +188,7 @@ Partial Friend Class frmRates
                 ' marked handled, so the grid does not move the cell a second time.
                 Select Case e.KeyValue
                     Case 38
-                        If Val(ugRoomRateMstr.ActiveCell.Text.ToString.Substring(ugRoomRateMstr.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If HasZeroFraction(ugRoomRateMstr.ActiveCell.Text.ToString) Then
                             ugRoomRateMstr.ActiveCell.Value = Format(Val(ugRoomRateMstr.ActiveCell.Text), "###.00")
                         End If
                         ugRoomRateMstr.PerformAction(UltraWinGrid.UltraGridAction.ExitEditMode, False, False)
@@ -196,7 +196,7 @@ Partial Friend Class frmRates
                         e.Handled = True
                         ugRoomRateMstr.PerformAction(UltraWinGrid.UltraGridAction.EnterEditMode, False, False)
                     Case 40
-                        If Val(ugRoomRateMstr.ActiveCell.Text.ToString.Substring(ugRoomRateMstr.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If HasZeroFraction(ugRoomRateMstr.ActiveCell.Text.ToString) Then
                             ugRoomRateMstr.ActiveCell.Value = Format(Val(ugRoomRateMstr.ActiveCell.Text), "###.00")
                         End If
                         ugRoomRateMstr.PerformAction(UltraWinGrid.UltraGridAction.ExitEditMode, False, False)
