@@ -21,7 +21,7 @@ Partial Friend Class frmRates
                     ' Reads the digits after the last "." and, when they are zero, rewrites the
                     ' value with two decimals. "12.0" becomes "12.00", while "12.5" is left as
                     ' typed.
-                    If Val(ugChildRateMstr.Rows(intrCount).Cells(intcCount).Text.ToString.Substring(ugChildRateMstr.Rows(intrCount).Cells(intcCount).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                    If HasZeroFraction(ugChildRateMstr.Rows(intrCount).Cells(intcCount).Text.ToString) Then
                         ugChildRateMstr.Rows(intrCount).Cells(intcCount).Value = Format(Val(ugChildRateMstr.Rows(intrCount).Cells(intcCount).Text), "###.00")
                     End If
                 End If
@@ -157,7 +157,7 @@ Partial Friend Class frmRates
                 ' two-decimal formatting as on Tab and Enter.
                 Select Case e.KeyValue
                     Case 38
-                        If Val(ugChildRateMstr.ActiveCell.Text.ToString.Substring(ugChildRateMstr.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If HasZeroFraction(ugChildRateMstr.ActiveCell.Text.ToString) Then
                             ugChildRateMstr.ActiveCell.Value = Format(Val(ugChildRateMstr.ActiveCell.Text), "###.00")
                         End If
 
@@ -169,7 +169,7 @@ Partial Friend Class frmRates
                         e.Handled = True
                         ugChildRateMstr.PerformAction(UltraGridAction.EnterEditMode, False, False)
                     Case 40
-                        If Val(ugChildRateMstr.ActiveCell.Text.ToString.Substring(ugChildRateMstr.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If HasZeroFraction(ugChildRateMstr.ActiveCell.Text.ToString) Then
                             ugChildRateMstr.ActiveCell.Value = Format(Val(ugChildRateMstr.ActiveCell.Text), "###.00")
                         End If
 
@@ -212,7 +212,7 @@ Partial Friend Class frmRates
                 ' In this grid only column 1 gets the formatting and key handling.
                 If ugTourLeader.ActiveCell.Column.Index = 1 Then
                     intrCount = ugTourLeader.ActiveCell.Row.Index
-                    If Val(ugTourLeader.Rows(intrCount).Cells(1).Text.ToString.Substring(ugTourLeader.Rows(intrCount).Cells(1).Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                    If HasZeroFraction(ugTourLeader.Rows(intrCount).Cells(1).Text.ToString) Then
                         ugTourLeader.Rows(intrCount).Cells(1).Value = Format(Val(ugTourLeader.Rows(intrCount).Cells(1).Text), "###.00")
                     End If
                 End If
@@ -243,7 +243,7 @@ Partial Friend Class frmRates
             If ugTourLeader.ActiveCell.Column.Index = 1 Then
                 Select Case e.KeyValue
                     Case 38
-                        If Val(ugTourLeader.ActiveCell.Text.ToString.Substring(ugTourLeader.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If HasZeroFraction(ugTourLeader.ActiveCell.Text.ToString) Then
                             ugTourLeader.ActiveCell.Value = Format(Val(ugTourLeader.ActiveCell.Text), "###.00")
                         End If
 
@@ -252,7 +252,7 @@ Partial Friend Class frmRates
                         e.Handled = True
                         ugTourLeader.PerformAction(UltraGridAction.EnterEditMode, False, False)
                     Case 40
-                        If Val(ugTourLeader.ActiveCell.Text.ToString.Substring(ugTourLeader.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
+                        If HasZeroFraction(ugTourLeader.ActiveCell.Text.ToString) Then
                             ugTourLeader.ActiveCell.Value = Format(Val(ugTourLeader.ActiveCell.Text), "###.00")
                         End If
                         ugTourLeader.PerformAction(UltraGridAction.DeactivateCell, False, False)
