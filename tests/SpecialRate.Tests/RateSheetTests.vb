@@ -138,4 +138,35 @@ Public Class RateSheetTests
         Assert.Empty(ui.Messages)
         Assert.Equal(0, rows)
     End Sub
+
+    ''' <summary>A selling sheet of two periods, made from a buying sheet that another selling sheet of the operator was made from too.</summary>
+    <Fact>
+    Public Sub SellingSheetShowsEachPeriodsCancellationPolicy()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.Sheet(9260, "TI-SELL-BUY", True)
+        Seed.Sheet(9261, "TI-SELL", False, refno:=9260, toid:=Seed.TourOp, toDate:="2030-06-30")
+        Seed.Sheet(9262, "TI-SELL-OLD", False, refno:=9260, toid:=Seed.TourOp)
+        Ui.Exec("insert into ratesheetdetail(companyid,ratesheetid,ratecodeperiodid,startdate,enddate,tourleaderrate,childtransdiscount) values(1,9261,2,'2030-07-01','2030-12-31',0,0)")
+        Ui.Exec("insert into ratesheetaccodetail(companyid,ratesheetid,ratesheetperiodid,rateaccid,roomcategoryid,roomtypeid,mealplanid,rate,childrate,sprate) values(1,9261,2,2,9201,9201,9201,160,40,0)")
+        For Each period As Integer In {1, 2}
+            Ui.Exec("insert into cancellationpolicytype(cancellationid,companyid,ratesheetid,periodid,fromday,today,accommodation,accommodationbit,transport,transferpercentage,supplement,facility,extra,extrabit,policytype) values(@p0,1,9261,@p1,0,7,100,0,0,0,0,0,0,0,3)", 9260 + period, period)
+        Next
+        Dim shown As New List(Of String)
+        ui.OnForm("frmRates", Sub(f)
+                                  For Each row As UltraGridRow In Ui.Find(Of UltraGrid)(f, "ugCancellationGrid").Rows
+                                      shown.Add(row.Cells(11).Text & " " & row.Cells(0).Text)
+                                  Next
+                                  f.Close()
+                              End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Dim m As Form = Ui.Master(hub)
+                   Ui.Find(Of RadioButton)(m, "optTo").Checked = True
+                   SelectSheet(m, 9261)
+                   Ui.Find(Of Button)(m, "CmdEdit").PerformClick()
+               End Sub)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.Equal(New String() {"1 01/Jan/2030 to 30/Jun/2030", "2 01/Jul/2030 to 31/Dec/2030"}, shown.ToArray())
+    End Sub
 End Class
