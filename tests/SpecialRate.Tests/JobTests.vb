@@ -145,6 +145,43 @@ Public Class JobTests
         Assert.Equal("15.0000", Seed.Rows("select d.tourleaderrate from ratesheetdetail d inner join ratesheetheader h on h.companyid=d.companyid and h.ratesheetid=d.ratesheetid where h.companyid=1 and h.ratesheetcode=@p0", "RT-ARROWS"))
     End Sub
 
+    ''' <summary>A new sheet whose one transfer row is tabbed through before its type is picked.</summary>
+    <Fact>
+    Public Sub TabThroughTheOnlyTransferRowKeepsIt()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2037)
+        ui.OnForm("frmRates", Sub(f)
+                                  Header(f, "RT-TAB", "Tab through transfers", 2037)
+                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
+                              End Sub)
+        ui.OnForm("frmRateSheetPopup", Sub(p)
+                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
+                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
+                                           Next
+                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
+                                           ui.OnForm("frmRates", Sub(f)
+                                                                     Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                                                     Ui.Type(rooms, rooms.Rows(0).Cells(5), "120")
+                                                                     Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
+                                                                     Ui.Type(children, children.Rows(0).Cells(3), "30")
+                                                                     Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(3).Selected = True
+                                                                     Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
+                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(7)
+                                                                     transfers.PerformAction(UltraGridAction.EnterEditMode)
+                                                                     Ui.KeyIn(f, Keys.Tab)
+                                                                     Assert.Equal(1, transfers.Rows.Count)
+                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(2)
+                                                                     transfers.Rows(0).Cells(2).Value = 9201
+                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
+                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
+                                                                     Save(f)
+                                                                 End Sub)
+                                       End Sub)
+        RunFromNew(ui)
+        Assert.Equal("1|9201|25.0000|10.0000", Seed.Rows("select d.ratesheetperiodid,d.transferid,d.rate,d.childrate from ratesheettransferdetail d inner join ratesheetheader h on h.companyid=d.companyid and h.ratesheetid=d.ratesheetid where h.companyid=1 and h.ratesheetcode=@p0", "RT-TAB"))
+    End Sub
+
     ''' <summary>A new sheet of two room categories and two periods, each added through the period popup, its rates typed row by row.</summary>
     <Fact>
     Public Sub SheetOfTwoPeriodsSavesEachPeriodsRates()
