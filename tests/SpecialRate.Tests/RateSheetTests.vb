@@ -139,6 +139,34 @@ Public Class RateSheetTests
         Assert.Equal(0, rows)
     End Sub
 
+    ''' <summary>A sheet of two periods and no facility rates, whose facility rate cells are walked by Down from the first.</summary>
+    <Fact>
+    Public Sub FacilityRatesAreWalkedByTheArrows()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.Sheet(9264, "TI-ARROWS", False, toDate:="2030-06-30")
+        Ui.Exec("insert into ratesheetdetail(companyid,ratesheetid,ratecodeperiodid,startdate,enddate,tourleaderrate,childtransdiscount) values(1,9264,2,'2030-07-01','2030-12-31',0,0)")
+        Ui.Exec("insert into ratesheetaccodetail(companyid,ratesheetid,ratesheetperiodid,rateaccid,roomcategoryid,roomtypeid,mealplanid,rate,childrate,sprate) values(1,9264,2,2,9201,9201,9201,160,40,0)")
+        Dim rows As Integer
+        ui.OnForm("frmRates", Sub(f)
+                                  Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(5).Selected = True
+                                  Dim facilities As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugFacilityDetails")
+                                  rows = facilities.Rows.Count
+                                  facilities.ActiveCell = facilities.Rows(0).Cells(3)
+                                  facilities.PerformAction(UltraGridAction.EnterEditMode)
+                                  Ui.KeyIn(f, Keys.Down, Keys.Down)
+                                  f.Close()
+                              End Sub)
+        ui.Run(Sub(hub)
+                   Dim launcher As SpecialRate.clsSpecialRate = Ui.Launcher(0)
+                   launcher.editMaster = 9264
+                   launcher.strType = "edit"
+                   launcher.edit()
+               End Sub)
+        Assert.Equal(2, rows)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+    End Sub
+
     ''' <summary>A selling sheet of two periods, made from a buying sheet that another selling sheet of the operator was made from too.</summary>
     <Fact>
     Public Sub SellingSheetShowsEachPeriodsCancellationPolicy()
