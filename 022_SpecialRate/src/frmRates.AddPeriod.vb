@@ -116,7 +116,7 @@ Partial Friend Class frmRates
                     ' ends are inclusive, so a shared boundary day counts as a clash. With an
                     ' existing row of 01/05 to 31/05, a new period of 20/04 to 10/05 is caught by
                     ' the third test and 20/04 to 10/06 by the fourth.
-                    If (dtpFrmDt.Value >= CDate(sDate) And dtpToDt.Value <= CDate(eDate)) Or (dtpFrmDt.Value >= CDate(sDate) And dtpFrmDt.Value <= CDate(eDate)) Or (dtpToDt.Value >= CDate(sDate) And dtpToDt.Value <= CDate(eDate)) Or (dtpFrmDt.Value < CDate(sDate) And dtpToDt.Value > CDate(eDate)) Then
+                    If (dtpFrmDt.Value.Date >= CDate(sDate) And dtpToDt.Value.Date <= CDate(eDate)) Or (dtpFrmDt.Value.Date >= CDate(sDate) And dtpFrmDt.Value.Date <= CDate(eDate)) Or (dtpToDt.Value.Date >= CDate(sDate) And dtpToDt.Value.Date <= CDate(eDate)) Or (dtpFrmDt.Value.Date < CDate(sDate) And dtpToDt.Value.Date > CDate(eDate)) Then
                         CaldanixMessageBox.CaldanixMsgBox.Show("Period " & sDate & "-" & eDate & " already selected", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.YesNo, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Information)
                         griddateValidation = True
                         Exit Function
