@@ -130,6 +130,7 @@ Public Class frmPerson
                 intID = objclscommRes.fnGetNextMaxNo("Supplements", "SupplementID", " CompanyID=" & intCompanyID)
                 objclscommRes.fnInsertRecord("Insert into  Supplements(CompanyID,SupplementID,SupplementCode,SupplementDetails,SupType)values( " & intCompanyID & "," & intID & ",'" & Replace(txtcode.Text, "'", "''") & "','" & Replace(txtdescription.Text, "'", "''") & "' , '" & strType.ToString & "')")
                 keyprv = False
+                blnOK = True
                 objfrmMastersuppliment.GridFill()
             ElseIf Me.Tag = "editsuppliment" Then
                 If optadult.Checked = True Then
