@@ -187,7 +187,6 @@ Public Class frmPerson
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         objclsUserActivity.LogActivity(GintCompanyID, GintUserID, intInterfaceid, ClsCommonDB.Activity.Cancel, Me, "None", "None")
-        Me.Close()
     End Sub
 
     Private Sub frmPerson_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

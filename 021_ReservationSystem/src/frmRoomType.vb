@@ -29,7 +29,6 @@ Public Class frmRoomType
 #Region "Private Sub cmdCancel_Click"
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Cancel, Me, "None", "None")
-        Me.Close()
     End Sub
 #End Region 'Private Sub cmdCancel_Click
 

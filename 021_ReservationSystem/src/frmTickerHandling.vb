@@ -19,11 +19,11 @@ Partial Public Class frmTickerHandling
     Public blnOK As Boolean
 
     ''' <summary>
-    ''' Close still goes through FormClosing, so unsaved changes are asked about even on Cancel.
+    ''' The button's DialogResult closes the dialog through FormClosing, so unsaved changes are
+    ''' asked about even on Cancel.
     ''' </summary>
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
         objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, Activity.ActivityCancel, Me, "None", "None")
-        Me.Close()
     End Sub
     ''' <summary>
     ''' Keeps trimmed copies of the editable values in each control's Tag so checkWithLoadedData can

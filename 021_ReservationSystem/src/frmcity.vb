@@ -9,9 +9,6 @@ Public Class frmcity
     'End of Declarations
 
 
-    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        Me.Close()
-    End Sub
     Private Sub frmcity_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         cbocountry.Focus()
     End Sub

@@ -70,7 +70,6 @@ Public Class frmtransferType
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Try
             objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, CommonModule.ClsCommonDB.Activity.Canceled, Me, "None", "None")
-            Me.Close()
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
