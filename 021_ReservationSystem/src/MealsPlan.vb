@@ -81,7 +81,7 @@ Public Class MealsPlan
             ' freshly loaded plan never counts as changed.
             keyprw = False
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Close()
         End Try
@@ -202,7 +202,7 @@ Public Class MealsPlan
             blnOK = True
             txtcode.Focus()
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err())
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err())
             objLog.DisplayMessage(Err(), GStrMsgBoxCaption)
             Close()
         End Try

@@ -11,7 +11,7 @@ Partial Public Class frmAlert
             End Select
         Catch ex As Exception
             ' An error while handling a key is logged and shown, and the alert is closed.
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -139,7 +139,7 @@ Partial Public Class frmAlert
         Catch ex As Exception
             ' Any failed query or caption change logs the error, shows it, and closes the alert
             ' rather than leaving it partly filled.
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try

@@ -102,7 +102,7 @@ Public Class frmCountry
             ' Logged only when no validation or duplicate check exited early.
             objclsUserActivity.LogActivity(GintCompanyID, GintUserID, intInterfaceid, CommonModule.ClsCommonDB.Activity.SavedRecord, Me, "None", "None")
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             ' Cleared so Close does not prompt to save and re-enter this handler.
             keyprv = False
@@ -176,7 +176,7 @@ Public Class frmCountry
             ' Reset last so closing straight after load does not prompt to save.
             keyprv = False
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try

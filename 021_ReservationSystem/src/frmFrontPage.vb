@@ -35,7 +35,7 @@ Public Class frmFrontPage
         Try
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message, " & GStrMsgBoxCaption & ", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, GStrMsgBoxCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
@@ -161,7 +161,7 @@ Public Class frmFrontPage
 
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message, " & GStrMsgBoxCaption & ", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, GStrMsgBoxCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

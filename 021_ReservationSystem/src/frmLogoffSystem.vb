@@ -68,7 +68,7 @@ Public Class frmLogoffSystem
                 blnFirstTime = False
             End If
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
@@ -81,7 +81,7 @@ Public Class frmLogoffSystem
             ' The picker starts at the current process date.
             dtplogDate.Value = dtmProductDateR
         Catch ex As Exception
-            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, " & GStrMsgBoxCaption & ", ex, Err)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         End Try
