@@ -153,6 +153,31 @@ Public Class BookingScreenTests
         End Try
     End Sub
 
+    ''' <summary>Alerts: the booking's two room lines (2 and 3 adults) arriving today give the tour operator one row of 5.</summary>
+    <Fact>
+    Public Sub AlertListsAnOperatorOnceWithAllItsArrivingAdults()
+        Booking.Seed()
+        Exec("insert into reservationaccomodationdetails (companyid, reservationid, resaccid, roomcategoryid, noofrooms, noofadults, noofchild, noofinfants, arrdate, depdate) " &
+             "values (1, @p0, 2, @p0, 1, 3, 0, 0, '2026-12-14', '2026-12-15')", Booking.Id)
+        Try
+            Dim shown As New List(Of Integer)
+            OpenTool("Alert",
+                Function()
+                    Dim f As Form = VisibleForm("frmAlert")
+                    If f Is Nothing Then Return False
+                    For Each r As Object In CObj(Ctl(f, "ugResArrToday")).Rows
+                        If CStr(r.Cells(0).Value) = "Zeta Bay Tours" Then shown.Add(CInt(r.Cells(1).Value))
+                    Next
+                    f.Close()
+                    Return True
+                End Function,
+                Function() VisibleForm("frmAlert") Is Nothing)
+            Assert.Equal(New Integer() {5}, shown.ToArray())
+        Finally
+            Booking.Remove()
+        End Try
+    End Sub
+
     ''' <summary>The search pane: a search of reservations for the pax name lists the booking.</summary>
     <Fact>
     Public Sub SearchPaneFindsTheBookingByPaxName()
