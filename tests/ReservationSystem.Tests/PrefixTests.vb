@@ -39,4 +39,26 @@ Public Class PrefixTests
             Next
         End Try
     End Sub
+
+    ''' <summary>A user whose Prefix rights lack N (here view only) sees the list but cannot save it.</summary>
+    <Fact>
+    Public Sub PrefixCannotBeSavedWithoutTheNewRight()
+        Dim rights As Object = Scalar("select functionrights from userrightsdetails where userid = 1 and companyid = 1 and interfaceid = 1000")
+        Exec("update userrightsdetails set functionrights = 'V' where userid = 1 and companyid = 1 and interfaceid = 1000")
+        Try
+            Dim canSave As Boolean = True
+            OpenTool("Prefix",
+                Function()
+                    Dim f As Form = VisibleForm("frmPrefix")
+                    If f Is Nothing Then Return False
+                    canSave = Ctl(f, "cmdOK").Enabled
+                    f.Close()
+                    Return True
+                End Function,
+                Function() VisibleForm("frmPrefix") Is Nothing)
+            Assert.False(canSave, "OK is enabled for a user without the N right")
+        Finally
+            Exec("update userrightsdetails set functionrights = @p0 where userid = 1 and companyid = 1 and interfaceid = 1000", rights)
+        End Try
+    End Sub
 End Class
