@@ -68,6 +68,34 @@ Public Class HubScreenTests
         End Try
     End Sub
 
+    ''' <summary>Saving the settings keeps the options left alone: multiple client entry on, date in reservation number off.</summary>
+    <Fact>
+    Public Sub SettingsSaveKeepsTheOptionsLeftAlone()
+        Dim old As DataTable = Table("select * from settings where companyid = 1")
+        Dim rights As DataTable = Table("select interfaceid, functionrights from userrightsdetails where userid = 1 and companyid = 1 and interfaceid in (1828, 1829)")
+        Exec("update settings set multipleclientEntry = 1, dateInresNO = '0' where companyid = 1")
+        Try
+            OpenTool("Settings",
+                Function()
+                    Dim f As Form = VisibleForm("frmSettingss")
+                    If f Is Nothing Then Return False
+                    Return Click(Ctl(f, "cmdok"))
+                End Function,
+                Function() VisibleForm("frmSettingss") Is Nothing)
+            Assert.Equal("1|0", RowText("select multipleclientEntry, dateInresNO from settings where companyid = 1"))
+        Finally
+            Dim columns As New List(Of String)
+            For i As Integer = 0 To old.Columns.Count - 1
+                columns.Add(old.Columns(i).ColumnName & " = @p" & i)
+            Next
+            Exec("update settings set " & String.Join(", ", columns) & " where companyid = 1", old.Rows(0).ItemArray)
+            Exec("delete from userrightsdetails where userid = 1 and companyid = 1 and interfaceid in (1828, 1829)")
+            For Each r As DataRow In rights.Rows
+                Exec("insert into userrightsdetails (UserID, CompanyID, ModuleCode, InterfaceID, FunctionRights) values (1, 1, 'res', @p0, @p1)", r(0), r(1))
+            Next
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Changing the process date checks the installation's lock date (accounts settinglog). This
     ''' installation has no lock date, so every date is refused and the process date stays.
