@@ -374,4 +374,72 @@ Public Class ResortTests
             End Function,
             Function() VisibleForm("frmMaster") Is Nothing)
     End Sub
+
+    ''' <summary>
+    ''' New resort with two room categories, each given its room type as it is ticked: Edit Room
+    ''' Types on the first category and OK leave the last category's room types as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub NewResortRoomTypesEditOfOneCategoryLeavesTheOther()
+        SeedMasters()
+        Try
+            Dim list As Form = Nothing
+            Dim resort As Form = Nothing
+            Dim shown As New List(Of String)
+            Dim tick As Func(Of String, Boolean) = Function(roomType)
+                                                      Dim f As Form = VisibleForm("frmRoomTypeCharaterstic")
+                                                      If f Is Nothing Then Return False
+                                                      For Each it As ListViewItem In CType(Ctl(f, "lstRoomType"), ListView).Items
+                                                          If it.Text = roomType Then it.Checked = True
+                                                      Next
+                                                      Return Click(Ctl(f, "cmdOK"))
+                                                  End Function
+            OpenTool("Resort",
+                Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
+                    Return Click(Ctl(list, "cmdNew"))
+                End Function,
+                Function()
+                    resort = VisibleForm("frmResort")
+                    If resort Is Nothing OrElse CType(Ctl(resort, "cboCurrency"), ComboBox).Items.Count = 0 Then Return False
+                    CObj(Ctl(resort, "ugMasterTab")).Tabs(1).Selected = True
+                    CType(Ctl(resort, "OptRoomType"), RadioButton).Checked = True
+                    Return CheckItem(resort, "lstRoomcategory", "Zeta Reef Villa", True)
+                End Function,
+                Function() tick("Zeta Reef Double"),
+                Function() VisibleForm("frmRoomTypeCharaterstic") Is Nothing AndAlso CheckItem(resort, "lstRoomcategory", "Zeta Lagoon Suite", True),
+                Function() tick("Zeta Lagoon Twin"),
+                Function()
+                    If VisibleForm("frmRoomTypeCharaterstic") IsNot Nothing Then Return False
+                    Dim lst As ListView = CType(Ctl(resort, "lstRoomcategory"), ListView)
+                    For Each it As ListViewItem In lst.Items
+                        it.Selected = (it.Text = "Zeta Reef Villa")
+                    Next
+                    Return Click(Ctl(resort, "cmdEditRT"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmRoomTypeCharaterstic")
+                    If f Is Nothing Then Return False
+                    Return Click(Ctl(f, "cmdOK"))
+                End Function,
+                Function()
+                    If VisibleForm("frmRoomTypeCharaterstic") IsNot Nothing Then Return False
+                    For Each cat As TreeNode In CType(Ctl(resort, "TreDetails"), TreeView).Nodes(0).Nodes
+                        For Each rt As TreeNode In cat.Nodes(0).Nodes
+                            shown.Add(cat.Text & ": " & rt.Text)
+                        Next
+                    Next
+                    Return Click(Ctl(resort, "cmdCancel"))
+                End Function,
+                Function()
+                    If VisibleForm("frmResort") IsNot Nothing Then Return False
+                    Return Click(Ctl(list, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmMaster") Is Nothing)
+            Assert.Equal(New String() {"Zeta Reef Villa: Zeta Reef Double", "Zeta Lagoon Suite: Zeta Lagoon Twin"}, shown.ToArray())
+        Finally
+            Cleanup()
+        End Try
+    End Sub
 End Class
