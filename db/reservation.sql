@@ -660,7 +660,7 @@ create table settings (
   specialrateonly decimal(18,4),
   splresno int,
   stopsaleschk int,
-  updatechdepdate datetime,
+  updatechdepdate int,
   voucherpath varchar(255),
   voucherprefix varchar(255),
   fixedassetgroupid int default 0,
