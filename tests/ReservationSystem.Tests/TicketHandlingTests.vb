@@ -91,10 +91,10 @@ Public Class TicketHandlingTests
 
     ''' <summary>
     ''' A client-services ticket with no flight of its own opens with the departure flight of the
-    ''' client's stay.
+    ''' client's stay, and OK saves it.
     ''' </summary>
     <Fact>
-    Public Sub ClientTicketShowsTheStaysDepartureFlight()
+    Public Sub ClientTicketShowsTheStaysDepartureFlightAndSaves()
         Dim clean As Action = Sub()
                                   Exec("delete from reservationtickethandling where companyid = 1 and thid = @p0", Booking.Id)
                                   Exec("delete from clientdetails where companyid = 1 and clientheaderid = @p0", Booking.Id)
@@ -104,7 +104,7 @@ Public Class TicketHandlingTests
         clean()
         Exec("insert into clientheader (companyid, clientheaderid, clienthandlingno, toid, cancelled) values (1, @p0, 'ZC/9701', 1, 0)", Booking.Id)
         Exec("insert into clientdetails (companyid, clientheaderid, clientdetailid, paxname, arrivaldate, depdate, depflightid) values (1, @p0, 1, 'Zia Quill', '2026-12-14', '2026-12-15', @p0)", Booking.Id)
-        Exec("insert into reservationtickethandling (thid, companyid, clientheaderid, clientdetailid, contactperson, ticketconfirmdate) values (@p0, 1, @p0, 1, 'Zia Quill', '2026-12-15')", Booking.Id)
+        Exec("insert into reservationtickethandling (thid, companyid, clientheaderid, clientdetailid, contactperson, ticketconfirmdate, status) values (@p0, 1, @p0, 1, 'Zia Quill', '2026-12-15', 'RR')", Booking.Id)
         Exec("insert into flightschedules (companyid, flightsheduleid, depfltno, depfltday, deptime) values (1, @p0, 'ZQ901', 'Tuesday', '1900-01-01 10:30:00')", Booking.Id)
         Try
             Dim list As Form = Nothing
@@ -118,10 +118,12 @@ Public Class TicketHandlingTests
                     Dim f As Form = VisibleForm("frmTickerHandling")
                     If f Is Nothing Then Return False
                     Assert.StartsWith("ZQ901", Ctl(f, "cboDepFlt").Text)
-                    Return Click(Ctl(f, "cmdCancel"))
+                    Ctl(f, "txtConfirmNo").Text = "ZC-1"
+                    Return Click(Ctl(f, "cmdOK"))
                 End Function,
                 Function() VisibleForm("frmTickerHandling") Is Nothing AndAlso Click(Ctl(list, "cmdClose")),
                 Function() VisibleForm("frmMaster") Is Nothing)
+            Assert.Equal("ZC-1", Scalar("select ticketconfirmno from reservationtickethandling where companyid = 1 and thid = @p0", Booking.Id))
         Finally
             clean()
         End Try
