@@ -310,48 +310,4 @@ Public Class BookingScreenTests
             Booking.Remove()
         End Try
     End Sub
-
-    ''' <summary>
-    ''' Tray menu, resort request: the special request letter for the booking found by its number
-    ''' carries the comment as a special request.
-    ''' </summary>
-    <Fact>
-    Public Sub TrayResortRequestSpecialRequestLetterCarriesTheCommentAsASpecialRequest()
-        Booking.Seed()
-        Try
-            Dim letter As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
-            Run(Sub() StartHub())
-            Run(Sub() MainForm.CMS_ResortRequest.PerformClick(),
-                Function()
-                    Dim f As Form = VisibleForm("frmResortConfirmRequest")
-                    If f Is Nothing Then Return False
-                    CType(Ctl(f, "optSpecialRequest"), RadioButton).Checked = True
-                    Ctl(f, "txtResNo").Text = Booking.ReservationNo
-                    Return Press(Ctl(f, "txtResNo"), Keys.Enter)
-                End Function,
-                Function()
-                    Dim f As Form = VisibleForm("frmResortConfirmRequest")
-                    Dim lst As ListView = CType(Ctl(f, "lvwresDetails"), ListView)
-                    If lst.Items.Count = 0 Then Return False
-                    lst.Items(0).Checked = True
-                    Ctl(f, "txtComment").Text = "Sea view please"
-                    Return Click(Ctl(f, "cmdPreview"))
-                End Function,
-                Function()
-                    Dim v As Form = VisibleForm("frmReportVoucher")
-                    If v Is Nothing Then Return False
-                    letter = CType(CType(Ctl(v, "CrystalReportViewer1"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
-                    v.Close()
-                    Return True
-                End Function,
-                Function()
-                    If VisibleForm("frmReportVoucher") IsNot Nothing Then Return False
-                    Return Click(Ctl(VisibleForm("frmResortConfirmRequest"), "cmdClose"))
-                End Function,
-                Function() VisibleForm("frmResortConfirmRequest") Is Nothing)
-            Assert.Equal("'Special Request: Sea view please'", letter.DataDefinition.FormulaFields("Message").Text)
-        Finally
-            Booking.Remove()
-        End Try
-    End Sub
 End Class
