@@ -283,8 +283,8 @@ Partial Friend Class frmRates
         ElseIf Not Val(ugCancellationGrid.ActiveRow.Cells(2).Text) = 0 Then
             intInitialDate = Val(ugCancellationGrid.ActiveRow.Cells(2).Text)
         End If
-        ' In this function, rows are grouped by the value in cell 10.
-        intAccCode = CInt(ugCancellationGrid.ActiveRow.Cells(10).Value)
+        ' In this function, rows are grouped by the value in cell 11.
+        intAccCode = CInt(ugCancellationGrid.ActiveRow.Cells(11).Value)
         intRowIndex1 = ugCancellationGrid.ActiveRow.Index
         If intInitialDate <> -1 Then
             If intInitialDate < intFinalDate Then
@@ -297,12 +297,13 @@ Partial Friend Class frmRates
             End If
         End If
         For i = 0 To ugCancellationGrid.Rows.Count - 1
-            If ugCancellationGrid.Rows(i).Cells(10).Value = intAccCode Then
+            If ugCancellationGrid.Rows(i).Cells(11).Value = intAccCode Then
                 If intRowIndex1 <> ugCancellationGrid.Rows(i).Index Then
                     intCellIndex = CInt(ugCancellationGrid.Rows(i).Cells(1).Value)
                     index = CInt(ugCancellationGrid.Rows(i).Cells(2).Value)
                     ' A range fails when either end falls inside another row's range in the same
-                    ' group. Both cells are cleared so the whole range is entered again.
+                    ' group, or when it encloses that range. Both cells are cleared so the whole
+                    ' range is entered again.
                     If intFinalDate >= intCellIndex And intFinalDate <= index Then
                         CaldanixMsgBox.Show("Days overlapping inside the Period", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.CYOK, CaldanixMsgBox.CYIcon.CYWarning)
                         ugCancellationGrid.ActiveRow.Cells(1).Value = Nothing
@@ -311,7 +312,7 @@ Partial Friend Class frmRates
                         SendKeys.Send("{F2}")
                         From_To_DateValidation = False
                         Exit Function
-                    ElseIf intInitialDate >= intCellIndex And intInitialDate <= index Then
+                    ElseIf (intInitialDate >= intCellIndex And intInitialDate <= index) Or (intFinalDate < intCellIndex And intInitialDate > index) Then
                         CaldanixMsgBox.Show("Days overlapping inside the Period", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.CYOK, CaldanixMsgBox.CYIcon.CYWarning)
                         ugCancellationGrid.ActiveRow.Cells(2).Value = Nothing
                         ugCancellationGrid.ActiveRow.Cells(1).Value = Nothing
@@ -332,8 +333,8 @@ Partial Friend Class frmRates
     Private Function ValidationBeforeRowInsertion() As Boolean
         Dim blnFlag As Boolean
         ValidationBeforeRowInsertion = True
-        For i = 3 To 9
-            If Val(ugCancellationGrid.ActiveRow.Cells(i).Text) = 0 And Not Val(ugCancellationGrid.ActiveRow.Cells(i).Text) = 0 Then
+        For i = 3 To 10
+            If Val(ugCancellationGrid.ActiveRow.Cells(i).Text) = 0 Then
                 blnFlag = True
             Else
                 blnFlag = False
