@@ -17,7 +17,7 @@ Partial Friend Class frmRates
     ''' </summary>
     Private Sub changeRowColour()
         'code to change the back colour of a cell on change of another cell
-        If strSelectedMode <> "Tour Operator" Then
+        If strSelectedMode <> "Tour Operator" AndAlso ugCancellationGrid.ActiveRow IsNot Nothing Then
             If ugCancellationGrid.ActiveRow.Cells(3).IsActiveCell = True Then
                 ugCancellationGrid.ActiveRow.Cells(4).Value = Nothing
                 ugCancellationGrid.ActiveRow.Cells(4).Appearance.BackColor = System.Drawing.Color.PeachPuff
