@@ -22,7 +22,7 @@ Partial Friend Class frmRates
     ''' </summary>
     Private Function GridComboChk() As Boolean
 
-        If ugSuppleDetails.Rows.Count > 1 Then
+        If ugSuppleDetails.Rows.Count > 0 Then
             For i = 0 To ugSuppleDetails.Rows.Count - 1
                 If ugSuppleDetails.Rows(i).Cells(2).Value = "Existing Data" Then
                     FiesMsgBox.Show("SupplementDetails entered is not valid", GStrMsgBoxCaption, FiesMsgBox.CYButtons.Cy_OK, FiesMsgBox.CYIcon.Cy_Critical)
@@ -36,7 +36,7 @@ Partial Friend Class frmRates
                 End If
             Next
         End If
-        If ugFacilityDetails.Rows.Count > 1 Then
+        If ugFacilityDetails.Rows.Count > 0 Then
             For i = 0 To ugFacilityDetails.Rows.Count - 1
                 If ugFacilityDetails.Rows(i).Cells(2).Value = "Existing Data" Then
                     FiesMsgBox.Show("FacilityDetails entered is not valid", GStrMsgBoxCaption, FiesMsgBox.CYButtons.Cy_OK, FiesMsgBox.CYIcon.Cy_Critical)
