@@ -46,7 +46,7 @@ Partial Friend Class frmRates
 
         txtInfentRate.Focus()
         blnFormClosing = False
-        marketId = cboResort.SelectedValue
+        marketId = cbomarket.SelectedValue
         Dim blnPeriodBind As Boolean = True
         Dim strRateSheetSmass1, strRateSheetDMass1 As String
         Dim intBedCategoryID, intAccomodationID, intChildBed As Integer
@@ -246,7 +246,7 @@ Partial Friend Class frmRates
                         ' In Tour Operator mode the sheet is linked through ToId and RefNo, while
                         ' the resort branch writes NULL to both.
                         sql = "update RateSheetHeader set CompanyId= " & GintCompanyID & ",RateSheetId=" & rateSheetID & ",ResortID=" & resId & ",ToId=" & intToId & ",MarketId=" & marketId & ",RateSheetCode='" & Replace(txtRateCode.Text.Trim, "'", "''") & "',RateSheetDesc='" & Replace(txtDesc.Text.Trim, "'", "''") & "',infantBedRate=" & VB6.Format(txtInfentRate.Text, "###0.00") & ",ToBit=" & intto & ",RefNo=" & intTourOpID & ",EditToBit=" & edTo & ",ToGen=" & inttogen & ",sprate=" & intSpRate & ",verified=" & intVerified & ",RType='" & strType & "',notes='" & strNotes & "',lastmodified='" & strSmass & "',currencyid=" & cboCrrency.SelectedValue & "" & _
-                        ",TariffDate='" & Format(dtpTariffDate.Value, "yyyy/MM/dd") & "',RevisedDate='" & Format(dtpRevisedDate.Value, "yyyy/MM/dd") & " '  where ratesheetid=" & rateSheetID & " and companyid=" & GintCompanyID & ""
+                        ",TariffDate=" & strRateSheetSmass1 & ",RevisedDate=" & strRateSheetDMass1 & "  where ratesheetid=" & rateSheetID & " and companyid=" & GintCompanyID & ""
                     End If
                     objclsComnRes.TransactionfnInsertRecord(sql, Restrans, Res)
                     'Remove Previous Rate grid Details
@@ -298,7 +298,7 @@ Partial Friend Class frmRates
                                 ' An edited sheet already updated its header above, so the header
                                 ' is inserted only for new sheets and only on the first row.
                                 If intEditFlag <> 1 Then
-                                    sql = "insert into RateSheetHeader(CompanyId,RateSheetId,ResortID,ToId,MarketId,RateSheetCode,RateSheetDesc,infantBedRate,ToBit,RefNo,EditToBit,ToGen,sprate,verified,RType,notes,lastmodified,currencyid,TariffDate,RevisedDate) values(" & GintCompanyID & "," & rateSheetID & "," & resId & ",NULL," & marketId & ",'" & Replace(txtRateCode.Text.Trim, "'", "''") & "','" & Replace(txtDesc.Text.Trim, "'", "''") & "'," & VB6.Format(txtInfentRate.Text, "###0.00") & "," & intto & ",NULL," & edTo & "," & inttogen & "," & intSpRate & "," & intVerified & ",'" & strType & "','" & Replace(strNotes, "'", "''") & "','" & strSmass & "','" & cboCrrency.SelectedValue & "' ," & strRateSheetSmass1 & "," & strRateSheetDMass1 & " )"
+                                    sql = "insert into RateSheetHeader(CompanyId,RateSheetId,ResortID,ToId,MarketId,RateSheetCode,RateSheetDesc,infantBedRate,ToBit,RefNo,EditToBit,ToGen,sprate,verified,RType,notes,lastmodified,currencyid,TariffDate,RevisedDate) values(" & GintCompanyID & "," & rateSheetID & "," & resId & "," & IIf(strSelectedMode = "Tour Operator", intToId, "NULL") & "," & marketId & ",'" & Replace(txtRateCode.Text.Trim, "'", "''") & "','" & Replace(txtDesc.Text.Trim, "'", "''") & "'," & VB6.Format(txtInfentRate.Text, "###0.00") & "," & intto & "," & IIf(strSelectedMode = "Tour Operator", intTourOpID, "NULL") & "," & edTo & "," & inttogen & "," & intSpRate & "," & intVerified & ",'" & strType & "','" & Replace(strNotes, "'", "''") & "','" & strSmass & "','" & cboCrrency.SelectedValue & "' ," & strRateSheetSmass1 & "," & strRateSheetDMass1 & " )"
                                     objclsComnRes.TransactionfnInsertRecord(sql, Restrans, Res)
                                 End If
                                 blnPeriodBind = False
@@ -327,6 +327,7 @@ Partial Friend Class frmRates
                             'Accomodation Values
                             j = 0
                             For k = 5 To lastCloumn - 1
+                                dblChildRate = 0
                                 For j = 0 To intChildrow - 1
 
                                     intMstrRoomCatID = ugRoomRateMstr.Rows(intCnt).Cells(0).Value
@@ -510,7 +511,7 @@ Partial Friend Class frmRates
                 strCheckEndDate = Nothing
                 intAFlag = 0
 
-                If ugTransferDetails.Rows(0).Cells(5).Value <> Nothing Then
+                If intTransRowCount > 0 AndAlso ugTransferDetails.Rows(0).Cells(5).Value <> Nothing Then
                     intCnt = 0
 
                     ' Transfer period IDs restart from the same base as the room periods. They
@@ -700,9 +701,11 @@ Partial Friend Class frmRates
 
             Catch ex As Exception
                 ' The rollback undoes the header, the deletes and every detail insert. The error
-                ' is only written to the event log, with no message box shown.
+                ' is written to the event log and the user is told the save did not complete.
                 Restrans.Rollback()
                 objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceid, " ", "Albatross 2008", ex, Err)
+                Me.Cursor = Cursors.Default
+                CaldanixMsgBox.Show("The rate sheet could not be saved", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.Information)
             End Try
 
         Else
