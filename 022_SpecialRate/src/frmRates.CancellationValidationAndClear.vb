@@ -67,7 +67,7 @@ Partial Friend Class frmRates
                         For j = 0 To ugCancellationGrid.Rows.Count - 1
                             ' Only rows with the same column 11 value are compared, so 1-5 and 3-8
                             ' under two different values both pass.
-                            If TransfeType = ugCancellationGrid.Rows(j).Cells(11).Value Then
+                            If Not ((ugCancellationGrid.Rows(j).Cells(1).Text = "" Or ugCancellationGrid.Rows(j).Cells(1).Text = "___") Or (ugCancellationGrid.Rows(j).Cells(2).Text = "" Or ugCancellationGrid.Rows(j).Cells(2).Text = "___")) AndAlso TransfeType = ugCancellationGrid.Rows(j).Cells(11).Value Then
                                 FROMDAY1 = ugCancellationGrid.Rows(j).Cells(1).Value
                                 TODAY1 = ugCancellationGrid.Rows(j).Cells(2).Value
                                 If i <> j Then
