@@ -244,9 +244,8 @@ Partial Friend Class frmRates
                     Else
 
                         ' A resort sheet with no stored currency falls back to the vendor currency
-                        ' of the resort. This depends on cboResort.SelectedValue having been set
-                        ' above.
-                        intVendorCurrID = Val(objclsComnAcc.fnReturnField("select CurrencyId from vendormaster where Resortid=" & cboResort.SelectedValue & " and companyid=" & GintCompanyID))
+                        ' of the resort. This uses resId, read from the header above.
+                        intVendorCurrID = Val(objclsComnAcc.fnReturnField("select CurrencyId from vendormaster where Resortid=" & resId & " and companyid=" & GintCompanyID))
                         cboCrrency.SelectedValue = intVendorCurrID
                         txtCurrencyId.Text = intVendorCurrID
 
@@ -256,7 +255,7 @@ Partial Friend Class frmRates
                 ' An aggregate query returns one row even when the sheet has no detail rows, so
                 ' HasRows is true here in every case.
                 dr2 = objclsComnRes2.fnReturnRecordset("select min(StartDate),max(EndDate) from RateSheetDetail where ratesheetid=" & MasterID & " and companyid=" & GintCompanyID & "")
-                If dr2.HasRows = True Then
+                If dr2.HasRows = True AndAlso Not IsDBNull(dr2.GetValue(1)) Then
                     ' The suggested next period starts the day after the latest EndDate and ends
                     ' 30 days after it. For example, a last EndDate of 31 Mar gives From 1 Apr and
                     ' To 30 Apr.
