@@ -69,9 +69,10 @@ Public Class frmConfig
 
         xmlDoc.Load(strPath)
 
-        For Each node As XmlElement In xmlDoc.DocumentElement
+        For Each node As XmlNode In xmlDoc.DocumentElement
             If node.Name = "appSettings" Then
                 For Each subnode As XmlNode In node.ChildNodes
+                    If subnode.Attributes Is Nothing OrElse subnode.Attributes.Count < 2 Then Continue For
                     ' Settings are matched by position: the first attribute is the key and the
                     ' second is the value.
                     If subnode.Attributes(0).Value = "conres" Then subnode.Attributes(1).Value = "user=reservation;database=reservation;pwd=RES_DB_PASSWORD;server=" & cboReservation.Text
@@ -95,9 +96,10 @@ Public Class frmConfig
 
         xmlDoc.Load(strPath)
 
-        For Each node As XmlElement In xmlDoc.DocumentElement
+        For Each node As XmlNode In xmlDoc.DocumentElement
             If node.Name = "appSettings" Then
                 For Each subnode As XmlNode In node.ChildNodes
+                    If subnode.Attributes Is Nothing OrElse subnode.Attributes.Count < 2 Then Continue For
                     ' Takes the text after the last "=" as the server, so the server must stay the
                     ' final pair, as UpdateAppSettings writes it. E.g.
                     ' "user=x;database=x;pwd=y;server=DB01" gives "DB01".
