@@ -62,21 +62,25 @@ Friend Class frmLogin
             If Threading.Thread.CurrentThread.CurrentCulture.Name <> "en-GB" Then
                 CaldanixMessageBox.CaldanixMsgBox.Show("Please set Region as English[United Kingdom] from Start-->Settings-->Control Panel-->Regional and Language Options.Then proceed", strMsgCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CYOK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
                 Me.Close()
+                Exit Sub
             End If
 
             objformats = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat
             If objformats.LongDatePattern <> "dd MMMM yyyy" Then
                 CaldanixMessageBox.CaldanixMsgBox.Show("Please set the Long date format as dd MMMM yyyy from Start-->Settings-->Control Panel-->Regional and Language Options.Then proceed", strMsgCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CYOK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
                 Me.Close()
+                Exit Sub
             End If
             If objformats.ShortDatePattern <> "dd/MM/yyyy" Then
                 CaldanixMessageBox.CaldanixMsgBox.Show("Please set the Short date format as dd/MM/yyyy from Start-->Settings-->Control Panel-->Regional and Language Options.Then proceed", strMsgCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CYOK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
                 Me.Close()
+                Exit Sub
             End If
 
             If objformats.LongTimePattern <> "HH:mm:ss" Then
                 CaldanixMessageBox.CaldanixMsgBox.Show("Please set the time format as HH:mm:ss from Start-->Settings-->Control Panel-->Regional and Language Options.Then proceed", strMsgCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CYOK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
                 Me.Close()
+                Exit Sub
             End If
 
             dtpProccessDate.Value = Now
@@ -123,6 +127,7 @@ Friend Class frmLogin
                 objclsAcc.PopulateCombo(cboCompany, "companymaster", "Name", "companyid", "name is not null order by name")
             End If
             registry = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("software\Albatross2008", True)
+            If registry IsNot Nothing Then registry.Close()
         Catch ex As Exception
             CaldanixMessageBox.CaldanixMsgBox.Show(ex.Message, strMsgCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CYOK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Critical)
             Me.Close()
@@ -253,6 +258,7 @@ Friend Class frmLogin
                         objdtrrights = objclsAcc.fnReturnRecordset(strsql)
                         If objdtrrights.HasRows Then
                             intUserid = objdtrrights("userid")
+                            objdtrrights.Close()
                             Dim strlockdate As String
                             inttmpcompanyid = 1
                             strlockdate = objclsAcc.fnReturnField("select lockdate from settinglog")
@@ -329,6 +335,7 @@ Friend Class frmLogin
                             objfrmcompany.ShowDialog()
                             Me.Close()
                         Else
+                            objdtrrights.Close()
                             CaldanixMessageBox.CaldanixMsgBox.Show("The User Name/Password Entered is Not Valid", strMsgCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CYOK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
                             blnWrongpwd = True
                             txtPassword.SelectionStart = 0
