@@ -222,7 +222,7 @@ Public Class frmcompany1
                     If blns = True Then
                         objclsAcc.fnUpdateSelectedRecord("update companymaster set active=1 where companyid=" & ugcompany.Selected.Rows(0).Cells(0).Text & "")
                         listcompany()
-                        objclsRes.LogActivity(intCompanyid, intUserid, intInterfaceID, CommonModule.ClsCommonDB.Activity.Deleted, Me, "None", "None")
+                        objclsRes.LogActivity(intCompanyid, intUserid, intInterfaceID, CommonModule.ClsCommonDB.Activity.ReInstate, Me, "None", "None")
                     End If
                 End If
             End If
