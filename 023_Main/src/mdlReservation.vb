@@ -197,6 +197,9 @@ Module mdlReservation
             KeyValue = New String(" ", 255)
 
             If DoesKeyExist(KeyPath, KeyName, KeyValue) = True Then
+                Using rk As RegistryKey = Registry.LocalMachine.OpenSubKey(KeyPath)
+                    KeyValue = CStr(rk.GetValue(KeyName, ""))
+                End Using
                 DriverODBC = KeyValue
                 RetVal = True
             Else
@@ -313,6 +316,7 @@ Module mdlReservation
 
             ' Refresult holds only the result of the last write, the LastUser value.
             If Refresult <> ERROR_SUCCESS Then
+                RegCloseKey(lngSession)
                 Return False
             End If
             Refresult = RegCloseKey(lngSession)
