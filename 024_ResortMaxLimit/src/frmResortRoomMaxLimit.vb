@@ -95,6 +95,10 @@ Public Class frmResortRoomMaxLimit
             If blnValue = True Then
                 Exit Sub
             End If
+        ElseIf strMode = "edit" AndAlso txtMaxLimitRate.Text = "" Then
+            FiesMessageBox.FiesMsgBox.Show("Enter the Maximum Limit Rate", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.CYOK, FiesMessageBox.FiesMsgBox.CYIcon.INFORMATION)
+            txtMaxLimitRate.Focus()
+            Exit Sub
         End If
 
         If strMode = "new" Then
@@ -108,10 +112,12 @@ Public Class frmResortRoomMaxLimit
                 Do
                     If dr("MaximumRate") = Val(txtMaxLimitRate.Text) Then
                         FiesMessageBox.FiesMsgBox.Show("Same Max Limit for resort, Room category Already Set.", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.CYOK, FiesMessageBox.FiesMsgBox.CYIcon.INFORMATION)
+                        dr.Close()
                         Exit Sub
                     End If
                 Loop While dr.Read = True
             End If
+            dr.Close()
             ' The next MaxLimitID is counted per company.
             intCount = objclsComnRes.fnGetNextMaxNo("ResortRoomMaxLimit", "MaxLimitID", "companyid=" & GintCompanyID)
             ' Values are given by column position, so their order must match the table's columns:
