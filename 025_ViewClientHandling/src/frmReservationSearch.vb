@@ -85,9 +85,13 @@ Friend Class frmReservationSearch
             ' Only the first column is read. When the user has no row for this interface,
             ' strRights keeps whatever value it held before.
             drres = objcommres.fnReturnRecordset("Select FunctionRights from userrightsdetails where companyid = " & GintCompanyID & " and userid = " & GintUserID & " and interfaceid = " & GintInterfaceID & "")
-            If drres.HasRows Then
-                strRights = (drres.GetValue(0))
-            End If
+            Try
+                If drres.HasRows Then
+                    strRights = (drres.GetValue(0))
+                End If
+            Finally
+                drres.Close()
+            End Try
             ' All boxes are empty on load, so the query returns every booking of the company.
             gridfill()
         Catch ex As Exception
