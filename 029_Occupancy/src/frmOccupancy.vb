@@ -28,8 +28,8 @@ Public Class frmOccupancy
         ' range, and builds the chart at once.
         If intResortID <> 0 Then
             lvwResort.View = View.SmallIcon
-            dtpFromDate.Value = Format(dtArrdate, "dd/MM/yyyy")
-            dtpToDate.Value = Format(dtDepdate, "dd/MM/yyyy")
+            dtpFromDate.Value = CDate(dtArrdate).Date
+            dtpToDate.Value = CDate(dtDepdate).Date
             Dim intCount As Integer
             For intCount = 0 To lvwResort.Items.Count - 1
                 ' Item Text holds the resort name and SubItems(1) its ID, as generateChart also
@@ -375,7 +375,7 @@ Public Class frmOccupancy
         Try
             If ugresort.Rows.Count <> 0 Then
                 SaveFileDialog1.Filter = "Excel|*.xls"
-                SaveFileDialog1.ShowDialog()
+                If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
                 If SaveFileDialog1.FileName = Nothing Then Exit Sub
                 UltraGridExcelExporter1.Export(ugresort, SaveFileDialog1.FileName)
                 System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
