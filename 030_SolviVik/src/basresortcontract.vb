@@ -25,13 +25,13 @@ Module basresortcontract
     Public MasterID As Integer
     ''' <summary>
     ''' Each component is unregistered, then registered again, with a hidden regsvr32. Shell returns
-    ''' without waiting for either process. Unlisted IDs do nothing.
+    ''' without waiting for the register process. Unlisted IDs do nothing.
     ''' </summary>
     Public Sub RegisterDLL(ByRef InterfaceID As Short)
         Select Case InterfaceID
             Case 1501
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\Reservation\solvivik.dll /u", AppWinStyle.Hide)
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\Reservation\solvivik.dll", AppWinStyle.Hide)
+                Shell("Regsvr32 /s """ & My.Application.Info.DirectoryPath & "\Reservation\solvivik.dll"" /u", AppWinStyle.Hide, True)
+                Shell("Regsvr32 """ & My.Application.Info.DirectoryPath & "\Reservation\solvivik.dll""", AppWinStyle.Hide)
 
 
             Case 1502
@@ -117,13 +117,13 @@ Module basresortcontract
                         .Controls.Item(i).Enabled = Enablecntrls
                     Case "ComboBox"
                         .Controls.Item(i).Enabled = Enablecntrls
-                    Case "DTPicker"
+                    Case "DateTimePicker"
                         .Controls.Item(i).Enabled = Enablecntrls
-                    Case "OptionButton"
+                    Case "RadioButton"
                         .Controls.Item(i).Enabled = Enablecntrls
                     Case "MSFlexGrid"
                         .Controls.Item(i).Enabled = Enablecntrls
-                    Case "CommandButton"
+                    Case "Button"
                         .Controls.Item(i).Enabled = Enablecntrls
                     Case "CheckBox"
                         .Controls.Item(i).Enabled = Enablecntrls
@@ -156,8 +156,8 @@ Module basresortcontract
                 If qblnvalidate Then KeyAscii = 0
             End If
         ElseIf KeyAscii = 46 Then
-            ' A second "." is rejected when decimals are allowed.
-            qblnvalidate = InStr(txtcontrol.Text, ".") And (Precision > 0)
+            ' A "." is rejected when no decimals are allowed, or when one already exists.
+            qblnvalidate = (Precision <= 0) Or (InStr(txtcontrol.Text, ".") > 0)
             If qblnvalidate Then KeyAscii = 0
         Else
             KeyAscii = 0
