@@ -291,11 +291,11 @@ Friend Class frmPeriods
 
 
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
+        Dim objDR As SqlDataReader = Nothing
         Try
 
             Dim intDetailCount As Integer
             Dim strSql As String
-            Dim objDR As SqlDataReader
             Dim intNoOfrooms As Integer
             Dim IntAloctedRooms As Short
             Dim Ncount As Integer
@@ -332,7 +332,7 @@ Friend Class frmPeriods
                 ' left out, even if they overlap.
                 If objfrmResContract.ugPeriodDetails.Rows.Count > 0 Then
                     For i = 0 To objfrmResContract.ugPeriodDetails.Rows.Count - 1
-                        If Not IsDBNull(objfrmResContract.ugPeriodDetails.Rows(i).Cells(3).Value) Then
+                        If Not IsDBNull(objfrmResContract.ugPeriodDetails.Rows(i).Cells(3).Value) AndAlso Not (Me.Tag = "Edit" AndAlso i = Ncount) Then
                             If objfrmResContract.ugPeriodDetails.Rows(i).Cells(3).Value = dtpStartDate.Value And _
                             objfrmResContract.ugPeriodDetails.Rows(i).Cells(4).Value = dtpEndDate.Value Then
                                 IntAloctedRooms = IntAloctedRooms + objfrmResContract.ugPeriodDetails.Rows(i).Cells(8).Value
@@ -506,6 +506,8 @@ Friend Class frmPeriods
             objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceID, objfrmResContract.Tag, "Albatross 2008", excep, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
+        Finally
+            If objDR IsNot Nothing Then objDR.Close()
         End Try
     End Sub
 
@@ -543,11 +545,10 @@ Friend Class frmPeriods
             If Me.Tag = "New" Then
 
                 objclsComnGen.ClearTexboxes(Fraperiod)
-                ' The format-and-parse round trip leaves only the date. CDate reads the string in
-                ' the current culture's date order.
-                dtpStartDate.Value = CDate(Format(Now(), "dd/MM/yyyy"))
+                ' Taking the Date part leaves only the date, whatever the culture's date order.
+                dtpStartDate.Value = Now().Date
                 ' The default period runs 30 days, e.g. from day 1 to day 31.
-                dtpEndDate.Value = CDate(Format(Date.FromOADate(Now().ToOADate + 30), "dd/MM/yyyy"))
+                dtpEndDate.Value = Now().Date.AddDays(30)
 
                 ' Only active categories of the selected resort are offered, in the resort's
                 ' display order.
