@@ -13,9 +13,9 @@ Partial Friend Class frmResortContract
             blnformkeypress = False
             blnFirstTime = False
             Me.CboResortList.Focus()
-            ' The formatted text is converted back to a Date by the current culture, so day-first
-            ' text must parse there.
-            dtpdate.Value = Format(dtmProductDateRC, "dd/MM/yyyy")
+            ' The product date is assigned as a Date without its time part, so no text is parsed
+            ' by the current culture.
+            dtpdate.Value = CDate(dtmProductDateRC).Date
             Me.txtGeneralremarks.Enabled = True
             Me.txtGeneralremarks.Visible = True
             ' Only direct edit sets the cancel flag here. A StrCancelContract of "No" enables
@@ -93,12 +93,12 @@ Partial Friend Class frmResortContract
                 Me.Tag = "edit"
             End If
             ' Edit mode locks the resort choice and loads the contract. Otherwise the combo is
-            ' re-enabled, and this runs after the hotel branch locked it.
+            ' re-enabled, unless the hotel branch locked it.
             If Me.Tag = "edit" Then
                 Me.CboResortList.Enabled = False
                 Edit_Resort_Contract()
             Else
-                Me.CboResortList.Enabled = True
+                Me.CboResortList.Enabled = Not blnHotel
             End If
 
             Me.tabTOP.SelectedIndex = 0
