@@ -129,7 +129,7 @@ Partial Friend Class frmResortContract
             If CaldanixMessageBox.CaldanixMsgBox.Show("Do you want to Delete this Row ?", GStrMsgBoxCaption, CYButtons.YesNo, CYIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 ' False stops the grid's own delete prompt, since the Yes/No question above
                 ' already confirmed it.
-                Me.ugPeriodDetails.ActiveRow.Delete(False)
+                If Me.ugPeriodDetails.ActiveRow IsNot Nothing Then Me.ugPeriodDetails.ActiveRow.Delete(False)
             End If
             Dim i As Integer, RowId As Integer
             RowId = 1
@@ -153,7 +153,7 @@ Partial Friend Class frmResortContract
     Private Sub EditToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EditToolStripMenuItem.Click
         If Me.ugPeriodDetails.Rows.Count > 0 Then
             ' Edit opens only when the active row is also selected.
-            If Me.ugPeriodDetails.ActiveRow.Selected = True Then
+            If Me.ugPeriodDetails.ActiveRow IsNot Nothing AndAlso Me.ugPeriodDetails.ActiveRow.Selected = True Then
                 objfrmperiods.Tag = "Edit"
                 objfrmperiods.ShowDialog()
             End If
@@ -165,7 +165,7 @@ Partial Friend Class frmResortContract
         If ugPeriodDetails.Selected.Rows.Count = 0 Then Exit Sub
         ' False on Delete suppresses the grid's prompt, because this confirmation replaces it.
         If CaldanixMessageBox.CaldanixMsgBox.Show("Do you want to Delete this Row ?", GStrMsgBoxCaption, CYButtons.YesNo, CYIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            Me.ugPeriodDetails.ActiveRow.Delete(False)
+            Me.ugPeriodDetails.Selected.Rows(0).Delete(False)
         End If
         Dim i As Integer, RowId As Integer
         RowId = 1
