@@ -339,4 +339,26 @@ Public Class JobTests
         Assert.True(mayVerify, "the verify box is locked")
         Assert.Equal("170.0000", Seed.Rows("select rate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0", 9241))
     End Sub
+
+    ''' <summary>A sheet with no transfer rate, edited from the list and saved.</summary>
+    <Fact>
+    Public Sub SheetWithoutTransfersIsSaved()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2038)
+        Seed.Sheet(9242, "RT-NOTRANS", False, fromDate:="2038-01-01", toDate:="2038-12-31")
+        ui.OnForm("frmRates", Sub(f)
+                                  Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                  Ui.Type(rooms, rooms.Rows(0).Cells(5), "180")
+                                  Save(f)
+                              End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Dim m As Form = Ui.Master(hub)
+                   Assert.True(Ui.Pick(Ui.Find(Of UltraGrid)(m, "ugMasterGrid"), 0, 9242))
+                   Ui.Find(Of Button)(m, "CmdEdit").PerformClick()
+               End Sub)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.Equal("180.0000", Seed.Rows("select rate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0", 9242))
+    End Sub
 End Class
