@@ -95,6 +95,44 @@ Public Class JobTests
         Assert.Equal("1|9295|20.0000;1|9296|15.0000", Seed.Rows("select ratesheetperiodid,supplementid,rate from ratesheetsuppdetail where companyid=1 and ratesheetid=@p0 order by supplementid", id))
     End Sub
 
+    ''' <summary>A new sheet whose period lies in a sheet of the same resort, market and room category.</summary>
+    <Fact>
+    Public Sub NewSheetOverlappingAnotherIsRefused()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2039)
+        Seed.Sheet(9233, "RT-HELD", False, fromDate:="2039-01-01", toDate:="2039-12-31")
+        ui.OnForm("frmRates", Sub(f)
+                                  Header(f, "RT-OVERLAP", "Overlapping sheet", 2039)
+                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
+                              End Sub)
+        ui.OnForm("frmRateSheetPopup", Sub(p)
+                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
+                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
+                                           Next
+                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
+                                           ui.OnForm("frmRates", Sub(f)
+                                                                     Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                                                     Ui.Type(rooms, rooms.Rows(0).Cells(5), "120")
+                                                                     Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
+                                                                     Ui.Type(children, children.Rows(0).Cells(3), "30")
+                                                                     Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
+                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(2)
+                                                                     transfers.Rows(0).Cells(2).Value = 9201
+                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
+                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
+                                                                     Ui.Find(Of Button)(f, "cmdOk").PerformClick()
+                                                                     If f.Visible Then f.Close()
+                                                                 End Sub)
+                                       End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
+               End Sub)
+        Assert.True(ui.Messages.Count > 0 AndAlso ui.Messages(0).Contains("overlapping with other rates"), String.Join(" | ", ui.Messages))
+        Assert.Equal(0, CInt(Ui.Scalar("select count(*) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-OVERLAP")))
+    End Sub
+
     ''' <summary>A new sheet of four room categories whose rates are typed row by row, moving by the arrow keys; its one tour leader rate is typed after Down and Up.</summary>
     <Fact>
     Public Sub RatesEnteredByArrowsSaveAsTyped()
