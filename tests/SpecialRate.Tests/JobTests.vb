@@ -399,4 +399,27 @@ Public Class JobTests
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
         Assert.Equal("180.0000", Seed.Rows("select rate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0", 9242))
     End Sub
+
+    ''' <summary>A tour operator's sheet with no tariff or revised date, edited from the search pane and saved.</summary>
+    <Fact>
+    Public Sub SellingSheetKeepsItsDatesUnset()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2040)
+        Seed.Sheet(9244, "RT-TOBUY", True, fromDate:="2040-01-01", toDate:="2040-12-31")
+        Seed.Sheet(9245, "RT-TODATES", False, refno:=9244, toid:=Seed.TourOp, fromDate:="2040-01-01", toDate:="2040-12-31")
+        ui.OnForm("frmRates", Sub(f)
+                                  Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                  Ui.Type(rooms, rooms.Rows(0).Cells(5), "190")
+                                  Save(f)
+                              End Sub)
+        ui.Run(Sub(hub)
+                   Dim launcher As SpecialRate.clsSpecialRate = Ui.Launcher(0)
+                   launcher.editMaster = 9245
+                   launcher.strType = "edit"
+                   launcher.edit()
+               End Sub)
+        Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Assert.Equal("190.0000|null|null", Seed.Rows("select a.rate,h.tariffdate,h.reviseddate from ratesheetheader h inner join ratesheetaccodetail a on a.companyid=h.companyid and a.ratesheetid=h.ratesheetid where h.companyid=1 and h.ratesheetid=@p0", 9245))
+    End Sub
 End Class
