@@ -422,4 +422,46 @@ Public Class JobTests
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
         Assert.Equal("190.0000|null|null", Seed.Rows("select a.rate,h.tariffdate,h.reviseddate from ratesheetheader h inner join ratesheetaccodetail a on a.companyid=h.companyid and a.ratesheetid=h.ratesheetid where h.companyid=1 and h.ratesheetid=@p0", 9245))
     End Sub
+
+    ''' <summary>A new sheet's cancellation policy: a range with its charge, then Enter on the last column opens the next range, which the user leaves empty.</summary>
+    <Fact>
+    Public Sub CancellationRangeWithAnEmptyNextRowIsSaved()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.ClearYear(2039)
+        ui.OnForm("frmRates", Sub(f)
+                                  Header(f, "RT-CANCEL", "Cancellation ranges", 2039)
+                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
+                              End Sub)
+        ui.OnForm("frmRateSheetPopup", Sub(p)
+                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
+                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
+                                           Next
+                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
+                                           ui.OnForm("frmRates", Sub(f)
+                                                                     Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                                                     Ui.Type(rooms, rooms.Rows(0).Cells(5), "120")
+                                                                     Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
+                                                                     Ui.Type(children, children.Rows(0).Cells(3), "30")
+                                                                     Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
+                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(2)
+                                                                     transfers.Rows(0).Cells(2).Value = 9201
+                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
+                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
+                                                                     Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(7).Selected = True
+                                                                     Dim policy As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugCancellationGrid")
+                                                                     Ui.Type(policy, policy.Rows(0).Cells(1), "0")
+                                                                     Ui.Type(policy, policy.Rows(0).Cells(2), "7")
+                                                                     Ui.Type(policy, policy.Rows(0).Cells(3), "100")
+                                                                     policy.ActiveCell = policy.Rows(0).Cells(10)
+                                                                     Ui.Press(policy, Keys.Enter)
+                                                                     Assert.Equal(2, policy.Rows.Count)
+                                                                     Ui.Type(policy, policy.Rows(1).Cells(1), "")
+                                                                     Save(f)
+                                                                 End Sub)
+                                       End Sub)
+        RunFromNew(ui)
+        Dim id As Integer = CInt(Ui.Scalar("select max(ratesheetid) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-CANCEL"))
+        Assert.Equal("1|0|7|100", Seed.Rows("select periodid,fromday,today,accommodation from cancellationpolicytype where companyid=1 and ratesheetid=@p0 and today>0", id))
+    End Sub
 End Class
