@@ -464,4 +464,24 @@ Public Class JobTests
         Dim id As Integer = CInt(Ui.Scalar("select max(ratesheetid) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-CANCEL"))
         Assert.Equal("1|0|7|100", Seed.Rows("select periodid,fromday,today,accommodation from cancellationpolicytype where companyid=1 and ratesheetid=@p0 and today>0", id))
     End Sub
+
+    ''' <summary>A digit typed in a new sheet's cancellation policy before any period is added, when the grid has no row.</summary>
+    <Fact>
+    Public Sub DigitInTheEmptyCancellationPolicyIsIgnored()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        ui.OnForm("frmRates", Sub(f)
+                                  Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(7).Selected = True
+                                  Dim policy As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugCancellationGrid")
+                                  policy.Focus()
+                                  Ui.KeyIn(f, Keys.D5)
+                                  Assert.Equal(0, policy.Rows.Count)
+                                  f.Close()
+                              End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
+               End Sub)
+        Assert.True(ui.Messages.All(Function(m) m.Contains("save the changes")), String.Join(" | ", ui.Messages))
+    End Sub
 End Class
