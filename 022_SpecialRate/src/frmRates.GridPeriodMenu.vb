@@ -368,7 +368,7 @@ Partial Friend Class frmRates
                             Strmode = "new period"
                             lblFromDate.Text = "--/--/----"
                             lblToDate.Text = "--/--/----"
-                            lblResortCurrencyValue.Text = objclsComnAcc.fnReturnField("select cm.CurrencyName from VendorMaster vm inner join currencyMaster cm on cm.CurrencyID=vm.CurrencyID and cm.CompanyID=vm.CompanyID where vm.VendorID=" & cboResort.SelectedValue & "")
+                            lblResortCurrencyValue.Text = objclsComnAcc.fnReturnField("select cm.CurrencyName from VendorMaster vm inner join currencyMaster cm on cm.CurrencyID=vm.CurrencyID and cm.CompanyID=vm.CompanyID where vm.Resortid=" & cboResort.SelectedValue & "")
                             Exit Sub
                         Else
                             If cboResort.SelectedIndex <> -1 Then
