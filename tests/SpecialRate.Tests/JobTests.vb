@@ -271,6 +271,47 @@ Public Class JobTests
         Assert.Equal("1|9201|201.0000;1|9297|297.0000;2|9201|1201.0000;2|9297|1297.0000", Seed.Rows("select ratesheetperiodid,roomcategoryid,rate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0 order by ratesheetperiodid,roomcategoryid", id))
     End Sub
 
+    ''' <summary>After a period is added, another resort is picked and the clearing confirmed: the label shows that resort's currency.</summary>
+    <Fact>
+    Public Sub ResortPickedAfterAPeriodShowsItsCurrency()
+        Const Other As Integer = 9202
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Ui.Exec("delete from resort where resortid=@p0 and companyid=1", Other)
+        Ui.Exec("insert into resort(companyid,resortid,name,resortcode,blockresort) values(1,@p0,'Rate Test Atoll','RTA',0)", Other)
+        Ui.Exec("delete from resortroomtype where resortid=@p0 and companyid=1", Other)
+        Ui.Exec("insert into resortroomtype(companyid,resortid,roomtypeid) values(1,@p0,9201)", Other)
+        Ui.Exec("delete from resortmealplans where resortid=@p0 and companyid=1", Other)
+        Ui.Exec("insert into resortmealplans(companyid,mealid,resortid) values(1,9201,@p0)", Other)
+        ' the resort's vendor has an id of its own, as the resort screen gives it
+        Ui.Exec("delete from accounts.dbo.vendormaster where companyid=1 and (resortid=@p0 or vendorid=9292)", Other)
+        Ui.Exec("insert into accounts.dbo.vendormaster(vendorid,companyid,vendorname,resortid,currencyid,vendorcode) values(9292,1,'Rate Test Atoll',@p0,1,'RTA')", Other)
+        Dim shown As String = Nothing
+        ui.OnForm("frmRates", Sub(f)
+                                  Header(f, "RT-CUR", "Currency of the resort", 2038)
+                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
+                              End Sub)
+        ui.OnForm("frmRateSheetPopup", Sub(p)
+                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
+                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
+                                           Next
+                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
+                                           ui.OnForm("frmRates", Sub(f)
+                                                                     ui.Answer = "Yes"
+                                                                     Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Other
+                                                                     ui.Answer = "No"
+                                                                     shown = Ui.Find(Of Label)(f, "lblResortCurrencyValue").Text
+                                                                     f.Close()
+                                                                 End Sub)
+                                       End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
+               End Sub)
+        Assert.Contains(ui.Messages, Function(m) m.Contains("All the entered data will clear"))
+        Assert.Equal("US Dollar", shown)
+    End Sub
+
     <Fact>
     Public Sub DuplicatedPeriodIsSavedWithTheSameRates()
         Dim ui As New Ui With {.Answer = "No"}
