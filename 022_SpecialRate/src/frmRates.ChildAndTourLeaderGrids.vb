@@ -9,6 +9,7 @@ Partial Friend Class frmRates
     Private Sub ugChildRateMstr_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ugChildRateMstr.KeyDown
         ' Escape only moves focus to Close; the rest of the handler still runs for that key.
         If e.KeyCode = Keys.Escape Then CmdClose.Focus()
+        If ugChildRateMstr.ActiveCell Is Nothing Then Exit Sub
         Try
             Dim intNextPeriodRow, intColActivate, intcColActivate, intRateCount, intCatid As Integer
             Dim blnRateEntered As Boolean
@@ -208,6 +209,7 @@ Partial Friend Class frmRates
     Private Sub ugTourLeader_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ugTourLeader.KeyDown
         Try
             If e.KeyCode = Keys.Escape Then CmdClose.Focus()
+            If ugTourLeader.ActiveCell Is Nothing Then Exit Sub
             If e.KeyCode = Keys.Tab Or e.KeyCode = Keys.Enter Then
                 ' In this grid only column 1 gets the formatting and key handling.
                 If ugTourLeader.ActiveCell.Column.Index = 1 Then
@@ -267,7 +269,7 @@ Partial Friend Class frmRates
         End Try
     End Sub
     Private Sub ugTourLeader_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ugTourLeader.KeyPress
-        If ugTourLeader.ActiveRow.Cells(1).IsActiveCell = True Then
+        If ugTourLeader.ActiveRow IsNot Nothing AndAlso ugTourLeader.ActiveRow.Cells(1).IsActiveCell = True Then
             objclsComnGen.IsDataNumeric(e)
         End If
     End Sub
