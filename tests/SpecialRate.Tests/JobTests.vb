@@ -312,6 +312,23 @@ Public Class JobTests
         Assert.Equal("US Dollar", shown)
     End Sub
 
+    ''' <summary>A digit typed in the tour leader grid of a new sheet before any period is added.</summary>
+    <Fact>
+    Public Sub DigitInTheEmptyTourLeaderGridIsLeftAlone()
+        Dim ui As New Ui With {.Answer = "No"}
+        ui.OnForm("frmRates", Sub(f)
+                                  Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(2).Selected = True
+                                  Ui.Find(Of UltraGrid)(f, "ugTourLeader").Focus()
+                                  Ui.KeyIn(f, Keys.D5)
+                                  f.Close()
+                              End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
+               End Sub)
+        Assert.Equal("Do you want to save the changes?", String.Join(" | ", ui.Messages))
+    End Sub
+
     <Fact>
     Public Sub DuplicatedPeriodIsSavedWithTheSameRates()
         Dim ui As New Ui With {.Answer = "No"}
