@@ -81,6 +81,33 @@ Public Class ConfigTests
             Directory.Delete(folder, True)
         End Try
     End Sub
+
+    ''' <summary>An installation's config file may hold comments, under the root and among its settings.</summary>
+    <Fact>
+    Public Sub F2_RewritesAConfigHoldingComments()
+        Dim cfg = Path.Combine(Path.GetTempPath(), "maincfg-" & Guid.NewGuid().ToString("N") & ".config")
+        File.WriteAllText(cfg, InstalledConfig.Replace("<appSettings>", "<!-- settings --><appSettings><!-- database -->"))
+        Try
+            Dim shownServer As String = Nothing
+            Run(Function() New frmLogin(),
+                Sub(f) Raise(f, "frmLogin_KeyDown", New KeyEventArgs(Keys.F2)),
+                Function(text) "OK",
+                Sub(w)
+                    Dim config = TryCast(w, frmConfig)
+                    If config Is Nothing Then Return
+                    config.cboReservation.Text = "127.0.0.1"
+                    config.UpdateAppSettings(cfg)
+                    Using again As New frmConfig()
+                        again.LoadSettings(cfg)
+                        shownServer = again.cboReservation.Text
+                    End Using
+                End Sub)
+            Assert.Equal("user=reservation;database=reservation;pwd=RES_DB_PASSWORD;server=127.0.0.1", Setting(cfg, "conres"))
+            Assert.Equal("127.0.0.1", shownServer)
+        Finally
+            File.Delete(cfg)
+        End Try
+    End Sub
 End Class
 
 ''' <summary>
