@@ -311,7 +311,7 @@ Friend Class FrmMaster
                 End If
                 ' An id of 0 means there is no contract, so nothing is cancelled.
                 If ugMasterGrid.Selected.Rows(0).Cells(0).Value = 0 Then Exit Sub
-                If FiesMessageBox.FiesMsgBox.Show("Do you want to cancel the contract No:" & ugMasterGrid.Selected.Rows(0).Cells(0).Text & "", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.CYYesNo, FiesMessageBox.FiesMsgBox.CYIcon.DeleteMessage) = System.Windows.Forms.DialogResult.Yes Then
+                If FiesMessageBox.FiesMsgBox.Show("Do you want to cancel the contract No:" & ugMasterGrid.Selected.Rows(0).Cells(1).Text & "", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.CYYesNo, FiesMessageBox.FiesMsgBox.CYIcon.DeleteMessage) = System.Windows.Forms.DialogResult.Yes Then
                     ' This is cleared first so that a reason left from an earlier cancel cannot
                     ' apply. The cancel dialog fills it, and an empty reason aborts without any
                     ' update.
