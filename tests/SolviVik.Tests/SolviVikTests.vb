@@ -105,6 +105,7 @@ Public Class SolviVikTests
                     hub.Close()
                     Return True
                 End Function)
+            Assert.Contains("Do you want to cancel the contract No:RC-9403", String.Join(" | ", Messages))
             Assert.True(CBool(Scalar("select cancelled from resortcontractheader where companyid = 1 and rescontractid = @p0", Id)))
             Assert.Equal("Resort sold", Trim(CStr(Scalar("select cancelledremarks from resortcontractheader where companyid = 1 and rescontractid = @p0", Id))))
         Finally
