@@ -35,28 +35,28 @@ Module basresortcontract
 
 
             Case 1502
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\elritec.dll /u", AppWinStyle.Hide)
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\elritec.dll", AppWinStyle.Hide)
+                Shell("Regsvr32 /s """ & My.Application.Info.DirectoryPath & "\reservation\elritec.dll"" /u", AppWinStyle.Hide, True)
+                Shell("Regsvr32 """ & My.Application.Info.DirectoryPath & "\reservation\elritec.dll""", AppWinStyle.Hide)
 
             Case 1503
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\specialofferresort.dll /u", AppWinStyle.Hide)
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\specialofferresort.dll", AppWinStyle.Hide)
+                Shell("Regsvr32 /s """ & My.Application.Info.DirectoryPath & "\reservation\specialofferresort.dll"" /u", AppWinStyle.Hide, True)
+                Shell("Regsvr32 """ & My.Application.Info.DirectoryPath & "\reservation\specialofferresort.dll""", AppWinStyle.Hide)
 
             Case 1504
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\tospecialoffer /u", AppWinStyle.Hide)
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\tospecialoffer", AppWinStyle.Hide)
+                Shell("Regsvr32 /s """ & My.Application.Info.DirectoryPath & "\reservation\tospecialoffer"" /u", AppWinStyle.Hide, True)
+                Shell("Regsvr32 """ & My.Application.Info.DirectoryPath & "\reservation\tospecialoffer""", AppWinStyle.Hide)
 
             Case 1505
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\ixdevia.dll /u", AppWinStyle.Hide)
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\ixdevia.dll", AppWinStyle.Hide)
+                Shell("Regsvr32 /s """ & My.Application.Info.DirectoryPath & "\reservation\ixdevia.dll"" /u", AppWinStyle.Hide, True)
+                Shell("Regsvr32 """ & My.Application.Info.DirectoryPath & "\reservation\ixdevia.dll""", AppWinStyle.Hide)
 
             Case 1506
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\flightschedule.dll /u", AppWinStyle.Hide)
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\flightschedule.dll", AppWinStyle.Hide)
+                Shell("Regsvr32 /s """ & My.Application.Info.DirectoryPath & "\reservation\flightschedule.dll"" /u", AppWinStyle.Hide, True)
+                Shell("Regsvr32 """ & My.Application.Info.DirectoryPath & "\reservation\flightschedule.dll""", AppWinStyle.Hide)
 
             Case 1801
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\showreports.dll /u", AppWinStyle.Hide)
-                Shell("Regsvr32 " & My.Application.Info.DirectoryPath & "\reservation\showreports.dll", AppWinStyle.Hide)
+                Shell("Regsvr32 /s """ & My.Application.Info.DirectoryPath & "\reservation\showreports.dll"" /u", AppWinStyle.Hide, True)
+                Shell("Regsvr32 """ & My.Application.Info.DirectoryPath & "\reservation\showreports.dll""", AppWinStyle.Hide)
 
         End Select
 
