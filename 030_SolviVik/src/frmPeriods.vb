@@ -458,6 +458,8 @@ Friend Class frmPeriods
                 ' FormClosing reads this to tell whether a save started there succeeded. Every
                 ' validation exit above leaves it False.
                 blnOk = True
+                ' The contract now holds a period change that closing it must ask to save.
+                objfrmResContract.blnformkeypress = True
 
                 ' In Edit mode a successful save moves on to the next grid row and loads it. After
                 ' the last row the form closes.

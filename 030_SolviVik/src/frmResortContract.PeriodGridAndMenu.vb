@@ -129,7 +129,10 @@ Partial Friend Class frmResortContract
             If CaldanixMessageBox.CaldanixMsgBox.Show("Do you want to Delete this Row ?", GStrMsgBoxCaption, CYButtons.YesNo, CYIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 ' False stops the grid's own delete prompt, since the Yes/No question above
                 ' already confirmed it.
-                If Me.ugPeriodDetails.ActiveRow IsNot Nothing Then Me.ugPeriodDetails.ActiveRow.Delete(False)
+                If Me.ugPeriodDetails.ActiveRow IsNot Nothing Then
+                    Me.ugPeriodDetails.ActiveRow.Delete(False)
+                    blnformkeypress = True
+                End If
             End If
             Dim i As Integer, RowId As Integer
             RowId = 1
@@ -166,6 +169,7 @@ Partial Friend Class frmResortContract
         ' False on Delete suppresses the grid's prompt, because this confirmation replaces it.
         If CaldanixMessageBox.CaldanixMsgBox.Show("Do you want to Delete this Row ?", GStrMsgBoxCaption, CYButtons.YesNo, CYIcon.Question) = Windows.Forms.DialogResult.Yes Then
             Me.ugPeriodDetails.Selected.Rows(0).Delete(False)
+            blnformkeypress = True
         End If
         Dim i As Integer, RowId As Integer
         RowId = 1
