@@ -206,6 +206,62 @@ Public Class SolviVikTests
     End Sub
 
     ''' <summary>
+    ''' Direct edit of a contract whose period holds 12 of its resort's 20 rooms: only the period's
+    ''' release period is changed, then the contract's Close button asks to save and Yes saves it.
+    ''' </summary>
+    <Fact>
+    Public Sub PeriodAtTheResortsRoomsChangedAloneIsSavedFromTheClosePrompt()
+        Const K As Integer = 9477
+        Dim clean As Action = Sub()
+                                  Exec("delete from resortcontracttandc where rescontractid = @p0", K)
+                                  Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", K)
+                                  Exec("delete from resortcontractdetail where rescontractid = @p0", K)
+                                  Exec("delete from resortcontractheader where rescontractid = @p0", K)
+                                  Exec("delete from resortroomcategory where resortid = @p0", K)
+                                  Exec("delete from roomcategory where roomcategoryid = @p0", K)
+                                  Exec("delete from resort where resortid = @p0", K)
+                              End Sub
+        clean()
+        Exec("insert into resort (resortid, companyid, resortcode, name, blockresort, noofrooms, prefix) values (@p0, 1, 'FRC', 'Full Resort', 0, 20, 'FR')", K)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'FRRC', 'Full room')", K)
+        Exec("insert into resortroomcategory (companyid, rrcid, resortid, roomcategoryid, dorder, active, noofrooms) values (1, @p0, @p0, @p0, 1, 1, 20)", K)
+        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby, remarks, creditlimit, modeofpayment) values (1, @p0, 'FR9477', '2024-01-12', @p0, 0, 'Manager', 'net rates', 1500, 'A')", K)
+        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-02-01', '2024-05-31', 14, 2)", K)
+        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 12)", K)
+        Exec("insert into resortcontracttandc (companyid, rescontractid, details) values (1, @p0, 'general terms')", K)
+        Try
+            Dim c As SolviVik.clsResortContract = Launcher()
+            c.ResortConID = K
+            c.intDirEdit = 1
+            c.strCan = "No"
+            Dim entry As Form = Nothing
+            Run(Sub() c.Edit(),
+                Function()
+                    entry = VisibleForm("frmResortContract")
+                    If entry Is Nothing Then Return False
+                    Dim grid As Object = Ctl(entry, "ugPeriodDetails")
+                    Return DoubleClickRow(CType(grid, Control), grid.Rows(0))
+                End Function,
+                Function()
+                    Dim p As Form = VisibleForm("frmPeriods")
+                    If p Is Nothing Then Return False
+                    Assert.Equal("12", Ctl(p, "txtRooms").Text)
+                    Ctl(p, "txtRP").Text = "21"
+                    Return Click(Ctl(p, "cmdOk"))
+                End Function,
+                Function()
+                    If VisibleForm("frmPeriods") IsNot Nothing Then Return False
+                    Return Click(Ctl(entry, "cmdClose"))
+                End Function,
+                Function() Answer("Yes"),
+                Function() VisibleForm("frmResortContract") Is Nothing)
+            Assert.Equal("1|21|12", RowText("select count(*), max(d.releaseperiod), max(a.noofrooms) from resortcontractdetail d, resortcontractallotmentdetail a where d.rescontractid = @p0 and a.rescontractid = @p0", K))
+        Finally
+            clean()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A key pressed on the keyboard: its key-down message and, for Enter, its character message
     ''' reach the control's window procedure, as Mono delivers them.
     ''' </summary>
