@@ -97,4 +97,67 @@ Public Class ResortMaxLimitTests
             Cleanup()
         End Try
     End Sub
+
+    ''' <summary>Edit a limit, clear its rate and press Ok: the rate is asked for and the stored one stays.</summary>
+    <Fact>
+    Public Sub EditWithTheRateClearedAsksForIt()
+        Cleanup()
+        Exec("insert into resort (resortid, companyid, resortcode, name) values (@p0, 1, 'MLR', 'Max Limit Resort')", Id)
+        Exec("insert into market (marketid, companyid, marketcode, marketname) values (@p0, 1, 'MLM', 'Max Limit Market')", Id)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'MLRC', 'Max Limit Room')", Id)
+        Exec("insert into resortroommaxlimit values (1, @p0, @p0, @p0, @p0, 250)", Id)
+        Try
+            Dim c As New ResortMaxLimit.clsResortRoomMaxLimit
+            c.Server = Setting("conres", "server")
+            c.database = Setting("conres", "database")
+            c.userid = Setting("conres", "user")
+            c.password = Setting("conres", "pwd")
+            c.dtProcessDate = New Date(2024, 1, 31)
+            c.strMsgBoxCaption = "Max limit test"
+            c.intCompanyID = 1
+            c.intUserID = 1
+            c.strProjectKey = "CALDANIX/VB/PROJ/002"
+            Dim master As Form = Nothing
+            Run(Sub() c.show(),
+                Function()
+                    Dim m As Form = VisibleForm("MessageBoxForm")
+                    If m Is Nothing Then Return False
+                    m.Close()
+                    Return True
+                End Function,
+                Function()
+                    master = VisibleForm("frmMaster")
+                    If master Is Nothing Then Return False
+                    Assert.True(PickRow(Ctl(master, "ugMasterGrid"), 5, Id))
+                    Return Click(Ctl(master, "CmdEdit"))
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmResortRoomMaxLimit")
+                    If f Is Nothing Then Return False
+                    Ctl(f, "txtMaxLimitRate").Text = ""
+                    Return Click(Ctl(f, "cmdOk"))
+                End Function,
+                Function()
+                    If Answer("OK") Then Return True
+                    Assert.NotNull(VisibleForm("frmResortRoomMaxLimit"))
+                    Return False
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmResortRoomMaxLimit")
+                    Assert.NotNull(f)
+                    Assert.Equal(250D, Rate())
+                    Return Click(Ctl(f, "cmdClose"))
+                End Function,
+                Function() Answer("No"),
+                Function()
+                    If VisibleForm("frmResortRoomMaxLimit") IsNot Nothing Then Return False
+                    master.Close()
+                    Return True
+                End Function)
+            Assert.Contains("Enter the Maximum Limit Rate", Messages(0))
+            Assert.Equal(250D, Rate())
+        Finally
+            Cleanup()
+        End Try
+    End Sub
 End Class
