@@ -210,9 +210,8 @@ Friend Class frmmultipleresort
                     objOccupancy.strMsgboxCaption = gstrMsgBoxCaption
                     objOccupancy.strProjectKey = "CALDANIX/VB/PROJ/002"
                     objOccupancy.gintresortid = iResortId
-                    ' The chart receives the dates as dd/MM/yyyy text.
-                    objOccupancy.gdtArrdate = Format(dtmarrivaldate, "dd/MM/yyyy")
-                    objOccupancy.gdtdepdate = Format(dtmdepdate, "dd/MM/yyyy")
+                    objOccupancy.gdtArrdate = dtmarrivaldate
+                    objOccupancy.gdtdepdate = dtmdepdate
                     objOccupancy.gintInterfaceid = 1843
                     objOccupancy.show()
                 End With
