@@ -194,9 +194,8 @@ Partial Friend Class FfrmResEntry
                     .strMsgboxCaption = gstrMsgBoxCaption
                     .strProjectKey = "CALDANIX/VB/PROJ/002"
                     .gintresortid = objfrmReservationDetails1.cmbResortName.SelectedValue
-                    ' Both dates are passed as dd/MMM/yyyy text, not Date values.
-                    .gdtArrdate = Format(DTPArrDate.Value, "dd/MMM/yyyy")
-                    .gdtdepdate = Format(DTPDepDate.Value, "dd/MMM/yyyy")
+                    .gdtArrdate = DTPArrDate.Value
+                    .gdtdepdate = DTPDepDate.Value
                     .gintInterfaceid = 1843
 
                     .show()
