@@ -133,6 +133,51 @@ Public Class ReportScreenTests
         End Try
     End Sub
 
+    ''' <summary>Export the occupancy chart to a file, then export again and cancel the save dialog: the file is left alone.</summary>
+    <Fact>
+    Public Sub OccupancyExportCancelledLeavesTheLastFile()
+        Seed()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "occupancy" & Id & ".xls")
+        IO.File.Delete(path)
+        Try
+            Dim dialogs As Integer = 0, earlier As New Date(2026, 1, 1)
+            RunUi(
+                Sub()
+                    Dim host As New Form With {.IsMdiContainer = True}
+                    host.Show()
+                    Dim occ As New Occupancy.clsOccupancy With {
+                        .server = Server, .database = "reservation", .Userid = "sa", .password = "sa",
+                        .gintCompanyID = CompanyId, .gintUserID = 1, .strMsgboxCaption = "Test", .strProjectKey = "CALDANIX/VB/PROJ/002",
+                        .dtProcessDate = ProcessDate, .gintresortid = Id, .gdtArrdate = ProcessDate, .gdtdepdate = ProcessDate.AddDays(2)}
+                    occ.show(host)
+                    Pump()
+                    Click(Find(host.MdiChildren(0), "cmdExport"))
+                    Pump()
+                    IO.File.SetLastWriteTime(path, earlier)
+                    Click(Find(host.MdiChildren(0), "cmdExport"))
+                    Pump()
+                    host.Close()
+                End Sub,
+                Sub(frm As Form)
+                    If frm.Text <> "Save As" Then Return
+                    dialogs += 1
+                    If dialogs = 1 Then
+                        For Each c As ComboBox In frm.Controls.OfType(Of ComboBox)()
+                            If c.DropDownStyle = ComboBoxStyle.DropDown Then c.Text = path
+                        Next
+                    End If
+                    For Each b As Button In frm.Controls.OfType(Of Button)()
+                        If b.Text.Replace("&", "") = If(dialogs = 1, "Save", "Cancel") Then b.PerformClick()
+                    Next
+                End Sub, 60)
+            Assert.Equal(2, dialogs)
+            Assert.Equal(earlier, IO.File.GetLastWriteTime(path))
+        Finally
+            IO.File.Delete(path)
+            Remove()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ReleaseChartShowsResortAndOperatorFigures()
         Seed()
