@@ -133,7 +133,7 @@ namespace Infragistics.Win.UltraWinTabControl
     /// <summary>A tab control: a row of tab buttons, and the selected tab's page below it.</summary>
     public class UltraTabControl : Control, ISupportInitialize
     {
-        private readonly ToolStrip header = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.None, AutoSize = false, RenderMode = ToolStripRenderMode.System, CanOverflow = false };
+        private readonly ToolStrip header = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, Dock = DockStyle.None, AutoSize = false, RenderMode = ToolStripRenderMode.System, CanOverflow = true };
         private UltraTab selected, active;
         private bool initializing;
         internal bool Clearing;
