@@ -938,6 +938,9 @@ namespace Infragistics.Win.UltraWinGrid
                 if (fill) { gc.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill; gc.FillWeight = Math.Max(1, c.Width); }
                 dgv.Columns.Add(gc);
             }
+            // Mono's DataGridView keeps its first scrolled column's index when its columns are replaced; past the last column its paint fails
+            var firstCol = typeof(DataGridView).GetField("first_col_index", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+            if (firstCol != null && (int)firstCol.GetValue(dgv) >= dgv.ColumnCount) firstCol.SetValue(dgv, 0);
             int pos = 0;
             foreach (var c in shownColumns.OrderBy(x => x.Header.VisiblePosition).ThenBy(x => x.Index))
             {
