@@ -35,6 +35,34 @@ Public Class JobTests
         Ui.Find(Of DateTimePicker)(f, "dtpToDt").Value = New Date(year, 3, 31)
     End Sub
 
+    ''' <summary>On New: the header, then a period of the popup's first room category, room type and meal plan; then the steps on the rates form.</summary>
+    Private Shared Sub FirstPeriod(ByVal ui As Ui, ByVal code As String, ByVal desc As String, ByVal year As Integer, ByVal steps As Action(Of Form))
+        ui.OnForm("frmRates", Sub(f)
+                                  Header(f, code, desc, year)
+                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
+                              End Sub)
+        ui.OnForm("frmRateSheetPopup", Sub(p)
+                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
+                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
+                                           Next
+                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
+                                           ui.OnForm("frmRates", steps)
+                                       End Sub)
+    End Sub
+
+    ''' <summary>Types the first period's room rate 120, child rate 30 and transfer 9201 at 25 and 10.</summary>
+    Private Shared Sub TypeRates(ByVal f As Form)
+        Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+        Ui.Type(rooms, rooms.Rows(0).Cells(5), "120")
+        Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
+        Ui.Type(children, children.Rows(0).Cells(3), "30")
+        Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
+        transfers.ActiveCell = transfers.Rows(0).Cells(2)
+        transfers.Rows(0).Cells(2).Value = 9201
+        Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
+        Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
+    End Sub
+
     <Fact>
     Public Sub NewBuyingSheetIsSavedWithThePopupChoices()
         Dim ui As New Ui With {.Answer = "No"}
@@ -102,29 +130,12 @@ Public Class JobTests
         Seed.Reference()
         Seed.ClearYear(2039)
         Seed.Sheet(9233, "RT-HELD", False, fromDate:="2039-01-01", toDate:="2039-12-31")
-        ui.OnForm("frmRates", Sub(f)
-                                  Header(f, "RT-OVERLAP", "Overlapping sheet", 2039)
-                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
-                              End Sub)
-        ui.OnForm("frmRateSheetPopup", Sub(p)
-                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
-                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
-                                           Next
-                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
-                                           ui.OnForm("frmRates", Sub(f)
-                                                                     Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
-                                                                     Ui.Type(rooms, rooms.Rows(0).Cells(5), "120")
-                                                                     Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
-                                                                     Ui.Type(children, children.Rows(0).Cells(3), "30")
-                                                                     Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
-                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(2)
-                                                                     transfers.Rows(0).Cells(2).Value = 9201
-                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
-                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
-                                                                     Ui.Find(Of Button)(f, "cmdOk").PerformClick()
-                                                                     If f.Visible Then f.Close()
-                                                                 End Sub)
-                                       End Sub)
+        FirstPeriod(ui, "RT-OVERLAP", "Overlapping sheet", 2039,
+                    Sub(f)
+                        TypeRates(f)
+                        Ui.Find(Of Button)(f, "cmdOk").PerformClick()
+                        If f.Visible Then f.Close()
+                    End Sub)
         ui.Run(Sub(hub)
                    Ui.Launcher(0).Show(hub)
                    Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
@@ -287,23 +298,14 @@ Public Class JobTests
         Ui.Exec("delete from accounts.dbo.vendormaster where companyid=1 and (resortid=@p0 or vendorid=9292)", Other)
         Ui.Exec("insert into accounts.dbo.vendormaster(vendorid,companyid,vendorname,resortid,currencyid,vendorcode) values(9292,1,'Rate Test Atoll',@p0,1,'RTA')", Other)
         Dim shown As String = Nothing
-        ui.OnForm("frmRates", Sub(f)
-                                  Header(f, "RT-CUR", "Currency of the resort", 2038)
-                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
-                              End Sub)
-        ui.OnForm("frmRateSheetPopup", Sub(p)
-                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
-                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
-                                           Next
-                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
-                                           ui.OnForm("frmRates", Sub(f)
-                                                                     ui.Answer = "Yes"
-                                                                     Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Other
-                                                                     ui.Answer = "No"
-                                                                     shown = Ui.Find(Of Label)(f, "lblResortCurrencyValue").Text
-                                                                     f.Close()
-                                                                 End Sub)
-                                       End Sub)
+        FirstPeriod(ui, "RT-CUR", "Currency of the resort", 2038,
+                    Sub(f)
+                        ui.Answer = "Yes"
+                        Ui.Find(Of ComboBox)(f, "cboResort").SelectedValue = Other
+                        ui.Answer = "No"
+                        shown = Ui.Find(Of Label)(f, "lblResortCurrencyValue").Text
+                        f.Close()
+                    End Sub)
         ui.Run(Sub(hub)
                    Ui.Launcher(0).Show(hub)
                    Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
@@ -487,37 +489,20 @@ Public Class JobTests
         Dim ui As New Ui With {.Answer = "No"}
         Seed.Reference()
         Seed.ClearYear(2039)
-        ui.OnForm("frmRates", Sub(f)
-                                  Header(f, "RT-CANCEL", "Cancellation ranges", 2039)
-                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
-                              End Sub)
-        ui.OnForm("frmRateSheetPopup", Sub(p)
-                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
-                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
-                                           Next
-                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
-                                           ui.OnForm("frmRates", Sub(f)
-                                                                     Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
-                                                                     Ui.Type(rooms, rooms.Rows(0).Cells(5), "120")
-                                                                     Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
-                                                                     Ui.Type(children, children.Rows(0).Cells(3), "30")
-                                                                     Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
-                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(2)
-                                                                     transfers.Rows(0).Cells(2).Value = 9201
-                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
-                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
-                                                                     Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(7).Selected = True
-                                                                     Dim policy As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugCancellationGrid")
-                                                                     Ui.Type(policy, policy.Rows(0).Cells(1), "0")
-                                                                     Ui.Type(policy, policy.Rows(0).Cells(2), "7")
-                                                                     Ui.Type(policy, policy.Rows(0).Cells(3), "100")
-                                                                     policy.ActiveCell = policy.Rows(0).Cells(10)
-                                                                     Ui.Press(policy, Keys.Enter)
-                                                                     Assert.Equal(2, policy.Rows.Count)
-                                                                     Ui.Type(policy, policy.Rows(1).Cells(1), "")
-                                                                     Save(f)
-                                                                 End Sub)
-                                       End Sub)
+        FirstPeriod(ui, "RT-CANCEL", "Cancellation ranges", 2039,
+                    Sub(f)
+                        TypeRates(f)
+                        Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(7).Selected = True
+                        Dim policy As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugCancellationGrid")
+                        Ui.Type(policy, policy.Rows(0).Cells(1), "0")
+                        Ui.Type(policy, policy.Rows(0).Cells(2), "7")
+                        Ui.Type(policy, policy.Rows(0).Cells(3), "100")
+                        policy.ActiveCell = policy.Rows(0).Cells(10)
+                        Ui.Press(policy, Keys.Enter)
+                        Assert.Equal(2, policy.Rows.Count)
+                        Ui.Type(policy, policy.Rows(1).Cells(1), "")
+                        Save(f)
+                    End Sub)
         RunFromNew(ui)
         Dim id As Integer = CInt(Ui.Scalar("select max(ratesheetid) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-CANCEL"))
         Assert.Equal("1|0|7|100", Seed.Rows("select periodid,fromday,today,accommodation from cancellationpolicytype where companyid=1 and ratesheetid=@p0 and today>0", id))
