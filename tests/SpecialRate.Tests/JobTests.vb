@@ -14,12 +14,17 @@ Public Class JobTests
         Assert.False(f.Visible, "the rates form stayed open")
     End Sub
 
-    ''' <summary>Opens the list from the hub and clicks New; the sheet's steps, set on ui beforehand, ran with no message.</summary>
-    Private Shared Sub RunFromNew(ByVal ui As Ui)
+    ''' <summary>Opens the list from the hub and clicks New; the sheet's steps are set on ui beforehand.</summary>
+    Private Shared Sub OpenNew(ByVal ui As Ui)
         ui.Run(Sub(hub)
                    Ui.Launcher(0).Show(hub)
                    Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
                End Sub)
+    End Sub
+
+    ''' <summary>OpenNew, and the sheet's steps ran with no message.</summary>
+    Private Shared Sub RunFromNew(ByVal ui As Ui)
+        OpenNew(ui)
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
     End Sub
 
@@ -63,6 +68,35 @@ Public Class JobTests
         Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
     End Sub
 
+    ''' <summary>
+    ''' Sheet id of January to June of first's year, with transfer 9201 at 25 and 10, edited from the list:
+    ''' its period is duplicated to first..last through the room grid's menu, then OK on the rates form.
+    ''' </summary>
+    Private Shared Sub DuplicatePeriod(ByVal ui As Ui, ByVal id As Integer, ByVal code As String, ByVal first As Date, ByVal last As Date)
+        Seed.Reference()
+        Seed.ClearYear(first.Year)
+        Seed.Sheet(id, code, False, fromDate:=first.Year & "-01-01", toDate:=first.Year & "-06-30")
+        Ui.Exec("insert into ratesheettransferdetail(companyid,ratesheetid,ratesheetperiodid,transferid,rate,childrate,infantrate) values(1,@p0,1,9201,25,10,0)", id)
+        ui.OnForm("frmRates", Sub(f)
+                                  Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                                  rooms.ActiveCell = rooms.Rows(0).Cells(5)
+                                  CType(f.GetType().GetProperty("DuplicateGridPeriod", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), ToolStripMenuItem).PerformClick()
+                              End Sub)
+        ui.OnForm("frmDuplicateRate", Sub(d)
+                                          Ui.Find(Of DateTimePicker)(d, "dtpFrmDt").Value = first
+                                          Ui.Find(Of DateTimePicker)(d, "dtpToDt").Value = last
+                                          Ui.Find(Of Button)(d, "cmdOk").PerformClick()
+                                          If d.Visible Then d.Close()
+                                          ui.OnForm("frmRates", AddressOf Save)
+                                      End Sub)
+        ui.Run(Sub(hub)
+                   Ui.Launcher(0).Show(hub)
+                   Dim m As Form = Ui.Master(hub)
+                   Assert.True(Ui.Pick(Ui.Find(Of UltraGrid)(m, "ugMasterGrid"), 0, id))
+                   Ui.Find(Of Button)(m, "CmdEdit").PerformClick()
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub NewBuyingSheetIsSavedWithThePopupChoices()
         Dim ui As New Ui With {.Answer = "No"}
@@ -74,46 +108,29 @@ Public Class JobTests
         Next
         ' the list has a blank item first, then the supplements by code
         Dim downs As Integer = CInt(Ui.Scalar("select count(*) from supplements where companyid=1 and supplementcode<'RTSV'")) + 1
-        ui.OnForm("frmRates", Sub(f)
-                                  Header(f, "RT-NEW", "New villa sheet", 2032)
-                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
-                              End Sub)
-        ui.OnForm("frmRateSheetPopup", Sub(p)
-                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
-                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
-                                           Next
-                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
-                                           ui.OnForm("frmRates", Sub(f)
-                                                                     Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
-                                                                     Assert.Equal(1, rooms.Rows.Count)
-                                                                     Ui.Type(rooms, rooms.Rows(0).Cells(5), "120")
-                                                                     Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
-                                                                     Ui.Type(children, children.Rows(0).Cells(3), "30")
-                                                                     Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
-                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(2)
-                                                                     transfers.Rows(0).Cells(2).Value = 9201
-                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
-                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
-                                                                     ' two supplements: Enter on the rate of the last row opens the next row with its list
-                                                                     ' down, where the second is picked by keyboard, past the first
-                                                                     Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(4).Selected = True
-                                                                     Dim supplements As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugSuppleDetails")
-                                                                     Ui.Choose(supplements, supplements.Rows(0).Cells(2), "Rate Test Balcony")
-                                                                     Ui.Type(supplements, supplements.Rows(0).Cells(3), "15")
-                                                                     supplements.ActiveCell = supplements.Rows(0).Cells(3)
-                                                                     supplements.PerformAction(UltraGridAction.EnterEditMode)
-                                                                     Ui.KeyIn(f, Keys.Enter)
-                                                                     Assert.True(Ui.WaitFor(Function() supplements.Rows.Count = 2 AndAlso supplements.Rows(1).Cells(2).IsInEditMode, 5), "Enter on the rate opened no next row")
-                                                                     ' the form drops the list down by SendKeys("{F4}"), which reaches no window under the tests' X server
-                                                                     Ui.KeyIn(f, Keys.F4)
-                                                                     For i As Integer = 1 To downs
-                                                                         Ui.KeyIn(f, Keys.Down)
-                                                                     Next
-                                                                     Ui.KeyIn(f, Keys.Enter)
-                                                                     Ui.Type(supplements, supplements.Rows(1).Cells(3), "20")
-                                                                     Save(f)
-                                                                 End Sub)
-                                       End Sub)
+        FirstPeriod(ui, "RT-NEW", "New villa sheet", 2032,
+                    Sub(f)
+                        Assert.Equal(1, Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr").Rows.Count)
+                        TypeRates(f)
+                        ' two supplements: Enter on the rate of the last row opens the next row with its list
+                        ' down, where the second is picked by keyboard, past the first
+                        Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(4).Selected = True
+                        Dim supplements As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugSuppleDetails")
+                        Ui.Choose(supplements, supplements.Rows(0).Cells(2), "Rate Test Balcony")
+                        Ui.Type(supplements, supplements.Rows(0).Cells(3), "15")
+                        supplements.ActiveCell = supplements.Rows(0).Cells(3)
+                        supplements.PerformAction(UltraGridAction.EnterEditMode)
+                        Ui.KeyIn(f, Keys.Enter)
+                        Assert.True(Ui.WaitFor(Function() supplements.Rows.Count = 2 AndAlso supplements.Rows(1).Cells(2).IsInEditMode, 5), "Enter on the rate opened no next row")
+                        ' the form drops the list down by SendKeys("{F4}"), which reaches no window under the tests' X server
+                        Ui.KeyIn(f, Keys.F4)
+                        For i As Integer = 1 To downs
+                            Ui.KeyIn(f, Keys.Down)
+                        Next
+                        Ui.KeyIn(f, Keys.Enter)
+                        Ui.Type(supplements, supplements.Rows(1).Cells(3), "20")
+                        Save(f)
+                    End Sub)
         RunFromNew(ui)
         Dim id As Integer = CInt(Ui.Scalar("select max(ratesheetid) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-NEW"))
         Assert.Equal("New villa sheet|9201|9201|5.0000|False|0.0000|False|1", Seed.Rows("select ratesheetdesc,resortid,marketid,infantbedrate,tobit,sprate,verified,currencyid from ratesheetheader where companyid=1 and ratesheetid=@p0", id))
@@ -136,10 +153,7 @@ Public Class JobTests
                         Ui.Find(Of Button)(f, "cmdOk").PerformClick()
                         If f.Visible Then f.Close()
                     End Sub)
-        ui.Run(Sub(hub)
-                   Ui.Launcher(0).Show(hub)
-                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
-               End Sub)
+        OpenNew(ui)
         Assert.True(ui.Messages.Count > 0 AndAlso ui.Messages(0).Contains("overlapping with other rates"), String.Join(" | ", ui.Messages))
         Assert.Equal(0, CInt(Ui.Scalar("select count(*) from ratesheetheader where companyid=1 and ratesheetcode=@p0", "RT-OVERLAP")))
     End Sub
@@ -200,33 +214,24 @@ Public Class JobTests
         Dim ui As New Ui With {.Answer = "No"}
         Seed.Reference()
         Seed.ClearYear(2037)
-        ui.OnForm("frmRates", Sub(f)
-                                  Header(f, "RT-TAB", "Tab through transfers", 2037)
-                                  Ui.Find(Of Button)(f, "cmdPeriod").PerformClick()
-                              End Sub)
-        ui.OnForm("frmRateSheetPopup", Sub(p)
-                                           For Each name As String In {"lvwRoomCategory", "lvwRoomType", "lvwMealPlans"}
-                                               Ui.Find(Of ListView)(p, name).Items(0).Checked = True
-                                           Next
-                                           Ui.Find(Of Button)(p, "cmdOK").PerformClick()
-                                           ui.OnForm("frmRates", Sub(f)
-                                                                     Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
-                                                                     Ui.Type(rooms, rooms.Rows(0).Cells(5), "120")
-                                                                     Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
-                                                                     Ui.Type(children, children.Rows(0).Cells(3), "30")
-                                                                     Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(3).Selected = True
-                                                                     Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
-                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(7)
-                                                                     transfers.PerformAction(UltraGridAction.EnterEditMode)
-                                                                     Ui.KeyIn(f, Keys.Tab)
-                                                                     Assert.Equal(1, transfers.Rows.Count)
-                                                                     transfers.ActiveCell = transfers.Rows(0).Cells(2)
-                                                                     transfers.Rows(0).Cells(2).Value = 9201
-                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
-                                                                     Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
-                                                                     Save(f)
-                                                                 End Sub)
-                                       End Sub)
+        FirstPeriod(ui, "RT-TAB", "Tab through transfers", 2037,
+                    Sub(f)
+                        Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
+                        Ui.Type(rooms, rooms.Rows(0).Cells(5), "120")
+                        Dim children As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugChildRateMstr")
+                        Ui.Type(children, children.Rows(0).Cells(3), "30")
+                        Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab").Tabs(3).Selected = True
+                        Dim transfers As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTransferDetails")
+                        transfers.ActiveCell = transfers.Rows(0).Cells(7)
+                        transfers.PerformAction(UltraGridAction.EnterEditMode)
+                        Ui.KeyIn(f, Keys.Tab)
+                        Assert.Equal(1, transfers.Rows.Count)
+                        transfers.ActiveCell = transfers.Rows(0).Cells(2)
+                        transfers.Rows(0).Cells(2).Value = 9201
+                        Ui.Type(transfers, transfers.Rows(0).Cells(3), "25")
+                        Ui.Type(transfers, transfers.Rows(0).Cells(4), "10")
+                        Save(f)
+                    End Sub)
         RunFromNew(ui)
         Assert.Equal("1|9201|25.0000|10.0000", Seed.Rows("select d.ratesheetperiodid,d.transferid,d.rate,d.childrate from ratesheettransferdetail d inner join ratesheetheader h on h.companyid=d.companyid and h.ratesheetid=d.ratesheetid where h.companyid=1 and h.ratesheetcode=@p0", "RT-TAB"))
     End Sub
@@ -306,10 +311,7 @@ Public Class JobTests
                         shown = Ui.Find(Of Label)(f, "lblResortCurrencyValue").Text
                         f.Close()
                     End Sub)
-        ui.Run(Sub(hub)
-                   Ui.Launcher(0).Show(hub)
-                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
-               End Sub)
+        OpenNew(ui)
         Assert.Contains(ui.Messages, Function(m) m.Contains("All the entered data will clear"))
         Assert.Equal("US Dollar", shown)
     End Sub
@@ -324,44 +326,14 @@ Public Class JobTests
                                   Ui.KeyIn(f, Keys.D5)
                                   f.Close()
                               End Sub)
-        ui.Run(Sub(hub)
-                   Ui.Launcher(0).Show(hub)
-                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
-               End Sub)
+        OpenNew(ui)
         Assert.Equal("Do you want to save the changes?", String.Join(" | ", ui.Messages))
     End Sub
 
     <Fact>
     Public Sub DuplicatedPeriodIsSavedWithTheSameRates()
         Dim ui As New Ui With {.Answer = "No"}
-        Seed.Reference()
-        Seed.ClearYear(2033)
-        Seed.Sheet(9231, "RT-DUP", False, fromDate:="2033-01-01", toDate:="2033-06-30")
-        Ui.Exec("insert into ratesheettransferdetail(companyid,ratesheetid,ratesheetperiodid,transferid,rate,childrate,infantrate) values(1,9231,1,9201,25,10,0)")
-        ui.OnForm("frmRates", Sub(f)
-                                  Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
-                                  rooms.ActiveCell = rooms.Rows(0).Cells(5)
-                                  CType(f.GetType().GetProperty("DuplicateGridPeriod", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), ToolStripMenuItem).PerformClick()
-                              End Sub)
-        ui.OnForm("frmDuplicateRate", Sub(d)
-                                          Ui.Find(Of DateTimePicker)(d, "dtpFrmDt").Value = New Date(2033, 7, 1)
-                                          Ui.Find(Of DateTimePicker)(d, "dtpToDt").Value = New Date(2033, 12, 31)
-                                          Ui.Find(Of Button)(d, "cmdOk").PerformClick()
-                                          ui.OnForm("frmRates", AddressOf Save)
-                                      End Sub)
-        ui.Run(Sub(hub)
-                   Ui.Launcher(0).Show(hub)
-                   Dim m As Form = Ui.Master(hub)
-                   Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(m, "ugMasterGrid")
-                   For Each row As UltraGridRow In grid.Rows
-                       If CInt(row.Cells(0).Value) = 9231 Then
-                           grid.Selected.Rows.Clear()
-                           row.Selected = True
-                           grid.ActiveRow = row
-                       End If
-                   Next
-                   Ui.Find(Of Button)(m, "CmdEdit").PerformClick()
-               End Sub)
+        DuplicatePeriod(ui, 9231, "RT-DUP", New Date(2033, 7, 1), New Date(2033, 12, 31))
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
         Assert.Equal("1|2033-01-01|2033-06-30;2|2033-07-01|2033-12-31", Seed.Rows("select ratecodeperiodid,date_format(startdate,'%Y-%m-%d'),date_format(enddate,'%Y-%m-%d') from ratesheetdetail where companyid=1 and ratesheetid=@p0 order by ratecodeperiodid", 9231))
         Assert.Equal("1|9201|9201|150.0000|40.0000;2|9201|9201|150.0000|40.0000", Seed.Rows("select ratesheetperiodid,roomcategoryid,mealplanid,rate,childrate from ratesheetaccodetail where companyid=1 and ratesheetid=@p0 order by ratesheetperiodid", 9231))
@@ -372,28 +344,7 @@ Public Class JobTests
     <Fact>
     Public Sub DuplicateStartingOnThePeriodsLastDayIsRefused()
         Dim ui As New Ui With {.Answer = "No"}
-        Seed.Reference()
-        Seed.ClearYear(2037)
-        Seed.Sheet(9232, "RT-DUPDAY", False, fromDate:="2037-01-01", toDate:="2037-06-30")
-        Ui.Exec("insert into ratesheettransferdetail(companyid,ratesheetid,ratesheetperiodid,transferid,rate,childrate,infantrate) values(1,9232,1,9201,25,10,0)")
-        ui.OnForm("frmRates", Sub(f)
-                                  Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugRoomRateMstr")
-                                  rooms.ActiveCell = rooms.Rows(0).Cells(5)
-                                  CType(f.GetType().GetProperty("DuplicateGridPeriod", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), ToolStripMenuItem).PerformClick()
-                              End Sub)
-        ui.OnForm("frmDuplicateRate", Sub(d)
-                                          Ui.Find(Of DateTimePicker)(d, "dtpFrmDt").Value = New Date(2037, 6, 30, 10, 15, 0)
-                                          Ui.Find(Of DateTimePicker)(d, "dtpToDt").Value = New Date(2037, 12, 31, 10, 15, 0)
-                                          Ui.Find(Of Button)(d, "cmdOk").PerformClick()
-                                          If d.Visible Then d.Close()
-                                          ui.OnForm("frmRates", AddressOf Save)
-                                      End Sub)
-        ui.Run(Sub(hub)
-                   Ui.Launcher(0).Show(hub)
-                   Dim m As Form = Ui.Master(hub)
-                   Assert.True(Ui.Pick(Ui.Find(Of UltraGrid)(m, "ugMasterGrid"), 0, 9232))
-                   Ui.Find(Of Button)(m, "CmdEdit").PerformClick()
-               End Sub)
+        DuplicatePeriod(ui, 9232, "RT-DUPDAY", New Date(2037, 6, 30, 10, 15, 0), New Date(2037, 12, 31, 10, 15, 0))
         Assert.Equal(1, ui.Messages.Count)
         Assert.Contains("already selected", ui.Messages(0))
         Assert.Equal("1|2037-01-01|2037-06-30", Seed.Rows("select ratecodeperiodid,date_format(startdate,'%Y-%m-%d'),date_format(enddate,'%Y-%m-%d') from ratesheetdetail where companyid=1 and ratesheetid=@p0 order by ratecodeperiodid", 9232))
@@ -427,11 +378,7 @@ Public Class JobTests
                                              Ui.Type(rooms, rooms.Rows(0).Cells(5), "170")
                                              Save(f)
                                          End Sub)
-                   Dim sheet As SpecialRate.clsSpecialRate = Ui.Launcher(0)
-                   sheet.intUserID = User
-                   sheet.editMaster = 9241
-                   sheet.strType = "edit"
-                   sheet.edit()
+                   Ui.Edit(9241, User)
                End Sub)
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
         Assert.True(mayVerify, "the verify box is locked")
@@ -473,12 +420,7 @@ Public Class JobTests
                                   Ui.Type(rooms, rooms.Rows(0).Cells(5), "190")
                                   Save(f)
                               End Sub)
-        ui.Run(Sub(hub)
-                   Dim launcher As SpecialRate.clsSpecialRate = Ui.Launcher(0)
-                   launcher.editMaster = 9245
-                   launcher.strType = "edit"
-                   launcher.edit()
-               End Sub)
+        ui.Run(Sub(hub) Ui.Edit(9245))
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
         Assert.Equal("190.0000|null|null", Seed.Rows("select a.rate,h.tariffdate,h.reviseddate from ratesheetheader h inner join ratesheetaccodetail a on a.companyid=h.companyid and a.ratesheetid=h.ratesheetid where h.companyid=1 and h.ratesheetid=@p0", 9245))
     End Sub
@@ -521,10 +463,7 @@ Public Class JobTests
                                   Assert.Equal(0, policy.Rows.Count)
                                   f.Close()
                               End Sub)
-        ui.Run(Sub(hub)
-                   Ui.Launcher(0).Show(hub)
-                   Ui.Find(Of Button)(Ui.Master(hub), "cmdnew").PerformClick()
-               End Sub)
+        OpenNew(ui)
         Assert.True(ui.Messages.All(Function(m) m.Contains("save the changes")), String.Join(" | ", ui.Messages))
     End Sub
 End Class

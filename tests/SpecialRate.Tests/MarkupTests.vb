@@ -32,14 +32,31 @@ Public Class MarkupTests
         Loop
     End Sub
 
-    ''' <summary>On frmMarkup: notes the operators offered, ticks toid alone, types the markups, OK.</summary>
-    Private Shared Sub OnMarkup(ByVal ui As Ui, ByVal toid As Integer, ByVal offered As List(Of String), ByVal errors As List(Of Exception), ByVal markups As Action(Of Form))
+    ''' <summary>On the rates form: the resort, then the buying sheet id in the operators' grid, OK; the form closes after.</summary>
+    Private Shared Sub OnRates(ByVal ui As Ui, ByVal id As Integer, ByVal errors As List(Of Exception), Optional ByVal separate As Boolean = False)
+        ui.OnForm("frmRates", Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    Ui.Find(Of ComboBox)(f, "cboToResort").SelectedValue = Seed.Resort
+                    If separate Then Ui.Find(Of RadioButton)(f, "optSeperate").Checked = True
+                    Ui.Pick(Ui.Find(Of UltraGrid)(f, "ugTourOprator"), 0, id)
+                    Ui.Find(Of Button)(f, "cmdToOk").PerformClick()
+                Catch ex As Exception
+                    errors.Add(ex)
+                Finally
+                    f.Close()
+                End Try
+            End Sub)))
+    End Sub
+
+    ''' <summary>On frmMarkup: notes the operators offered, ticks the toids alone, types the markups, OK.</summary>
+    Private Shared Sub OnMarkup(ByVal ui As Ui, ByVal toids As Integer(), ByVal offered As List(Of String), ByVal errors As List(Of Exception), ByVal markups As Action(Of Form))
         ui.OnForm("frmMarkup", Sub(f) f.BeginInvoke(New MethodInvoker(
             Sub()
                 Try
                     For Each item As ListViewItem In Ui.Find(Of ListView)(f, "lvwTourOp").Items
                         offered.Add(item.SubItems(1).Text)
-                        item.Checked = (item.SubItems(1).Text = CStr(toid))
+                        item.Checked = toids.Any(Function(t) item.SubItems(1).Text = CStr(t))
                     Next
                     markups(f)
                     Ui.Find(Of Button)(f, "cmdOk").PerformClick()
@@ -74,23 +91,8 @@ Public Class MarkupTests
         Dim errors As New List(Of Exception)
         Dim offered As New List(Of String)
         Dim ui As New Ui With {.Answer = "No"}
-        ui.OnForm("frmRates", Sub(f) f.BeginInvoke(New MethodInvoker(
-            Sub()
-                Try
-                    Ui.Find(Of ComboBox)(f, "cboToResort").SelectedValue = Seed.Resort
-                    Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourOprator")
-                    For Each row As UltraGridRow In grid.Rows
-                        row.Selected = (CInt(row.Cells(0).Value) = Buying)
-                        If row.Selected Then grid.ActiveRow = row
-                    Next
-                    Ui.Find(Of Button)(f, "cmdToOk").PerformClick()
-                Catch ex As Exception
-                    errors.Add(ex)
-                Finally
-                    f.Close()
-                End Try
-            End Sub)))
-        OnMarkup(ui, Seed.TourOp, offered, errors,
+        OnRates(ui, Buying, errors)
+        OnMarkup(ui, {Seed.TourOp}, offered, errors,
                  Sub(f)
                      For Each c As Object() In {New Object() {"ugTourRoomRate", 3, "25"}, New Object() {"ugTourRoomRateChild", 2, "10"},
                                                 New Object() {"ugTourTransRate", 2, "5"}, New Object() {"ugTourTransChildRate", 2, "2"},
@@ -136,7 +138,7 @@ Public Class MarkupTests
         ClearSelling(Selling)
         Seed.Sheet(ResortSheet, "TI-DUP", True)
         Seed.Sheet(Selling, "TI-DUP", True, refno:=ResortSheet, toid:=Seed.TourOp)
-        OnMarkup(ui, Other, offered, errors, Sub(f)
+        OnMarkup(ui, {Other}, offered, errors, Sub(f)
                                              End Sub)
         RunList(ui, Selling, "cmdDuplicate")
         Assert.Empty(errors)
@@ -159,36 +161,12 @@ Public Class MarkupTests
         Ui.Exec("insert into touroperator(companyid,toid,toname,tocode) values(1,@p0,'Second Tours','ST')", Second)
         ClearSelling(Resort)
         Seed.Sheet(Resort, "TI-TWO-TO", True)
-        ui.OnForm("frmRates", Sub(f) f.BeginInvoke(New MethodInvoker(
-            Sub()
-                Try
-                    Ui.Find(Of ComboBox)(f, "cboToResort").SelectedValue = Seed.Resort
-                    Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourOprator")
-                    For Each row As UltraGridRow In grid.Rows
-                        row.Selected = (CInt(row.Cells(0).Value) = Resort)
-                        If row.Selected Then grid.ActiveRow = row
-                    Next
-                    Ui.Find(Of Button)(f, "cmdToOk").PerformClick()
-                Catch ex As Exception
-                    errors.Add(ex)
-                Finally
-                    f.Close()
-                End Try
-            End Sub)))
-        ui.OnForm("frmMarkup", Sub(f) f.BeginInvoke(New MethodInvoker(
-            Sub()
-                Try
-                    For Each item As ListViewItem In Ui.Find(Of ListView)(f, "lvwTourOp").Items
-                        item.Checked = (item.SubItems(1).Text = CStr(Seed.TourOp) OrElse item.SubItems(1).Text = CStr(Second))
-                    Next
-                    Ui.Find(Of UltraGrid)(f, "ugTourRoomRate").Rows(0).Cells(3).Value = "25"
-                    Ui.Find(Of UltraGrid)(f, "ugTourRoomRateChild").Rows(0).Cells(2).Value = "10"
-                    Ui.Find(Of Button)(f, "cmdOk").PerformClick()
-                Catch ex As Exception
-                    errors.Add(ex)
-                    f.Close()
-                End Try
-            End Sub)))
+        OnRates(ui, Resort, errors)
+        OnMarkup(ui, {Seed.TourOp, Second}, New List(Of String), errors,
+                 Sub(f)
+                     Ui.Find(Of UltraGrid)(f, "ugTourRoomRate").Rows(0).Cells(3).Value = "25"
+                     Ui.Find(Of UltraGrid)(f, "ugTourRoomRateChild").Rows(0).Cells(2).Value = "10"
+                 End Sub)
         RunList(ui, 0, "cmdnew")
         Assert.Empty(errors)
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
@@ -214,43 +192,18 @@ Public Class MarkupTests
         Ui.Exec("update ratesheetaccodetail set mealplanid=9202 where companyid=1 and ratesheetid=@p0", Resort)
         Ui.Exec("delete from resortroommaxlimit where companyid=1 and resortid=@p0", Seed.Resort)
         Ui.Exec("insert into resortroommaxlimit(companyid,maxlimitid,resortid,marketid,roomcatid,maximumrate) values(1,9288,@p0,@p1,9201,100)", Seed.Resort, Seed.Market)
-        ui.OnForm("frmRates", Sub(f) f.BeginInvoke(New MethodInvoker(
-            Sub()
-                Try
-                    Ui.Find(Of ComboBox)(f, "cboToResort").SelectedValue = Seed.Resort
-                    Ui.Find(Of RadioButton)(f, "optSeperate").Checked = True
-                    Dim grid As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourOprator")
-                    For Each row As UltraGridRow In grid.Rows
-                        row.Selected = (CInt(row.Cells(0).Value) = Resort)
-                        If row.Selected Then grid.ActiveRow = row
-                    Next
-                    Ui.Find(Of Button)(f, "cmdToOk").PerformClick()
-                Catch ex As Exception
-                    errors.Add(ex)
-                Finally
-                    f.Close()
-                End Try
-            End Sub)))
-        ui.OnForm("frmMarkup", Sub(f) f.BeginInvoke(New MethodInvoker(
-            Sub()
-                Try
-                    For Each item As ListViewItem In Ui.Find(Of ListView)(f, "lvwTourOp").Items
-                        item.Checked = (item.SubItems(1).Text = CStr(Seed.TourOp))
-                    Next
-                    Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourRoomRate")
-                    rooms.Rows(0).Cells(2).Value = 10
-                    rooms.Rows(0).Cells(3).Value = "25"
-                    Ui.Find(Of UltraGrid)(f, "ugTourRoomRateChild").Rows(0).Cells(2).Value = "10"
-                    Dim meals As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugMealPlanMarkup")
-                    For Each row As UltraGridRow In meals.Rows
-                        row.Cells(2).Value = "5"
-                    Next
-                    Ui.Find(Of Button)(f, "cmdOk").PerformClick()
-                Catch ex As Exception
-                    errors.Add(ex)
-                    f.Close()
-                End Try
-            End Sub)))
+        OnRates(ui, Resort, errors, separate:=True)
+        OnMarkup(ui, {Seed.TourOp}, New List(Of String), errors,
+                 Sub(f)
+                     Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourRoomRate")
+                     rooms.Rows(0).Cells(2).Value = 10
+                     rooms.Rows(0).Cells(3).Value = "25"
+                     Ui.Find(Of UltraGrid)(f, "ugTourRoomRateChild").Rows(0).Cells(2).Value = "10"
+                     Dim meals As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugMealPlanMarkup")
+                     For Each row As UltraGridRow In meals.Rows
+                         row.Cells(2).Value = "5"
+                     Next
+                 End Sub)
         Dim detailed As Object = Ui.Scalar("select detailedratesheet from settings where companyid=1")
         Dim separate As Object = Ui.Scalar("select seperatemealplanmarkup from settings where companyid=1")
         Ui.Exec("update settings set detailedratesheet=1, seperatemealplanmarkup=1 where companyid=1")

@@ -86,10 +86,7 @@ Public Class RateSheetTests
                               End Sub)
         ui.Run(Sub(hub)
                    For Each id As Integer In {9222, 9221}
-                       Dim launcher As SpecialRate.clsSpecialRate = Ui.Launcher(0)
-                       launcher.editMaster = id
-                       launcher.strType = "edit"
-                       launcher.edit()
+                       Ui.Edit(id)
                        If id = 9222 Then ui.OnForm("frmRates", Sub(f)
                                                                   okEnabled.Add(Ui.Find(Of Button)(f, "cmdOk").Enabled)
                                                                   descLocked.Add(Ui.Find(Of TextBox)(f, "txtDesc").ReadOnly)
@@ -157,12 +154,7 @@ Public Class RateSheetTests
                                   Ui.KeyIn(f, Keys.Down, Keys.Down)
                                   f.Close()
                               End Sub)
-        ui.Run(Sub(hub)
-                   Dim launcher As SpecialRate.clsSpecialRate = Ui.Launcher(0)
-                   launcher.editMaster = 9264
-                   launcher.strType = "edit"
-                   launcher.edit()
-               End Sub)
+        ui.Run(Sub(hub) Ui.Edit(9264))
         Assert.Equal(2, rows)
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
     End Sub

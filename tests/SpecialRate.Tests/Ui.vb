@@ -289,4 +289,13 @@ Public Class Ui
         End With
         Return obj
     End Function
+
+    ''' <summary>Opens sheet id on the rates form as the search pane does (clsSpecialRate.edit()), for the user given.</summary>
+    Public Shared Sub Edit(ByVal id As Integer, Optional ByVal user As Integer = 1)
+        Dim sheet As SpecialRate.clsSpecialRate = Launcher(0)
+        sheet.intUserID = user
+        sheet.editMaster = id
+        sheet.strType = "edit"
+        sheet.edit()
+    End Sub
 End Class
