@@ -55,6 +55,31 @@ Public Class ResortTests
         Return False
     End Function
 
+    ''' <summary>A resort row with its vendor in accounts.</summary>
+    Private Shared Sub SeedResort(ByVal id As Integer, ByVal code As String, ByVal name As String, ByVal contact As String)
+        Exec("insert into resort (companyid, resortid, resortcode, name, address1, atoll, phoneno, faxno, emailid, website, contactperson, comments, noofrooms, prefix, prelastnumber, validatepax, blockresort) " &
+             "values (1, @p0, @p1, @p2, '', '', '', '', '', '', @p3, '', 5, '', 0, 0, 0)", id, code, name, contact)
+        Exec("insert into accounts.dbo.vendormaster (vendorid, companyid, vendorname, address1, address2, contactname, resortid, currencyid, vendorcode) values (@p0, 1, @p2, '', '', @p3, @p0, 1, @p1)", id, code, name, contact)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the resort list and runs open on it (New, or Edit of a row), then the steps; the list is
+    ''' closed once frmResort is gone.
+    ''' </summary>
+    Private Shared Sub OnResortList(ByVal open As Func(Of Form, Boolean), ByVal ParamArray steps() As Func(Of Boolean))
+        Dim list As Form = Nothing
+        Dim all As New List(Of Func(Of Boolean))
+        all.Add(Function()
+                    list = VisibleForm("frmMaster")
+                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
+                    Return open(list)
+                End Function)
+        all.AddRange(steps)
+        all.Add(Function() VisibleForm("frmResort") Is Nothing AndAlso Click(Ctl(list, "cmdClose")))
+        all.Add(Function() VisibleForm("frmMaster") Is Nothing)
+        OpenTool("Resort", all.ToArray())
+    End Sub
+
     ''' <summary>A new resort is saved with its tree, a day-use rate and its vendor in accounts.</summary>
     <Fact>
     Public Sub NewResortIsSavedWithItsTreeRatesAndVendor()
@@ -62,14 +87,8 @@ Public Class ResortTests
         Dim accSettings As Object = Scalar("select resortaccsettings from settings where companyid = 1")
         Exec("update settings set resortaccsettings = 1 where companyid = 1")
         Try
-            Dim list As Form = Nothing
             Dim resort As Form = Nothing
-            OpenTool("Resort",
-                Function()
-                    list = VisibleForm("frmMaster")
-                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
-                    Return Click(Ctl(list, "cmdNew"))
-                End Function,
+            OnResortList(Function(l) Click(Ctl(l, "cmdNew")),
                 Function()
                     resort = VisibleForm("frmResort")
                     If resort Is Nothing OrElse CType(Ctl(resort, "cboCurrency"), ComboBox).Items.Count = 0 Then Return False
@@ -113,12 +132,7 @@ Public Class ResortTests
                     use.Rows(0).Cells(3).Value = 50
                     CObj(Ctl(resort, "UltraGridViewOrder")).Rows(0).Cells(3).Value = 1
                     Return Click(Ctl(resort, "cmdOK"))
-                End Function,
-                Function()
-                    If VisibleForm("frmResort") IsNot Nothing Then Return False
-                    Return Click(Ctl(list, "cmdClose"))
-                End Function,
-                Function() VisibleForm("frmMaster") Is Nothing)
+                End Function)
             Dim id As Object = Scalar("select resortid from resort where companyid = 1 and resortcode = 'ZRS' and name = 'Zeta Reef Resort' and contactperson = 'Rhea'")
             Assert.NotNull(id)
             Assert.Equal("Zeta Reef Resort", Scalar("select vendorname from accounts.dbo.vendormaster where companyid = 1 and resortid = @p0 and vendorcode = 'ZRS' and currencyid = 1", id))
@@ -143,22 +157,17 @@ Public Class ResortTests
     <Fact>
     Public Sub RoomCategoryInUseCannotBeRemovedFromTheResort()
         SeedMasters()
-        Exec("insert into resort (companyid, resortid, resortcode, name, address1, atoll, phoneno, faxno, emailid, website, contactperson, comments, noofrooms, prefix, prelastnumber, validatepax, blockresort) " &
-             "values (1, @p0, 'ZRU', 'Zeta Used Resort', '', '', '', '', '', '', 'Uma', '', 5, '', 0, 0, 0)", UsedResort)
-        Exec("insert into accounts.dbo.vendormaster (vendorid, companyid, vendorname, address1, address2, contactname, resortid, currencyid, vendorcode) values (@p0, 1, 'Zeta Used Resort', '', '', 'Uma', @p0, 1, 'ZRU')", UsedResort)
+        SeedResort(UsedResort, "ZRU", "Zeta Used Resort", "Uma")
         Exec("insert into resortroomcategory (companyid, resortid, roomcategoryid, rrcid, dorder, active, noofrooms) values (1, @p0, @p1, 1, 1, 1, 5)", UsedResort, Cat)
         Exec("insert into resortroomtype (companyid, resortid, rrcid, rrtid, roomtypeid) values (1, @p0, 1, 1, @p1)", UsedResort, RoomType)
         Exec("insert into reservationheader (companyid, reservationid, reservationno, resortid, cancelledbit) values (1, @p0, 'ZU/1', @p0, 0)", UsedResort)
         Exec("insert into reservationaccomodationdetails (companyid, reservationid, resaccid, roomcategoryid, noofrooms, arrdate, depdate) values (1, @p0, 1, @p1, 1, '2026-12-20', '2026-12-22')", UsedResort, Cat)
         Try
-            Dim list As Form = Nothing
             Dim resort As Form = Nothing
-            OpenTool("Resort",
-                Function()
-                    list = VisibleForm("frmMaster")
-                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
-                    Assert.True(SelectRow(Ctl(list, "ugMasterGrid"), 1, "ZRU"))
-                    Return Click(Ctl(list, "cmdEdit"))
+            OnResortList(
+                Function(l)
+                    Assert.True(SelectRow(Ctl(l, "ugMasterGrid"), 1, "ZRU"))
+                    Return Click(Ctl(l, "cmdEdit"))
                 End Function,
                 Function()
                     resort = VisibleForm("frmResort")
@@ -184,12 +193,7 @@ Public Class ResortTests
                     Dim lst As ListView = CType(Ctl(resort, "lstRoomcategory"), ListView)
                     Assert.True(lst.Items.Cast(Of ListViewItem)().Single(Function(it) it.Text = "Zeta Reef Villa").Checked)
                     Return Click(Ctl(resort, "cmdCancel"))
-                End Function,
-                Function()
-                    If VisibleForm("frmResort") IsNot Nothing Then Return False
-                    Return Click(Ctl(list, "cmdClose"))
-                End Function,
-                Function() VisibleForm("frmMaster") Is Nothing)
+                End Function)
             Assert.Equal("Are you sure you want to remove the selected record?", Messages(0).Trim())
             Assert.Equal("Data in use. Can't uncheck.", Messages(1).Trim())
         Finally
@@ -204,24 +208,16 @@ Public Class ResortTests
     <Fact>
     Public Sub EditedResortSavesAndShowsItsDayUseRate()
         SeedMasters()
-        Exec("insert into resort (companyid, resortid, resortcode, name, address1, atoll, phoneno, faxno, emailid, website, contactperson, comments, noofrooms, prefix, prelastnumber, validatepax, blockresort) " &
-             "values (1, @p0, 'ZRD', 'Zeta Day Resort', '', '', '', '', '', '', 'Dai', '', 5, '', 0, 0, 0)", DayResort)
-        Exec("insert into accounts.dbo.vendormaster (vendorid, companyid, vendorname, address1, address2, contactname, resortid, currencyid, vendorcode) values (@p0, 1, 'Zeta Day Resort', '', '', 'Dai', @p0, 1, 'ZRD')", DayResort)
+        SeedResort(DayResort, "ZRD", "Zeta Day Resort", "Dai")
         Exec("insert into resortroomcategory (companyid, resortid, roomcategoryid, rrcid, dorder, active, noofrooms) values (1, @p0, @p1, 1, 1, 1, 5)", DayResort, Cat)
         Exec("insert into resortroomtype (companyid, resortid, rrcid, rrtid, roomtypeid) values (1, @p0, 1, 1, @p1)", DayResort, RoomType)
         Exec("insert into resortmealplans (companyid, resortid, mealid) values (1, @p0, @p1)", DayResort, Meal)
         Exec("insert into resorttransfertypes (companyid, resortid, transfertypeid) values (1, @p0, @p1)", DayResort, Transfer)
         Try
-            Dim list As Form = Nothing
             Dim resort As Form = Nothing
             Dim shown As String = Nothing
-            Dim openEdit As Func(Of Boolean) = Function() SelectRow(Ctl(list, "ugMasterGrid"), 1, "ZRD") AndAlso Click(Ctl(list, "cmdEdit"))
-            OpenTool("Resort",
-                Function()
-                    list = VisibleForm("frmMaster")
-                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
-                    Return openEdit()
-                End Function,
+            Dim openEdit As Func(Of Form, Boolean) = Function(l) SelectRow(Ctl(l, "ugMasterGrid"), 1, "ZRD") AndAlso Click(Ctl(l, "cmdEdit"))
+            OnResortList(openEdit,
                 Function()
                     resort = VisibleForm("frmResort")
                     If resort Is Nothing OrElse Ctl(resort, "txtCode").Text <> "ZRD" Then Return False
@@ -244,19 +240,14 @@ Public Class ResortTests
                     use.Rows(1).Cells(3).Value = 20
                     Return Click(Ctl(resort, "cmdOK"))
                 End Function,
-                Function() VisibleForm("frmResort") Is Nothing AndAlso openEdit(),
+                Function() VisibleForm("frmResort") Is Nothing AndAlso openEdit(VisibleForm("frmMaster")),
                 Function()
                     resort = VisibleForm("frmResort")
                     If resort Is Nothing OrElse Ctl(resort, "txtCode").Text <> "ZRD" Then Return False
                     Dim row As Object = CObj(Ctl(resort, "UltraGridResortUse")).Rows(0)
                     shown = String.Join("|", row.Cells(1).Text, row.Cells(2).Text, row.Cells(3).Text, row.Cells(4).Text, row.Cells(5).Text, row.Cells(6).Text)
                     Return Click(Ctl(resort, "cmdCancel"))
-                End Function,
-                Function()
-                    If VisibleForm("frmResort") IsNot Nothing Then Return False
-                    Return Click(Ctl(list, "cmdClose"))
-                End Function,
-                Function() VisibleForm("frmMaster") Is Nothing)
+                End Function)
             Assert.Equal("1|Late Checkout|30.0000|1|1|0|12.0000", RowText("select dayuseid, criteria, ratepercent, percentage, active, percentagebill, ratepercentbill from resortdayuserate where companyid = 1 and resortid = @p0", DayResort))
             Assert.Equal("2|Early Checkin|20.0000|0|0|0|0.0000", RowText("select dayuseid, criteria, ratepercent, percentage, active, percentagebill, ratepercentbill from resortdayuserate where companyid = 1 and resortid = @p0 and dayuseid = 2", DayResort))
             Assert.Equal("Late Checkout|Y|30.00|N|12.00|Y", shown)
@@ -272,31 +263,18 @@ Public Class ResortTests
     <Fact>
     Public Sub EditedResortKeepsEachCategorysRoomTypes()
         SeedMasters()
-        Exec("insert into resort (companyid, resortid, resortcode, name, address1, atoll, phoneno, faxno, emailid, website, contactperson, comments, noofrooms, prefix, prelastnumber, validatepax, blockresort) " &
-             "values (1, @p0, 'ZRO', 'Zeta Order Resort', '', '', '', '', '', '', 'Ora', '', 5, '', 0, 0, 0)", OrderResort)
-        Exec("insert into accounts.dbo.vendormaster (vendorid, companyid, vendorname, address1, address2, contactname, resortid, currencyid, vendorcode) values (@p0, 1, 'Zeta Order Resort', '', '', 'Ora', @p0, 1, 'ZRO')", OrderResort)
+        SeedResort(OrderResort, "ZRO", "Zeta Order Resort", "Ora")
         Exec("insert into resortroomcategory (companyid, resortid, roomcategoryid, rrcid, dorder, active, noofrooms) values (1, @p0, @p1, 1, 2, 1, 5), (1, @p0, @p2, 2, 1, 1, 5)", OrderResort, Cat, Cat2)
         Exec("insert into resortroomtype (companyid, resortid, rrcid, rrtid, roomtypeid) values (1, @p0, 1, 1, @p1), (1, @p0, 2, 1, @p2)", OrderResort, RoomType, RoomType2)
         Exec("insert into resortmealplans (companyid, resortid, mealid) values (1, @p0, @p1)", OrderResort, Meal)
         Exec("insert into resorttransfertypes (companyid, resortid, transfertypeid) values (1, @p0, @p1)", OrderResort, Transfer)
         Try
-            Dim list As Form = Nothing
-            OpenTool("Resort",
-                Function()
-                    list = VisibleForm("frmMaster")
-                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
-                    Return SelectRow(Ctl(list, "ugMasterGrid"), 1, "ZRO") AndAlso Click(Ctl(list, "cmdEdit"))
-                End Function,
+            OnResortList(Function(l) SelectRow(Ctl(l, "ugMasterGrid"), 1, "ZRO") AndAlso Click(Ctl(l, "cmdEdit")),
                 Function()
                     Dim resort As Form = VisibleForm("frmResort")
                     If resort Is Nothing OrElse Ctl(resort, "txtCode").Text <> "ZRO" Then Return False
                     Return Click(Ctl(resort, "cmdOK"))
-                End Function,
-                Function()
-                    If VisibleForm("frmResort") IsNot Nothing Then Return False
-                    Return Click(Ctl(list, "cmdClose"))
-                End Function,
-                Function() VisibleForm("frmMaster") Is Nothing)
+                End Function)
             Dim sql As String = "select rrt.roomtypeid from resortroomtype rrt inner join resortroomcategory rrc on rrc.rrcid = rrt.rrcid and rrc.resortid = rrt.resortid and rrc.companyid = rrt.companyid where rrt.companyid = 1 and rrt.resortid = @p0 and rrc.roomcategoryid = @p1"
             Assert.Equal(RoomType, CInt(Scalar(sql, OrderResort, Cat)))
             Assert.Equal(RoomType2, CInt(Scalar(sql, OrderResort, Cat2)))
@@ -315,13 +293,7 @@ Public Class ResortTests
         Exec("insert into resort (companyid, resortid, resortcode, name) values (1, @p0, 'ZRB', 'Zeta Bare Resort')", BareResort)
         Exec("insert into resortroomcategory (companyid, resortid, roomcategoryid, rrcid, dorder, active, noofrooms) values (1, @p0, @p1, 1, 1, 1, 5)", BareResort, Cat)
         Try
-            Dim list As Form = Nothing
-            OpenTool("Resort",
-                Function()
-                    list = VisibleForm("frmMaster")
-                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
-                    Return SelectRow(Ctl(list, "ugMasterGrid"), 1, "ZRB") AndAlso Click(Ctl(list, "cmdEdit"))
-                End Function,
+            OnResortList(Function(l) SelectRow(Ctl(l, "ugMasterGrid"), 1, "ZRB") AndAlso Click(Ctl(l, "cmdEdit")),
                 Function()
                     If AnswerBox("OK") Then Return False
                     Dim resort As Form = VisibleForm("frmResort")
@@ -332,12 +304,7 @@ Public Class ResortTests
                     Dim tree As TreeView = CType(Ctl(resort, "TreDetails"), TreeView)
                     Assert.Equal("Zeta Reef Villa", tree.Nodes(0).Nodes(0).Text)
                     Return Click(Ctl(resort, "cmdCancel"))
-                End Function,
-                Function()
-                    If VisibleForm("frmResort") IsNot Nothing Then Return False
-                    Return Click(Ctl(list, "cmdClose"))
-                End Function,
-                Function() VisibleForm("frmMaster") Is Nothing)
+                End Function)
             Assert.Empty(Messages)
         Finally
             Cleanup()
@@ -347,13 +314,7 @@ Public Class ResortTests
     ''' <summary>A new resort: a key pressed in the view-order grid while it has no rows does nothing.</summary>
     <Fact>
     Public Sub KeyInTheEmptyViewOrderGridDoesNothing()
-        Dim list As Form = Nothing
-        OpenTool("Resort",
-            Function()
-                list = VisibleForm("frmMaster")
-                If list Is Nothing OrElse list.Tag <> "resort" Then Return False
-                Return Click(Ctl(list, "cmdNew"))
-            End Function,
+        OnResortList(Function(l) Click(Ctl(l, "cmdNew")),
             Function()
                 Dim resort As Form = VisibleForm("frmResort")
                 If resort Is Nothing Then Return False
@@ -368,11 +329,10 @@ Public Class ResortTests
             End Function,
             Function() Click(Ctl(VisibleForm("frmResort"), "cmdCancel")),
             Function()
-                If VisibleForm("frmResort") Is Nothing Then Return Click(Ctl(list, "cmdClose"))
+                If VisibleForm("frmResort") Is Nothing Then Return True
                 Answer("No")
                 Return False
-            End Function,
-            Function() VisibleForm("frmMaster") Is Nothing)
+            End Function)
     End Sub
 
     ''' <summary>
@@ -383,7 +343,6 @@ Public Class ResortTests
     Public Sub NewResortRoomTypesEditOfOneCategoryLeavesTheOther()
         SeedMasters()
         Try
-            Dim list As Form = Nothing
             Dim resort As Form = Nothing
             Dim shown As New List(Of String)
             Dim tick As Func(Of String, Boolean) = Function(roomType)
@@ -394,12 +353,7 @@ Public Class ResortTests
                                                       Next
                                                       Return Click(Ctl(f, "cmdOK"))
                                                   End Function
-            OpenTool("Resort",
-                Function()
-                    list = VisibleForm("frmMaster")
-                    If list Is Nothing OrElse list.Tag <> "resort" Then Return False
-                    Return Click(Ctl(list, "cmdNew"))
-                End Function,
+            OnResortList(Function(l) Click(Ctl(l, "cmdNew")),
                 Function()
                     resort = VisibleForm("frmResort")
                     If resort Is Nothing OrElse CType(Ctl(resort, "cboCurrency"), ComboBox).Items.Count = 0 Then Return False
@@ -431,12 +385,7 @@ Public Class ResortTests
                         Next
                     Next
                     Return Click(Ctl(resort, "cmdCancel"))
-                End Function,
-                Function()
-                    If VisibleForm("frmResort") IsNot Nothing Then Return False
-                    Return Click(Ctl(list, "cmdClose"))
-                End Function,
-                Function() VisibleForm("frmMaster") Is Nothing)
+                End Function)
             Assert.Equal(New String() {"Zeta Reef Villa: Zeta Reef Double", "Zeta Lagoon Suite: Zeta Lagoon Twin"}, shown.ToArray())
         Finally
             Cleanup()
