@@ -11,6 +11,33 @@ Public Class BookingScreenTests
         Return True
     End Function
 
+    ''' <summary>
+    ''' Tray menu, resort request: the steps on frmResortConfirmRequest, then its first booking line
+    ''' ticked with the comment "Late check-out please" and previewed; returns the letter shown.
+    ''' </summary>
+    Private Shared Function RequestLetter(ByVal ParamArray steps() As Func(Of Boolean)) As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim letter As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
+        Dim all As New List(Of Func(Of Boolean))(steps)
+        all.Add(Function()
+                    Dim f As Form = VisibleForm("frmResortConfirmRequest")
+                    CType(Ctl(f, "lvwresDetails"), ListView).Items(0).Checked = True
+                    Ctl(f, "txtComment").Text = "Late check-out please"
+                    Return Click(Ctl(f, "cmdPreview"))
+                End Function)
+        all.Add(Function()
+                    Dim v As Form = VisibleForm("frmReportVoucher")
+                    If v Is Nothing Then Return False
+                    letter = CType(CType(Ctl(v, "CrystalReportViewer1"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+                    v.Close()
+                    Return True
+                End Function)
+        all.Add(Function() VisibleForm("frmReportVoucher") Is Nothing AndAlso Click(Ctl(VisibleForm("frmResortConfirmRequest"), "cmdClose")))
+        all.Add(Function() VisibleForm("frmResortConfirmRequest") Is Nothing)
+        Run(Sub() StartHub())
+        Run(Sub() MainForm.CMS_ResortRequest.PerformClick(), all.ToArray())
+        Return letter
+    End Function
+
     ''' <summary>Room Status: the resort's chart for the process date shows the booked room against the allotment.</summary>
     <Fact>
     Public Sub RoomStatusChartCountsTheBookedRoomAgainstTheAllotment()
@@ -221,9 +248,7 @@ Public Class BookingScreenTests
         Booking.Seed()
         Exec("delete from reservationamendments where companyid = 1 and reservationid = @p0", Booking.Id)
         Try
-            Dim letter As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
-            Run(Sub() StartHub())
-            Run(Sub() MainForm.CMS_ResortRequest.PerformClick(),
+            Dim letter As CrystalDecisions.CrystalReports.Engine.ReportDocument = RequestLetter(
                 Function()
                     Dim f As Form = VisibleForm("frmResortConfirmRequest")
                     If f Is Nothing Then Return False
@@ -238,22 +263,8 @@ Public Class BookingScreenTests
                     Assert.Equal(1, lst.Items.Count)
                     Assert.Equal("14-12-2026", lst.Items(0).SubItems(1).Text)
                     Assert.Equal("Zora Quill---1", lst.Items(0).SubItems(6).Text)
-                    lst.Items(0).Checked = True
-                    Ctl(f, "txtComment").Text = "Late check-out please"
-                    Return Click(Ctl(f, "cmdPreview"))
-                End Function,
-                Function()
-                    Dim v As Form = VisibleForm("frmReportVoucher")
-                    If v Is Nothing Then Return False
-                    letter = CType(CType(Ctl(v, "CrystalReportViewer1"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
-                    v.Close()
                     Return True
-                End Function,
-                Function()
-                    If VisibleForm("frmReportVoucher") IsNot Nothing Then Return False
-                    Return Click(Ctl(VisibleForm("frmResortConfirmRequest"), "cmdClose"))
-                End Function,
-                Function() VisibleForm("frmResortConfirmRequest") Is Nothing)
+                End Function)
             Assert.Equal("{vwResortReq.ReservationID} in [ 9701  ] and {vwResortReq.CompanyID} =1", letter.RecordSelectionFormula)
             Assert.Equal(" '* Booking  Amendments * '", letter.DataDefinition.FormulaFields("ReportHeading").Text)
             Assert.Equal("Late check-out please", Scalar("select resortamendmentdetail from reservationamendments where companyid = 1 and reservationid = @p0 and resortstatus = 'Request'", Booking.Id))
@@ -273,9 +284,7 @@ Public Class BookingScreenTests
         Booking.Seed()
         Exec("delete from reservationamendments where companyid = 1 and reservationid = @p0", Booking.Id)
         Try
-            Dim letter As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
-            Run(Sub() StartHub())
-            Run(Sub() MainForm.CMS_ResortRequest.PerformClick(),
+            Dim letter As CrystalDecisions.CrystalReports.Engine.ReportDocument = RequestLetter(
                 Function()
                     Dim f As Form = VisibleForm("frmResortConfirmRequest")
                     If f Is Nothing Then Return False
@@ -287,22 +296,8 @@ Public Class BookingScreenTests
                     Dim lst As ListView = CType(Ctl(f, "lvwresDetails"), ListView)
                     Assert.Equal(1, lst.Items.Count)
                     Assert.Equal(CStr(Booking.Id), lst.Items(0).SubItems(7).Text)
-                    lst.Items(0).Checked = True
-                    Ctl(f, "txtComment").Text = "Late check-out please"
-                    Return Click(Ctl(f, "cmdPreview"))
-                End Function,
-                Function()
-                    Dim v As Form = VisibleForm("frmReportVoucher")
-                    If v Is Nothing Then Return False
-                    letter = CType(CType(Ctl(v, "CrystalReportViewer1"), CrystalDecisions.Windows.Forms.CrystalReportViewer).ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
-                    v.Close()
                     Return True
-                End Function,
-                Function()
-                    If VisibleForm("frmReportVoucher") IsNot Nothing Then Return False
-                    Return Click(Ctl(VisibleForm("frmResortConfirmRequest"), "cmdClose"))
-                End Function,
-                Function() VisibleForm("frmResortConfirmRequest") Is Nothing)
+                End Function)
             Assert.Equal("'Amendment: Late check-out please'", letter.DataDefinition.FormulaFields("Message").Text)
             Assert.Equal("2026-12-14|Late check-out please", RowText("select requestdate, resortamendmentdetail from reservationamendments where companyid = 1 and reservationid = @p0", Booking.Id))
         Finally
