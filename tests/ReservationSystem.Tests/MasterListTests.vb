@@ -5,7 +5,13 @@ Public Class MasterListTests
     Const Code As String = "ZQ1"
 
     Private Shared Sub Cleanup()
-        Exec("delete from country where companyid = 1 and countrycode in ('ZQ1', 'ZQ2')")
+        Exec("delete from country where companyid = 1 and countrycode in ('ZQ1', 'ZQ2', 'ZQ3', 'ZQ4')")
+    End Sub
+
+    ''' <summary>Zequa Low (ZQ3) and Zequa High (ZQ4); the list is ordered by countryID desc: the lowest ids make Zequa Low its last row.</summary>
+    Private Shared Sub SeedLowAndHigh()
+        Cleanup()
+        Exec("insert into country (companyid, countryid, marketid, countrycode, countryname, countrytelephonecode, nationality) values (1, 3, 1, 'ZQ3', 'Zequa Low', '1', 'Zq'), (1, 4, 1, 'ZQ4', 'Zequa High', '1', 'Zq')")
     End Sub
 
     <Fact>
@@ -72,10 +78,7 @@ Public Class MasterListTests
     ''' </summary>
     <Fact>
     Public Sub DeleteBelowTheLastEditedRowReselectsWithoutDataInUse()
-        Dim clean As Action = Sub() Exec("delete from country where companyid = 1 and countrycode in ('ZQ3', 'ZQ4')")
-        clean()
-        ' the list is ordered by countryID desc: the lowest ids make Zequa Low its last row
-        Exec("insert into country (companyid, countryid, marketid, countrycode, countryname, countrytelephonecode, nationality) values (1, 3, 1, 'ZQ3', 'Zequa Low', '1', 'Zq'), (1, 4, 1, 'ZQ4', 'Zequa High', '1', 'Zq')")
+        SeedLowAndHigh()
         Try
             Dim list As Form = Nothing
             OpenTool("country",
@@ -104,16 +107,14 @@ Public Class MasterListTests
                 Function() VisibleForm("frmMaster") Is Nothing)
             Assert.Equal(1, Messages.Count)
         Finally
-            clean()
+            Cleanup()
         End Try
     End Sub
 
     ''' <summary>A search that leaves one country in the list selects that row and keeps the list open.</summary>
     <Fact>
     Public Sub SearchLeavingOneRowSelectsIt()
-        Dim clean As Action = Sub() Exec("delete from country where companyid = 1 and countrycode in ('ZQ3', 'ZQ4')")
-        clean()
-        Exec("insert into country (companyid, countryid, marketid, countrycode, countryname, countrytelephonecode, nationality) values (1, 3, 1, 'ZQ3', 'Zequa Low', '1', 'Zq'), (1, 4, 1, 'ZQ4', 'Zequa High', '1', 'Zq')")
+        SeedLowAndHigh()
         Try
             Dim list As Form = Nothing
             OpenTool("country",
@@ -134,7 +135,7 @@ Public Class MasterListTests
                 End Function,
                 Function() VisibleForm("frmMaster") Is Nothing)
         Finally
-            clean()
+            Cleanup()
         End Try
     End Sub
 
