@@ -139,30 +139,39 @@ Public Class SolviVikTests
     End Sub
 
     ''' <summary>
+    ''' Contract k, numbered with the code and k, of resort k (20 rooms, prefix code) whose one period,
+    ''' February to May 2024, holds the given rooms of room category k; CleanContract takes it away.
+    ''' </summary>
+    Private Shared Sub SeedContract(ByVal k As Integer, ByVal code As String, ByVal name As String, ByVal rooms As Integer)
+        CleanContract(k)
+        Exec("insert into resort (resortid, companyid, resortcode, name, blockresort, noofrooms, prefix) values (@p0, 1, @p1, @p2, 0, 20, @p3)", k, code.Substring(0, 1) & "RC", name & " Resort", code)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, @p1, @p2)", k, code & "RC", name & " room")
+        Exec("insert into resortroomcategory (companyid, rrcid, resortid, roomcategoryid, dorder, active, noofrooms) values (1, @p0, @p0, @p0, 1, 1, 20)", k)
+        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby, remarks, creditlimit, modeofpayment) values (1, @p0, @p1, '2024-01-12', @p0, 0, 'Manager', 'net rates', 1500, 'A')", k, code & k)
+        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-02-01', '2024-05-31', 14, 2)", k)
+        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, @p1)", k, rooms)
+        Exec("insert into resortcontracttandc (companyid, rescontractid, details) values (1, @p0, 'general terms')", k)
+    End Sub
+
+    Private Shared Sub CleanContract(ByVal k As Integer)
+        Exec("delete from resortcontracttandc where rescontractid = @p0", k)
+        Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", k)
+        Exec("delete from resortcontractdetail where rescontractid = @p0", k)
+        Exec("delete from resortcontractheader where rescontractid = @p0", k)
+        Exec("delete from resortroomcategory where resortid = @p0", k)
+        Exec("delete from roomcategory where roomcategoryid = @p0", k)
+        Exec("delete from resort where resortid = @p0", k)
+        Exec("delete from userrightsdetails where userid = @p0", k)
+    End Sub
+
+    ''' <summary>
     ''' Direct edit (Edit) of a contract: its period changed in the period editor, then one save that
     ''' rewrites the header, period, allotment and terms rows.
     ''' </summary>
     <Fact>
     Public Sub EditedPeriodIsSavedWithTheContract()
         Const K As Integer = 9423
-        Dim clean As Action = Sub()
-                                  Exec("delete from resortcontracttandc where rescontractid = @p0", K)
-                                  Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", K)
-                                  Exec("delete from resortcontractdetail where rescontractid = @p0", K)
-                                  Exec("delete from resortcontractheader where rescontractid = @p0", K)
-                                  Exec("delete from resortroomcategory where resortid = @p0", K)
-                                  Exec("delete from roomcategory where roomcategoryid = @p0", K)
-                                  Exec("delete from resort where resortid = @p0", K)
-                                  Exec("delete from userrightsdetails where userid = @p0", K)
-                              End Sub
-        clean()
-        Exec("insert into resort (resortid, companyid, resortcode, name, blockresort, noofrooms, prefix) values (@p0, 1, 'ERC', 'Edited Resort', 0, 20, 'ER')", K)
-        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'ERRC', 'Edited room')", K)
-        Exec("insert into resortroomcategory (companyid, rrcid, resortid, roomcategoryid, dorder, active, noofrooms) values (1, @p0, @p0, @p0, 1, 1, 20)", K)
-        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby, remarks, creditlimit, modeofpayment) values (1, @p0, 'ER9423', '2024-01-12', @p0, 0, 'Manager', 'net rates', 1500, 'A')", K)
-        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-02-01', '2024-05-31', 14, 2)", K)
-        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 6)", K)
-        Exec("insert into resortcontracttandc (companyid, rescontractid, details) values (1, @p0, 'general terms')", K)
+        SeedContract(K, "ER", "Edited", 6)
         Try
             Dim c As SolviVik.clsResortContract = Launcher()
             c.intUserID = K
@@ -201,7 +210,7 @@ Public Class SolviVikTests
             Assert.Equal("1|1|" & K & "|9", RowText("select count(*), max(rescontractdetailid), max(roomcategoryid), max(noofrooms) from resortcontractallotmentdetail where rescontractid = @p0", K))
             Assert.Equal("revised terms", CStr(Scalar("select details from resortcontracttandc where rescontractid = @p0", K)))
         Finally
-            clean()
+            CleanContract(K)
         End Try
     End Sub
 
@@ -212,23 +221,7 @@ Public Class SolviVikTests
     <Fact>
     Public Sub PeriodAtTheResortsRoomsChangedAloneIsSavedFromTheClosePrompt()
         Const K As Integer = 9477
-        Dim clean As Action = Sub()
-                                  Exec("delete from resortcontracttandc where rescontractid = @p0", K)
-                                  Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", K)
-                                  Exec("delete from resortcontractdetail where rescontractid = @p0", K)
-                                  Exec("delete from resortcontractheader where rescontractid = @p0", K)
-                                  Exec("delete from resortroomcategory where resortid = @p0", K)
-                                  Exec("delete from roomcategory where roomcategoryid = @p0", K)
-                                  Exec("delete from resort where resortid = @p0", K)
-                              End Sub
-        clean()
-        Exec("insert into resort (resortid, companyid, resortcode, name, blockresort, noofrooms, prefix) values (@p0, 1, 'FRC', 'Full Resort', 0, 20, 'FR')", K)
-        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'FRRC', 'Full room')", K)
-        Exec("insert into resortroomcategory (companyid, rrcid, resortid, roomcategoryid, dorder, active, noofrooms) values (1, @p0, @p0, @p0, 1, 1, 20)", K)
-        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby, remarks, creditlimit, modeofpayment) values (1, @p0, 'FR9477', '2024-01-12', @p0, 0, 'Manager', 'net rates', 1500, 'A')", K)
-        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-02-01', '2024-05-31', 14, 2)", K)
-        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 12)", K)
-        Exec("insert into resortcontracttandc (companyid, rescontractid, details) values (1, @p0, 'general terms')", K)
+        SeedContract(K, "FR", "Full", 12)
         Try
             Dim c As SolviVik.clsResortContract = Launcher()
             c.ResortConID = K
@@ -257,7 +250,7 @@ Public Class SolviVikTests
                 Function() VisibleForm("frmResortContract") Is Nothing)
             Assert.Equal("1|21|12", RowText("select count(*), max(d.releaseperiod), max(a.noofrooms) from resortcontractdetail d, resortcontractallotmentdetail a where d.rescontractid = @p0 and a.rescontractid = @p0", K))
         Finally
-            clean()
+            CleanContract(K)
         End Try
     End Sub
 
