@@ -19,6 +19,28 @@ Public Class ResortMaxLimitTests
         Return CDec(Scalar("select maximumrate from resortroommaxlimit where companyid = 1 and resortid = @p0 and marketid = @p0 and roomcatid = @p0", Id))
     End Function
 
+    Private Shared Function Launcher() As ResortMaxLimit.clsResortRoomMaxLimit
+        Dim c As New ResortMaxLimit.clsResortRoomMaxLimit
+        c.Server = Setting("conres", "server")
+        c.database = Setting("conres", "database")
+        c.userid = Setting("conres", "user")
+        c.password = Setting("conres", "pwd")
+        c.dtProcessDate = New Date(2024, 1, 31)
+        c.strMsgBoxCaption = "Max limit test"
+        c.intCompanyID = 1
+        c.intUserID = 1
+        c.strProjectKey = "CALDANIX/VB/PROJ/002"
+        Return c
+    End Function
+
+    ''' <summary>show() first raises a plain message box of its own: it is closed.</summary>
+    Private Shared Function ClosePlainBox() As Boolean
+        Dim m As Form = VisibleForm("MessageBoxForm")
+        If m Is Nothing Then Return False
+        m.Close()
+        Return True
+    End Function
+
     <Fact>
     Public Sub LimitIsAddedChangedAndDeleted()
         Cleanup()
@@ -27,26 +49,10 @@ Public Class ResortMaxLimitTests
         Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'MLRC', 'Max Limit Room')", Id)
         Exec("insert into resortroomcategory (resortid, roomcategoryid, companyid, active, dorder) values (@p0, @p0, 1, 1, 1)", Id)
         Try
-            Dim c As New ResortMaxLimit.clsResortRoomMaxLimit
-            c.Server = Setting("conres", "server")
-            c.database = Setting("conres", "database")
-            c.userid = Setting("conres", "user")
-            c.password = Setting("conres", "pwd")
-            c.dtProcessDate = New Date(2024, 1, 31)
-            c.strMsgBoxCaption = "Max limit test"
-            c.intCompanyID = 1
-            c.intUserID = 1
-            c.strProjectKey = "CALDANIX/VB/PROJ/002"
             Dim master As Form = Nothing
             Dim pick = Function() PickRow(Ctl(master, "ugMasterGrid"), 5, Id)
-            Run(Sub() c.show(),
-                Function()
-                    ' show() first raises a plain message box of its own.
-                    Dim m As Form = VisibleForm("MessageBoxForm")
-                    If m Is Nothing Then Return False
-                    m.Close()
-                    Return True
-                End Function,
+            Run(Sub() Launcher().show(),
+                AddressOf ClosePlainBox,
                 Function()
                     master = VisibleForm("frmMaster")
                     If master Is Nothing Then Return False
@@ -107,24 +113,9 @@ Public Class ResortMaxLimitTests
         Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'MLRC', 'Max Limit Room')", Id)
         Exec("insert into resortroommaxlimit values (1, @p0, @p0, @p0, @p0, 250)", Id)
         Try
-            Dim c As New ResortMaxLimit.clsResortRoomMaxLimit
-            c.Server = Setting("conres", "server")
-            c.database = Setting("conres", "database")
-            c.userid = Setting("conres", "user")
-            c.password = Setting("conres", "pwd")
-            c.dtProcessDate = New Date(2024, 1, 31)
-            c.strMsgBoxCaption = "Max limit test"
-            c.intCompanyID = 1
-            c.intUserID = 1
-            c.strProjectKey = "CALDANIX/VB/PROJ/002"
             Dim master As Form = Nothing
-            Run(Sub() c.show(),
-                Function()
-                    Dim m As Form = VisibleForm("MessageBoxForm")
-                    If m Is Nothing Then Return False
-                    m.Close()
-                    Return True
-                End Function,
+            Run(Sub() Launcher().show(),
+                AddressOf ClosePlainBox,
                 Function()
                     master = VisibleForm("frmMaster")
                     If master Is Nothing Then Return False
