@@ -96,20 +96,26 @@ Public Class ReportScreenTests
         End Try
     End Sub
 
+    ''' <summary>The occupancy chart of the booking's resort and dates, as 003's F9 opens it (show with an MDI host); returns the host.</summary>
+    Private Shared Function ShowOccupancy() As Form
+        Dim host As New Form With {.IsMdiContainer = True}
+        host.Show()
+        Dim occ As New Occupancy.clsOccupancy With {
+            .server = Server, .database = "reservation", .Userid = "sa", .password = "sa",
+            .gintCompanyID = CompanyId, .gintUserID = 1, .strMsgboxCaption = "Test", .strProjectKey = "CALDANIX/VB/PROJ/002",
+            .dtProcessDate = ProcessDate, .gintresortid = Id, .gdtArrdate = ProcessDate, .gdtdepdate = ProcessDate.AddDays(2)}
+        occ.show(host)
+        Pump()
+        Return host
+    End Function
+
     <Fact>
     Public Sub OccupancyChartPaintsTheBookedRoom()
         Seed()
         Try
             Dim captions As New List(Of String), dates As New List(Of String), colours As New List(Of Integer), release As String = Nothing
             RunUi(Sub()
-                      Dim host As New Form With {.IsMdiContainer = True}
-                      host.Show()
-                      Dim occ As New Occupancy.clsOccupancy With {
-                          .server = Server, .database = "reservation", .Userid = "sa", .password = "sa",
-                          .gintCompanyID = CompanyId, .gintUserID = 1, .strMsgboxCaption = "Test", .strProjectKey = "CALDANIX/VB/PROJ/002",
-                          .dtProcessDate = ProcessDate, .gintresortid = Id, .gdtArrdate = ProcessDate, .gdtdepdate = ProcessDate.AddDays(2)}
-                      occ.show(host)
-                      Pump()
+                      Dim host As Form = ShowOccupancy()
                       Dim grid As Object = Find(host.MdiChildren(0), "ugresort")
                       For c As Integer = 4 To 7
                           captions.Add(grid.DisplayLayout.Bands(0).Columns(c).Header.Caption)
@@ -143,14 +149,7 @@ Public Class ReportScreenTests
             Dim dialogs As Integer = 0, earlier As New Date(2026, 1, 1)
             RunUi(
                 Sub()
-                    Dim host As New Form With {.IsMdiContainer = True}
-                    host.Show()
-                    Dim occ As New Occupancy.clsOccupancy With {
-                        .server = Server, .database = "reservation", .Userid = "sa", .password = "sa",
-                        .gintCompanyID = CompanyId, .gintUserID = 1, .strMsgboxCaption = "Test", .strProjectKey = "CALDANIX/VB/PROJ/002",
-                        .dtProcessDate = ProcessDate, .gintresortid = Id, .gdtArrdate = ProcessDate, .gdtdepdate = ProcessDate.AddDays(2)}
-                    occ.show(host)
-                    Pump()
+                    Dim host As Form = ShowOccupancy()
                     Click(Find(host.MdiChildren(0), "cmdExport"))
                     Pump()
                     IO.File.SetLastWriteTime(path, earlier)
