@@ -357,9 +357,9 @@ Friend Class FrmRateView
 
             If lstMarket.Items.Count > 0 Then
                 With mReservation.objfrmnorate
-                    ' CheckState.Checked is 1, so only a fully checked box asks for special rates.
-                    ' Indeterminate (2) gives rstype 0.
-                    If chkSpecialRate.CheckState = 1 Then
+                    ' Only a fully checked box asks for special rates. Indeterminate gives rstype
+                    ' 0.
+                    If chkSpecialRate.CheckState = System.Windows.Forms.CheckState.Checked Then
                         rstype = 1
                     Else
                         rstype = 0
