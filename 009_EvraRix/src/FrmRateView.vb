@@ -111,22 +111,22 @@ Friend Class FrmRateView
     ''' </summary>
     Private Sub FrmRateView_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
         Dim flg, flgMarket As Boolean
-        Dim i, j, K, default_market_res, default_market_invoice As Integer
-        Dim rs_font, rs_font_Invoice As SqlClient.SqlDataReader
+        Dim i, j, K, default_market_invoice, default_market_bill As Integer
+        Dim rsInvoiceMarket, rsBillMarket As SqlClient.SqlDataReader
         Dim StrSQL As String
         Try
             K = 0
             With mReservation.objfrmnorate.Ugreservationdetails
-                default_market_res = 0
+                default_market_invoice = 0
                 ' Market of the newest non-cancelled invoice for this reservation. isnull turns a
                 ' missing market into 0, which the check below skips.
                 StrSQL = "select distinct  top 1 isnull(marketid,0)  marketid , rh.invoiceid   from resaccomodationrates ra, ResAccountsInvoice rh  where ra.companyid = rh.companyid and ra.invoiceid = rh.invoiceid and  rh.Cancelled = 0 and ra.companyid = " & GintCompanyID & " and   ra.reservationid = " & Val(.Selected.Rows(0).Cells(0).Text) & " order by rh.invoiceid desc "
-                rs_font = mReservation.objcommacc.fnReturnRecordset(StrSQL)
-                If rs_font.HasRows Then default_market_res = rs_font.GetValue(0)
-                rs_font.Close()
-                If default_market_res > 0 Then
+                rsInvoiceMarket = mReservation.objcommacc.fnReturnRecordset(StrSQL)
+                If rsInvoiceMarket.HasRows Then default_market_invoice = rsInvoiceMarket.GetValue(0)
+                rsInvoiceMarket.Close()
+                If default_market_invoice > 0 Then
                     For i = 0 To lstMarket.Items.Count - 1
-                        If Val(lstMarket.Items(i).SubItems(1).Text) = default_market_res Then
+                        If Val(lstMarket.Items(i).SubItems(1).Text) = default_market_invoice Then
                             ' SetMarker pads the row with empty subitems as needed and puts the X
                             ' at index 3, the Invoice column.
                             SetMarker(lstMarket.Items(i), cinvoice)
@@ -136,14 +136,14 @@ Friend Class FrmRateView
                         End If
                     Next
                 End If
-                default_market_invoice = 0
+                default_market_bill = 0
                 ' Same lookup against bills, newest non-cancelled bill first.
-                rs_font_Invoice = mReservation.objcommacc1.fnReturnRecordset("select distinct  top 1 isnull(marketid,0)  marketid , rh.billid   from resaccomodationbillrates ra, resaccountsbill rh  where ra.companyid = rh.companyid and ra.billid = rh.billid and  rh.Cancelled = 0 and ra.companyid = " & GintCompanyID & " and   ra.reservationid = " & Val(.Selected.Rows(0).Cells(0).Text) & " order by rh.billid desc ")
-                If rs_font_Invoice.HasRows Then default_market_invoice = rs_font_Invoice.GetValue(0)
-                rs_font_Invoice.Close()
-                If default_market_invoice > 0 Then
+                rsBillMarket = mReservation.objcommacc1.fnReturnRecordset("select distinct  top 1 isnull(marketid,0)  marketid , rh.billid   from resaccomodationbillrates ra, resaccountsbill rh  where ra.companyid = rh.companyid and ra.billid = rh.billid and  rh.Cancelled = 0 and ra.companyid = " & GintCompanyID & " and   ra.reservationid = " & Val(.Selected.Rows(0).Cells(0).Text) & " order by rh.billid desc ")
+                If rsBillMarket.HasRows Then default_market_bill = rsBillMarket.GetValue(0)
+                rsBillMarket.Close()
+                If default_market_bill > 0 Then
                     For i = 0 To lstMarket.Items.Count - 1
-                        If Val(lstMarket.Items(i).SubItems(1).Text) = default_market_invoice Then
+                        If Val(lstMarket.Items(i).SubItems(1).Text) = default_market_bill Then
 
                             ' The X goes at index 4, the Bill column, whichever row was marked
                             ' above.
@@ -343,7 +343,7 @@ Friend Class FrmRateView
     Private Sub cmdOK_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Dim flgMarket, flgspcl As Boolean
         Dim i, marketID, rstype As Integer
-        Dim StrCaption As String
+        Dim strProcCall As String
         Try
 
             If lstMarket.Items.Count > 0 Then
@@ -385,8 +385,8 @@ Friend Class FrmRateView
                     If Val(ugRate.Rows(0).Cells(1).Text) <> 0 Or Val(.Ugreservationdetails.Selected.Rows(0).Cells(0).Text) <> 0 Then
                         ' Arguments are company, reservation id, market, 1 when special rates are
                         ' requested or else 0, and 'R'.
-                        StrCaption = "spReservationrates " & GintCompanyID & "," & Val(.Ugreservationdetails.Selected.Rows(0).Cells(0).Text) & "," & marketID & "," & rstype & ",'R'"
-                        mReservation.objcommres.fnInsertRecord(StrCaption)
+                        strProcCall = "spReservationrates " & GintCompanyID & "," & Val(.Ugreservationdetails.Selected.Rows(0).Cells(0).Text) & "," & marketID & "," & rstype & ",'R'"
+                        mReservation.objcommres.fnInsertRecord(strProcCall)
                     End If
                     flgspcl = False
                 End With
