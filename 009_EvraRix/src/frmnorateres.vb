@@ -69,7 +69,7 @@ Friend Class frmnorateres
     Private Function RateSheetSelacted() As Boolean
         Dim strfromdate As String
         Dim strtodate As String
-        Dim strrdr As SqlDataReader
+        Dim rdrSheet As SqlDataReader
         Dim strQ As String
         Try
             Try
@@ -96,15 +96,15 @@ Friend Class frmnorateres
                                "  and   rh.resortid= " & Val(Ugreservationdetails.Selected.Rows(0).Cells(14).Text) & _
                                " and  ('" & strfromdate & "' between  rd.StartDate  and  rd.EndDate " & _
                                " or '" & strtodate & "' between  rd.StartDate  and  rd.EndDate) and verified=1"
-                        strrdr = objcommres.fnReturnRecordset(strQ)
+                        rdrSheet = objcommres.fnReturnRecordset(strQ)
                         ' Only whether a row exists is used. No values are read from the result.
-                        If strrdr.HasRows() Then
+                        If rdrSheet.HasRows() Then
                             RateSheetSelacted = True
                         Else
                             RateSheetSelacted = False
                         End If
-                        strrdr.Close()
-                        strrdr = Nothing
+                        rdrSheet.Close()
+                        rdrSheet = Nothing
                     End With
                 Else
                     ' The function returns without assigning a result, so a group-by row gives
