@@ -414,12 +414,10 @@ Friend Class frmFlightShedule
 
             If rsPrefix.HasRows Then
                 prefx = rsPrefix.GetValue(0)
-                Dim strLenV As String = Nothing
-                strLenV = prefx
                 ' Strips the prefix length from each FlightSheduleNo and takes the largest
                 ' remaining integer. For example, with prefix "FS" and numbers "FS7" and "FS12",
                 ' this returns 12, and the new number becomes "FS13".
-                strMaxFlightSheduleNo = objclsComnRes.fnReturnField("SELECT max(isnull(convert(int,right (FlightSheduleNo,len(FlightSheduleNo)-" & Len(strLenV) & ")),0)) FROM  flightschedules WHERE companyid=" & GintCompanyID & " and FlightSheduleNo like '" & Replace(strLenV, "'", "''") & "%'")
+                strMaxFlightSheduleNo = objclsComnRes.fnReturnField("SELECT max(isnull(convert(int,right (FlightSheduleNo,len(FlightSheduleNo)-" & Len(prefx) & ")),0)) FROM  flightschedules WHERE companyid=" & GintCompanyID & " and FlightSheduleNo like '" & Replace(prefx, "'", "''") & "%'")
 
             Else
                 ' Without a prefix, only all-numeric schedule numbers are counted. An empty result
