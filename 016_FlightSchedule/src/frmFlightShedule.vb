@@ -85,11 +85,11 @@ Friend Class frmFlightShedule
     ''' finishes; Cancel keeps it open; No closes without saving.
     ''' </summary>
     Private Sub frmFlightShedule_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim strTitle As DialogResult
+        Dim dlgAnswer As DialogResult
 
         If fomkeypressed = True Then
-            strTitle = FiesMsgBox.Show("Do you want to save the changes?", GStrMsgBoxCaption, YESNOCANCEL, ICONQUESTION)
-            If strTitle = Windows.Forms.DialogResult.Yes Then
+            dlgAnswer = FiesMsgBox.Show("Do you want to save the changes?", GStrMsgBoxCaption, YESNOCANCEL, ICONQUESTION)
+            If dlgAnswer = Windows.Forms.DialogResult.Yes Then
 
                 cmdOk_Click(cmdOk, New System.EventArgs())
                 If blnOk Then
@@ -98,7 +98,7 @@ Friend Class frmFlightShedule
                 End If
                 Exit Sub
 
-            ElseIf strTitle = Windows.Forms.DialogResult.Cancel Then
+            ElseIf dlgAnswer = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
         End If
