@@ -15,13 +15,13 @@ Friend Class frmcancelreason
                 objfrmmaster.strcancelreason = txtcanreason.Text
                 ' The detail log compares value tables that Init creates; with no values read they are empty.
                 objUserActivity.Init()
-                objUserActivity.LogActivityDetail(intCompanyID, intUserID, intInterfaceid, 15, Me, GStrMasterNewEditFlag, "None", "None")
+                objUserActivity.LogActivityDetail(intCompanyID, intUserID, intInterfaceid, CommonModule.ClsCommonDB.Activity.Ok, Me, GStrMasterNewEditFlag, "None", "None")
                 ' A disabled OK tells FormClosing the reason is already taken, so Close does not
                 ' run this handler again.
                 cmdok.Enabled = False
                 Me.Close()
             Else
-                CaldanixMessageBox.CaldanixMsgBox.Show("Enter reason for deletion", GStrMsgBoxCaption, 1, 3)
+                CaldanixMessageBox.CaldanixMsgBox.Show("Enter reason for deletion", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.OK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
                 Exit Sub
             End If
 
