@@ -48,8 +48,6 @@ Public Class clsStopSales
             Exit Sub
         End If
         MasterID = intMasterEditid
-        Dim bl As Boolean = False
-        bl = True
         GStrMasterNewEditFlag = "E"
         directEdit = intEditMode
         ' objfrmst is one module-level instance that every edit call reuses, so this flag is reset
