@@ -214,8 +214,8 @@ Friend Class FrmMaster
     Sub GetStopSalesDetails()
         'This Sub is called after activating the frmStopsales(modal form),to display the selected detail in to the textboxes. 
         Dim strResort As String
-        Dim dteaDate As SqlDataReader 'This is used to read the data from table
-        Dim strsql, strsql1 As String
+        Dim rdrHeader As SqlDataReader 'This is used to read the data from table
+        Dim strResortName, strTOName As String
         Dim intSelectedResortID As Integer
         Dim intSelectedTourOperatorID As Integer
         Dim strSelectedResort As String
@@ -241,13 +241,13 @@ Friend Class FrmMaster
             End If
             ' Fields are read by ordinal from this SELECT: 8 is Confirmed, 9 is Cancelled and 10
             ' is RoomCate. Changing the column order here changes which value each GetValue reads.
-            dteaDate = obj.fnReturnRecordset("Select StopSalesNo, StopSalesDate, ResortID, TourOperatorID, FromDate,ToDate,Remarks,Type, Confirmed, Cancelled, Roomcategory RoomCate from StopSalesHeader where companyID = " & intCompanyID & " and StopSalesID = " & MasterID)
+            rdrHeader = obj.fnReturnRecordset("Select StopSalesNo, StopSalesDate, ResortID, TourOperatorID, FromDate,ToDate,Remarks,Type, Confirmed, Cancelled, Roomcategory RoomCate from StopSalesHeader where companyID = " & intCompanyID & " and StopSalesID = " & MasterID)
             'select from stopsalesheader table based on selected masterid and companyid
 
-            If dteaDate.HasRows Then
+            If rdrHeader.HasRows Then
                 ' A cancelled record opens read-only. OK, the frame, the confirm box and every
                 ' delete entry are disabled.
-                If (dteaDate.GetValue(9) = True) Then  'if stop sales is cancelled
+                If (rdrHeader.GetValue(9) = True) Then  'if stop sales is cancelled
                     CaldanixMessageBox.CaldanixMsgBox.Show("Transaction Cancelled. Can't edit.", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.Yes, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
                     objfrmst.cmdOK.Enabled = False
                     cmdDelete.Enabled = False
@@ -265,9 +265,9 @@ Friend Class FrmMaster
                 ' For a record that is not cancelled, Confirmed decides the state. An unconfirmed
                 ' record is fully editable, while a confirmed one shows the box ticked and the
                 ' form stays locked.
-                If dteaDate.GetValue(9) = 0 Then
+                If rdrHeader.GetValue(9) = 0 Then
                     'If stop sale is not cancelled and not confirmed
-                    If dteaDate.GetValue(8) = 0 Then
+                    If rdrHeader.GetValue(8) = 0 Then
                         objfrmst.fraStopSales.Enabled = True
                         objfrmst.ContextMenuStrip1.Enabled = True
                         objfrmst.chkConfirmed.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -282,32 +282,32 @@ Friend Class FrmMaster
 
                 End If
                 'Getting the resortid and tour operatorid
-                If Not IsDBNull(dteaDate.GetValue(2)) Then
-                    intResortID = dteaDate.GetValue(2)
-                    strsql = objsto.fnReturnField("select Name from resort where Resortid= " & intResortID & "")
-                    objfrmst.cboResort.Text = strsql
+                If Not IsDBNull(rdrHeader.GetValue(2)) Then
+                    intResortID = rdrHeader.GetValue(2)
+                    strResortName = objsto.fnReturnField("select Name from resort where Resortid= " & intResortID & "")
+                    objfrmst.cboResort.Text = strResortName
                 End If
 
-                If Not IsDBNull(dteaDate.GetValue(3)) Then
-                    intSelectedTourOperatorID = dteaDate.GetValue(3)
-                    strsql1 = objsto.fnReturnField("SELECT TOname from TourOperator where TOID= " & intSelectedTourOperatorID & "")
-                    objfrmst.cboTourOperator.Text = strsql1
+                If Not IsDBNull(rdrHeader.GetValue(3)) Then
+                    intSelectedTourOperatorID = rdrHeader.GetValue(3)
+                    strTOName = objsto.fnReturnField("SELECT TOname from TourOperator where TOID= " & intSelectedTourOperatorID & "")
+                    objfrmst.cboTourOperator.Text = strTOName
                 End If
 
-                objfrmst.txtStopSalesNo.Text = dteaDate.GetValue(0)
-                objfrmst.txtRemarks.Text = Trim(dteaDate.GetValue(6))
-                objfrmst.dtpStopSalesDate.Value = dteaDate.GetValue(1)
-                objfrmst.dtpFromDate.Value = dteaDate.GetValue(4)
-                objfrmst.dtpToDate.Value = dteaDate.GetValue(5)
+                objfrmst.txtStopSalesNo.Text = rdrHeader.GetValue(0)
+                objfrmst.txtRemarks.Text = Trim(rdrHeader.GetValue(6))
+                objfrmst.dtpStopSalesDate.Value = rdrHeader.GetValue(1)
+                objfrmst.dtpFromDate.Value = rdrHeader.GetValue(4)
+                objfrmst.dtpToDate.Value = rdrHeader.GetValue(5)
 
                 ' Only the codes "R" and "W" are mapped. Any other Type leaves cboType as it was.
-                If dteaDate.GetValue(7) = "R" Then
+                If rdrHeader.GetValue(7) = "R" Then
                     objfrmst.cboType.Text = "Restrict Reservation"
-                ElseIf dteaDate.GetValue(7) = "W" Then
+                ElseIf rdrHeader.GetValue(7) = "W" Then
                     objfrmst.cboType.Text = "Warning message while doing Reservation"
                 End If
 
-                If dteaDate.GetValue(10) = 0 Then
+                If rdrHeader.GetValue(10) = 0 Then
                     objfrmst.chkAll.CheckState = System.Windows.Forms.CheckState.Unchecked
                 Else
                     objfrmst.chkAll.CheckState = System.Windows.Forms.CheckState.Checked
@@ -339,7 +339,7 @@ Friend Class FrmMaster
     Private Sub txtsearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtsearch.TextChanged
         Dim strsql, strsql1 As String   'Temp strings used in data retrieving
         Dim intOptionSel As Integer     'Integer variable derived from combo box selection
-        Dim dteaDate As SqlDataReader   'To read values from the table
+        Dim rdrHeader As SqlDataReader   'To read values from the table
         Try
             ' SelectedIndex n maps to grid column n + 1, skipping the hidden ID column. With no
             ' item chosen, or an index above 5, intOptionSel stays 0 and column 0 is filtered.
@@ -484,7 +484,7 @@ Friend Class FrmMaster
     Private Sub cmdnew_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdnew.Click
 
         Dim intSelVessel, intSelLiner As Integer    'Integer variables to hold selected Vessel and Liner ID
-        Dim dteaDate As SqlDataReader               'To read values from the table
+        Dim rdrHeader As SqlDataReader               'To read values from the table
         Try
             objUserActivity.LogActivity(intCompanyID, intUserID, intInterfaceid, CommonModule.ClsCommonDB.Activity.Created, Me, "None", "None") 'Log User Activity
             ' Tells the detail form to open in new-record mode.
@@ -593,7 +593,7 @@ Friend Class FrmMaster
     Private Sub ugMasterGrid_Click1(ByVal sender As Object, ByVal e As System.EventArgs) Handles ugMasterGrid.Click
         Dim nodX As Infragistics.Win.UltraWinGrid.UltraGridRow
         Dim intMasterID As Integer
-        Dim dteaDate As SqlDataReader
+        Dim rdrHeader As SqlDataReader
         Try
             If Not ugMasterGrid.ActiveRow.IsGroupByRow = True Then
                 intMasterID = 0
@@ -611,12 +611,12 @@ Friend Class FrmMaster
                 If ugMasterGrid.Selected.Rows.Count <> 1 Then
                     Exit Sub
                 End If
-                dteaDate = obj.fnReturnRecordset("Select StopSalesNo, StopSalesDate, ResortID, TourOperatorID,FromDate,ToDate,Remarks,Type, Confirmed, Cancelled, Roomcategory from StopSalesHeader where companyID = " & intCompanyID & " and StopSalesID = " & intMasterID)
-                If dteaDate.HasRows Then
+                rdrHeader = obj.fnReturnRecordset("Select StopSalesNo, StopSalesDate, ResortID, TourOperatorID,FromDate,ToDate,Remarks,Type, Confirmed, Cancelled, Roomcategory from StopSalesHeader where companyID = " & intCompanyID & " and StopSalesID = " & intMasterID)
+                If rdrHeader.HasRows Then
 
                     ' Reads Cancelled and Confirmed from the database rather than from the grid
                     ' text, so the state is current for the selected row.
-                    If dteaDate.GetValue(9) Or (dteaDate.GetValue(8) = True) Then  'if stop sales is cancelled or confirmed
+                    If rdrHeader.GetValue(9) Or (rdrHeader.GetValue(8) = True) Then  'if stop sales is cancelled or confirmed
                         cmdDelete.Enabled = False
                         ToolStripBtndelete.Enabled = False
                         ToolStripDelete.Enabled = False
