@@ -466,8 +466,7 @@ Friend Class FrmMaster
             ' The form is shown at most once. The loop exits after the first pass where the active
             ' row has an index, and if the index is -1 the form never opens.
             For intRow = 0 To ugMasterGrid.Rows.Count - 1
-                Dim q1 As Integer = Me.ugMasterGrid.ActiveRow.Index
-                If q1 <> -1 Then
+                If Me.ugMasterGrid.ActiveRow.Index <> -1 Then
                     blnChoice = True                    'blnChoice becomes true...
                     objfrmst.ShowDialog()          'The form StopSales is loaded in modal form.. ShowDialog means modal form.
                     Exit For
