@@ -254,7 +254,7 @@ Friend Class frmResortDtls
                 Exit Sub
             End If
             Dim strdt, stredt As String
-            Dim inti As Integer
+            Dim intRoomCategoryID As Integer
             Dim li As Windows.Forms.ListViewItem
             Dim intNoRooms As Integer
             If objfrmst.strAddEditFlag = "A" Then
@@ -267,8 +267,8 @@ Friend Class frmResortDtls
                 li.SubItems.Add(stredt)
                 li.SubItems.Add(txtRemark.Text)
                 ' Must be read before the selection is cleared just below.
-                inti = cborommcate.SelectedItem.row(0)
-                li.SubItems.Add(inti)
+                intRoomCategoryID = cborommcate.SelectedItem.row(0)
+                li.SubItems.Add(intRoomCategoryID)
                 If cborommcate.SelectedValue <> 0 Then
                     cborommcate.SelectedIndex = -1
                 End If
