@@ -281,15 +281,15 @@ Friend Class frmReservationSearch
 
 
     Private Sub txtAgentName_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAgentName.KeyPress
-        objclsgen.NoSingleQuotesValidation(e, CType(Nothing, String))
+        objclsgen.NoSingleQuotesValidation(e, Nothing)
     End Sub
 
     Private Sub txtResortName_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtResortName.KeyPress
-        objclsgen.NoSingleQuotesValidation(e, CType(Nothing, String))
+        objclsgen.NoSingleQuotesValidation(e, Nothing)
     End Sub
 
     Private Sub txtResvID_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtResvID.KeyPress
-        objclsgen.NoSingleQuotesValidation(e, CType(Nothing, String))
+        objclsgen.NoSingleQuotesValidation(e, Nothing)
     End Sub
 
     ''' <summary>
