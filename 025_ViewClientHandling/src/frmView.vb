@@ -76,7 +76,7 @@ Friend Class frmView
                     txtNationality.Text = rsTmp.GetValue(41) & " "
                     ' Bed nights is the day count between columns 26 and 27, for example a stay
                     ' from the 10th to the 17th gives 7.
-                    txtBednights.Text = Val(CStr(DateDiff(DateInterval.Day, rsTmp.GetValue(26), rsTmp.GetValue(27)))) & " "
+                    txtBednights.Text = DateDiff(DateInterval.Day, rsTmp.GetValue(26), rsTmp.GetValue(27)) & " "
                     ' The booking date is always shown as day/month/year, whatever the machine's
                     ' regional settings.
                     txtBookdate.Text = Format(rsTmp.GetValue(2), "dd/MM/yyyy")
@@ -173,7 +173,7 @@ Friend Class frmView
                     txtTO.Text = rsTmp.GetValue(19) & " "
                     txtPax.Text = rsTmp.GetValue(23) & " "
                     txtNationality.Text = rsTmp.GetValue(37) & " "
-                    txtBednights.Text = Val(CStr(DateDiff(DateInterval.Day, rsTmp.GetValue(26), rsTmp.GetValue(27)))) & " "
+                    txtBednights.Text = DateDiff(DateInterval.Day, rsTmp.GetValue(26), rsTmp.GetValue(27)) & " "
                     txtBookdate.Text = Format(rsTmp.GetValue(2), "dd/MM/yyyy")
                     txtRemarks.Text = rsTmp.GetValue(5) & " "
                 End With
