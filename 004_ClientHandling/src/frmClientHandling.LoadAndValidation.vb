@@ -319,33 +319,33 @@ Partial Friend Class frmClientHandling
     Private Sub GenerateClientNo()
         Try
             Dim dr As SqlClient.SqlDataReader
-            Dim sql As Integer
-            sql = 0
-            Dim strNumber As String = ""
+            Dim intNextNo As Integer
+            intNextNo = 0
+            Dim strPrefix As String = ""
             dr = objClient.fnReturnRecordset("SELECT Prefix FROM Prefix WHERE CompanyID = " & intCompanyID & " AND InterfaceID = " & intInterfaceid)
 
             If dr.Read Then
-                strNumber = dr.GetValue(0)
+                strPrefix = dr.GetValue(0)
                 dr.Close()
                 ' The suffix is everything after the first Len(prefix) characters, and only
                 ' numbers starting with the prefix are scanned. A matching number whose remainder
                 ' is not an integer makes the conversion fail, and the catch closes the form.
-                Me.strClientNo = objClient.fnReturnField("SELECT isnull(max(convert(int,right(ClientHandlingNo,len(ClientHandlingNo)-" & Len(strNumber) & "))),0) FROM clientheader WHERE Companyid=" & intCompanyID & " and ClientHandlingNo like '" & Trim(strNumber) & "%'")
+                Me.strClientNo = objClient.fnReturnField("SELECT isnull(max(convert(int,right(ClientHandlingNo,len(ClientHandlingNo)-" & Len(strPrefix) & "))),0) FROM clientheader WHERE Companyid=" & intCompanyID & " and ClientHandlingNo like '" & Trim(strPrefix) & "%'")
             Else
                 ' With no prefix row, strClientNo keeps whatever it held before. The result is
                 ' that value plus one with no prefix, which is "1" on a first call.
                 dr.Close()
-                strNumber = Nothing
+                strPrefix = Nothing
             End If
 
             If Me.strClientNo = "0" Then
-                sql = 1
+                intNextNo = 1
             Else
                 ' The counter is an Integer, matching the int conversion used in the query above.
-                sql = CInt(Val(Me.strClientNo) + 1)
+                intNextNo = CInt(Val(Me.strClientNo) + 1)
             End If
 
-            Me.strClientNo = strNumber & sql
+            Me.strClientNo = strPrefix & intNextNo
         Catch ex As Exception
             objLog.WriteEventLog(intCompanyID, intUserID, intInterfaceid, CStr(objfrmclinthan.Tag), "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
