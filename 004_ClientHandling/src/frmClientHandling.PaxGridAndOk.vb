@@ -177,9 +177,7 @@ Partial Friend Class frmClientHandling
                     objpaxdet.blnFlight = False
                     .ShowDialog()
 
-                    Dim S As Integer
-                    S = objpaxdet.Change
-                    If S = 1 Then
+                    If objpaxdet.Change = 1 Then
                         Exit Sub
                     End If
                 End With
