@@ -157,7 +157,7 @@ Partial Friend Class frmClientHandling
     Public Sub GenerateResNo()
         Try
             Dim strYear, strMaxReservation, strPrefix As String
-            Dim Reservation, lenRec, Slash, i, j As Integer
+            Dim PrevSlash, lenRec, Slash, i, j As Integer
             strYear = VB6.Format(dtpSystemDate, "YY", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1).ToString
             ' The latest record is chosen by highest ClientHeaderID, not by highest number, and is
             ' matched per company on the "/yy" suffix.
@@ -169,7 +169,7 @@ Partial Friend Class frmClientHandling
                 lenRec = Len(strMaxReservation)
                 j = 0
                 ' Scans from the right for the last two slashes; the counter lies between them.
-                ' For example, "CH/41/25" gives Slash = 6 and Reservation = 3. Mid(s, 4, 2) is
+                ' For example, "CH/41/25" gives Slash = 6 and PrevSlash = 3. Mid(s, 4, 2) is
                 ' "41", so the next number is 42.
                 For i = lenRec To 1 Step -1
                     If Mid(strMaxReservation, i, 1) = "/" Then
@@ -177,7 +177,7 @@ Partial Friend Class frmClientHandling
                         If j = 1 Then
                             Slash = i
                         ElseIf j = 2 Then
-                            Reservation = i
+                            PrevSlash = i
                             Exit For
                         End If
 
@@ -185,7 +185,7 @@ Partial Friend Class frmClientHandling
                 Next
                 ' Val stops at the first non-digit, so a non-numeric segment counts as 0 and
                 ' yields 1.
-                Dim intNewRes As Integer = Val(Mid(strMaxReservation, Reservation + 1, Slash - Reservation - 1)) + 1
+                Dim intNewRes As Integer = Val(Mid(strMaxReservation, PrevSlash + 1, Slash - PrevSlash - 1)) + 1
                 strResno = strPrefix & intNewRes & "/" & VB6.Format(dtpSystemDate, "YY", FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
             End If
 
