@@ -13,9 +13,7 @@ Friend Class FrmMaster
         intInterfaceid = 1507
 
         Try
-            ' 1507 is repeated here as a literal, so it must change together with intInterfaceid
-            ' above.
-            strUserRights = objClient.fnReturnField("Select FunctionRights from userrightsdetails where companyid = " & intCompanyID & " and userid = " & intUserID & " and interfaceid =" & 1507)
+            strUserRights = objClient.fnReturnField("Select FunctionRights from userrightsdetails where companyid = " & intCompanyID & " and userid = " & intUserID & " and interfaceid =" & intInterfaceid)
             ' Without a rights row, New, Edit and Delete stay in their designer state, which is
             ' disabled.
             If strUserRights = "" Then
