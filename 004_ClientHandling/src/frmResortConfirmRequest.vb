@@ -674,7 +674,7 @@ Friend Class frmResortConfirmRequest
         Me.Cursor = Cursors.WaitCursor
         objUserActivity.LogActivity(intCompanyID, intUserID, intInterfaceid, CommonModule.ClsCommonDB.Activity.Print, Me, "None", "None")
 
-        Dim int, intarr As Integer
+        Dim int, intTicked As Integer
         Dim strResvId As String
         Dim strComments As String
 
@@ -712,9 +712,9 @@ Friend Class frmResortConfirmRequest
         ' last comma is removed before use.
         For int = 0 To lstResvDetails.Items.Count - 1
             If lstResvDetails.Items(int).Checked = True Then
-                ' intarr is 1 only when at least one row is ticked. It matches the non-empty
+                ' intTicked is 1 only when at least one row is ticked. It matches the non-empty
                 ' strResvId check above.
-                intarr = 1
+                intTicked = 1
                 strResvId = strResvId & lstResvDetails.Items(int).SubItems(1).Text & ","
             End If
         Next
@@ -728,7 +728,7 @@ Friend Class frmResortConfirmRequest
             Exit Sub
         End If
 
-        If intarr = 1 Then
+        If intTicked = 1 Then
 
             ' The four options share one group box, so exactly one heading and details text is
             ' set. Request is checked by default in the designer.
