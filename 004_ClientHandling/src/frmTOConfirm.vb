@@ -123,9 +123,9 @@ Friend Class frmTOConfirm
             Dim KeyCode As Short = eventArgs.KeyCode
             ' KeyData \ &H10000 keeps only the modifier bits. Shift is &H10000, Control &H20000
             ' and Alt &H40000, so Shift alone gives 1 and Ctrl+Shift gives 3, which is not treated
-            ' as Shift here. KeyCode 13 is Enter.
+            ' as Shift here.
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 If Shift = 1 Then
                     SendKeys.Send("+{Tab}")
                     Exit Sub
@@ -261,7 +261,7 @@ Friend Class frmTOConfirm
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 If Shift = 1 Then
                     SendKeys.Send("+{TAB}")
                 Else
@@ -294,7 +294,7 @@ Friend Class frmTOConfirm
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 SendKeys.Send("{Tab}")
                 If meArrival.Tag <> meArrival.Text Then
                     List_Load()
@@ -378,7 +378,7 @@ Friend Class frmTOConfirm
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 cmbTOName.Enabled = True
                 cmbTOName.Focus()
                 Exit Sub
@@ -410,7 +410,7 @@ Friend Class frmTOConfirm
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 cmbTOName.Enabled = True
                 cmbTOName.Focus()
             End If
@@ -441,7 +441,7 @@ Friend Class frmTOConfirm
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 cmbTOName.Enabled = True
                 cmbTOName.Focus()
                 Exit Sub
@@ -480,7 +480,7 @@ Friend Class frmTOConfirm
             ' multiline box. A second Enter in a row moves to the next control, Shift+Enter moves
             ' back, and any other key resets the count.
             Static blnline As Short
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 blnline = blnline + 1
                 If Shift = 1 Then
                     blnline = 0
@@ -564,7 +564,7 @@ Friend Class frmTOConfirm
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 If Shift = 1 Then
                     cmbTOName.Focus()
                     Exit Sub
