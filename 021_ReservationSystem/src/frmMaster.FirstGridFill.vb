@@ -10,15 +10,15 @@ Partial Public Class frmMaster
     ''' </summary>
     Sub userRightst(ByVal id As Integer)
         Dim objrs As SqlClient.SqlDataReader
-        Dim EdRytsS As String = Nothing
+        Dim strRights As String = Nothing
         ' Rights are looked up per company, per user and per interface, so the same user can have
         ' different rights on each list and in each company.
         objrs = objclscommRes.fnReturnRecordset("select FunctionRights from userrightsdetails where (companyid = " & GintCompanyID & " )and (userid = " & intUserID & ") and (interfaceid = " & id & " )")
         Try
-            ' Any failure reading the value is swallowed and EdRytsS stays Nothing. InStr then
+            ' Any failure reading the value is swallowed and strRights stays Nothing. InStr then
             ' returns 0 for every letter, so all three actions end up disabled rather than left in
             ' their designer state.
-            EdRytsS = objrs.GetValue(0)
+            strRights = objrs.GetValue(0)
 
         Catch ex As Exception
 
@@ -28,7 +28,7 @@ Partial Public Class frmMaster
             End If
         End Try
 
-        If InStr(1, EdRytsS, "N") <> 0 Then
+        If InStr(1, strRights, "N") <> 0 Then
             cmdNew.Enabled = True
             Me.TpNew.Enabled = True
             ' Toolbar items are addressed by position (0 New, 1 Edit, 3 Delete). Inserting or
@@ -39,7 +39,7 @@ Partial Public Class frmMaster
             Me.TpNew.Enabled = False
             Me.ToolStrip1.Items(0).Enabled = False
         End If
-        If InStr(1, EdRytsS, "E") <> 0 Then
+        If InStr(1, strRights, "E") <> 0 Then
             cmdEdit.Enabled = True
             Me.TEdit.Enabled = True
 
@@ -49,7 +49,7 @@ Partial Public Class frmMaster
             Me.TEdit.Enabled = False
             Me.ToolStrip1.Items(1).Enabled = False
         End If
-        If InStr(1, EdRytsS, "D") <> 0 Then
+        If InStr(1, strRights, "D") <> 0 Then
             cmdDelete.Enabled = True
             Me.TDelete.Enabled = True
             Me.ToolStrip1.Items(3).Enabled = True
