@@ -11,7 +11,7 @@ Partial Public Class frmMaster
     Public Sub LoadDetailFromGrid()
         Try
             Dim StrQuery As String
-            Dim objRSHAesder As SqlDataReader
+            Dim objRSHeader As SqlDataReader
             Dim row As Infragistics.Win.UltraWinGrid.UltraGridRow
             Dim Currtickrec As String
             Dim CurrtickDepfli As Long
@@ -53,15 +53,15 @@ Partial Public Class frmMaster
                     ' and "" gives 0.
                     StrQuery = "select rth.Ticketconfirmno,rth.contactperson,rth.contactno,rth.remarks,rth.TicketConfirmDate, " + _
                        "rth.ReservationID,paxid, depFltid,  status,rth.ClientHeaderID,rth.ClientDetailID from ReservationTicketHandling rth  where thid=" + CStr(ColZero) + " and  companyID = " + CStr(intCompanyID) + " and ReservationID  =" + CStr(Val(ColFive))
-                    objRSHAesder = objclscommRes.fnReturnRecordset(StrQuery)
+                    objRSHeader = objclscommRes.fnReturnRecordset(StrQuery)
                     ' No matching ticket row means the dialog is never shown and nothing is
                     ' reported.
-                    If objRSHAesder.HasRows = False Then
+                    If objRSHeader.HasRows = False Then
                         Exit Sub
                     End If
                     obgFrmticker.Text = "Ticket Details of " + Colone
 
-                    obgFrmticker.txtConfirmNo.Text = objRSHAesder("Ticketconfirmno").ToString()
+                    obgFrmticker.txtConfirmNo.Text = objRSHeader("Ticketconfirmno").ToString()
                     obgFrmticker.txtContactperson.Text = ColTwo
                     obgFrmticker.txtResNo.Text = Colone
 
@@ -74,53 +74,53 @@ Partial Public Class frmMaster
 
                     ' CInt("") throws when reservationid or paxid is NULL. The outer Catch then
                     ' logs the error and closes this form.
-                    intResID = CInt(objRSHAesder("reservationid").ToString())
+                    intResID = CInt(objRSHeader("reservationid").ToString())
 
                     Dim intPaxId As Integer
-                    intPaxId = CInt(objRSHAesder("paxid").ToString())
+                    intPaxId = CInt(objRSHeader("paxid").ToString())
                     Dim strStatus As String
                     Dim strdepflt As String
                     Dim strCofimDate As String
-                    strStatus = objRSHAesder("Status").ToString()
+                    strStatus = objRSHeader("Status").ToString()
                     obgFrmticker.cboStatus.Text = strStatus
-                    strRemarks = objRSHAesder("remarks").ToString()
-                    strdepflt = objRSHAesder("depFltid").ToString()
-                    strCofimDate = objRSHAesder("TicketConfirmDate").ToString
+                    strRemarks = objRSHeader("remarks").ToString()
+                    strdepflt = objRSHeader("depFltid").ToString()
+                    strCofimDate = objRSHeader("TicketConfirmDate").ToString
 
                     ' Any failure reading the client ids falls back to 0, and the client-details
                     ' lookups further down use that 0.
                     Try
-                        Cliendetaild = Val(objRSHAesder("ClientDetailID"))
+                        Cliendetaild = Val(objRSHeader("ClientDetailID"))
                     Catch ex As Exception
                         Cliendetaild = 0
                     End Try
                     Try
-                        ClientHeaderId = Val(objRSHAesder("ClientHeaderID"))
+                        ClientHeaderId = Val(objRSHeader("ClientHeaderID"))
                     Catch ex As Exception
                         ClientHeaderId = 0
                     End Try
-                    objRSHAesder = objclscommRes.fnReturnRecordset(" select TOName from  Touroperator a,reservationheader b where " + _
+                    objRSHeader = objclscommRes.fnReturnRecordset(" select TOName from  Touroperator a,reservationheader b where " + _
                                                               " a.companyid=b.companyid and a.toid=b.toid and  b.reservationid=" + CStr(intResID) + " and b.companyid = " + CStr(intCompanyID))
 
                     ' GetValue on a reader with no row throws, which ends in the outer Catch and
                     ' closes this form. The same applies to the resort and arrival-date reads
                     ' below.
-                    obgFrmticker.txtTO.Text = objRSHAesder.GetValue(0)
-                    objRSHAesder = objclscommRes.fnReturnRecordset(" select TOName from Touroperator a,reservationheader b where a.companyid=b.companyid and a.toid=b.toid and  b.reservationid=" + CStr(intResID) + " and b.companyid = " + CStr(intCompanyID))
+                    obgFrmticker.txtTO.Text = objRSHeader.GetValue(0)
+                    objRSHeader = objclscommRes.fnReturnRecordset(" select TOName from Touroperator a,reservationheader b where a.companyid=b.companyid and a.toid=b.toid and  b.reservationid=" + CStr(intResID) + " and b.companyid = " + CStr(intCompanyID))
 
-                    obgFrmticker.txtTO.Text = objRSHAesder.GetValue(0)
-                    objRSHAesder = objclscommRes.fnReturnRecordset("select Name from resort a,reservationheader b where a.companyid=b.companyid  and   a.resortid=b.resortid and b.reservationid=" + CStr(intResID) + " and b.companyid = " + CStr(intCompanyID))
-                    obgFrmticker.txtResort.Text = objRSHAesder.GetValue(0)
-                    objRSHAesder = objclscommRes.fnReturnRecordset(" select ArrDate from  reservationpaxdetails a,ReservationAccomodationdetails b where a.reservationid=b.reservationid and  " + _
+                    obgFrmticker.txtTO.Text = objRSHeader.GetValue(0)
+                    objRSHeader = objclscommRes.fnReturnRecordset("select Name from resort a,reservationheader b where a.companyid=b.companyid  and   a.resortid=b.resortid and b.reservationid=" + CStr(intResID) + " and b.companyid = " + CStr(intCompanyID))
+                    obgFrmticker.txtResort.Text = objRSHeader.GetValue(0)
+                    objRSHeader = objclscommRes.fnReturnRecordset(" select ArrDate from  reservationpaxdetails a,ReservationAccomodationdetails b where a.reservationid=b.reservationid and  " + _
                                                               "a.companyid=b.companyid and a.ResAccID=b.ResAccID and b.companyid = " + CStr(intCompanyID) + "  and b.reservationid = " + CStr(intResID) + " and  a.paxid=" + CStr(intPaxId))
 
-                    obgFrmticker.txtArrDate.Text = objRSHAesder.GetValue(0)
-                    objRSHAesder = objclscommRes.fnReturnRecordset(" select ArrFltNo from reservationpaxdetails a,flightschedules b where a.ArrFlightNo=b.FlightSheduleID and  " + _
+                    obgFrmticker.txtArrDate.Text = objRSHeader.GetValue(0)
+                    objRSHeader = objclscommRes.fnReturnRecordset(" select ArrFltNo from reservationpaxdetails a,flightschedules b where a.ArrFlightNo=b.FlightSheduleID and  " + _
                                                                    "a.companyid=b.companyid  and a.companyid = " + CStr(intCompanyID) + "  and a.reservationid = " + CStr(intResID) + " and   a.paxid=" + CStr(intPaxId))
 
                     ' With no flight row, txtArrflt is left as it was.
-                    If objRSHAesder.HasRows = True Then
-                        If Not IsDBNull(objRSHAesder) Then obgFrmticker.txtArrflt.Text = objRSHAesder.GetValue(0)
+                    If objRSHeader.HasRows = True Then
+                        If Not IsDBNull(objRSHeader) Then obgFrmticker.txtArrflt.Text = objRSHeader.GetValue(0)
                     End If
                     ' The list is cleared first so repeated openings of the same dialog instance
                     ' don't add duplicate entries.
@@ -142,9 +142,9 @@ Partial Public Class frmMaster
                     ' replaces it. If there is no client row, GetValue throws, the error is
                     ' ignored and the earlier date stays.
                     If IsDBNull(strCofimDate) Or strCofimDate = "" Then
-                        objRSHAesder = objclscommRes.fnReturnRecordset("select DepDate from Clientdetails  where  ClientHeaderID= " + CStr(Val(ClientHeaderId)) + " and companyid=  " + CStr(intCompanyID) + "  and  ClientDetailID = " + CStr(Val(Cliendetaild)))
+                        objRSHeader = objclscommRes.fnReturnRecordset("select DepDate from Clientdetails  where  ClientHeaderID= " + CStr(Val(ClientHeaderId)) + " and companyid=  " + CStr(intCompanyID) + "  and  ClientDetailID = " + CStr(Val(Cliendetaild)))
                         Try
-                            obgFrmticker.dtpDepDate.Value = objRSHAesder.GetValue(0)
+                            obgFrmticker.dtpDepDate.Value = objRSHeader.GetValue(0)
                         Catch ex As Exception
 
                         End Try
@@ -157,8 +157,8 @@ Partial Public Class frmMaster
                     Try
                         Call Dep_Flight_Load()
                         If IsDBNull(strdepflt) Or strdepflt = "" Then
-                            objRSHAesder = objclscommRes.fnReturnRecordset("select  DepFlightNo from reservationpaxdetails where  paxid=" + CStr(intPaxId) + " and companyid = " + CStr(intCompanyID) + " and reservationid= " + CStr(intResID))
-                            CurrtickDepfli = Val(objRSHAesder.GetValue(0))
+                            objRSHeader = objclscommRes.fnReturnRecordset("select  DepFlightNo from reservationpaxdetails where  paxid=" + CStr(intPaxId) + " and companyid = " + CStr(intCompanyID) + " and reservationid= " + CStr(intResID))
+                            CurrtickDepfli = Val(objRSHeader.GetValue(0))
                         Else
                             ' The implicit string-to-Long conversion throws on non-numeric text;
                             ' the Try above swallows it and CurrtickDepfli stays 0.
@@ -172,27 +172,27 @@ Partial Public Class frmMaster
                     StrQuery = "select rth.Ticketconfirmno,rth.contactperson,rth.contactno,rth.remarks,rth.TicketConfirmDate, " + _
                   "rth.ClientHeaderID,paxid, depFltid,  status,ClientDetailID from ReservationTicketHandling rth  where thid=" + CStr(ColZero) + " and  companyID = " + CStr(intCompanyID) + " and ClientHeaderID  =" + CStr(Val(Colsix))
 
-                    objRSHAesder = objclscommRes.fnReturnRecordset(StrQuery)
-                    If objRSHAesder.HasRows = False Then
+                    objRSHeader = objclscommRes.fnReturnRecordset(StrQuery)
+                    If objRSHeader.HasRows = False Then
                         Exit Sub
                     End If
 
                     obgFrmticker.Text = "Ticket Details of " + Colone
-                    obgFrmticker.txtConfirmNo.Text = CStr(objRSHAesder("Ticketconfirmno").ToString())
+                    obgFrmticker.txtConfirmNo.Text = CStr(objRSHeader("Ticketconfirmno").ToString())
                     obgFrmticker.txtContactperson.Text = ColTwo
                     ' Val then CStr turns a NULL or odd id into a plain number string, so the
                     ' queries below always get a number: "" becomes "0" and "12.0" becomes "12".
-                    Cliendetaild = CStr(Val(objRSHAesder("ClientDetailID").ToString()))
-                    ClientHeaderId = CStr(Val(objRSHAesder("ClientHeaderID").ToString()))
+                    Cliendetaild = CStr(Val(objRSHeader("ClientDetailID").ToString()))
+                    ClientHeaderId = CStr(Val(objRSHeader("ClientHeaderID").ToString()))
                     Dim Cliendetaild1 As String
 
-                    Cliendetaild1 = CStr(objRSHAesder("status").ToString())
-                    Currtickrec = CStr(objRSHAesder("depFltid").ToString())
+                    Cliendetaild1 = CStr(objRSHeader("status").ToString())
+                    Currtickrec = CStr(objRSHeader("depFltid").ToString())
 
-                    strRemarks = CStr(objRSHAesder("remarks").ToString())
+                    strRemarks = CStr(objRSHeader("remarks").ToString())
 
 
-                    Dim CurrtickDate As String = CStr(objRSHAesder("TicketConfirmDate").ToString())
+                    Dim CurrtickDate As String = CStr(objRSHeader("TicketConfirmDate").ToString())
 
                     ' In this path the reservation number box is given the ticket handling id from
                     ' column 0.
@@ -200,30 +200,30 @@ Partial Public Class frmMaster
                     ' Each lookup in this path has its own Try, so one missing row leaves only
                     ' that field unchanged and the rest still load.
                     Try
-                        objRSHAesder = objclscommRes.fnReturnRecordset("select a.TOName from  Touroperator a,ClientHeader b where a.companyid=b.companyid and " + _
+                        objRSHeader = objclscommRes.fnReturnRecordset("select a.TOName from  Touroperator a,ClientHeader b where a.companyid=b.companyid and " + _
                                                                 " a.toid=b.toid and b.ClientHeaderID=" + ClientHeaderId + " and b.companyid= " + CStr(intCompanyID))
-                        obgFrmticker.txtTO.Text = objRSHAesder.GetValue(0).ToString
+                        obgFrmticker.txtTO.Text = objRSHeader.GetValue(0).ToString
                     Catch ex As Exception
 
                     End Try
                     Try
-                        objRSHAesder = objclscommRes.fnReturnRecordset("select  Name from resort a,Clientdetails b  where " + _
+                        objRSHeader = objclscommRes.fnReturnRecordset("select  Name from resort a,Clientdetails b  where " + _
                                                                           "a.companyid=b.companyid  and  a.resortid=b.REsortID and b.ClientHeaderID=" + _
                                                                           ClientHeaderId + " and b.ClientDetailID = " + Cliendetaild + " and b.companyid= " + CStr(intCompanyID))
-                        obgFrmticker.txtResort.Text = objRSHAesder.GetValue(0)
+                        obgFrmticker.txtResort.Text = objRSHeader.GetValue(0)
                     Catch ex As Exception
 
                     End Try
                     Try
-                        objRSHAesder = objclscommRes.fnReturnRecordset(" select ArrivalDate from Clientdetails a where a.ClientHeaderID=" + ClientHeaderId + " and a.ClientDetailID=" + Cliendetaild + " and a.companyid = " + CStr(intCompanyID))
-                        obgFrmticker.txtArrDate.Text = objRSHAesder.GetValue(0)
+                        objRSHeader = objclscommRes.fnReturnRecordset(" select ArrivalDate from Clientdetails a where a.ClientHeaderID=" + ClientHeaderId + " and a.ClientDetailID=" + Cliendetaild + " and a.companyid = " + CStr(intCompanyID))
+                        obgFrmticker.txtArrDate.Text = objRSHeader.GetValue(0)
 
                     Catch ex As Exception
 
                     End Try
                     Try
-                        objRSHAesder = objclscommRes.fnReturnRecordset(" select  ArrFltNo from  Clientdetails a,flightschedules b where  a.ArrivalFlightID=b.FlightSheduleID and a.companyid=b.companyid  and a.companyid = " + CStr(intCompanyID) + "  and a.ClientHeaderID = " + ClientHeaderId + " and   a.ClientDetailID=" + Cliendetaild)
-                        obgFrmticker.txtArrflt.Text = objRSHAesder.GetValue(0)
+                        objRSHeader = objclscommRes.fnReturnRecordset(" select  ArrFltNo from  Clientdetails a,flightschedules b where  a.ArrivalFlightID=b.FlightSheduleID and a.companyid=b.companyid  and a.companyid = " + CStr(intCompanyID) + "  and a.ClientHeaderID = " + ClientHeaderId + " and   a.ClientDetailID=" + Cliendetaild)
+                        obgFrmticker.txtArrflt.Text = objRSHeader.GetValue(0)
                     Catch ex As Exception
 
                     End Try
@@ -237,8 +237,8 @@ Partial Public Class frmMaster
                     obgFrmticker.cboStatus.Text = Cliendetaild1
                     Try
                         If IsDBNull(CurrtickDate) Or CurrtickDate = "" Then
-                            objRSHAesder = objclscommRes.fnReturnRecordset("select  DepDate from Clientdetails a where a.ClientHeaderID= " + ClientHeaderId + " and a.companyid=  " + CStr(intCompanyID) + "  and a.ClientDetailID = " + Cliendetaild)
-                            obgFrmticker.dtpDepDate.Value = objRSHAesder.GetValue(0)
+                            objRSHeader = objclscommRes.fnReturnRecordset("select  DepDate from Clientdetails a where a.ClientHeaderID= " + ClientHeaderId + " and a.companyid=  " + CStr(intCompanyID) + "  and a.ClientDetailID = " + Cliendetaild)
+                            obgFrmticker.dtpDepDate.Value = objRSHeader.GetValue(0)
                         Else
                             obgFrmticker.dtpDepDate.Value = CDate(CurrtickDate)
                         End If
@@ -252,9 +252,9 @@ Partial Public Class frmMaster
 
                     End Try
                     If IsDBNull(Currtickrec) Or Currtickrec = "" Then
-                        objRSHAesder = objclscommRes.fnReturnRecordset("select  DepflightID  from Clientdetails where ClientHeaderID=" + ClientHeaderId + " and companyid = " + CStr(intCompanyID) + " and ClientDetailID= " + Cliendetaild)
+                        objRSHeader = objclscommRes.fnReturnRecordset("select  DepflightID  from Clientdetails where ClientHeaderID=" + ClientHeaderId + " and companyid = " + CStr(intCompanyID) + " and ClientDetailID= " + Cliendetaild)
                         Try
-                            CurrtickDepfli = Val(objRSHAesder.GetValue(0).ToString)
+                            CurrtickDepfli = Val(objRSHeader.GetValue(0).ToString)
                         Catch ex As Exception
 
                         End Try
