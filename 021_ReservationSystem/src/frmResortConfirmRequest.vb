@@ -583,7 +583,7 @@ error_Renamed:
 				lamendid = objclscommRes.fnGetNextMaxNo("REservationAmendments", "AmendID", "companyid = " & GintCompanyID)
 				strresstatus = "Request"
 
-				Call objclscommRes.fnInsertRecord("insert into  REservationAmendments" & "(companyid,AmendID,REservationid,ResortAmendmentdetail,TOAmendmentdetail," & "ResortStatus,TOStatus,UserID,RequestDate)" & " values (" & GintCompanyID & " ," & lamendid & "," & Val(lvwresDetails.Items(i).SubItems(7).Text) & ", '" & Replace(Trim(txtComment.Text), "'", "''") & "' ,'" & Replace(Trim(txtComment.Text), "'", "''") & "', '" & strresstatus & "','" & strresstatus & "','" & GintUserID & "','" & Format(dtmProductDateR, "yyyy/MM/dd") & "')")
+				Call objclscommRes.fnInsertRecord("insert into  REservationAmendments" & "(companyid,AmendID,REservationid,ResortAmendmentdetail,TOAmendmentdetail," & "ResortStatus,TOStatus,UserID,RequestDate)" & " values (" & GintCompanyID & " ," & lamendid & "," & Val(lvwresDetails.Items(i).SubItems(cResid).Text) & ", '" & Replace(Trim(txtComment.Text), "'", "''") & "' ,'" & Replace(Trim(txtComment.Text), "'", "''") & "', '" & strresstatus & "','" & strresstatus & "','" & GintUserID & "','" & Format(dtmProductDateR, "yyyy/MM/dd") & "')")
 
 			End If
 
@@ -631,7 +631,7 @@ error_Renamed:
 
 			For i = 0 To lvwresDetails.Items.Count - 1
 				If lvwresDetails.Items(i).Checked = True Then
-					strResno = strResno & lvwresDetails.Items(i).SubItems(7).Text & " , "
+					strResno = strResno & lvwresDetails.Items(i).SubItems(cResid).Text & " , "
 					strcheck = 1
 				End If
 			Next
@@ -757,7 +757,7 @@ error_Renamed:
 		Dim strcheck As String
 		For i = 0 To lvwresDetails.Items.Count - 1
 			If lvwresDetails.Items(i).Checked = True Then
-				strcheck = strcheck & Val(lvwresDetails.Items(i).SubItems(7).Text) & " , "
+				strcheck = strcheck & Val(lvwresDetails.Items(i).SubItems(cResid).Text) & " , "
 			End If
 		Next
 		If strcheck <> "" Then
