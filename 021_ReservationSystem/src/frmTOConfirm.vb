@@ -63,7 +63,7 @@ Friend Class frmTOConfirm
         Dim iText As String = Nothing
         For iList = 0 To lvwresDetails.Items.Count - 1
             If lvwresDetails.Items.Item(iList).Checked = True Then
-                iText = iText & Val(lvwresDetails.Items.Item(iList).SubItems(6).Text) & " , "
+                iText = iText & Val(lvwresDetails.Items.Item(iList).SubItems(cResid).Text) & " , "
 
             End If
         Next
@@ -345,7 +345,7 @@ Friend Class frmTOConfirm
 
         For iList = 0 To lvwresDetails.Items.Count - 1
             If lvwresDetails.Items.Item(iList).Checked = True Then
-                iText = iText & lvwresDetails.Items.Item(iList).SubItems(6).Text & " , "
+                iText = iText & lvwresDetails.Items.Item(iList).SubItems(cResid).Text & " , "
                 chChecked = 1
             End If
         Next
