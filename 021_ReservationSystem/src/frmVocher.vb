@@ -264,8 +264,8 @@ Public Class frmVocher
         For Each r In ugMasterGrid.Selected.Rows
             Try
                 vocher_no = r.Cells(cVoucherno).Value
-                showarrangement = r.Cells(1).Value.ToString
-                lngResID = r.Cells(0).Value
+                showarrangement = r.Cells(cShowArrangements).Value.ToString
+                lngResID = r.Cells(cReservationid).Value
             Catch exp As Exception
 
             End Try
@@ -664,18 +664,18 @@ err_Handler:
         rowindex = ugMasterGrid.ActiveRow.Index
         If Asc(e.KeyChar) = 32 Then
             ' Rows without a reservation id are skipped.
-            If ugMasterGrid.ActiveRow.Cells(0).Value <> Nothing Then
-                If ugMasterGrid.ActiveRow.Cells(1).Value.ToString = "SA" Then
-                    ugMasterGrid.ActiveRow.Cells(1).Value = Nothing
-                    If ugMasterGrid.ActiveRow.Cells(1).Value.ToString = Nothing Then
+            If ugMasterGrid.ActiveRow.Cells(cReservationid).Value <> Nothing Then
+                If ugMasterGrid.ActiveRow.Cells(cShowArrangements).Value.ToString = "SA" Then
+                    ugMasterGrid.ActiveRow.Cells(cShowArrangements).Value = Nothing
+                    If ugMasterGrid.ActiveRow.Cells(cShowArrangements).Value.ToString = Nothing Then
                         objclscommRes.fnUpdateSelectedRecord("Update REservationHeader set VoucherShowArrangement=0 where companyid=" & GintCompanyID & _
-                                                    " and REservationid=" & ugMasterGrid.ActiveRow.Cells(0).Value)
+                                                    " and REservationid=" & ugMasterGrid.ActiveRow.Cells(cReservationid).Value)
                     End If
                 Else
-                    ugMasterGrid.ActiveRow.Cells(1).Value = "SA"
-                    If ugMasterGrid.ActiveRow.Cells(1).Value = "SA" Then
+                    ugMasterGrid.ActiveRow.Cells(cShowArrangements).Value = "SA"
+                    If ugMasterGrid.ActiveRow.Cells(cShowArrangements).Value = "SA" Then
                         objclscommRes.fnUpdateSelectedRecord("Update REservationHeader set VoucherShowArrangement=1 where companyid=" & GintCompanyID & _
-                                            " and REservationid=" & ugMasterGrid.ActiveRow.Cells(0).Value)
+                                            " and REservationid=" & ugMasterGrid.ActiveRow.Cells(cReservationid).Value)
                     End If
                 End If
 
