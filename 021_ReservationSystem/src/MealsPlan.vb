@@ -49,7 +49,7 @@ Public Class MealsPlan
         End If
     End Sub
     Private Sub MealsPlan_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
-        If Asc(e.KeyChar) = 27 Then '--- ESC
+        If Asc(e.KeyChar) = Keys.Escape Then '--- ESC
             Me.Close()
         End If
     End Sub

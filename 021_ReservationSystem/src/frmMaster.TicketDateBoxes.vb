@@ -50,7 +50,7 @@ Partial Public Class frmMaster
     End Sub
 
     Private Sub mskArr2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mskArr2.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             ' Reload comes before selectrow so the selection applies to the freshly loaded rows.
             Call Load_grid()
             Call selectrow()

@@ -16,8 +16,8 @@ Partial Public Class frmMaster
     End Sub
    
     Private Sub frmMaster_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' Escape (character code 27) closes the form.
-        If Asc(e.KeyChar) = 27 Then
+        ' Escape closes the form.
+        If Asc(e.KeyChar) = Keys.Escape Then
             Me.Close()
         End If
     End Sub

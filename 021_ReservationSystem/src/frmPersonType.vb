@@ -35,7 +35,7 @@ Public Class frmPersonType
         End If
     End Sub
     Private Sub frmPersonType_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        If Asc(e.KeyChar) = 27 Then
+        If Asc(e.KeyChar) = Keys.Escape Then
             Me.Close()
         End If
     End Sub

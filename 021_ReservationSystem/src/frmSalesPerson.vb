@@ -78,7 +78,7 @@ Public Class frmSalesPerson
     End Sub
 
     Private Sub frmSalesPerson_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        If Asc(e.KeyChar) = 27 Then Me.Close()
+        If Asc(e.KeyChar) = Keys.Escape Then Me.Close()
     End Sub
 
     Private Sub frmSalesPerson_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -14,8 +14,8 @@ Partial Public Class frmShowRoomStatus
     End Sub
 
     Private Sub frmRoomStatus_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' 27 is the Escape key code, so Escape closes the form.
-        If Asc(e.KeyChar) = 27 Then
+        ' Escape closes the form.
+        If Asc(e.KeyChar) = Keys.Escape Then
             Me.Close()
         End If
     End Sub

@@ -662,7 +662,7 @@ err_Handler:
 
         If ugMasterGrid.ActiveRow Is Nothing Then Exit Sub
         rowindex = ugMasterGrid.ActiveRow.Index
-        If Asc(e.KeyChar) = 32 Then
+        If Asc(e.KeyChar) = Keys.Space Then
             ' Rows without a reservation id are skipped.
             If ugMasterGrid.ActiveRow.Cells(cReservationid).Value <> Nothing Then
                 If ugMasterGrid.ActiveRow.Cells(cShowArrangements).Value.ToString = "SA" Then

@@ -48,7 +48,7 @@ Public Class frmcity
     End Sub
     Private Sub frmcity_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         'If the escape key is pressed
-        If (Asc(e.KeyChar) = 27) Then
+        If (Asc(e.KeyChar) = Keys.Escape) Then
             Me.Close()
         End If
     End Sub
