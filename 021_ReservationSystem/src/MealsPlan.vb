@@ -42,9 +42,8 @@ Public Class MealsPlan
     End Sub
     Private Sub MealsPlan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         keyprw = True
-        ' Key code 27 is Escape. Closing from here still runs FormClosing, so unsaved edits are
-        ' prompted for.
-        If CShort(e.KeyCode) = 27 Then '--- ESC
+        ' Closing from here still runs FormClosing, so unsaved edits are prompted for.
+        If e.KeyCode = Keys.Escape Then '--- ESC
             Me.Close()
         End If
     End Sub

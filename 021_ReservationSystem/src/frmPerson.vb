@@ -224,9 +224,8 @@ Public Class frmPerson
     End Sub
 
     Private Sub frmPerson_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        Dim KeyAscii As Short = Asc(e.KeyChar)
-        ' 27 is Escape. Closing still goes through the save prompt in FormClosing.
-        If KeyAscii = 27 Then
+        ' Closing still goes through the save prompt in FormClosing.
+        If Asc(e.KeyChar) = Keys.Escape Then
             Me.Close()
         End If
     End Sub

@@ -29,8 +29,7 @@ Public Class frmPersonType
     End Sub
     Private Sub frmPersonType_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         keyprv = True
-        Dim KeyCode As Short = e.KeyCode
-        If KeyCode = 27 Then
+        If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub

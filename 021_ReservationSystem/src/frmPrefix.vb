@@ -3,9 +3,7 @@ Public Class frmPrefix
     Private Const ConstintInterfaceid = 1000
 
     Private Sub frmPrefix_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        Dim intkeycode As Int16
-        intkeycode = CInt(e.KeyCode)
-        If intkeycode = 27 Then
+        If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub

@@ -243,7 +243,7 @@ Friend Class frmTOConfirm
         Static intEnter As Short
 
 
-        If KeyCode = 13 Then
+        If KeyCode = System.Windows.Forms.Keys.Enter Then
             intEnter = intEnter + 1
             If Shift = 1 Then
                 intEnter = 0
