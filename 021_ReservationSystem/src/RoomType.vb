@@ -5,7 +5,7 @@ Public Class RoomType
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Try
-            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Close, Me, "None", "None")
+            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Close, Me, "None", "None")
             Me.Close()
         Catch ex As Exception
 
@@ -16,7 +16,7 @@ Public Class RoomType
         Try
             ' The Save activity is logged before any check, so clicks that fail validation below
             ' are logged too.
-            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Save, Me, "None", "None")
+            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Save, Me, "None", "None")
             If MandatoryFldAvailable(txtcode, "Code") = False Then
                 txtcode.Focus()
                 Exit Sub

@@ -52,7 +52,7 @@ Public Class frmRoomStatus
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
 
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, CommonModule.ClsCommonDB.Activity.Report, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, CommonModule.ClsCommonDB.Activity.Report, Me, "None", "None")
         ''Code to check and ensure that all the options in the search do not return a zero row set
         If lstRoomcategory.Items.Count = 0 And cboTouroperator.SelectedIndex = -1 Then
             ' Reached only when the category list is empty and no operator is picked. Either one
@@ -1880,7 +1880,7 @@ Public Class frmRoomStatus
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, CommonModule.ClsCommonDB.Activity.Close, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, CommonModule.ClsCommonDB.Activity.Close, Me, "None", "None")
         Me.Close()
     End Sub
     Private Sub dtpFromDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpFromDate.KeyPress

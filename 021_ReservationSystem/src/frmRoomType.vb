@@ -28,7 +28,7 @@ Public Class frmRoomType
 
 #Region "Private Sub cmdCancel_Click"
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Cancel, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Cancel, Me, "None", "None")
     End Sub
 #End Region 'Private Sub cmdCancel_Click
 
@@ -48,7 +48,7 @@ Public Class frmRoomType
         Try
             ' Reset first, so every early Exit Sub below leaves it False.
             blnOk = False
-            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Save, Me, "None", "None")
+            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Save, Me, "None", "None")
 
             If MandatoryFldAvailable(txtcode, "Code") = False Then
                 txtcode.Focus()

@@ -70,7 +70,7 @@ Public Class frmRoomTypeCharaterstic
         Dim i As Integer
 
         Try
-            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Clicked_OK_Button, Me, "None", "None")
+            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Clicked_OK_Button, Me, "None", "None")
 
             ' With nothing ticked, the dialog stays open and the tree is left unchanged.
             If lstRoomType.CheckedItems.Count = 0 Then
@@ -134,7 +134,7 @@ Public Class frmRoomTypeCharaterstic
         Dim intRowCnt As Integer
 
         Try
-            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Clicked_Cancel_Button, Me, "None", "None")
+            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Clicked_Cancel_Button, Me, "None", "None")
 
             If (strModeResort = "new" Or strModeResort = "edit") And intCheckBox <> 1 Then
                 intNodeCount = objfrmResorts.TreDetails.Nodes(0).Nodes.Count

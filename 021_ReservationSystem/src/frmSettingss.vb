@@ -318,7 +318,7 @@ Public Class frmSettingss
         Try
             ' The activity is logged before validation, so it is recorded even when a check below
             ' stops the save.
-            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, CommonModule.ClsCommonDB.Activity.Ok, Me, "None", "None")
+            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, CommonModule.ClsCommonDB.Activity.Ok, Me, "None", "None")
             If cboPrefixFormat.SelectedIndex = -1 Then
                 CaldanixMessageBox.CaldanixMsgBox.Show("Please Select Reservation Prefix", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.CY_OK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.CY_WARNING)
                 Exit Sub

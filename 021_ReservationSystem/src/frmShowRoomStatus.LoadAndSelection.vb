@@ -37,7 +37,7 @@ Partial Public Class frmShowRoomStatus
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.DirectExit, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.DirectExit, Me, "None", "None")
         Me.Close()
     End Sub
 #Region "Leave & keyPress events"
@@ -134,7 +134,7 @@ Partial Public Class frmShowRoomStatus
 
     Private Sub cmdFullScreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFullScreen.Click
         ' It maximize the ResortStatus View with the Status Details of Selected ResortName and ResortRoomCategory 
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.cmdFullScreen_Click, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.cmdFullScreen_Click, Me, "None", "None")
         ' The size is saved before enlarging so the normal view can be restored.
         intTabHeight = ugStatusTab.Height
         intTabWidth = ugStatusTab.Width
@@ -168,7 +168,7 @@ Partial Public Class frmShowRoomStatus
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         ' Back to the Normal View of the ResortStatus after maximize
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.cmdClose_Click, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.cmdClose_Click, Me, "None", "None")
         ugStatusTab.Height = intTabHeight
         ' The normal view uses a fixed size and position, so these numbers must follow any change
         ' to the designer layout.

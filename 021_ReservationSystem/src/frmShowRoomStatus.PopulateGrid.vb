@@ -17,7 +17,7 @@ Partial Public Class frmShowRoomStatus
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
 
         ' The activity is logged before validation, so rejected attempts are logged too.
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, CommonModule.ClsCommonDB.Activity.RoomStatuspopulated, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, CommonModule.ClsCommonDB.Activity.RoomStatuspopulated, Me, "None", "None")
 
         'code optimised
         'To reset the grid while again view button pressed'

@@ -58,7 +58,7 @@ Friend Class frmTOConfirm
     End Sub
     Private Sub cmdMark_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMark.Click
 
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Marked_as_Processed, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Marked_as_Processed, Me, "None", "None")
         Dim iList As Short
         Dim iText As String = Nothing
         For iList = 0 To lvwresDetails.Items.Count - 1
@@ -328,7 +328,7 @@ Friend Class frmTOConfirm
         strLDQry = "   and  rh.ConfirmChk =1 "
     End Sub
     Private Sub cmdClose_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Close, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Close, Me, "None", "None")
         Me.Close()
     End Sub
 
@@ -338,7 +338,7 @@ Friend Class frmTOConfirm
         Dim iText As String = Nothing
         Dim rptDoc As New ReportDocument
         Dim CompAdd1, CompAdd2, CompAdd3, CompanyName, strUser As String
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Print, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Print, Me, "None", "None")
         strSelectFormula = ""
 
         Dim chChecked As Short = 0

@@ -23,7 +23,7 @@ Partial Public Class frmTickerHandling
     ''' asked about even on Cancel.
     ''' </summary>
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
-        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, Activity.ActivityCancel, Me, "None", "None")
+        objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, Activity.ActivityCancel, Me, "None", "None")
     End Sub
     ''' <summary>
     ''' Keeps trimmed copies of the editable values in each control's Tag so checkWithLoadedData can
@@ -54,7 +54,7 @@ Partial Public Class frmTickerHandling
             ' Cleared first so that every early Exit Sub below reports a failed save to
             ' FormClosing.
             blnOK = False
-            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, Activity.ActivityOK, Me, "None", "None")
+            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, Activity.ActivityOK, Me, "None", "None")
             ' Nothing here means no flight is selected in the list.
             If cboDepFlt.SelectedValue = Nothing Then
                 CaldanixMsgBox.Show("Select Departure Flight ", GStrMsgBoxCaption, CYButtons.CYOK, CYIcon.CYExclamation)

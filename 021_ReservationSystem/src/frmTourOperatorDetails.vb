@@ -251,7 +251,7 @@ Public Class frmTourOperatorDetails
             blnOk = False
             ' The save attempt is logged before validation, so it is recorded even when validation
             ' then stops it.
-            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Saved, Me, "None", "None")
+            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Saved, Me, "None", "None")
 
             If MandatoryFldAvailable(txtcode, "T/O Code") = False Then
                 Exit Sub
@@ -477,7 +477,7 @@ Public Class frmTourOperatorDetails
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Try
-            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, 0, ClsCommonDB.Activity.Cancel, Me, "None", "None")
+            objclsUserActivity.LogActivity(GintCompanyID, GintUserID, ModuleId.None, ClsCommonDB.Activity.Cancel, Me, "None", "None")
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
