@@ -54,58 +54,58 @@ Partial Public Class frmmain
 
             Next i
 
-            CType(Me.UltraToolbarsManager1.Tools("market").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.market1
-            CType(Me.UltraToolbarsManager1.Tools("country").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.country
-            CType(Me.UltraToolbarsManager1.Tools("city").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.city
-            CType(Me.UltraToolbarsManager1.Tools("Tour Operator").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.boat
-            CType(Me.UltraToolbarsManager1.Tools("Resort").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.Resort
-            CType(Me.UltraToolbarsManager1.Tools("Resort Agent").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.R_agent1
-            CType(Me.UltraToolbarsManager1.Tools("Room Type").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.roomtype
+            Me.UltraToolbarsManager1.Tools("market").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.market1
+            Me.UltraToolbarsManager1.Tools("country").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.country
+            Me.UltraToolbarsManager1.Tools("city").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.city
+            Me.UltraToolbarsManager1.Tools("Tour Operator").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.boat
+            Me.UltraToolbarsManager1.Tools("Resort").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.Resort
+            Me.UltraToolbarsManager1.Tools("Resort Agent").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.R_agent1
+            Me.UltraToolbarsManager1.Tools("Room Type").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.roomtype
             ' Keys are used exactly as they are spelled in the designer, including "Romm Category"
             ' and "Flight Shedule".
-            CType(Me.UltraToolbarsManager1.Tools("Romm Category").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.roomcategory
-            CType(Me.UltraToolbarsManager1.Tools("Meal Plan").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.mealplan
-            CType(Me.UltraToolbarsManager1.Tools("Transfer Type").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.Transfer
-            CType(Me.UltraToolbarsManager1.Tools("Facility").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.facilities
-            CType(Me.UltraToolbarsManager1.Tools("Supplements").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.supplements
-            CType(Me.UltraToolbarsManager1.Tools("Special Request").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.specialReq
-            CType(Me.UltraToolbarsManager1.Tools("Payment Mode").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.payment
-            CType(Me.UltraToolbarsManager1.Tools("Person Type").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.Person
-            CType(Me.UltraToolbarsManager1.Tools("Sales Person").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.salesperson
-            CType(Me.UltraToolbarsManager1.Tools("Contacts").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.contracts
-            CType(Me.UltraToolbarsManager1.Tools("Flight Shedule").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.flight
-            CType(Me.UltraToolbarsManager1.Tools("Import Contacts From Outlook").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.updatebookingrates
-            CType(Me.UltraToolbarsManager1.Tools("Rates").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.rates1
-            CType(Me.UltraToolbarsManager1.Tools("Special Rates").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.special_rate1
-            CType(Me.UltraToolbarsManager1.Tools("Resort Contracts").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.ResortContract
-            CType(Me.UltraToolbarsManager1.Tools("T/O Contracts").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.toperatorContract
-            CType(Me.UltraToolbarsManager1.Tools("Reservation").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.reserve
-            CType(Me.UltraToolbarsManager1.Tools("Client Handling").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.clienthandling
-            CType(Me.UltraToolbarsManager1.Tools("Resort Request").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.resortrequest
-            CType(Me.UltraToolbarsManager1.Tools("Ticket Handling").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.ticket
-            CType(Me.UltraToolbarsManager1.Tools("T/O confirm").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.toconfirm
-            CType(Me.UltraToolbarsManager1.Tools("Voucher").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.vouchers
-            CType(Me.UltraToolbarsManager1.Tools("Update Booking Rates").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.updatebookingrates
-            CType(Me.UltraToolbarsManager1.Tools("View Booking").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.search
-            CType(Me.UltraToolbarsManager1.Tools("View Client Handling").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.ViewAll
-            CType(Me.UltraToolbarsManager1.Tools("Room Status").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.chart
-            CType(Me.UltraToolbarsManager1.Tools("Graphs").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.graphs_menu
-            CType(Me.UltraToolbarsManager1.Tools("Alert").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.alert
-            CType(Me.UltraToolbarsManager1.Tools("Prefix").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.prefix
-            CType(Me.UltraToolbarsManager1.Tools("Settings").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.Master
-            CType(Me.UltraToolbarsManager1.Tools("Change Password").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.pass
+            Me.UltraToolbarsManager1.Tools("Romm Category").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.roomcategory
+            Me.UltraToolbarsManager1.Tools("Meal Plan").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.mealplan
+            Me.UltraToolbarsManager1.Tools("Transfer Type").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.Transfer
+            Me.UltraToolbarsManager1.Tools("Facility").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.facilities
+            Me.UltraToolbarsManager1.Tools("Supplements").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.supplements
+            Me.UltraToolbarsManager1.Tools("Special Request").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.specialReq
+            Me.UltraToolbarsManager1.Tools("Payment Mode").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.payment
+            Me.UltraToolbarsManager1.Tools("Person Type").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.Person
+            Me.UltraToolbarsManager1.Tools("Sales Person").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.salesperson
+            Me.UltraToolbarsManager1.Tools("Contacts").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.contracts
+            Me.UltraToolbarsManager1.Tools("Flight Shedule").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.flight
+            Me.UltraToolbarsManager1.Tools("Import Contacts From Outlook").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.updatebookingrates
+            Me.UltraToolbarsManager1.Tools("Rates").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.rates1
+            Me.UltraToolbarsManager1.Tools("Special Rates").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.special_rate1
+            Me.UltraToolbarsManager1.Tools("Resort Contracts").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.ResortContract
+            Me.UltraToolbarsManager1.Tools("T/O Contracts").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.toperatorContract
+            Me.UltraToolbarsManager1.Tools("Reservation").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.reserve
+            Me.UltraToolbarsManager1.Tools("Client Handling").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.clienthandling
+            Me.UltraToolbarsManager1.Tools("Resort Request").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.resortrequest
+            Me.UltraToolbarsManager1.Tools("Ticket Handling").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.ticket
+            Me.UltraToolbarsManager1.Tools("T/O confirm").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.toconfirm
+            Me.UltraToolbarsManager1.Tools("Voucher").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.vouchers
+            Me.UltraToolbarsManager1.Tools("Update Booking Rates").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.updatebookingrates
+            Me.UltraToolbarsManager1.Tools("View Booking").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.search
+            Me.UltraToolbarsManager1.Tools("View Client Handling").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.ViewAll
+            Me.UltraToolbarsManager1.Tools("Room Status").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.chart
+            Me.UltraToolbarsManager1.Tools("Graphs").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.graphs_menu
+            Me.UltraToolbarsManager1.Tools("Alert").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.alert
+            Me.UltraToolbarsManager1.Tools("Prefix").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.prefix
+            Me.UltraToolbarsManager1.Tools("Settings").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.Master
+            Me.UltraToolbarsManager1.Tools("Change Password").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.pass
             ' "Graphss", "Room Statuss" and "Reportss" are separate tools from "Graphs", "Room
             ' Status" and "Reports", and they get the same images.
-            CType(Me.UltraToolbarsManager1.Tools("Graphss").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.graphs_menu
-            CType(Me.UltraToolbarsManager1.Tools("Room Statuss").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.chart
-            CType(Me.UltraToolbarsManager1.Tools("Reportss").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.report
-            CType(Me.UltraToolbarsManager1.Tools("Reports").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.report
-            CType(Me.UltraToolbarsManager1.Tools("Stop sales").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources._stop1
-            CType(Me.UltraToolbarsManager1.Tools("Change Company").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.ResortContract
-            CType(Me.UltraToolbarsManager1.Tools("Resort Occupancy").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.resortOccpancy
+            Me.UltraToolbarsManager1.Tools("Graphss").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.graphs_menu
+            Me.UltraToolbarsManager1.Tools("Room Statuss").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.chart
+            Me.UltraToolbarsManager1.Tools("Reportss").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.report
+            Me.UltraToolbarsManager1.Tools("Reports").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.report
+            Me.UltraToolbarsManager1.Tools("Stop sales").SharedProps.AppearancesSmall.Appearance.Image = My.Resources._stop1
+            Me.UltraToolbarsManager1.Tools("Change Company").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.ResortContract
+            Me.UltraToolbarsManager1.Tools("Resort Occupancy").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.resortOccpancy
             ' "Resort Occupancyy" is a separate tool from "Resort Occupancy" and gets its own
             ' image.
-            CType(Me.UltraToolbarsManager1.Tools("Resort Occupancyy").SharedProps, Infragistics.Win.UltraWinToolbars.ToolPropsBase).AppearancesSmall.Appearance.Image = My.Resources.resortoccpancy
+            Me.UltraToolbarsManager1.Tools("Resort Occupancyy").SharedProps.AppearancesSmall.Appearance.Image = My.Resources.resortoccpancy
 
             ''Code added for menu customization
             CustomizeMenu()
