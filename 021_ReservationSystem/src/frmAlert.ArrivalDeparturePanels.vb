@@ -45,7 +45,7 @@ Partial Public Class frmAlert
             Dim rsTemp As SqlClient.SqlDataReader
             Me.Text = "Alerts - Arrivals Today And Tomorrow"
             Dim idate As New Date
-            Dim iint As Integer
+            Dim intPaxTotal As Integer
             ' Only confirmed, uncancelled reservations of this company arriving on the process
             ' date are counted, and only NoOfAdults is summed. The date goes into the query as
             ' yyyy/MM/dd text.
@@ -57,8 +57,8 @@ Partial Public Class frmAlert
             ugResArrToday.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Number of Pax"
 
             ' The total is taken from the grid after binding, so it covers exactly the rows shown.
-            iint = intCountsumPax(ugResArrToday)
-            Me.fraRArrivalsToday.Text = "Arrivals Today                                                                                 Total(" & iint & " )"
+            intPaxTotal = intCountsumPax(ugResArrToday)
+            Me.fraRArrivalsToday.Text = "Arrivals Today                                                                                 Total(" & intPaxTotal & " )"
             ' The TourOperator alias never appears on screen, since the caption set below replaces
             ' the header text.
             ugResDepToday.DataSource = objclscommRes.fnReturnDataTable("Select ToName as TourOperator,sum(NoOfAdults) as [No] from vwToReplay where depdate='" & Format(gdtProcessDate, "yyyy/MM/dd") & "'" & _
@@ -66,8 +66,8 @@ Partial Public Class frmAlert
             ugResDepToday.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Tour Operator"
             ugResDepToday.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Number of Pax"
 
-            iint = intCountsumPax(ugResDepToday)
-            Me.FraDepToday.Text = "Departures Today                                                                           Total(" & iint & " )"
+            intPaxTotal = intCountsumPax(ugResDepToday)
+            Me.FraDepToday.Text = "Departures Today                                                                           Total(" & intPaxTotal & " )"
 
             ' Tomorrow is the process date plus one day, not the system date. AddDays rolls over
             ' month and year ends.
@@ -81,10 +81,10 @@ Partial Public Class frmAlert
             ugResDepTommorow.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Tour Operator"
             ugResDepTommorow.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Number of Pax"
 
-            iint = intCountsumPax(ugResArrTommorow)
-            Me.FraArrTommorow.Text = "Arrivals Tommorow                                                                        Total(" & iint & " )"
-            iint = intCountsumPax(ugResDepTommorow)
-            Me.FraDepTommorow.Text = "Departures Tommorow                                                                   Total(" & iint & " )"
+            intPaxTotal = intCountsumPax(ugResArrTommorow)
+            Me.FraArrTommorow.Text = "Arrivals Tommorow                                                                        Total(" & intPaxTotal & " )"
+            intPaxTotal = intCountsumPax(ugResDepTommorow)
+            Me.FraDepTommorow.Text = "Departures Tommorow                                                                   Total(" & intPaxTotal & " )"
 
             ' Client handling rows are listed one per record, not grouped: uncancelled, with
             ' TicketHandling set, and arriving on the process date.
@@ -95,8 +95,8 @@ Partial Public Class frmAlert
             ugCArrToday.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Tour Operator"
             ugCArrToday.DisplayLayout.Bands(0).Columns(2).Header.Caption = "Number of Pax"
 
-            iint = intCountsumPax_Clint(ugCArrToday)
-            Me.fraCArrivalsToday.Text = "Arrivals Today                                                                                Total(" & iint & " )"
+            intPaxTotal = intCountsumPax_Clint(ugCArrToday)
+            Me.fraCArrivalsToday.Text = "Arrivals Today                                                                                Total(" & intPaxTotal & " )"
 
             ugCDepToday.DataSource = objclscommRes.fnReturnDataTable("Select ResortName,Toname,paxno from VwclientHandling where companyid = " & intCompanyID & " " & _
                                 " and Depdate = '" & Format(gdtProcessDate, "yyyy/MM/dd") & "' and cancelled=0 and TicketHandling=1")
@@ -105,8 +105,8 @@ Partial Public Class frmAlert
             ugCDepToday.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Tour Operator"
             ugCDepToday.DisplayLayout.Bands(0).Columns(2).Header.Caption = "Number of Pax"
 
-            iint = intCountsumPax_Clint(ugCDepToday)
-            Me.FraCDepToday.Text = "Departures Today                                                                           Total(" & iint & " )"
+            intPaxTotal = intCountsumPax_Clint(ugCDepToday)
+            Me.FraCDepToday.Text = "Departures Today                                                                           Total(" & intPaxTotal & " )"
 
             ugCArrTommorow.DataSource = objclscommRes.fnReturnDataTable("Select ResortName,Toname,paxno from VwclientHandling where companyid = " & intCompanyID & " " & _
                                 " and arrivaldate = '" & Format(idate, "yyyy/MM/dd") & "' and cancelled=0 and TicketHandling=1")
@@ -114,8 +114,8 @@ Partial Public Class frmAlert
             ugCArrTommorow.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Resort Name"
             ugCArrTommorow.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Tour Operator"
             ugCArrTommorow.DisplayLayout.Bands(0).Columns(2).Header.Caption = "Number of Pax"
-            iint = intCountsumPax_Clint(ugCArrTommorow)
-            Me.FraCArrTommorow.Text = "Arrivals Tommorrow                                                                        Total(" & iint & " )"
+            intPaxTotal = intCountsumPax_Clint(ugCArrTommorow)
+            Me.FraCArrTommorow.Text = "Arrivals Tommorrow                                                                        Total(" & intPaxTotal & " )"
 
             ugCDepTommorow.DataSource = objclscommRes.fnReturnDataTable("Select ResortName,Toname ,paxno from VwclientHandling where companyid = " & intCompanyID & " " & _
                                  " and depdate = '" & Format(idate, "yyyy/MM/dd") & "' and cancelled=0 and TicketHandling=1")
@@ -123,8 +123,8 @@ Partial Public Class frmAlert
             ugCDepTommorow.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Resort Name"
             ugCDepTommorow.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Tour Operator"
             ugCDepTommorow.DisplayLayout.Bands(0).Columns(2).Header.Caption = "Number of Pax"
-            iint = intCountsumPax_Clint(ugCDepTommorow)
-            Me.FraCDepTommorow.Text = "Departures Tommorrow                                                                   Total(" & iint & " )"
+            intPaxTotal = intCountsumPax_Clint(ugCDepTommorow)
+            Me.FraCDepTommorow.Text = "Departures Tommorrow                                                                   Total(" & intPaxTotal & " )"
 
             ' Counts this company's reservations whose request date is the process date, for the
             ' status label.
