@@ -218,10 +218,10 @@ Partial Public Class frmmain
                     ' The external chart receives one argument, colon-separated as
                     ' company:user:process date:project. For example, company 3, user 12 and
                     ' project ABC give "3:12:<date>:ABC".
-                    comagr = Convert.ToString(intCompanyID).Trim & ":" & Convert.ToString(intUserID).Trim & ":" & gdtProcessDate & ":" & strProjectCode
+                    strExeArgs = Convert.ToString(intCompanyID).Trim & ":" & Convert.ToString(intUserID).Trim & ":" & gdtProcessDate & ":" & strProjectCode
                     ' The chart runs as a separate process from the application folder, so this
                     ' window does not wait for it.
-                    Process.Start(Application.StartupPath + strExe, comagr)
+                    Process.Start(Application.StartupPath + strExe, strExeArgs)
                 Else
                     FiesMsgBox.Show("You dont have sufficient rights to view this Graph", GStrMsgBoxCaption, FiesMsgBox.CYButtons.CYbOk, FiesMsgBox.CYIcon.CYiStop)
                 End If
@@ -230,8 +230,8 @@ Partial Public Class frmmain
                 ' the search screens.
                 If SecurityCheck(intCompanyID, intUserID, 1827) Then
                     strExe = "\\rommallocationchartto.exe"
-                    comagr = Convert.ToString(intCompanyID).Trim & ":" & Convert.ToString(intUserID).Trim & ":" & gdtProcessDate & ":" & strProjectCode
-                    Process.Start(Application.StartupPath + strExe, comagr)
+                    strExeArgs = Convert.ToString(intCompanyID).Trim & ":" & Convert.ToString(intUserID).Trim & ":" & gdtProcessDate & ":" & strProjectCode
+                    Process.Start(Application.StartupPath + strExe, strExeArgs)
                 Else
                     FiesMsgBox.Show("You dont have sufficient rights to view this Graph", GStrMsgBoxCaption, MsgBoxStyle.OkOnly, MsgBoxStyle.Information)
                 End If

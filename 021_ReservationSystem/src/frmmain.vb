@@ -64,7 +64,7 @@ Partial Public Class frmmain
     ''' </summary>
     Private strGraphTool As String
     Private strExe As String
-    Private comagr As String
+    Private strExeArgs As String
     Private strAlert As String
     ''' <summary>
     ''' VB array bounds are upper indexes, not counts, so aa(9) holds ten elements, aa(0) through
