@@ -178,7 +178,7 @@ Partial Public Class frmMaster
                     End If
 
                     obgFrmticker.Text = "Ticket Details of " + Colone
-                    obgFrmticker.txtConfirmNo.Text = CStr(objRSHeader("Ticketconfirmno").ToString())
+                    obgFrmticker.txtConfirmNo.Text = objRSHeader("Ticketconfirmno").ToString()
                     obgFrmticker.txtContactperson.Text = ColTwo
                     ' Val then CStr turns a NULL or odd id into a plain number string, so the
                     ' queries below always get a number: "" becomes "0" and "12.0" becomes "12".
@@ -186,13 +186,13 @@ Partial Public Class frmMaster
                     ClientHeaderId = CStr(Val(objRSHeader("ClientHeaderID").ToString()))
                     Dim Cliendetaild1 As String
 
-                    Cliendetaild1 = CStr(objRSHeader("status").ToString())
-                    Currtickrec = CStr(objRSHeader("depFltid").ToString())
+                    Cliendetaild1 = objRSHeader("status").ToString()
+                    Currtickrec = objRSHeader("depFltid").ToString()
 
-                    strRemarks = CStr(objRSHeader("remarks").ToString())
+                    strRemarks = objRSHeader("remarks").ToString()
 
 
-                    Dim CurrtickDate As String = CStr(objRSHeader("TicketConfirmDate").ToString())
+                    Dim CurrtickDate As String = objRSHeader("TicketConfirmDate").ToString()
 
                     ' In this path the reservation number box is given the ticket handling id from
                     ' column 0.
