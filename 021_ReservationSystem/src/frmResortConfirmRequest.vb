@@ -186,11 +186,11 @@ error_Renamed:
 				' or moved shifts the ID they use.
 				lvwITem = lvwresDetails.Items.Add(rsTemp("REservationid").ToString)
 				Try
-	                lvwITem.SubItems.Add(CStr(Format(rsTemp.Item("arrDate"), "dd-MM-yyyy").ToString))
+	                lvwITem.SubItems.Add(Format(rsTemp.Item("arrDate"), "dd-MM-yyyy"))
 				Catch ex As Exception
 				End Try
 				Try
-	                lvwITem.SubItems.Add(CStr(Format(rsTemp.Item("depDate"), "dd-MM-yyyy").ToString))
+	                lvwITem.SubItems.Add(Format(rsTemp.Item("depDate"), "dd-MM-yyyy"))
 				Catch ex As Exception
 				End Try
 	            Try
