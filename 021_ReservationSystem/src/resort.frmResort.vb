@@ -10,15 +10,15 @@ Partial Public Class frmResort
     Private Sub insertRecords()
         Dim resortid As Integer
         Dim vendorid As Integer
-        Dim RRCId As Integer
-        Dim Highchange As Integer
-        Dim c As Boolean
-        Dim HiIndex As Integer
+        Dim intRoomCategoryId As Integer
+        Dim intCategoryCount As Integer
+        Dim blnActive As Boolean
+        Dim intActive As Integer
         Dim X As Integer
         Dim m As Integer
-        Dim RRTId As Integer
-        Dim Z As Integer
-        Dim chrGrade As Integer
+        Dim intRoomTypeId As Integer
+        Dim intRRCID As Integer
+        Dim intRoomTypeCount As Integer
         Dim strCriteria As String
         Dim intHeaderNo As Integer
         Dim strPercent As Decimal
@@ -223,53 +223,53 @@ Partial Public Class frmResort
         ' the accounting transaction.
         objclscommAcc.TransactionfnInsertRecord(sql, Acctrans, Acc)
 
-        ' Z numbers ResortRoomCategory rows from 1 in tree order and is the RRCID the room
+        ' intRRCID numbers ResortRoomCategory rows from 1 in tree order and is the RRCID the room
         ' types point to. For two categories with 3 and 2 types, RRCIDs are 1 and 2, and
         ' RRTIDs are 1,2,3 under RRCID 1 and 1,2 under RRCID 2.
-        Z = 1
+        intRRCID = 1
 
-        Highchange = TreDetails.Nodes.Item(0).Nodes.Count
+        intCategoryCount = TreDetails.Nodes.Item(0).Nodes.Count
 
-        If Highchange > 0 Then
-            For X = 0 To Highchange - 1
+        If intCategoryCount > 0 Then
+            For X = 0 To intCategoryCount - 1
                 ' intValue resets for each category, so RRTID restarts at 1 under every RRCID.
                 intValue = 0
                 ' Grid row X is read for tree node X, so the view-order grid and the category
                 ' nodes must list the same categories in the same order and count.
                 intDorder = Me.UltraGridViewOrder.Rows(X).Cells(3).Text
                 ' The node Name carries the room category id.
-                RRCId = TreDetails.Nodes.Item(0).Nodes.Item(X).Name
+                intRoomCategoryId = TreDetails.Nodes.Item(0).Nodes.Item(X).Name
                 ' A DBNull active cell is stored as inactive (0).
                 If IsDBNull(Me.UltraGridViewOrder.Rows(X).Cells(4).Value) = True Then
-                    c = False
+                    blnActive = False
                 Else
-                    c = CBool(Me.UltraGridViewOrder.Rows(X).Cells(4).Value)
+                    blnActive = CBool(Me.UltraGridViewOrder.Rows(X).Cells(4).Value)
                 End If
                 ' Val reads the leading number. Blank or non-numeric text gives 0 rooms.
                 intNoofRooms = Val(Me.UltraGridViewOrder.Rows(X).Cells(5).Text)
 
-                If c = True Then
-                    HiIndex = 1
+                If blnActive = True Then
+                    intActive = 1
                 Else
-                    HiIndex = 0
+                    intActive = 0
                 End If
 
-                sql = "insert into ResortRoomCategory (RRCID,resortid,roomcategoryid,Companyid,dorder,Active,NoOfRooms)values(" & Z & "," & resortid & "," & RRCId & "," & GintCompanyID & "," & intDorder & "," & HiIndex & "," & intNoofRooms & ")"
+                sql = "insert into ResortRoomCategory (RRCID,resortid,roomcategoryid,Companyid,dorder,Active,NoOfRooms)values(" & intRRCID & "," & resortid & "," & intRoomCategoryId & "," & GintCompanyID & "," & intDorder & "," & intActive & "," & intNoofRooms & ")"
                 objclscommRes.TransactionfnInsertRecord(sql, Restrans, Res)
 
                 ' Room types sit under the first child node of each category node, not
                 ' directly under the category.
-                chrGrade = TreDetails.Nodes.Item(0).Nodes.Item(X).Nodes.Item(0).Nodes.Count
+                intRoomTypeCount = TreDetails.Nodes.Item(0).Nodes.Item(X).Nodes.Item(0).Nodes.Count
 
-                For m = 0 To chrGrade - 1
+                For m = 0 To intRoomTypeCount - 1
                     intValue = intValue + 1
-                    RRTId = TreDetails.Nodes.Item(0).Nodes.Item(X).Nodes.Item(0).Nodes.Item(m).Name
+                    intRoomTypeId = TreDetails.Nodes.Item(0).Nodes.Item(X).Nodes.Item(0).Nodes.Item(m).Name
 
-                    sql = "insert into resortroomtype (RRTID,RRCID,roomtypeid,Companyid,resortid)values(" & intValue & "," & Z & "," & RRTId & "," & GintCompanyID & "," & resortid & ")"
+                    sql = "insert into resortroomtype (RRTID,RRCID,roomtypeid,Companyid,resortid)values(" & intValue & "," & intRRCID & "," & intRoomTypeId & "," & GintCompanyID & "," & resortid & ")"
                     objclscommRes.TransactionfnInsertRecord(sql, Restrans, Res)
 
                 Next
-                Z = Z + 1
+                intRRCID = intRRCID + 1
             Next
         End If
 
