@@ -187,16 +187,16 @@ Public Class frmRoomType
 
 #Region "Private Sub frmRoomType_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)"
     Private Sub frmRoomType_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim x As DialogResult
+        Dim result As DialogResult
         ' No answer closes without saving. Cancel keeps the form open. Yes runs the save and keeps
         ' the form open if the save stopped early.
         If keyprv = True Then
-            x = CaldanixMessageBox.CaldanixMsgBox.Show("Do you want to save the changes ?", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.YesNoCancel, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Question)
-            If x = Windows.Forms.DialogResult.Cancel Then
+            result = CaldanixMessageBox.CaldanixMsgBox.Show("Do you want to save the changes ?", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.YesNoCancel, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Question)
+            If result = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
                 cmdOK.Enabled = True
             End If
-            If x = Windows.Forms.DialogResult.Yes Then
+            If result = Windows.Forms.DialogResult.Yes Then
                 cmdOK_Click(cmdOK, New System.EventArgs())
                 If blnOk = False Then
                     e.Cancel = True
