@@ -80,7 +80,7 @@ Friend Class frmTOConfirm
     Public Sub List_Loads()
         Dim itmx As ListViewItem
         Dim rsResort1, rsResort2 As SqlDataReader
-        Dim pp As Integer
+        Dim intPaxCount As Integer
         Dim i As Integer
         Dim ii As Integer
         Dim strsql As String
@@ -123,7 +123,7 @@ Friend Class frmTOConfirm
                 Do
 
                     rsResort2 = objclscommRes.fnReturnRecordset("select count(*) as [pp] from Reservationpaxdetails where companyid = " & GintCompanyID & " and reservationid = " & rsResort1("REservationid"))
-                    pp = rsResort2.GetValue(0)
+                    intPaxCount = rsResort2.GetValue(0)
                     itmx = lvwresDetails.Items.Add(CStr(rsResort1("ReservationNo")))
                     Try
                         itmx.SubItems.Add(Format(rsResort1("arrDate"), "dd-MM-yyyy"))
@@ -133,9 +133,9 @@ Friend Class frmTOConfirm
                         itmx.SubItems.Add(Format(rsResort1("depDate"), "dd-MM-yyyy"))
                     Catch ex As Exception
                     End Try
-                    itmx.SubItems.Add(pp)
+                    itmx.SubItems.Add(intPaxCount)
                     itmx.SubItems.Add(rsResort1("resortcode"))
-                    itmx.SubItems.Add(rsResort1("PaxName") & " - --" & pp)
+                    itmx.SubItems.Add(rsResort1("PaxName") & " - --" & intPaxCount)
                     itmx.SubItems.Add(rsResort1("REservationid"))
                     i = i + 1
                 Loop While rsResort1.Read()
