@@ -44,8 +44,7 @@ namespace portingExe_CustomerPIStlmnt {
 
         // Methods
         public Form1() {
-            List<WeakReference> __ENCList1 = __ENCList;
-            lock (__ENCList1) {
+            lock (__ENCList) {
                 __ENCList.Add(new WeakReference(this));
             }
             this.objComnRes = new ClsCommonDB();
@@ -231,9 +230,8 @@ namespace portingExe_CustomerPIStlmnt {
                     FiesMsgBox.Show("Successfully Updated!!!!", "Albatross2008", FiesMsgBox.CYButtons.btnOK, FiesMsgBox.CYIcon.Exclamation);
                 }
             }
-            catch (Exception exception1) {
-                ProjectData.SetProjectError(exception1);
-                Exception exception = exception1;
+            catch (Exception exception) {
+                ProjectData.SetProjectError(exception);
                 // Rollback is attempted only when a transaction exists and is still bound to a
                 // connection. After a commit or rollback the Connection is null, so a failure
                 // after a successful Commit does not try a second rollback. The wait cursor is not
@@ -263,9 +261,8 @@ namespace portingExe_CustomerPIStlmnt {
                     this.objComnRes.PopulateCombo(this.cboCompany, "companymaster", "Name", "companyid", null);
                 }
             }
-            catch (Exception exception1) {
-                ProjectData.SetProjectError(exception1);
-                Exception exception = exception1;
+            catch (Exception exception) {
+                ProjectData.SetProjectError(exception);
                 // Any failure here, not only a bad server name, is reported as a server-name
                 // problem.
                 FiesMsgBox.Show("Please check the server name ", "Albatross", FiesMsgBox.CYButtons.btnOK, FiesMsgBox.CYIcon.Exclamation);
