@@ -31,7 +31,7 @@ namespace portingExe_CustomerPIStlmnt.My
         // Fields
         private static bool addedHandler;
         private static MySettings defaultInstance = ((MySettings)SettingsBase.Synchronized(new MySettings()));
-        private static object addedHandlerLockObject = RuntimeHelpers.GetObjectValue(new object());
+        private static object addedHandlerLockObject = new object();
 
         [DebuggerNonUserCode]
         public MySettings()
@@ -45,7 +45,6 @@ namespace portingExe_CustomerPIStlmnt.My
             {
                 if (!addedHandler)
                 {
-                    object addedHandlerLockObject = MySettings.addedHandlerLockObject;
                     ObjectFlowControl.CheckForSyncLockOnValueType(addedHandlerLockObject);
                     lock (addedHandlerLockObject)
                     {
