@@ -470,8 +470,8 @@ namespace search
             ultraGridSercch.DisplayLayout.Bands[0].ColumnFilters.ClearAllFilters();
             if (e.Item.Text == "Show All")
             {
-                ultraGridSercch.DisplayLayout.Bands[0].ColumnFilters[3].FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, (object)"");
-                ultraGridSercch.DisplayLayout.Bands[0].ColumnFilters[2].FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, (object)e.Item.Group.Text);
+                ultraGridSercch.DisplayLayout.Bands[0].ColumnFilters[3].FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, "");
+                ultraGridSercch.DisplayLayout.Bands[0].ColumnFilters[2].FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, e.Item.Group.Text);
             }
             else if(e.Item.Text == "Show All Transactions")
             {
@@ -479,8 +479,8 @@ namespace search
             }
             else
             {
-                ultraGridSercch.DisplayLayout.Bands[0].ColumnFilters[3].FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, (object)e.Item.Text);
-                ultraGridSercch.DisplayLayout.Bands[0].ColumnFilters[2].FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, (object)e.Item.Group.Text);
+                ultraGridSercch.DisplayLayout.Bands[0].ColumnFilters[3].FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, e.Item.Text);
+                ultraGridSercch.DisplayLayout.Bands[0].ColumnFilters[2].FilterConditions.Add(Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Like, e.Item.Group.Text);
             }
         }
 
@@ -522,12 +522,10 @@ namespace search
             // The "conres" setting is split on ';' into parts and each part on '=' into a key and
             // a value. Only the exact lowercase keys server, database, user and pwd are kept, in
             // slots 0 to 3. A key that is missing leaves its slot null.
-            string st=conn;
-            string[] conbuild = st.Split(';');
+            string[] conbuild = conn.Split(';');
             for (int i = 0; i <= conbuild.GetUpperBound(0); i++)
             {
-                string str = conbuild[i];
-                string[] conarray = str.Split('=');
+                string[] conarray = conbuild[i].Split('=');
                 for (int j = 0; j <= conarray.GetUpperBound(0); j++)
                 {
                     switch (conarray[0])
