@@ -107,7 +107,7 @@ namespace CRPEAuto
             // A failing HRESULT surfaces as an exception. In that case m_ConnectionPoint stays
             // null and the list is not created, so the next add tries Init again.
             m_ConnectionPointContainer.FindConnectionPoint(ref eventsGuid, out connectionPoint);
-            m_ConnectionPoint = (global::System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+            m_ConnectionPoint = connectionPoint;
             m_aEventSinkHelpers = new global::System.Collections.ArrayList();
             return;
         }

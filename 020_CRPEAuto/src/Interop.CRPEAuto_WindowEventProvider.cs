@@ -33,7 +33,7 @@ namespace CRPEAuto
             guidBytes[15] = 0x91;
             eventsGuid = new global::System.Guid(guidBytes);
             m_ConnectionPointContainer.FindConnectionPoint(ref eventsGuid, out connectionPoint);
-            m_ConnectionPoint = (global::System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+            m_ConnectionPoint = connectionPoint;
             m_aEventSinkHelpers = new global::System.Collections.ArrayList();
             return;
         }
