@@ -4,11 +4,11 @@ namespace CRPEAuto
     using System.Runtime.InteropServices;
 
     /// <summary>
-    /// InterfaceType 2 is InterfaceIsIDispatch, so every call is late-bound through
+    /// InterfaceIsIDispatch makes every call late-bound through
     /// IDispatch::Invoke by DispId; the DispId values, not member order or names, must match the
     /// engine's type library.
     /// </summary>
-    [ComImport, InterfaceType((short) 2), Guid("66589C21-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 0x1010)]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589C21-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     public interface ICRDatabaseTable
     {
         /// <summary>
@@ -33,7 +33,7 @@ namespace CRPEAuto
         void SetSessionInfo([MarshalAs(UnmanagedType.BStr), In] string SessionUserID, [In, MarshalAs(UnmanagedType.BStr)] string SessionPassword);
     }
 
-    [TypeLibType((short) 0x1010), Guid("665899D1-8F68-11D0-AA69-00A0C9274B91"), ComImport, InterfaceType((short) 2)]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), Guid("665899D1-8F68-11D0-AA69-00A0C9274B91"), ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ICRDatabaseTables : System.Collections.IEnumerable
     {
         /// <summary>
@@ -59,7 +59,7 @@ namespace CRPEAuto
         new System.Collections.IEnumerator GetEnumerator();
     }
 
-    [ComImport, TypeLibType((short) 0x1010), Guid("66589B51-8F68-11D0-AA69-00A0C9274B91"), InterfaceType((short) 2)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), Guid("66589B51-8F68-11D0-AA69-00A0C9274B91"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ICREmbeddedFields : System.Collections.IEnumerable
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(5)]
@@ -72,7 +72,7 @@ namespace CRPEAuto
         new System.Collections.IEnumerator GetEnumerator();
     }
 
-    [ComImport, InterfaceType((short) 2), Guid("66589A51-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 0x1010)]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589A51-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     public interface ICRExportOptions
     {
         /// <summary>
@@ -85,7 +85,7 @@ namespace CRPEAuto
         void PromptForExportOptions();
     }
 
-    [InterfaceType((short) 2), ComImport, Guid("66589BA1-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 0x1010)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport, Guid("66589BA1-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     public interface ICRFieldDefinitions : System.Collections.IEnumerable
     {
         [DispId(5), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -98,14 +98,14 @@ namespace CRPEAuto
         new System.Collections.IEnumerator GetEnumerator();
     }
 
-    [ComImport, InterfaceType((short) 2), TypeLibType((short) 0x1010), Guid("66589981-8F68-11D0-AA69-00A0C9274B91")]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), Guid("66589981-8F68-11D0-AA69-00A0C9274B91")]
     public interface ICRFormulaFieldDefinition
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(10)]
         bool Check();
     }
 
-    [ComImport, TypeLibType((short) 0x1010), Guid("66589A01-8F68-11D0-AA69-00A0C9274B91"), InterfaceType((short) 2)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), Guid("66589A01-8F68-11D0-AA69-00A0C9274B91"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ICRFormulaFieldDefinitions : System.Collections.IEnumerable
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(5)]
@@ -118,7 +118,7 @@ namespace CRPEAuto
         new System.Collections.IEnumerator GetEnumerator();
     }
 
-    [ComImport, TypeLibType((short) 0x1010), InterfaceType((short) 2), Guid("66589CC1-8F68-11D0-AA69-00A0C9274B91")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589CC1-8F68-11D0-AA69-00A0C9274B91")]
     public interface ICRPage
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(6)]
@@ -129,7 +129,7 @@ namespace CRPEAuto
         object RenderHTML(bool IncludeDrillDownLinks, CRHTMLPageStyle PageStyle, CRHTMLToolbarStyle ToolbarStyle, [In, MarshalAs(UnmanagedType.BStr)] string BaseURL, CRRenderResultType ResultType);
     }
 
-    [TypeLibType((short) 0x1010), Guid("66589C91-8F68-11D0-AA69-00A0C9274B91"), ComImport, InterfaceType((short) 2)]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), Guid("66589C91-8F68-11D0-AA69-00A0C9274B91"), ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ICRPageEngine
     {
         [return: MarshalAs(UnmanagedType.IDispatch)]
@@ -143,7 +143,7 @@ namespace CRPEAuto
         object RenderTotallerHTML([MarshalAs(UnmanagedType.Struct), In] object RootGroupPath, int StartingChildNumber, short PastRootLevels, [MarshalAs(UnmanagedType.Struct), In] object MaxNodeCount, [MarshalAs(UnmanagedType.Struct), In] object OpenGroupPath, bool IncludeDrillDownLinks, [MarshalAs(UnmanagedType.BStr), In] string BaseURL, CRRenderResultType ResultType);
     }
 
-    [ComImport, Guid("66589CA1-8F68-11D0-AA69-00A0C9274B91"), InterfaceType((short) 2), TypeLibType((short) 0x1010)]
+    [ComImport, Guid("66589CA1-8F68-11D0-AA69-00A0C9274B91"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     public interface ICRPageGenerator
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(7)]
@@ -173,7 +173,7 @@ namespace CRPEAuto
         object CreateSubreportPageGenerator([In, MarshalAs(UnmanagedType.Struct)] object GroupPath, [Optional, MarshalAs(UnmanagedType.Struct)] object DrillDownLevel);
     }
 
-    [ComImport, Guid("66589CB1-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 0x1010), InterfaceType((short) 2)]
+    [ComImport, Guid("66589CB1-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ICRPages : System.Collections.IEnumerable
     {
         [DispId(-4), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -181,7 +181,7 @@ namespace CRPEAuto
         new System.Collections.IEnumerator GetEnumerator();
     }
 
-    [ComImport, TypeLibType((short) 0x1010), Guid("66589B41-8F68-11D0-AA69-00A0C9274B91"), InterfaceType((short) 2)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), Guid("66589B41-8F68-11D0-AA69-00A0C9274B91"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ICRParagraphs : System.Collections.IEnumerable
     {
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=2.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
@@ -189,7 +189,7 @@ namespace CRPEAuto
         new System.Collections.IEnumerator GetEnumerator();
     }
 
-    [Guid("665899C1-8F68-11D0-AA69-00A0C9274B91"), InterfaceType((short) 2), TypeLibType((short) 0x1010), ComImport]
+    [Guid("665899C1-8F68-11D0-AA69-00A0C9274B91"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface ICRParameterFieldDefinition
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0x10)]
@@ -198,7 +198,7 @@ namespace CRPEAuto
         void SetDefaultValue([MarshalAs(UnmanagedType.Struct), In] object DefaultValue, [MarshalAs(UnmanagedType.Struct), Optional] object ValueType);
     }
 
-    [ComImport, TypeLibType((short) 0x1010), Guid("66589A11-8F68-11D0-AA69-00A0C9274B91"), InterfaceType((short) 2)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), Guid("66589A11-8F68-11D0-AA69-00A0C9274B91"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ICRParameterFieldDefinitions : System.Collections.IEnumerable
     {
         [DispId(5), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]

@@ -10,7 +10,7 @@ namespace CRPEAuto
     /// lists, and every member here has to match its interface declaration by DispId, or dispatch
     /// calls reach the wrong engine method.
     /// </summary>
-    [ComImport, Guid("66589940-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 2), ClassInterface(ClassInterfaceType.None)]
+    [ComImport, Guid("66589940-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class DatabaseClass : ICRDatabase, Database
     {
         /// <summary>
@@ -24,7 +24,7 @@ namespace CRPEAuto
         public virtual extern void Verify();
     }
 
-    [ComImport, Guid("66589C20-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 2), ClassInterface(ClassInterfaceType.None)]
+    [ComImport, Guid("66589C20-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class DatabaseTableClass : ICRDatabaseTable, DatabaseTable
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(15)]
@@ -40,7 +40,7 @@ namespace CRPEAuto
         public virtual extern void SetSessionInfo([MarshalAs(UnmanagedType.BStr), In] string SessionUserID, [In, MarshalAs(UnmanagedType.BStr)] string SessionPassword);
     }
 
-    [ComImport, Guid("66589C50-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 2), ClassInterface(ClassInterfaceType.None)]
+    [ComImport, Guid("66589C50-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class DatabaseFieldDefinitionsClass : ICRDatabaseFieldDefinitions, DatabaseFieldDefinitions, IEnumerable
     {
         /// <summary>
@@ -53,7 +53,7 @@ namespace CRPEAuto
         public virtual extern IEnumerator GetEnumerator();
     }
 
-    [ComImport, Guid("66589C30-8F68-11D0-AA69-00A0C9274B91"), ClassInterface(ClassInterfaceType.None), TypeLibType((short) 2)]
+    [ComImport, Guid("66589C30-8F68-11D0-AA69-00A0C9274B91"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class DatabaseLinksClass : ICRDatabaseLinks, DatabaseLinks, IEnumerable
     {
         [DispId(-4), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -61,7 +61,7 @@ namespace CRPEAuto
         public virtual extern IEnumerator GetEnumerator();
     }
 
-    [ComImport, Guid("66589C40-8F68-11D0-AA69-00A0C9274B91"), ClassInterface(ClassInterfaceType.None), TypeLibType((short) 2)]
+    [ComImport, Guid("66589C40-8F68-11D0-AA69-00A0C9274B91"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class DatabaseParametersClass : ICRDatabaseParameters, DatabaseParameters, IEnumerable
     {
         [DispId(-4), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -69,14 +69,14 @@ namespace CRPEAuto
         public virtual extern IEnumerator GetEnumerator();
     }
 
-    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("66589980-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 2)]
+    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("66589980-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class FormulaFieldDefinitionClass : ICRFormulaFieldDefinition, FormulaFieldDefinition
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(10)]
         public virtual extern bool Check();
     }
 
-    [ComImport, Guid("66589A00-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 2), ClassInterface(ClassInterfaceType.None)]
+    [ComImport, Guid("66589A00-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class FormulaFieldDefinitionsClass : ICRFormulaFieldDefinitions, FormulaFieldDefinitions, IEnumerable
     {
         [DispId(5), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -89,7 +89,7 @@ namespace CRPEAuto
         public virtual extern IEnumerator GetEnumerator();
     }
 
-    [ComImport, Guid("66589BA0-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 2), ClassInterface(ClassInterfaceType.None)]
+    [ComImport, Guid("66589BA0-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class FieldDefinitionsClass : ICRFieldDefinitions, FieldDefinitions, IEnumerable
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(5)]
@@ -102,7 +102,7 @@ namespace CRPEAuto
         public virtual extern IEnumerator GetEnumerator();
     }
 
-    [ComImport, Guid("66589A50-8F68-11D0-AA69-00A0C9274B91"), ClassInterface(ClassInterfaceType.None), TypeLibType((short) 2)]
+    [ComImport, Guid("66589A50-8F68-11D0-AA69-00A0C9274B91"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class ExportOptionsClass : ICRExportOptions, ExportOptions
     {
         /// <summary>
@@ -114,7 +114,7 @@ namespace CRPEAuto
         public virtual extern void PromptForExportOptions();
     }
 
-    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("665899D0-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 2)]
+    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("665899D0-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class DatabaseTablesClass : ICRDatabaseTables, DatabaseTables, IEnumerable
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(5)]
@@ -127,7 +127,7 @@ namespace CRPEAuto
         public virtual extern IEnumerator GetEnumerator();
     }
 
-    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("66589B50-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 2)]
+    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("66589B50-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class EmbeddedFieldsClass : ICREmbeddedFields, EmbeddedFields, IEnumerable
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(5)]
@@ -145,7 +145,7 @@ namespace CRPEAuto
     /// through IDispatch rather than by vtable slot. The DispId values, not the declaration order,
     /// decide which engine method runs.
     /// </summary>
-    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589881-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 4112)]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589881-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     public interface ICRApplication
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(5)]
@@ -166,7 +166,7 @@ namespace CRPEAuto
         bool CanClose();
     }
 
-    [ComImport, TypeLibType((short) 4112), Guid("665898D1-8F68-11D0-AA69-00A0C9274B91"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), Guid("665898D1-8F68-11D0-AA69-00A0C9274B91"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ICRAreas : IEnumerable
     {
         /// <summary>
@@ -178,7 +178,7 @@ namespace CRPEAuto
         new IEnumerator GetEnumerator();
     }
 
-    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType((short) 4112), Guid("66589B91-8F68-11D0-AA69-00A0C9274B91")]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), Guid("66589B91-8F68-11D0-AA69-00A0C9274B91")]
     public interface ICRCrossTabGroups : IEnumerable
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(5)]
@@ -191,7 +191,7 @@ namespace CRPEAuto
         new IEnumerator GetEnumerator();
     }
 
-    [ComImport, TypeLibType((short) 4112), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589941-8F68-11D0-AA69-00A0C9274B91")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589941-8F68-11D0-AA69-00A0C9274B91")]
     public interface ICRDatabase
     {
         /// <summary>
@@ -203,7 +203,7 @@ namespace CRPEAuto
         void Verify();
     }
 
-    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589C51-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 4112)]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589C51-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     public interface ICRDatabaseFieldDefinitions : IEnumerable
     {
         [DispId(-4), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -211,7 +211,7 @@ namespace CRPEAuto
         new IEnumerator GetEnumerator();
     }
 
-    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589C31-8F68-11D0-AA69-00A0C9274B91"), TypeLibType((short) 4112)]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("66589C31-8F68-11D0-AA69-00A0C9274B91"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     public interface ICRDatabaseLinks : IEnumerable
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(-4)]
@@ -219,7 +219,7 @@ namespace CRPEAuto
         new IEnumerator GetEnumerator();
     }
 
-    [ComImport, Guid("66589C41-8F68-11D0-AA69-00A0C9274B91"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType((short) 4112)]
+    [ComImport, Guid("66589C41-8F68-11D0-AA69-00A0C9274B91"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     public interface ICRDatabaseParameters : IEnumerable
     {
         [DispId(-4), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
