@@ -18,7 +18,7 @@ namespace rommallocationchart
         private string gstrMessageboxCaption = "Albatross 2008";
         private System.Data.DataSet ds;
         int companyid;
-        bool ff;
+        bool formloaded;
         bool resortloading = false;
         int[] roomsbycategory;
         int[,] legend;
@@ -54,7 +54,7 @@ namespace rommallocationchart
 
 
             // From here on, resort selection changes are allowed to reload the category list.
-            ff = true;
+            formloaded = true;
 
             // Full screen stays disabled until a room category is selected.
             this.Cmdfullscreen.Enabled = false;
@@ -69,7 +69,7 @@ namespace rommallocationchart
 
         private void cboResort_SelectedIndexChanged(object sender, EventArgs e)
         {
-            if (ff && resortloading == false)
+            if (formloaded && resortloading == false)
             {
                 roomcategory();
 

@@ -97,7 +97,7 @@ namespace RoomAllocation.Tests
             type.GetField("sqlcon", f).SetValue(form, Ui.Open("conres"));
             type.GetField("sqlcon1", f).SetValue(form, Ui.Open("conres"));
             type.GetField("sqlconacc", f).SetValue(form, Ui.Open("conacc"));
-            type.GetField("ff", f).SetValue(form, true);
+            type.GetField("formloaded", f).SetValue(form, true);
             return form;
         }
 
