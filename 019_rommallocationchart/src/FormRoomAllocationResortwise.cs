@@ -33,14 +33,12 @@ namespace rommallocationchart
             string[] args = System.Environment.GetCommandLineArgs();
             AppSettingsReader appReader = new AppSettingsReader();
             string[] data = new string[5];
-            string str;
 
 
 
             // The first command-line argument must be present. Its part before the first ':' is
             // the company id used to filter every query.
-            str = args[1];
-            data = str.Split(':');
+            data = args[1].Split(':');
             companyid = Convert.ToInt16(data[0]);
 
 
