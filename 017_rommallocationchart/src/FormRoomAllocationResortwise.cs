@@ -38,8 +38,8 @@ namespace rommallocationchart
           AppSettingsReader appReader= new AppSettingsReader();
           // The first command-line argument must exist and look like "companyid:..."; only the
           // part before the first colon is used. Without it, an index error ends startup.
-          string[] ss = args[1].Split(':');
-          companyid = Convert.ToInt16(ss[0].ToString());
+          string[] data = args[1].Split(':');
+          companyid = Convert.ToInt16(data[0].ToString());
           string strcon;
           
           strcon = "";
