@@ -52,8 +52,7 @@ namespace rommallocationchart
           sqlconacc.Open();
 
                               SqlCommand comver = new SqlCommand("Select Version from build where BuildId = (select MAX(BuildId) from Build)", sqlcon);
-                              string strcompanyversion = comver .ExecuteScalar().ToString();
-                              gstrMessageboxCaption = strcompanyversion;
+                              gstrMessageboxCaption = comver .ExecuteScalar().ToString();
 
 
           Touroperator();
