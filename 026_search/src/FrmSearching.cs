@@ -104,9 +104,9 @@ namespace search
                             // "Name-Code-" splits into three parts with upper bound 2, so only j =
                             // 0 and 1 are added. An empty matchedFields slot adds no field items, only "Show
                             // All".
-                            string[] sid = (matchedFields[i] ?? "").Split('-');
-                            for (int j = 0; j <= sid.GetUpperBound(0) - 1; j++)
-                                ultraExplorerBarSearchResult.Groups[treeViewTrans.Nodes[0].Nodes[i].Text].Items.Add(sid[j], sid[j]);
+                            string[] fieldnames = (matchedFields[i] ?? "").Split('-');
+                            for (int j = 0; j <= fieldnames.GetUpperBound(0) - 1; j++)
+                                ultraExplorerBarSearchResult.Groups[treeViewTrans.Nodes[0].Nodes[i].Text].Items.Add(fieldnames[j], fieldnames[j]);
                             ultraExplorerBarSearchResult.Groups[treeViewTrans.Nodes[0].Nodes[i].Text].Items.Add("Show All", "Show All");
                         }
                     }
