@@ -22,9 +22,9 @@ namespace search
 
         public Clsdatabase()
         {
-            AppSettingsReader st = new AppSettingsReader();
+            AppSettingsReader appReader = new AppSettingsReader();
             string connect = "";
-            connect = st.GetValue("conres", connect.GetType()).ToString();
+            connect = appReader.GetValue("conres", connect.GetType()).ToString();
             sqlcon = new SqlConnection(connect);
             sqlcon.Open();
             sqlcon.Close();

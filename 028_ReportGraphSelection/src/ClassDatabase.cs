@@ -21,16 +21,16 @@ namespace ReportGraphSelection
         SqlConnection sqlconacc;
         public ClassDatabase()
         {
-            AppSettingsReader st = new AppSettingsReader();
+            AppSettingsReader appReader = new AppSettingsReader();
             string connect = "";
             // "conres" and "conacc" must exist in appSettings. AppSettingsReader.GetValue throws
             // if a key is missing, and Open throws if the server cannot be reached, so creating
             // this class can fail.
-            connect = st.GetValue("conres", connect.GetType()).ToString();
+            connect = appReader.GetValue("conres", connect.GetType()).ToString();
             sqlcon = new SqlConnection(connect);
             sqlcon.Open();
             sqlcon.Close();
-            connect=st.GetValue("conacc", connect.GetType()).ToString();
+            connect=appReader.GetValue("conacc", connect.GetType()).ToString();
             sqlconacc = new SqlConnection(connect);
             sqlconacc.Open();
             sqlconacc.Close();
