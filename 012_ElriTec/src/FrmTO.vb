@@ -262,9 +262,8 @@ Friend Class FrmTO
 		Try
 			Dim KeyCode As Short = eventArgs.KeyCode
 			Dim Shift As Short = eventArgs.KeyData \ &H10000
-			' 13 is the Enter key. With a contract selected, Enter moves to Edit; otherwise it
-			' moves to Add.
-			If KeyCode = 13 Then
+			' With a contract selected, Enter moves to Edit; otherwise it moves to Add.
+			If KeyCode = System.Windows.Forms.Keys.Enter Then
 				If LstData.SelectedIndex > -1 Then
 					CmdEdit.Enabled = True
 					CmdEdit.Focus()

@@ -44,7 +44,7 @@ Friend Class frmTOContract
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
         Try
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 If CboTOList.SelectedIndex <= -1 Or Trim(CboTOList.Text) = "" Then
                     FiesMessageBox.FiesMsgBox.Show("Select any one of the TO Name", GMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Critical)
                     CboTOList.Focus()
@@ -210,7 +210,7 @@ Friend Class frmTOContract
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
         Try
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 txtRem.Enabled = True
                 txtRem.Focus()
             End If
@@ -250,7 +250,7 @@ Friend Class frmTOContract
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
         Try
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 txtRem.Enabled = True
                 txtRem.Focus()
             End If
@@ -291,7 +291,7 @@ Friend Class frmTOContract
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		
         Try
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 txtRem.Enabled = True
                 txtRem.Focus()
             End If
@@ -316,7 +316,7 @@ Friend Class frmTOContract
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
         Try
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 If Not IsNothing(Trim(txtContractNo.Text)) Then
                     dtpdate.Enabled = True
                     dtpdate.Focus()
@@ -344,7 +344,7 @@ Friend Class frmTOContract
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
         Try
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 If IsNothing(txtGeneralremarks.Text) Then
                     tabTOP.SelectedIndex = 0
                     Exit Sub
@@ -372,7 +372,7 @@ Friend Class frmTOContract
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
         Try
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 CmdOK.Enabled = True
                 CmdOK.Focus()
             End If
@@ -398,7 +398,7 @@ Friend Class frmTOContract
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         Try
 
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 If Not IsNothing(Trim(txtSignedBy.Text)) Then
                     tabTOP.SelectedIndex = 1
                     txtGeneralremarks.Visible = True
