@@ -129,7 +129,7 @@ Friend Class frmPeriods
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 ' Enter moves on only once the minimum bed nights is above zero.
                 If Val(txtBN.Text) > 0 Then
                     cboRoomCategory.Enabled = True
@@ -193,7 +193,7 @@ Friend Class frmPeriods
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
 
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
 
                 ' Enter reaches OK only when a room count above zero has been entered.
                 If Val(txtRooms.Text) > 0 Then
@@ -258,7 +258,7 @@ Friend Class frmPeriods
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
 
-            If KeyCode = 13 Then
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 txtBN.Focus()
             End If
         Catch excep As Exception
@@ -599,7 +599,7 @@ Friend Class frmPeriods
     End Sub
 
     Private Sub dtpStartDate_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtpStartDate.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             ' Enter acts as Tab in the date pickers, so the Enter-driven entry order also covers
             ' the dates.
             SendKeys.Send("{TAB}")
@@ -607,7 +607,7 @@ Friend Class frmPeriods
     End Sub
 
     Private Sub dtpEndDate_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtpEndDate.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             SendKeys.Send("{TAB}")
         End If
 

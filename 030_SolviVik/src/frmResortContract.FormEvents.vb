@@ -23,9 +23,8 @@ Partial Friend Class frmResortContract
             ' KeyData keeps the modifier keys in its high bits. Shifting them down gives 1 for
             ' Shift (&H10000), 2 for Ctrl and 4 for Alt.
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            ' Key code 13 is Enter. Its key press is not passed on to the list, which would drop the
-            ' pick there.
-            If KeyCode = 13 Then
+            ' Enter's key press is not passed on to the list, which would drop the pick there.
+            If KeyCode = System.Windows.Forms.Keys.Enter Then
                 eventArgs.SuppressKeyPress = True
                 ' Both no selection and blank text are rejected, so Enter on an empty box never
                 ' looks up a prefix.
@@ -100,8 +99,8 @@ Partial Friend Class frmResortContract
 
     Private Sub frmResortContract_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Try
-            ' Chr(27) is Escape. Closing from here goes through FormClosing and its save prompt.
-            If e.KeyChar = Chr(27) Then
+            ' Closing from here goes through FormClosing and its save prompt.
+            If e.KeyChar = Chr(Keys.Escape) Then
                 Me.Close()
             End If
         Catch ex As Exception
