@@ -34,7 +34,7 @@ Public Class frmcompany1
     End Sub
     Private Sub frmcompany1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Try
-            If Asc(e.KeyChar) = 27 Then Me.Close()
+            If Asc(e.KeyChar) = Keys.Escape Then Me.Close()
             If Asc(e.KeyChar) = Keys.Enter Then
                 If cmdOpen.Enabled Then cmdOpen.Focus()
             End If
