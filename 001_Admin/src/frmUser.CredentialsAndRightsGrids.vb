@@ -26,7 +26,7 @@ Partial Friend Class frmUser
         Catch ex As Exception
             ' Every handler logs the error, shows the message, and then closes the form. The form
             ' is not left in a partly updated state.
-            objLog.WriteEventLog(intCompanyid, intUserid, CInt(0), objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
         End Try
@@ -49,7 +49,7 @@ Partial Friend Class frmUser
             End If
 
         Catch ex As Exception
-            objLog.WriteEventLog(intCompanyid, intUserid, CInt(0), objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
         End Try
@@ -80,7 +80,7 @@ Partial Friend Class frmUser
                 Next i
             End With
         Catch ex As Exception
-            objLog.WriteEventLog(intCompanyid, intUserid, CInt(0), objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
         End Try
@@ -101,7 +101,7 @@ Partial Friend Class frmUser
                 eventArgs.Handled = True
             End If
         Catch ex As Exception
-            objLog.WriteEventLog(intCompanyid, intUserid, CInt(0), objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
         End Try
@@ -122,7 +122,7 @@ Partial Friend Class frmUser
                 eventArgs.Handled = True
             End If
         Catch ex As Exception
-            objLog.WriteEventLog(intCompanyid, intUserid, CInt(0), objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
         End Try
@@ -155,7 +155,7 @@ Partial Friend Class frmUser
                 End If
             End With
         Catch ex As Exception
-            objLog.WriteEventLog(intCompanyid, intUserid, CInt(0), objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
         End Try
@@ -191,7 +191,7 @@ Partial Friend Class frmUser
             End If
 
         Catch ex As Exception
-            objLog.WriteEventLog(intCompanyid, intUserid, CInt(0), objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
         End Try
@@ -213,7 +213,7 @@ Partial Friend Class frmUser
             UgGrid.DisplayLayout.Bands(0).Columns(0).Hidden = True
 
         Catch ex As Exception
-            objLog.WriteEventLog(intCompanyid, intUserid, CInt(0), objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
         End Try
@@ -233,7 +233,7 @@ Partial Friend Class frmUser
                 Next i
             End With
         Catch ex As Exception
-            objLog.WriteEventLog(intCompanyid, intUserid, CInt(0), objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
         End Try
@@ -253,7 +253,7 @@ Partial Friend Class frmUser
                 Next i
             End With
         Catch ex As Exception
-            objLog.WriteEventLog(intCompanyid, intUserid, CInt(0), objfrmUsers.Tag, "Albatross 2008", ex, Err)
+            objLog.WriteEventLog(intCompanyid, intUserid, 0, objfrmUsers.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, strMsgCaption)
             Me.Close()
         End Try
