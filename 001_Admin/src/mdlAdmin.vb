@@ -44,7 +44,6 @@ Module mdlAdmin
             Dim result() As String
             Dim connectionString As String
             Dim mytoken() As String
-            Dim myvalue As String
             Dim hostname As String
             Dim myPassword As String
             Dim mySchema As String
@@ -75,9 +74,8 @@ Module mdlAdmin
             ' A repeated key keeps its last value, and text after a second '=' is dropped.
             For m = 0 To result.GetUpperBound(0)
                 mytoken = result(m).Split(New Char() {"="c})
-                myvalue = mytoken(0)
 
-                Select Case myvalue
+                Select Case mytoken(0)
                     Case "user"
                         myPassword = mytoken(1)
                     Case "database"
@@ -109,10 +107,9 @@ Module mdlAdmin
             For m = 0 To result.GetUpperBound(0)
 
                 mytoken = result(m).Split(New Char() {"="c})
-                Dim Val As String = mytoken(0)
 
 
-                Select Case Val
+                Select Case mytoken(0)
                     Case "user"
                         myPassword = mytoken(1)
                     Case "database"
