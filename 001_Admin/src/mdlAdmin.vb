@@ -39,13 +39,13 @@ Module mdlAdmin
 
 
             Dim readAppSettings As System.Configuration.AppSettingsReader
-            Dim usName As String
+            Dim strConnSetting As String
 
             Dim result() As String
-            Dim connectionString As String
+            Dim myPassword As String
             Dim mytoken() As String
             Dim hostname As String
-            Dim myPassword As String
+            Dim myUser As String
             Dim mySchema As String
             Dim m As Integer
 
@@ -55,18 +55,18 @@ Module mdlAdmin
             ' caption even when the settings cannot be read.
             strMsgCaption = "Albatross 2008"
             readAppSettings = New System.Configuration.AppSettingsReader
-            usName = ""
+            strConnSetting = ""
             ' AppSettingsReader.GetValue throws when the key is absent, which lands in the catch
             ' below.
-            usName = readAppSettings.GetValue("conacc", usName.GetType()).ToString()
+            strConnSetting = readAppSettings.GetValue("conacc", strConnSetting.GetType()).ToString()
             ReDim result(5)
-            result = usName.Split(New Char() {";"c})
+            result = strConnSetting.Split(New Char() {";"c})
 
             'FOR ACC
-            connectionString = ""
+            myPassword = ""
             hostname = ""
             mySchema = ""
-            myPassword = ""
+            myUser = ""
             ReDim mytoken(1)
 
             ' Each part must be key=value. Keys match exactly and case-sensitively, so a spaced or
@@ -77,11 +77,11 @@ Module mdlAdmin
 
                 Select Case mytoken(0)
                     Case "user"
-                        myPassword = mytoken(1)
+                        myUser = mytoken(1)
                     Case "database"
                         mySchema = mytoken(1)
                     Case "pwd"
-                        connectionString = mytoken(1)
+                        myPassword = mytoken(1)
                     Case "server"
                         hostname = mytoken(1)
                 End Select
@@ -89,19 +89,19 @@ Module mdlAdmin
             Next
 
             ' Keys that were not found stay empty strings and are passed on as such.
-            objclsAcc.initializeConnection(hostname, mySchema, myPassword, connectionString)
+            objclsAcc.initializeConnection(hostname, mySchema, myUser, myPassword)
 
             'FOR RES
-            usName = ""
-            usName = readAppSettings.GetValue("conres", usName.GetType()).ToString()
-            result = usName.Split(New Char() {";"c})
+            strConnSetting = ""
+            strConnSetting = readAppSettings.GetValue("conres", strConnSetting.GetType()).ToString()
+            result = strConnSetting.Split(New Char() {";"c})
 
             ' These are cleared again so that a key missing from conres does not inherit the
             ' conacc value.
-            connectionString = ""
+            myPassword = ""
             hostname = ""
             mySchema = ""
-            myPassword = ""
+            myUser = ""
 
 
             For m = 0 To result.GetUpperBound(0)
@@ -111,11 +111,11 @@ Module mdlAdmin
 
                 Select Case mytoken(0)
                     Case "user"
-                        myPassword = mytoken(1)
+                        myUser = mytoken(1)
                     Case "database"
                         mySchema = mytoken(1)
                     Case "pwd"
-                        connectionString = mytoken(1)
+                        myPassword = mytoken(1)
                     Case "server"
                         hostname = mytoken(1)
 
@@ -123,7 +123,7 @@ Module mdlAdmin
 
             Next
 
-            objclsRes.initializeConnection(hostname, mySchema, myPassword, connectionString)
+            objclsRes.initializeConnection(hostname, mySchema, myUser, myPassword)
             ' This must follow the res connection set-up. The version comes from the Build row
             ' with the highest BuildId.
             strVersion = objclsRes.fnReturnField("select Version from Build where BuildId = (select MAX(BuildId) from Build)")
