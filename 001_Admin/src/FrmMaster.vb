@@ -149,13 +149,13 @@ Friend Class FrmMaster
                 ' Admin can never be deleted. The check runs before the confirmation, so no prompt
                 ' is shown for it.
                 If UCase(ugMaster.Selected.Rows(0).Cells(1).Text) = "ADMIN" Then
-                    CaldanixMsgBox.Show("Admin Cannot be deleted", strMsgCaption, 1, 3)
+                    CaldanixMsgBox.Show("Admin Cannot be deleted", strMsgCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.Exclamation)
                     Exit Sub
                 End If
                 Dim strmsg As String
                 Dim msgvalue As DialogResult
                 strmsg = "Are you sure you want to delete the User : " & ugMaster.Selected.Rows(0).Cells(1).Text & " ?"
-                msgvalue = CaldanixMsgBox.Show(strmsg, strMsgCaption, 4, 7)
+                msgvalue = CaldanixMsgBox.Show(strmsg, strMsgCaption, CaldanixMsgBox.CYButtons.YesNo, CaldanixMsgBox.CYIcon.Question)
                 ' Any answer other than Yes leaves all five tables and the grid untouched.
                 If msgvalue = DialogResult.Yes Then
                     ' Rights rows go before the users row, and every delete is keyed on both
