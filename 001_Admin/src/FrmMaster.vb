@@ -116,7 +116,7 @@ Friend Class FrmMaster
     End Sub
 
     Private Sub CmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdEdit.Click
-        Dim strtemp As String
+        Dim strSelectedUser As String
         Try
             objclsRes.LogActivity(intCompanyid, intUserid, 0, ClsCommonDB.Activity.EditRecord, Me, "None", "None")
             If ugMaster.Rows.Count > 0 Then
@@ -125,10 +125,10 @@ Friend Class FrmMaster
                 ' intCompanyid, with the selected row's values. Later LogActivity calls and the
                 ' delete filters in this form read them.
                 intUserid = ugMaster.Selected.Rows(0).Cells(0).Value
-                strtemp = ugMaster.Selected.Rows(0).Cells(1).Value
+                strSelectedUser = ugMaster.Selected.Rows(0).Cells(1).Value
                 ' The admin row, matched case-insensitively, gets only the password dialog. Every
                 ' other user opens objfrmUsers with Tag "Edit".
-                If UCase(strtemp) = "ADMIN" Then
+                If UCase(strSelectedUser) = "ADMIN" Then
                     objfrmChangeAdminPasswd.ShowDialog()
                 Else
                     intCompanyid = ugMaster.Selected.Rows(0).Cells(2).Value
