@@ -313,13 +313,13 @@ Partial Friend Class frmUser
                 End If
 
                 'FOR SHOW ALERT FUNCTION
-                strRight = objclsRes.fnReturnField("select FunctionRights from userrightsdetails where companyid = " & intCompanyid & " and userid =" & Val(objMaster.ugMaster.Selected.Rows(0).Cells(0).Value) & "  and Interfaceid = 1829")
+                strShowAlert = objclsRes.fnReturnField("select FunctionRights from userrightsdetails where companyid = " & intCompanyid & " and userid =" & Val(objMaster.ugMaster.Selected.Rows(0).Cells(0).Value) & "  and Interfaceid = 1829")
 
                 ' These single-flag rights hold "Y" or "N". "Y" ticks the box, and "N" or an empty
                 ' result clears it. Any other value leaves the box unchanged.
-                If strRight = "" Or strRight = "N" Then
+                If strShowAlert = "" Or strShowAlert = "N" Then
                     ChkShowAlert.Checked = False
-                ElseIf strRight = "Y" Then
+                ElseIf strShowAlert = "Y" Then
                     ChkShowAlert.Checked = True
                 End If
 
@@ -394,10 +394,10 @@ Partial Friend Class frmUser
                 End If
 
                 'Web Settings
-                srtWebSettings = objclsRes.fnReturnField("select FunctionRights from specialrights where companyid = " & intCompanyid & " and userid =" & Val(objMaster.ugMaster.Selected.Rows(0).Cells(0).Value) & "  and Interfaceid = 1840")
-                If srtWebSettings = "" Or srtWebSettings = "N" Then
+                strWebSettings = objclsRes.fnReturnField("select FunctionRights from specialrights where companyid = " & intCompanyid & " and userid =" & Val(objMaster.ugMaster.Selected.Rows(0).Cells(0).Value) & "  and Interfaceid = 1840")
+                If strWebSettings = "" Or strWebSettings = "N" Then
                     chkWebSettings.Checked = False
-                ElseIf srtWebSettings = "Y" Then
+                ElseIf strWebSettings = "Y" Then
                     chkWebSettings.Checked = True
                 End If
 

@@ -26,8 +26,8 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
             intUserid = objclsAcc.fnGetNextMaxNo("users", "userid", "companyid=" & intCompanyid & "")
             ' The creation date comes from the database server's clock, not the client's. It is
             ' only set for "New", and only the userheader insert uses it.
-            Dim d As Date = objclsAcc.fnReturnField("select CURRENT_TIMESTAMP")
-            strlogindate = Format((d), "yyyy/MM/dd")
+            Dim dtServerNow As Date = objclsAcc.fnReturnField("select CURRENT_TIMESTAMP")
+            strlogindate = Format(dtServerNow, "yyyy/MM/dd")
 
         End If
 
@@ -69,9 +69,9 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
 
         ' Each check box becomes a "Y"/"N" flag that is written to FunctionRights.
         If ChkShowAlert.Checked Then
-            strRight = "Y"
+            strShowAlert = "Y"
         Else
-            strRight = "N"
+            strShowAlert = "N"
         End If
 
         If chkSettings.Checked Then
@@ -117,9 +117,9 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
             StrprocessDate = "N"
         End If
         If chkWebSettings.Checked Then
-            srtWebSettings = "Y"
+            strWebSettings = "Y"
         Else
-            srtWebSettings = "N"
+            strWebSettings = "N"
         End If
         If ChkAccountsTrans.Checked Then
             StrAccTransaction = "Y"
@@ -189,7 +189,7 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
                 ' instead of inserted, so no duplicate rows are created.
                 intcount = Val(objclsRes.TransactionfnReturnField("select count(*) as intcount from Userrightsdetails where userid=" & intUserid & " and interfaceid=1829 and companyid = " & intCompanyid & "", Restrans, Res))
                 If intcount > 0 Then
-                    If strRight = "N" Then
+                    If strShowAlert = "N" Then
                         objclsRes.TransactionfnDeleteSelectedRecord("Userrightsdetails", Restrans, Res, "userid=" & intUserid & " and interfaceid=1829 and companyid = " & intCompanyid & "")
                     End If
                     If strSettings = "N" Then
@@ -204,7 +204,7 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
                     objclsRes.TransactionfnUpdateSelectedRecord("Update SpecialRights" & " set FunctionRights='" & StrResprofit & "' where userid=" & intUserid & " and interfaceid=1837 and companyid = " & intCompanyid & "", Restrans, Res)
                     objclsRes.TransactionfnUpdateSelectedRecord("Update SpecialRights" & " set FunctionRights='" & StrResEdit & "' where userid=" & intUserid & " and interfaceid=1838 and companyid = " & intCompanyid & "", Restrans, Res)
                     objclsRes.TransactionfnUpdateSelectedRecord("Update SpecialRights" & " set FunctionRights='" & StrprocessDate & "' where userid=" & intUserid & " and interfaceid=1839 and companyid = " & intCompanyid & "", Restrans, Res)
-                    objclsRes.TransactionfnUpdateSelectedRecord("Update SpecialRights" & " set FunctionRights='" & srtWebSettings & "' where userid=" & intUserid & " and interfaceid=1840 and companyid = " & intCompanyid & "", Restrans, Res)
+                    objclsRes.TransactionfnUpdateSelectedRecord("Update SpecialRights" & " set FunctionRights='" & strWebSettings & "' where userid=" & intUserid & " and interfaceid=1840 and companyid = " & intCompanyid & "", Restrans, Res)
                     objclsRes.TransactionfnUpdateSelectedRecord("Update SpecialRights" & " set FunctionRights='" & StrAccTransaction & "' where userid=" & intUserid & " and interfaceid=1841 and companyid = " & intCompanyid & "", Restrans, Res)
                     objclsRes.TransactionfnUpdateSelectedRecord("Update SpecialRights" & " set FunctionRights='" & strChangeExrate & "' where userid=" & intUserid & " and interfaceid=1842 and companyid = " & intCompanyid & "", Restrans, Res)
                     objclsRes.TransactionfnUpdateSelectedRecord("Update SpecialRights" & " set FunctionRights='" & StrOccupancy & "' where userid=" & intUserid & " and interfaceid=1843 and companyid = " & intCompanyid & "", Restrans, Res)
@@ -212,9 +212,9 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
                 Else
                     ' In userrightsdetails, only granted rights get a row, and a missing row means
                     ' not granted. SpecialRights always gets one row per id, holding "Y" or "N".
-                    strsql = "insert into userrightsdetails (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1829,'" & strRight & "')"
-                    If strRight = "Y" Then
-                        objclsRes.TransactionfnInsertRecord("insert into userrightsdetails (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1829,'" & strRight & "')", Restrans, Res)
+                    strsql = "insert into userrightsdetails (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1829,'" & strShowAlert & "')"
+                    If strShowAlert = "Y" Then
+                        objclsRes.TransactionfnInsertRecord("insert into userrightsdetails (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1829,'" & strShowAlert & "')", Restrans, Res)
                     End If
                     If strSettings = "Y" Then
                         objclsRes.TransactionfnInsertRecord("insert into userrightsdetails (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1832,'" & strSettings & "')", Restrans, Res)
@@ -230,7 +230,7 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
                     objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1837,'" & StrResprofit & "')", Restrans, Res)
                     objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1838,'" & StrResEdit & "')", Restrans, Res)
                     objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1839,'" & StrprocessDate & "')", Restrans, Res)
-                    objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1840,'" & srtWebSettings & "')", Restrans, Res)
+                    objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1840,'" & strWebSettings & "')", Restrans, Res)
                     objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'acc',1841,'" & StrAccTransaction & "')", Restrans, Res)
                     objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'acc',1842,'" & strChangeExrate & "')", Restrans, Res)
                     objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1843,'" & StrOccupancy & "')", Restrans, Res)
@@ -246,8 +246,8 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
                 sqlforRes.ExecuteNonQuery()
                 sqlforRes.CommandText = "Delete from SpecialRights where userid=" & intUserid & " and companyid=" & intCompanyid & ""
                 sqlforRes.ExecuteNonQuery()
-                If strRight = "Y" Then
-                    objclsRes.TransactionfnInsertRecord("insert into userrightsdetails (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1829,'" & strRight & "')", Restrans, Res)
+                If strShowAlert = "Y" Then
+                    objclsRes.TransactionfnInsertRecord("insert into userrightsdetails (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1829,'" & strShowAlert & "')", Restrans, Res)
                 End If
                     If strSettings = "Y" Then
                         objclsRes.TransactionfnInsertRecord("insert into userrightsdetails (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1832,'" & strSettings & "')", Restrans, Res)
@@ -262,7 +262,7 @@ Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventAr
                 objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1837,'" & StrResprofit & "')", Restrans, Res)
                 objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1838,'" & StrResEdit & "')", Restrans, Res)
                 objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1839,'" & StrprocessDate & "')", Restrans, Res)
-                objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1840,'" & srtWebSettings & "')", Restrans, Res)
+                objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1840,'" & strWebSettings & "')", Restrans, Res)
                 objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'acc',1841,'" & StrAccTransaction & "')", Restrans, Res)
                 objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'acc',1842,'" & strChangeExrate & "')", Restrans, Res)
                 objclsRes.TransactionfnInsertRecord("insert into SpecialRights (UserID,CompanyID,ModuleCode,InterfaceID,FunctionRights) values (" & intUserid & "," & intCompanyid & ",'res',1843,'" & StrOccupancy & "')", Restrans, Res)

@@ -52,7 +52,7 @@ Dim objDb As Object
 Dim objGen As Object
 Dim objcrypt As Object
 Dim intPasswd As Short
-Dim strRight As String
+Dim strShowAlert As String
 Dim strSettings As String
 Dim strCustStopSales As String
 Dim StrAuditReports As String
@@ -62,7 +62,7 @@ Dim StrchequePrint As String
 Dim StrResprofit As String
 Dim StrResEdit As String
 Dim StrprocessDate As String
-Dim srtWebSettings As String
+Dim strWebSettings As String
 Dim StrAccTransaction As String
 Dim strChangeExrate As String
 Dim intcount As Integer
