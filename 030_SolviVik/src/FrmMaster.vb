@@ -147,20 +147,20 @@ Friend Class FrmMaster
     End Sub
 
     Private Sub ugMasterGrid_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ugMasterGrid.Click
-        Dim intRowIndex As Integer
+        Dim intContractID As Integer
         Dim ugRow As Infragistics.Win.UltraWinGrid.UltraGridRow
         Dim sqlReader As SqlDataReader
 
         Try
             If (ugMasterGrid.Rows.Count > 0) Then
                 If (ugMasterGrid.ActiveRow.HasExpansionIndicator = False) Then
-                    intRowIndex = 0
+                    intContractID = 0
                     With ugMasterGrid.Selected
                         For Each ugRow In .Rows
-                            ' This holds the contract id from hidden column 0, not a row index.
-                            ' intIntialindex keeps the row position so LoadGridDetails can
-                            ' reselect that row after a reload.
-                            intRowIndex = ugRow.Cells(0).Value
+                            ' The contract id comes from hidden column 0. intIntialindex keeps
+                            ' the row position so LoadGridDetails can reselect that row after a
+                            ' reload.
+                            intContractID = ugRow.Cells(0).Value
                             intIntialindex = ugRow.Index
                         Next
 
@@ -172,7 +172,7 @@ Friend Class FrmMaster
                     ' Contains is case-sensitive. This test works because fnUserRights has already
                     ' upper-cased strUserRights while UserRights ran.
                     If strUserRights.Contains("D") Then
-                        sqlReader = objclsComnRes.fnReturnRecordset("Select  Cancelled  from Resortcontractheader where companyID = " & GintCompanyID & " and resContractId = " & intRowIndex)
+                        sqlReader = objclsComnRes.fnReturnRecordset("Select  Cancelled  from Resortcontractheader where companyID = " & GintCompanyID & " and resContractId = " & intContractID)
                         ' A contract that is already cancelled cannot be cancelled again, so all
                         ' three delete controls are disabled for it. For any other contract they
                         ' are re-enabled, but only for users holding the D right.
