@@ -278,23 +278,23 @@ Friend Class frmPeriods
                 .Selected.Rows(0).Cells(5).Value = Val(txtRP.Text)
                 .Selected.Rows(0).Cells(6).Value = Val(txtBN.Text)
                 .Selected.Rows(0).Cells(10).Value = Val(txtRooms.Text)
-                Dim colvalue As Object
+                Dim rowIndex As Object
                 ' Steps through the grid instead of closing. For example, with 3 rows and index 1
                 ' selected, 1 < 2, so index 2 is selected and loaded. Saving from index 2 then
                 ' reaches the close below.
                 If .Selected.Rows(0).Index < .Rows.Count - 1 Then
-                    colvalue = .Selected.Rows(0).Index
-                    .Rows(colvalue).Selected = False
-                    colvalue = (colvalue + 1)
-                    .Rows(colvalue).Selected = True
+                    rowIndex = .Selected.Rows(0).Index
+                    .Rows(rowIndex).Selected = False
+                    rowIndex = (rowIndex + 1)
+                    .Rows(rowIndex).Selected = True
                     ' Loading the next row's values fires the TextChanged events, so Gkeypress
                     ' marks the form dirty again.
-                    dtpStartDate.Value = .Rows(colvalue).Cells(3).Value
-                    dtpEndDate.Value = .Rows(colvalue).Cells(4).Value
-                    txtRP.Text = .Rows(colvalue).Cells(5).Value
-                    txtBN.Text = .Rows(colvalue).Cells(6).Value
-                    cboRoomCategory.Text = .Rows(colvalue).Cells(9).Text
-                    txtRooms.Text = .Rows(colvalue).Cells(10).Value
+                    dtpStartDate.Value = .Rows(rowIndex).Cells(3).Value
+                    dtpEndDate.Value = .Rows(rowIndex).Cells(4).Value
+                    txtRP.Text = .Rows(rowIndex).Cells(5).Value
+                    txtBN.Text = .Rows(rowIndex).Cells(6).Value
+                    cboRoomCategory.Text = .Rows(rowIndex).Cells(9).Text
+                    txtRooms.Text = .Rows(rowIndex).Cells(10).Value
                     If dtpStartDate.Enabled = True Then dtpStartDate.Focus()
                     Exit Sub
                 End If
