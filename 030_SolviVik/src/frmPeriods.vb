@@ -332,10 +332,10 @@ Friend Class frmPeriods
                 ' left out, even if they overlap.
                 If objfrmResContract.ugPeriodDetails.Rows.Count > 0 Then
                     For i = 0 To objfrmResContract.ugPeriodDetails.Rows.Count - 1
-                        If Not IsDBNull(objfrmResContract.ugPeriodDetails.Rows(i).Cells(3).Value) AndAlso Not (Me.Tag = "Edit" AndAlso i = Ncount) Then
-                            If objfrmResContract.ugPeriodDetails.Rows(i).Cells(3).Value = dtpStartDate.Value And _
-                            objfrmResContract.ugPeriodDetails.Rows(i).Cells(4).Value = dtpEndDate.Value Then
-                                IntAloctedRooms = IntAloctedRooms + objfrmResContract.ugPeriodDetails.Rows(i).Cells(8).Value
+                        If Not IsDBNull(objfrmResContract.ugPeriodDetails.Rows(i).Cells(ColIndex.FromDate).Value) AndAlso Not (Me.Tag = "Edit" AndAlso i = Ncount) Then
+                            If objfrmResContract.ugPeriodDetails.Rows(i).Cells(ColIndex.FromDate).Value = dtpStartDate.Value And _
+                            objfrmResContract.ugPeriodDetails.Rows(i).Cells(ColIndex.Todate).Value = dtpEndDate.Value Then
+                                IntAloctedRooms = IntAloctedRooms + objfrmResContract.ugPeriodDetails.Rows(i).Cells(ColIndex.NoOfRooms).Value
                             End If
                         End If
 
@@ -420,41 +420,40 @@ Friend Class frmPeriods
                     ' In every branch the new row's serial in cell 0 becomes the row count
                     ' including itself, e.g. 3 when two rows already existed.
                     If Ncount = 0 Then
-                        .Rows(Ncount).Cells(0).Value = Ncount + 1
+                        .Rows(Ncount).Cells(ColIndex.ID).Value = Ncount + 1
                     Else
                         Dim RowChecked As Boolean
                         Dim RowIndex As Integer, J As Short
                         RowChecked = False
-                        RowIndex = .Rows(0).Cells(0).Value
+                        RowIndex = .Rows(0).Cells(ColIndex.ID).Value
                         For J = 0 To .Rows.Count - 2
-                            If RowIndex < .Rows(J).Cells(0).Value Then
-                                RowIndex = .Rows(J).Cells(0).Value
+                            If RowIndex < .Rows(J).Cells(ColIndex.ID).Value Then
+                                RowIndex = .Rows(J).Cells(ColIndex.ID).Value
                             End If
-                            If dtpStartDate.Value = CDate(.Rows(J).Cells(3).Value) Then
+                            If dtpStartDate.Value = CDate(.Rows(J).Cells(ColIndex.FromDate).Value) Then
 
-                                .Rows(Ncount).Cells(0).Value = .Rows.Count
+                                .Rows(Ncount).Cells(ColIndex.ID).Value = .Rows.Count
                                 RowChecked = True
                                 Exit For
 
                             End If
                         Next
                         If RowChecked = False Then
-                            .Rows(Ncount).Cells(0).Value = .Rows.Count
+                            .Rows(Ncount).Cells(ColIndex.ID).Value = .Rows.Count
                         End If
 
                     End If
                 End If
 
-                ' Grid columns: 3 start, 4 end, 5 release period, 6 minimum bed nights, 7 category
-                ' code, 8 rooms, 9 category ID. The capacity check reads 3, 4 and 8 from these
-                ' same positions.
-                .Rows(Ncount).Cells(3).Value = dtpStartDate.Value
-                .Rows(Ncount).Cells(4).Value = dtpEndDate.Value
-                .Rows(Ncount).Cells(5).Value = Val(txtRP.Text)
-                .Rows(Ncount).Cells(6).Value = Val(txtBN.Text)
-                .Rows(Ncount).Cells(7).Value = cboRoomCategory.Text
-                .Rows(Ncount).Cells(8).Value = Val(txtRooms.Text)
-                .Rows(Ncount).Cells(9).Value = cboRoomCategory.SelectedItem.row(0)
+                ' The capacity check reads FromDate, Todate and NoOfRooms from these same
+                ' columns.
+                .Rows(Ncount).Cells(ColIndex.FromDate).Value = dtpStartDate.Value
+                .Rows(Ncount).Cells(ColIndex.Todate).Value = dtpEndDate.Value
+                .Rows(Ncount).Cells(ColIndex.ReleasePeriod).Value = Val(txtRP.Text)
+                .Rows(Ncount).Cells(ColIndex.MinimumBedNights).Value = Val(txtBN.Text)
+                .Rows(Ncount).Cells(ColIndex.RoomCategory).Value = cboRoomCategory.Text
+                .Rows(Ncount).Cells(ColIndex.NoOfRooms).Value = Val(txtRooms.Text)
+                .Rows(Ncount).Cells(ColIndex.RoomCategoryid).Value = cboRoomCategory.SelectedItem.row(0)
                 ' FormClosing reads this to tell whether a save started there succeeded. Every
                 ' validation exit above leaves it False.
                 blnOk = True
@@ -470,13 +469,13 @@ Friend Class frmPeriods
                     If Ncount <= objfrmResContract.ugPeriodDetails.Rows.Count - 1 Then
 
                         objfrmResContract.ugPeriodDetails.Rows(Ncount).Selected = True
-                        dtpStartDate.Value = .Rows(Ncount).Cells(3).Value
-                        dtpEndDate.Value = .Rows(Ncount).Cells(4).Value
-                        txtRP.Text = .Rows(Ncount).Cells(5).Value
-                        txtBN.Text = .Rows(Ncount).Cells(6).Value
-                        cboRoomCategory.Text = .Rows(Ncount).Cells(7).Value
-                        txtRooms.Text = .Rows(Ncount).Cells(8).Value
-                        cboRoomCategory.SelectedItem.row(0) = .Rows(Ncount).Cells(9).Value
+                        dtpStartDate.Value = .Rows(Ncount).Cells(ColIndex.FromDate).Value
+                        dtpEndDate.Value = .Rows(Ncount).Cells(ColIndex.Todate).Value
+                        txtRP.Text = .Rows(Ncount).Cells(ColIndex.ReleasePeriod).Value
+                        txtBN.Text = .Rows(Ncount).Cells(ColIndex.MinimumBedNights).Value
+                        cboRoomCategory.Text = .Rows(Ncount).Cells(ColIndex.RoomCategory).Value
+                        txtRooms.Text = .Rows(Ncount).Cells(ColIndex.NoOfRooms).Value
+                        cboRoomCategory.SelectedItem.row(0) = .Rows(Ncount).Cells(ColIndex.RoomCategoryid).Value
                         dtpStartDate.Focus()
                     Else
                         ' Cleared before Close so that FormClosing does not ask to save again.
@@ -521,7 +520,7 @@ Friend Class frmPeriods
                 ' A last row whose serial is still null counts as added but never filled, and it
                 ' is removed when the dialog is closed this way. Delete(False) removes it without
                 ' the grid's confirmation prompt.
-                If IsDBNull(objfrmResContract.ugPeriodDetails.Rows(count - 1).Cells(0).Value) Then
+                If IsDBNull(objfrmResContract.ugPeriodDetails.Rows(count - 1).Cells(ColIndex.ID).Value) Then
                     objfrmResContract.ugPeriodDetails.Rows(count - 1).Selected = True
                     objfrmResContract.ugPeriodDetails.Rows(count - 1).Delete(False)
                 End If
@@ -570,21 +569,21 @@ Friend Class frmPeriods
                 If objfrmResContract.ugPeriodDetails.Rows.Count > 0 Then
                     ' Serial of the row being edited. Selected.Rows(0) assumes a row is selected
                     ' when the form opens in Edit mode.
-                    IntRCAID = objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(0).Value
+                    IntRCAID = objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(ColIndex.ID).Value
                 End If
 
                 ' Unlike the New branch, this list does not filter on Active.
                 objclsComnRes.PopulateComboMultipleTable(cboRoomCategory, "Select  rc.RoomCategoryID, rc.RoomCategoryCode from  RoomCategory rc , resortroomcategory rrc where rc.companyid = rrc.companyid and rc.roomcategoryid =  rrc.roomcategoryid " &
                                                         " and rc.companyid = " & GintCompanyID & " and rrc.resortid = " & objfrmResContract.CboResortList.SelectedItem.row(1) & "order by rrc.dorder ")
 
-                dtpStartDate.Value = CDate(objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(3).Value)
-                dtpStartDate.Value = CDate(objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(3).Value)
-                dtpEndDate.Value = CDate(objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(4).Value)
-                txtRP.Text = objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(5).Text
-                txtBN.Text = objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(6).Text
+                dtpStartDate.Value = CDate(objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(ColIndex.FromDate).Value)
+                dtpStartDate.Value = CDate(objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(ColIndex.FromDate).Value)
+                dtpEndDate.Value = CDate(objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(ColIndex.Todate).Value)
+                txtRP.Text = objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(ColIndex.ReleasePeriod).Text
+                txtBN.Text = objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(ColIndex.MinimumBedNights).Text
                 ' The category is matched by its displayed code, not by its ID.
-                cboRoomCategory.Text = objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(7).Text
-                txtRooms.Text = objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(8).Text
+                cboRoomCategory.Text = objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(ColIndex.RoomCategory).Text
+                txtRooms.Text = objfrmResContract.ugPeriodDetails.Selected.Rows(0).Cells(ColIndex.NoOfRooms).Text
                 ' As in the New branch, the values just loaded must not count as user changes.
                 blnformkeypress = False
 
