@@ -246,7 +246,7 @@ Partial Friend Class FfrmResEntry
 	Private Sub cboDayuse_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboDayuse.KeyDown
 
 		' Check for Enter key pressed
-		If eventArgs.KeyValue = 13 Or Asc(CStr(eventArgs.KeyValue)) = System.Windows.Forms.Keys.Tab Then
+		If eventArgs.KeyValue = Keys.Enter Or Asc(CStr(eventArgs.KeyValue)) = System.Windows.Forms.Keys.Tab Then
 
 
 			' Navigate to Corresponding Cell
@@ -371,7 +371,7 @@ Partial Friend Class FfrmResEntry
     Private Sub txtleader_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtleader.KeyDown
 
         ' Check for Enter key pressed
-        If eventArgs.KeyValue = 13 Or Asc(CStr(eventArgs.KeyValue)) = System.Windows.Forms.Keys.Tab Then
+        If eventArgs.KeyValue = Keys.Enter Or Asc(CStr(eventArgs.KeyValue)) = System.Windows.Forms.Keys.Tab Then
             ' The leader field jumps to the grid only while OptG on objfrmReservationDetails1 is
             ' checked.
             If objfrmReservationDetails1.OptG.Checked = True Then

@@ -203,7 +203,7 @@ Partial Friend Class FfrmResEntry
             End If
         End If
         ' Key code 27 is Escape; closing this way still raises FormClosing and its save prompt.
-        If KeyCode = 27 Then Me.Close()
+        If KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
     Private Sub Dayuse_Loads()

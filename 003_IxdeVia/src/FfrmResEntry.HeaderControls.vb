@@ -90,7 +90,7 @@ Partial Friend Class FfrmResEntry
         ' sum.
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
             ' The control is enabled before Focus because a disabled control cannot take focus.
             Check2.Enabled = True
             Check2.Focus()
@@ -101,7 +101,7 @@ Partial Friend Class FfrmResEntry
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
             cmdOK.Enabled = True
             cmdOK.Focus()
         End If

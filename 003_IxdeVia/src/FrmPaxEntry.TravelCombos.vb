@@ -20,7 +20,7 @@ Partial Friend Class FrmPaxEntry
 		' Ctrl=2, Alt=4; Ctrl+Enter (&H2000D) gives 2.
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		' Key code 13 is Enter; it moves the cursor on to the passenger name.
-		If KeyCode = 13 Then
+		If KeyCode = Keys.Enter Then
             TxtPaxName.Enabled = True
             TxtPaxName.Focus()
 		End If
@@ -64,8 +64,8 @@ Partial Friend Class FrmPaxEntry
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		' Enter (13) or Right arrow (39) moves on to the arrival transfer.
-		If KeyCode = 39 Or KeyCode = 13 Then
-			eventArgs.SuppressKeyPress = (KeyCode = 13) ' Enter's key press would drop the pick in the list under Mono.
+		If KeyCode = Keys.Right Or KeyCode = Keys.Enter Then
+			eventArgs.SuppressKeyPress = (KeyCode = Keys.Enter) ' Enter's key press would drop the pick in the list under Mono.
 			If Trim(cmbArrFlightNo.Text) <> vbNullString Then
 				CmbArrResort.Enabled = False
 			End If
@@ -133,7 +133,7 @@ Partial Friend Class FrmPaxEntry
 	Private Sub CmbArrResort_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = 39 Or KeyCode = 13 Then
+		If KeyCode = Keys.Right Or KeyCode = Keys.Enter Then
 			cmbDepFlightNo.Visible = True
 			cmbDepFlightNo.Enabled = True
 			cmbDepFlightNo.Focus()
@@ -155,7 +155,7 @@ Partial Friend Class FrmPaxEntry
 	Private Sub CmbArrTransfer_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = 39 Or KeyCode = 13 Then
+		If KeyCode = Keys.Right Or KeyCode = Keys.Enter Then
 			If Not IsNothing(Trim(CmbArrTransfer.Text)) Then
 				' An enabled resort list means no arrival flight was chosen, so the resort is
 				' asked next; otherwise the cursor skips to the departure flight.
@@ -192,7 +192,7 @@ Partial Friend Class FrmPaxEntry
 	Private Sub cmbCountry_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = 39 Or KeyCode = 13 Then
+		If KeyCode = Keys.Right Or KeyCode = Keys.Enter Then
 			If Not IsNothing(Trim(cmbCountry.Text)) Then
 				' Remarks are asked only when their box is shown; otherwise the cursor goes
 				' straight to OK.
@@ -250,7 +250,7 @@ Partial Friend Class FrmPaxEntry
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		' Enter or Right arrow moves on to the departure transfer.
-		If KeyCode = 39 Or KeyCode = 13 Then
+		If KeyCode = Keys.Right Or KeyCode = Keys.Enter Then
 			If Not IsNothing(Trim(cmbDepFlightNo.Text)) Then
 				CmbDepResort.Enabled = False
 			End If

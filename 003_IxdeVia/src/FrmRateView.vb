@@ -119,7 +119,7 @@ Friend Class FrmRateView
 			' closes the form. KeyPreview lets the form see the key before the focused control
 			' does.
 			Dim KeyCode As Short = e.KeyData
-			If KeyCode = 27 Then Me.Close()
+			If KeyCode = Keys.Escape Then Me.Close()
 		Catch ex As Exception
 		End Try
 	End Sub

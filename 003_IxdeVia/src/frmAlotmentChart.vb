@@ -46,7 +46,7 @@ Public Class frmAlotmentChart
 
     Private Sub frmAlotmentChart_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' 27 is the Escape key; KeyPreview lets the form see it before the grids do.
-        If e.KeyValue = 27 Then
+        If e.KeyValue = Keys.Escape Then
             Me.Close()
         End If
     End Sub

@@ -22,7 +22,7 @@ Friend Class frmFaci
 	Private Sub cboFacilities_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = 13 Then
+		If KeyCode = Keys.Enter Then
 			txtNo.Enabled = True
 			txtNo.Focus()
 			Exit Sub
@@ -198,7 +198,7 @@ Friend Class frmFaci
     Private Sub cboFacilities_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboFacilities.KeyDown
         Dim KeyCode As Integer = e.KeyCode
         Dim Shift As Integer = e.KeyData \ &H10000
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
 
             If cboFacilities.Text = "" Then
                 cboFacilities.Focus() : Exit Sub

@@ -98,7 +98,7 @@ Friend Class frmFlightShedule
         ' Dividing by &H10000 leaves only the modifier bits. Shift+Enter gives &H1000D \ &H10000 =
         ' 1, which tabs backward.
         Dim Shift As Short = eventArgs.KeyData \ &H10000
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
             If Shift = 1 Then
                 System.Windows.Forms.SendKeys.Send("+{Tab}")
             Else

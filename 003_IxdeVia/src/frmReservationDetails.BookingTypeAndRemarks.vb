@@ -134,7 +134,7 @@ Partial Friend Class frmReservationDetails
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         ' Key code 13 is Enter. The box is enabled before Focus because a disabled control cannot
         ' take focus.
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
             txtTORefNo.Enabled = True
             txtTORefNo.Focus()
         End If
@@ -156,7 +156,7 @@ Partial Friend Class frmReservationDetails
     Private Sub optWaitList_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles optWaitList.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
             ' The date box is made visible and enabled before Focus, otherwise it cannot receive
             ' focus.
             meWaitDate.Visible = True
@@ -172,7 +172,7 @@ Partial Friend Class frmReservationDetails
     Private Sub txtGroupName_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtGroupName.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
             txtTORefNo.Enabled = True
             txtTORefNo.Focus()
         End If
@@ -202,7 +202,7 @@ Partial Friend Class frmReservationDetails
     End Sub
 
     Private Sub TxtRemarks_KeyDown(ByRef KeyCode As Short, ByRef Shift As Short)
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
             ' The combo box must be enabled and visible before Focus can move to it.
             txtSpecialRequest.Enabled = True
             txtSpecialRequest.Visible = True
@@ -213,7 +213,7 @@ Partial Friend Class frmReservationDetails
     Private Sub txtIURemarks_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtIURemarks.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
             ' Enter is turned into Tab, so focus moves to the next control in tab order.
             System.Windows.Forms.SendKeys.Send("{TAB}")
         End If
@@ -240,7 +240,7 @@ Partial Friend Class frmReservationDetails
     End Sub
 
     Private Sub txtResvStatus_KeyDown(ByRef KeyCode As Short, ByRef Shift As Short)
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
             txtIURemarks.Enabled = True
             txtIURemarks.Focus()
         End If
@@ -279,7 +279,7 @@ Partial Friend Class frmReservationDetails
     Private Sub txtTORefNo_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtTORefNo.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
             System.Windows.Forms.SendKeys.Send("{Tab}")
         End If
     End Sub

@@ -93,7 +93,7 @@ Partial Friend Class frmReservationDetails
     End Sub
     Private Sub cboPayment_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         ' Key value 13 is Enter.
-        If e.KeyValue = 13 Then
+        If e.KeyValue = Keys.Enter Then
             cboStatus.Focus()
         End If
     End Sub

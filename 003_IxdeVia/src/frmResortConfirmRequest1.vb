@@ -94,7 +94,7 @@ Friend Class frmResortConfirmRequest1
             Dim Shift As Short = eventArgs.KeyData \ &H10000
 
             Select Case KeyCode
-                Case 13
+                Case Keys.Enter
                     SendKeys.Send("{Tab}")
             End Select
         Catch excep As Exception
@@ -195,7 +195,7 @@ Friend Class frmResortConfirmRequest1
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
 
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 SendKeys.Send("{Tab}")
                 ' Runs after the Tab is queued, so the search runs before focus reaches the
                 ' departure box.
@@ -257,7 +257,7 @@ Friend Class frmResortConfirmRequest1
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
 
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 SendKeys.Send("{Tab}")
             End If
         Catch excep As Exception
@@ -407,7 +407,7 @@ Friend Class frmResortConfirmRequest1
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 SendKeys.Send("{Tab}")
             End If
         Catch excep As Exception
@@ -470,7 +470,7 @@ Friend Class frmResortConfirmRequest1
         Try
             Dim KeyCode As Short = eventArgs.KeyCode
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 SendKeys.Send("{Tab}")
             End If
         Catch excep As Exception
@@ -502,7 +502,7 @@ Friend Class frmResortConfirmRequest1
             ' 4, so Shift+Ctrl gives 3 and does not count as Shift here.
             Dim Shift As Short = eventArgs.KeyData \ &H10000
 
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 ' Counts Enters in a row; Shift+Enter, or a second Enter in a row, leaves the box,
                 ' while a single Enter stays as a new line.
                 intEnterCounter = intEnterCounter + 1

@@ -19,7 +19,7 @@ Friend Class frmSupp
 	Private Sub cboType_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboType.KeyDown
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = 13 Then
+		If KeyCode = Keys.Enter Then
 
 			cmdOK.Focus()
 		End If
@@ -64,7 +64,7 @@ Friend Class frmSupp
 	Private Sub txtNo_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtNo.KeyDown
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = 13 Then
+		If KeyCode = Keys.Enter Then
 			cmdOK.Enabled = True
 			cmdOK.Focus()
 		End If
@@ -177,7 +177,7 @@ Friend Class frmSupp
 	Private Sub cboSupplements_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboSupplements.KeyDown
 		Dim KeyCode As Short = e.KeyCode
 		Dim Shift As Short = e.KeyData \ &H10000
-		If KeyCode = 13 Then
+		If KeyCode = Keys.Enter Then
 			cboType.Focus()
 			e.SuppressKeyPress = True ' Enter's key press would drop the pick in the list under Mono.
 		End If

@@ -537,7 +537,7 @@ Friend Class frmTOConfirm
             ' and Alt &H40000. Shift+Enter gives &H1000D \ &H10000 = 1, and Ctrl+Enter gives 2. So
             ' Shift = 1 means Shift alone was held.
             Dim Shift As Short = eventArgs.KeyData \ &H10000
-            If KeyCode = 13 Then
+            If KeyCode = Keys.Enter Then
                 List_Loads()
                 If Shift = 1 Then
                     Me.cmbTOName.Focus()

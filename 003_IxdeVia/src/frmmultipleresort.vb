@@ -425,7 +425,7 @@ Friend Class frmmultipleresort
 
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
-        If KeyCode = 13 And Shift = 0 Then
+        If KeyCode = Keys.Enter And Shift = 0 Then
 
         End If
     End Sub
