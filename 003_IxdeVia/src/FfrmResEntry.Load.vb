@@ -110,7 +110,7 @@ Partial Friend Class FfrmResEntry
                     strTypeVL = New ValueList
                     ' The room-type list is built from this line's category, so each row offers
                     ' only that category's types.
-                    strTypeVL = RoomType(CStr(objfrmReservationDetails1.ugMasterGrid.Rows(lngporow).Cells(1).Text))
+                    strTypeVL = RoomType(objfrmReservationDetails1.ugMasterGrid.Rows(lngporow).Cells(1).Text)
                     Me.ugItemDetails.Rows(lngporow).Cells(3).Value = objfrmReservationDetails1.ugMasterGrid.Rows(lngporow).Cells(3).Value.ToString
                     Me.ugItemDetails.Rows(lngporow).Cells(4).Value = objfrmReservationDetails1.ugMasterGrid.Rows(lngporow).Cells(4).Value.ToString
                     ' Total pax is adult + child + infant, e.g. 2 + 1 + 0 = 3.

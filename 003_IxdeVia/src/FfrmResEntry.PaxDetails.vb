@@ -134,7 +134,7 @@ Partial Friend Class FfrmResEntry
             objfrmReservationDetails1.UgpaxDetails.Rows(intNewRow).Cells(11).Value = objfrmReservationDetails1.UgpaxDetails.Rows(AddPos).Cells(11).Text
             ' This link is what later counts and Delete_PaxDeatils use to find this line's pax
             ' rows.
-            objfrmReservationDetails1.UgpaxDetails.Rows(intNewRow).Cells(12).Value = CInt(ids)
+            objfrmReservationDetails1.UgpaxDetails.Rows(intNewRow).Cells(12).Value = ids
             objfrmReservationDetails1.UgpaxDetails.Rows(intNewRow).Cells(13).Value = objfrmReservationDetails1.UgpaxDetails.Rows(AddPos).Cells(13).Text
             objfrmReservationDetails1.UgpaxDetails.Rows(intNewRow).Cells(14).Value = objfrmReservationDetails1.UgpaxDetails.Rows(AddPos).Cells(14).Text
             objfrmReservationDetails1.UgpaxDetails.Rows(intNewRow).Cells(15).Value = objfrmReservationDetails1.UgpaxDetails.Rows(AddPos).Cells(15).Text

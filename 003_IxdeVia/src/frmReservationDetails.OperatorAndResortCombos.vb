@@ -421,9 +421,9 @@ Partial Friend Class frmReservationDetails
             Try
                 ' Values pass through Val, so non-numeric cells count as 0. If there is no active
                 ' row, the reads fail silently and the dialog opens without the edit tag.
-                suptype = Val(CType(Me.UltraSupplmtts.ActiveRow.Cells(0).Value, Object).ToString)
-                suppcc = Val(CType(Me.UltraSupplmtts.ActiveRow.Cells(1).Value, Object).ToString)
-                Dim suppdesc As String = Val(CType(Me.UltraSupplmtts.ActiveRow.Cells(2).Value, Object).ToString)
+                suptype = Val(Me.UltraSupplmtts.ActiveRow.Cells(0).Value.ToString)
+                suppcc = Val(Me.UltraSupplmtts.ActiveRow.Cells(1).Value.ToString)
+                Dim suppdesc As String = Val(Me.UltraSupplmtts.ActiveRow.Cells(2).Value.ToString)
                 idx = Me.UltraSupplmtts.ActiveRow.Index
             Catch ex As Exception
             End Try
@@ -448,8 +448,8 @@ Partial Friend Class frmReservationDetails
             Dim idx As Integer
             Dim cc As String
             Try
-                cc = Val(CType(Me.ultraFecilites.ActiveRow.Cells(0).Value, Object).ToString)
-                type = Val(CType(Me.ultraFecilites.ActiveRow.Cells(1).Value, Object).ToString)
+                cc = Val(Me.ultraFecilites.ActiveRow.Cells(0).Value.ToString)
+                type = Val(Me.ultraFecilites.ActiveRow.Cells(1).Value.ToString)
                 idx = Me.ultraFecilites.ActiveRow.Index
             Catch ex As Exception
             End Try
