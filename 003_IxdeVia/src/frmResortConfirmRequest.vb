@@ -823,10 +823,10 @@ Friend Class frmResortConfirmRequest
             objUserActivity.LogActivity(GintCompanyID, GintUserID, mReservation.GintInterfaceID, CommonModule.ClsCommonDB.Activity.ActivateReportPreview, Me, "None", "None")
 
             ReportName1 = New ReportDocument
-            Dim strText1 As String
-            Dim strText2 As String
-            Dim strText3 As String
-            Dim strText4 As String
+            Dim strAddress1 As String
+            Dim strAddress2 As String
+            Dim strAddress3 As String
+            Dim strUserName As String
             Dim strCompany As String
             Dim strIntRes As String
 
@@ -879,14 +879,14 @@ Friend Class frmResortConfirmRequest
 
             rsClient = objclscommRes.fnReturnRecordset("Select username from userheader where userid = " & GintUserID & " and companyid=" & GintCompanyID)
             If rsClient.HasRows = True Then
-                strText4 = rsClient.GetValue(0)
+                strUserName = rsClient.GetValue(0)
             End If
             rsClient = objclscommRes.fnReturnRecordset("select companyname, companyaddress1,companyaddress2,companyaddress3 from company where companyid = " & GintCompanyID)
             If rsClient.HasRows Then
                 strCompany = UCase(rsClient.GetValue(0))
-                strText1 = rsClient.GetValue(1).ToString()
-                strText2 = rsClient.GetValue(2).ToString()
-                strText3 = rsClient.GetValue(3).ToString()
+                strAddress1 = rsClient.GetValue(1).ToString()
+                strAddress2 = rsClient.GetValue(2).ToString()
+                strAddress3 = rsClient.GetValue(3).ToString()
             End If
             If optBooking.Checked = True Then
                 ' Crystal formula text must be a valid formula, so fixed text is wrapped in single
@@ -927,11 +927,11 @@ Friend Class frmResortConfirmRequest
             End If
 
             ' Each value is wrapped in single quotes to form a Crystal string literal.
-            ReportName1.DataDefinition.FormulaFields().Item("Address1").Text = "'" & strText1.Replace("'", "''") & "'"
-            ReportName1.DataDefinition.FormulaFields().Item("Address2").Text = "'" & Replace(strText2, "'", "''") & "'"
-            ReportName1.DataDefinition.FormulaFields().Item("Address3").Text = "'" & Replace(strText3, "'", "''") & "'"
+            ReportName1.DataDefinition.FormulaFields().Item("Address1").Text = "'" & strAddress1.Replace("'", "''") & "'"
+            ReportName1.DataDefinition.FormulaFields().Item("Address2").Text = "'" & Replace(strAddress2, "'", "''") & "'"
+            ReportName1.DataDefinition.FormulaFields().Item("Address3").Text = "'" & Replace(strAddress3, "'", "''") & "'"
             ReportName1.DataDefinition.FormulaFields().Item("Company").Text = "'" & Replace(strCompany, "'", "''") & "'"
-            ReportName1.DataDefinition.FormulaFields().Item("Username").Text = "'" & Replace(strText4, "'", "''") & "'"
+            ReportName1.DataDefinition.FormulaFields().Item("Username").Text = "'" & Replace(strUserName, "'", "''") & "'"
             If Trim(Replace(txtComment.Text, vbCrLf, " ")) = "" Then
                 ReportName1.DataDefinition.FormulaFields().Item("Message").Text = "'" & txtComment.Text.ToString.Replace(vbCrLf, " ") & "'"
             End If
@@ -969,13 +969,13 @@ Friend Class frmResortConfirmRequest
             ' The selection formula limits the report to the checked reservations of the current
             ' company.
             ReportName1.RecordSelectionFormula = strSelectFormula
-            Dim dbTest1 As New SqlConnection
-            dbTest1 = objclscommRes.ConString
-            Dim dbtest As New SqlConnection
-            dbtest = objclscommAcc.ConString
-            ReportName1.SetDatabaseLogon("accounts", "YOUR_ACCOUNTS_DB_PASSWORD", dbtest.Database, "accounts")
+            Dim conReservation As New SqlConnection
+            conReservation = objclscommRes.ConString
+            Dim conAccounts As New SqlConnection
+            conAccounts = objclscommAcc.ConString
+            ReportName1.SetDatabaseLogon("accounts", "YOUR_ACCOUNTS_DB_PASSWORD", conAccounts.Database, "accounts")
             ReportName1.DataSourceConnections(0).SetLogon("accounts", "YOUR_ACCOUNTS_DB_PASSWORD")
-            ReportName1.SetDatabaseLogon("reservation", "YOUR_RESERVATION_DB_PASSWORD", dbTest1.Database, "reservation")
+            ReportName1.SetDatabaseLogon("reservation", "YOUR_RESERVATION_DB_PASSWORD", conReservation.Database, "reservation")
             ReportName1.DataSourceConnections(0).SetLogon("reservation", "YOUR_RESERVATION_DB_PASSWORD")
 
             Dim objReportView As New frmReportVoucher
@@ -1002,21 +1002,21 @@ Friend Class frmResortConfirmRequest
     ''' </summary>
     Private Sub cmdGenReq1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGenReq1.Click
 
-        Dim int1 As Integer
-        Dim str1 As String
+        Dim i As Integer
+        Dim strReservationIds As String
 
         Try
-            For int1 = 0 To lvwresDetails.Items.Count - 1
-                If lvwresDetails.Items(int1).Checked = True Then
-                    str1 = str1 & Val(lvwresDetails.Items(int1).SubItems(7).Text) & " , "
+            For i = 0 To lvwresDetails.Items.Count - 1
+                If lvwresDetails.Items(i).Checked = True Then
+                    strReservationIds = strReservationIds & Val(lvwresDetails.Items(i).SubItems(7).Text) & " , "
                 End If
             Next
             ' Nothing is updated when no row is checked.
-            If str1 <> "" Then
-                str1 = Strings.Left(str1, Len(str1) - 3)
+            If strReservationIds <> "" Then
+                strReservationIds = Strings.Left(strReservationIds, Len(strReservationIds) - 3)
 
 
-                objclscommRes.fnUpdateSelectedRecord("Update reservationheader set resortrequestbit =1 where companyid = " & GintCompanyID & " and reservationid in ( " & str1 & ")")
+                objclscommRes.fnUpdateSelectedRecord("Update reservationheader set resortrequestbit =1 where companyid = " & GintCompanyID & " and reservationid in ( " & strReservationIds & ")")
 
                 Load_Lists()
             End If
