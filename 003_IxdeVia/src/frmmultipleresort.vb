@@ -309,8 +309,8 @@ Friend Class frmmultipleresort
         ' The columns are built only once. The bound DataTable has no columns and one empty row,
         ' so the grid opens with a single blank row, and the band columns are unbound.
         If ugItemDetails.DisplayLayout.Bands(0).Columns.Count = 0 Then
-            Dim strtemp As New DataTable
-            Dim strtemp1 As DataRow = strtemp.NewRow
+            Dim dtItems As New DataTable
+            Dim drBlank As DataRow = dtItems.NewRow
             ' The order in which columns are added fixes the cell indices used throughout the
             ' form: 0 Sl. No, 1 Resort Name, 2 Arr Date, 3 Arr Time, 4 Dep Date, 5 Dep Time, 6
             ' ResrvationId (hidden). Inserting a column here shifts every numeric Cells(n) below.
@@ -366,8 +366,8 @@ Friend Class frmmultipleresort
             ugItemDetails.DisplayLayout.Bands(0).Columns("ResrvationId").DataType = Type.GetType("System.String")
             ugItemDetails.DisplayLayout.Bands(0).Columns("ResrvationId").Hidden = True
 
-            strtemp.Rows.Add(strtemp1)
-            Me.ugItemDetails.DataSource = strtemp
+            dtItems.Rows.Add(drBlank)
+            Me.ugItemDetails.DataSource = dtItems
             blnKeyPress = False
         End If
     End Sub
