@@ -297,28 +297,28 @@ Partial Friend Class FrmPaxEntry
         ' "exist" means editing the pax row at idx. Any other tag leaves the fields blank for a
         ' new pax.
         If Me.Tag = "exist" Then
-            Dim mint As Integer
-            Dim x As Integer
+            Dim intRoomNo As Integer
+            Dim intTourLeader As Integer
             Dim roomno As String = ""
-            Dim objinc As String = ""
+            Dim strAccommodation As String = ""
 
             roomno = "Room Category No : "
-            objinc = "Accommodation :"
+            strAccommodation = "Accommodation :"
 
             Me.TxtRoomSharing.Text = objfrmReservationDetails1.UgpaxDetails.Rows(idx).Cells(0).Value.ToString
             Me.TxtPaxName.Text = objfrmReservationDetails1.UgpaxDetails.Rows(idx).Cells(1).Value.ToString
             Me.cmbPAXType.Text = objfrmReservationDetails1.UgpaxDetails.Rows(idx).Cells(2).Value.ToString
 
 
-            ' AID is a 1-based room number, so row mint - 1 of the master grid holds that room.
+            ' AID is a 1-based room number, so row intRoomNo - 1 of the master grid holds that room.
             ' For example, AID 3 reads master row 2. An empty or non-numeric AID gives 0 through
             ' Val and so row -1.
-            mint = Val(objfrmReservationDetails1.UgpaxDetails.Rows(idx).Cells("AID").Value)
-            roomno = roomno & mint
+            intRoomNo = Val(objfrmReservationDetails1.UgpaxDetails.Rows(idx).Cells("AID").Value)
+            roomno = roomno & intRoomNo
             ' The label reads "Accommodation : ( category + type + meal plan )" for that room row.
-            objinc = objinc & " ( " & objfrmReservationDetails1.ugMasterGrid.Rows(mint - 1).Cells("Room Category").Value & " + " & objfrmReservationDetails1.ugMasterGrid.Rows(mint - 1).Cells("Room Type").Value & " + " & objfrmReservationDetails1.ugMasterGrid.Rows(mint - 1).Cells("Meal Plan").Value & " ) "
+            strAccommodation = strAccommodation & " ( " & objfrmReservationDetails1.ugMasterGrid.Rows(intRoomNo - 1).Cells("Room Category").Value & " + " & objfrmReservationDetails1.ugMasterGrid.Rows(intRoomNo - 1).Cells("Room Type").Value & " + " & objfrmReservationDetails1.ugMasterGrid.Rows(intRoomNo - 1).Cells("Meal Plan").Value & " ) "
             Me.lblRoomNo.Text = roomno
-            Me.lblRoomDetails.Text = objinc
+            Me.lblRoomDetails.Text = strAccommodation
             If objfrmReservationDetails1.UgpaxDetails.Rows.Count = 0 Then
                 lblRoomNo.Visible = False
                 lblRoomDetails.Visible = False
@@ -342,7 +342,7 @@ Partial Friend Class FrmPaxEntry
 
                 ' Cell 8 is the arrival date and cell 9 the departure date. The weekday of each
                 ' selects ArrFltDay or DepFltDay schedules.
-                dt = objfrmReservationDetails1.ugMasterGrid.Rows(mint - 1).Cells(8).Value
+                dt = objfrmReservationDetails1.ugMasterGrid.Rows(intRoomNo - 1).Cells(8).Value
                 ' These names must match the stored ArrFltDay and DepFltDay text exactly, or no
                 ' schedule is found.
                 Select Case dt.DayOfWeek
@@ -393,7 +393,7 @@ Partial Friend Class FrmPaxEntry
                 Dim sDayOfWeek As String = Nothing
                 Dim dt As DateTime
 
-                dt = objfrmReservationDetails1.ugMasterGrid.Rows(mint - 1).Cells(9).Value
+                dt = objfrmReservationDetails1.ugMasterGrid.Rows(intRoomNo - 1).Cells(9).Value
                 Select Case dt.DayOfWeek
                     Case DayOfWeek.Sunday
                         sDayOfWeek = "Sunday"
@@ -436,10 +436,10 @@ Partial Friend Class FrmPaxEntry
             Me.txtPRemarks.Text = objfrmReservationDetails1.UgpaxDetails.Rows(idx).Cells(11).Value.ToString
             ' Any non-zero TL value ticks the box. Blank text gives 0 through Val and leaves it
             ' clear.
-            x = Val(objfrmReservationDetails1.UgpaxDetails.Rows(idx).Cells(10).Value)
+            intTourLeader = Val(objfrmReservationDetails1.UgpaxDetails.Rows(idx).Cells(10).Value)
 
 
-            If x = 0 Then
+            If intTourLeader = 0 Then
                 Me.chkTL.Checked = False
             Else
                 Me.chkTL.Checked = True
@@ -460,17 +460,17 @@ Partial Friend Class FrmPaxEntry
     Sub Dep_Flight_Load()
         Try
             Dim sDayOfWeek As String = Nothing
-            Dim sint As Integer
+            Dim intRoomNo As Integer
             ' The active pax row's AID chooses which room's dates filter the list. With no pax
             ' rows yet, the first room row is used.
             If objfrmReservationDetails1.UgpaxDetails.Rows.Count <> 0 Then
-                sint = Val(objfrmReservationDetails1.UgpaxDetails.ActiveRow.Cells("AID").Text)
+                intRoomNo = Val(objfrmReservationDetails1.UgpaxDetails.ActiveRow.Cells("AID").Text)
             Else
-                sint = 1
+                intRoomNo = 1
 
             End If
             Dim dtDate As DateTime
-            dtDate = objfrmReservationDetails1.ugMasterGrid.Rows(sint - 1).Cells(9).Value
+            dtDate = objfrmReservationDetails1.ugMasterGrid.Rows(intRoomNo - 1).Cells(9).Value
             Select Case dtDate.DayOfWeek
                 Case DayOfWeek.Sunday
                     sDayOfWeek = "Sunday"
@@ -501,15 +501,15 @@ Partial Friend Class FrmPaxEntry
     End Sub
     Sub Arrival_Flight_Load()
         Dim sDayOfWeek As String = Nothing
-        Dim sint As Integer
+        Dim intRoomNo As Integer
         If objfrmReservationDetails1.UgpaxDetails.Rows.Count <> 0 Then
-            sint = Val(objfrmReservationDetails1.UgpaxDetails.ActiveRow.Cells("AID").Text)
+            intRoomNo = Val(objfrmReservationDetails1.UgpaxDetails.ActiveRow.Cells("AID").Text)
         Else
-            sint = 1
+            intRoomNo = 1
 
         End If
         Dim dtDate As DateTime
-        dtDate = objfrmReservationDetails1.ugMasterGrid.Rows(sint - 1).Cells(8).Value
+        dtDate = objfrmReservationDetails1.ugMasterGrid.Rows(intRoomNo - 1).Cells(8).Value
         Select Case dtDate.DayOfWeek
             Case DayOfWeek.Sunday
                 sDayOfWeek = "Sunday"
