@@ -21,7 +21,7 @@ Partial Friend Class frmReservationDetails
 
         blnMarketChange = False
         Dim dt As DataTable
-        Dim f, r As Integer
+        Dim intLastFacility, intLastRow As Integer
         ' All header fields are read from this one row. rs is reassigned at 192 and in the guest
         ' loops, so any new header read must come before those points.
         rs = objclscommres1.fnReturnRecordset("Select * from ReservationHeader  where companyid=" + CStr(GintCompanyID) + " and Reservationid=" + CStr(intresId))
@@ -164,13 +164,13 @@ Partial Friend Class frmReservationDetails
             ' SamePax. Ordering by ResAccId keeps grid rows in step with table rows.
             dt = objclscommRes.fnReturnDataTable("Select ResAccID,'' as [Room Category] ,'' [Room Type],''  as [Meal Plan] , NoOfRooms as Rooms  ,NoOfAdults as Adult ,NoOfChild as Child,NoOfInfants as Infant,arrDate as [Arr Date],DepDate as [Dep Date],dayuseid AS [B Nights],OffDays as [Off Days],NoOfChildSupplement AS [Extra Person] ,RoomCategoryID AS RCategoryID,RoomTypeID AS TypeID,MealPlanID AS RMPlanID,SamePaxBit as SamePax   from  ReservationAccomodationDetails WHERE     (dbo.ReservationAccomodationDetails.CompanyID = " & GintCompanyID & " ) AND (dbo.ReservationAccomodationDetails.ReservationID = " & intresId & ") order by ResAccId")
 
-            r = dt.Rows.Count - 1
+            intLastRow = dt.Rows.Count - 1
 
             ' In verify mode, bill nights are recomputed as the calendar-day gap between arrival
             ' and departure. Arriving on day 10 and leaving on day 14 gives 4. A same-day stay
             ' gives 0, which is raised to 1 so the pax total below is not zeroed.
             If blnverify = True Then
-                For intI = 0 To r
+                For intI = 0 To intLastRow
                     If dt.Rows(intI).Item(10).ToString = Nothing Then
                         dt.Rows(intI).Item(10) = 0
                     End If
@@ -183,7 +183,7 @@ Partial Friend Class frmReservationDetails
 
 
             ' If a code lookup throws, the cell keeps its blank placeholder and loading continues.
-            For intI = 0 To r
+            For intI = 0 To intLastRow
                 Try
                     rsT1 = objclscommRes.fnReturnRecordset("SELECT     RoomCategoryCode  from RoomCategory where Companyid= " & GintCompanyID & " and RoomCategoryid=" & Val(dt.Rows(intI).Item(13)))
                     dt.Rows(intI).Item(1) = rsT1.GetValue(0)
@@ -191,14 +191,14 @@ Partial Friend Class frmReservationDetails
                 End Try
             Next
 
-            For intI = 0 To r
+            For intI = 0 To intLastRow
                 Try
                     rsT1 = objclscommRes.fnReturnRecordset("SELECT     RoomTypeCode  from RoomType where Companyid= " & GintCompanyID & " and Roomtypeid=" & Val(dt.Rows(intI).Item(14)))
                     dt.Rows(intI).Item(2) = rsT1.GetValue(0)
                 Catch ex As Exception
                 End Try
             Next
-            For intI = 0 To r
+            For intI = 0 To intLastRow
                 Try
                     rsT1 = objclscommRes.fnReturnRecordset("SELECT     MealCode  from MealPlans  where Companyid= " & GintCompanyID & " and Mealid=" & Val(dt.Rows(intI).Item(15)))
                     dt.Rows(intI).Item(3) = rsT1.GetValue(0)
@@ -221,7 +221,7 @@ Partial Friend Class frmReservationDetails
             End If
             ' Rows are added one at a time and then addressed as Rows(intI), so the grid must be
             ' empty before this call or values land on the wrong rows.
-            For intI = 0 To r
+            For intI = 0 To intLastRow
                 ugMasterGrid.DisplayLayout.Bands(0).AddNew()
 
                 ugMasterGrid.Rows(intI).Cells(0).Value = CStr(dt.Rows(intI).Item(0))
@@ -434,49 +434,49 @@ Partial Friend Class frmReservationDetails
 
         Call ToorLdrClr()
         Call UltraSupplmtts.Refresh()
-            Dim dt12 As New DataTable
+            Dim dtSupplements As New DataTable
             ' Supplement columns: id, name filled below, event type, and cApply filled from
             ' Supplements.SupType.
-            dt12 = objclscommRes.fnReturnDataTable(" select supplementid as id , '' as Supplements,  supplementtype as Event,''  cApply   from ReservationSupDetails where CompanyID = " & GintCompanyID & " AND ReservationID =" & Val(intresId))
+            dtSupplements = objclscommRes.fnReturnDataTable(" select supplementid as id , '' as Supplements,  supplementtype as Event,''  cApply   from ReservationSupDetails where CompanyID = " & GintCompanyID & " AND ReservationID =" & Val(intresId))
 
-            r = dt12.Rows.Count - 1
+            intLastRow = dtSupplements.Rows.Count - 1
 
-            For intI = 0 To r
+            For intI = 0 To intLastRow
                 Try
-                    rsT1 = objclscommRes.fnReturnRecordset("select  SupplementDetails from Supplements where Companyid = " & GintCompanyID & "  AND  SupplementID=" & Val(dt12.Rows(intI).Item(0)))
-                    dt12.Rows(intI).Item(1) = rsT1.GetValue(0)
+                    rsT1 = objclscommRes.fnReturnRecordset("select  SupplementDetails from Supplements where Companyid = " & GintCompanyID & "  AND  SupplementID=" & Val(dtSupplements.Rows(intI).Item(0)))
+                    dtSupplements.Rows(intI).Item(1) = rsT1.GetValue(0)
                 Catch ex As Exception
                 End Try
             Next
 
-            For intI = 0 To r
+            For intI = 0 To intLastRow
                 Try
-                    rsT1 = objclscommRes.fnReturnRecordset("select SupType from   Supplements where  companyid = " & GintCompanyID & " and SupplementID = " & Val(dt12.Rows(intI).Item(0)))
-                    dt12.Rows(intI).Item(3) = rsT1.GetValue(0)
+                    rsT1 = objclscommRes.fnReturnRecordset("select SupType from   Supplements where  companyid = " & GintCompanyID & " and SupplementID = " & Val(dtSupplements.Rows(intI).Item(0)))
+                    dtSupplements.Rows(intI).Item(3) = rsT1.GetValue(0)
                 Catch ex As Exception
                 End Try
             Next
-            UltraSupplmtts.DataSource = dt12
+            UltraSupplmtts.DataSource = dtSupplements
 
             ' After binding, one more blank row is added after the loaded supplements.
             UltraSupplmtts.DisplayLayout.Bands(0).AddNew()
 
             Call ultraFecilites.Refresh()
-            Dim dt13 As New DataTable
+            Dim dtFacilities As New DataTable
             ' Each facility carries both an invoice rate and a bill rate. Only the description is
             ' looked up afterwards.
-            dt13 = objclscommRes.fnReturnDataTable("select FacilityId as id ,'' as Facility, NoOfTimes as Times , FacilityRate as [Invoice Rate]  ,FacilityBillRate as [Bill Rate] from ReservationFacDetails where CompanyID = " & GintCompanyID & " AND ReservationID =" & Val(intresId))
+            dtFacilities = objclscommRes.fnReturnDataTable("select FacilityId as id ,'' as Facility, NoOfTimes as Times , FacilityRate as [Invoice Rate]  ,FacilityBillRate as [Bill Rate] from ReservationFacDetails where CompanyID = " & GintCompanyID & " AND ReservationID =" & Val(intresId))
 
-            f = dt13.Rows.Count - 1
-            For intI = 0 To f
+            intLastFacility = dtFacilities.Rows.Count - 1
+            For intI = 0 To intLastFacility
                 Try
-                    rsT1 = objclscommRes.fnReturnRecordset("select   FsDescription from Facilities where  companyid = " & GintCompanyID & "  And FsID = " & Val(dt13.Rows(intI).Item(0)))
-                    dt13.Rows(intI).Item(1) = rsT1.GetValue(0)
+                    rsT1 = objclscommRes.fnReturnRecordset("select   FsDescription from Facilities where  companyid = " & GintCompanyID & "  And FsID = " & Val(dtFacilities.Rows(intI).Item(0)))
+                    dtFacilities.Rows(intI).Item(1) = rsT1.GetValue(0)
                 Catch ex As Exception
                 End Try
             Next
 
-            ultraFecilites.DataSource = dt13
+            ultraFecilites.DataSource = dtFacilities
 
             ultraFecilites.DisplayLayout.Bands(0).AddNew()
 
