@@ -14,20 +14,20 @@ Partial Class FfrmResEntry
     Private Sub ugItemDetails_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ugItemDetails.KeyPress
         Try
             Dim I1, J1 As Integer
-            Dim binbool As Boolean
-            binbool = False
+            Dim blnCellActive As Boolean
+            blnCellActive = False
 
             ' Finds whether any cell is active, so ActiveCell is only read when it is non-null.
             For I1 = 0 To ugItemDetails.Rows.Count - 1
                 For J1 = 0 To ugItemDetails.DisplayLayout.Bands(0).Columns.Count - 1
                     If ugItemDetails.Rows(I1).Cells(J1).Activated Then
-                        binbool = True
+                        blnCellActive = True
                         Exit For
                     Else
-                        binbool = False
+                        blnCellActive = False
                     End If
                 Next
-                If binbool Then
+                If blnCellActive Then
                     Exit For
 
                 End If
@@ -38,7 +38,7 @@ Partial Class FfrmResEntry
             ' Runs for every column, before the numeric checks.
             obclscommGen.NoSingleQuotesValidation(e, Nothing)
 
-            If binbool = True Then
+            If blnCellActive = True Then
 
                 ' These keys must match the grid's column keys exactly, including spaces, or that
                 ' column stops being filtered.
