@@ -545,7 +545,7 @@ Partial Friend Class frmReservationDetails
             Next
             ' The arrival flight and arrival transfer shown for the booking come from the first
             ' pax. The departure values come from the last pax.
-            If introwcntpaxdetail >= 0 Then ArrFifgt = mrdsPaxDetail.Rows(0).Item(3)
+            If introwcntpaxdetail >= 0 Then strArrFlight = mrdsPaxDetail.Rows(0).Item(3)
             Arrsql = " select FlightsheduleID,(DepFltNo  " & _
                                " +' ' + CONVERT(varchar(8), isnull(DepTime,''), 114)) as [pp] from FlightSchedules where  " & _
                                "Companyid = " & GintCompanyID & " and " & _
@@ -564,7 +564,7 @@ Partial Friend Class frmReservationDetails
                 Catch objException As Exception
                 End Try
             Next
-            If introwcntpaxdetail >= 0 Then Depifgt = mrdsPaxDetail.Rows(introwcntpaxdetail).Item(4)
+            If introwcntpaxdetail >= 0 Then strDepFlight = mrdsPaxDetail.Rows(introwcntpaxdetail).Item(4)
             For loopcounterpaxdetail = 0 To introwcntpaxdetail
                 Try
                     Recordset = objclscommRes.fnReturnRecordset("SELECT     ResortCOde from Resort where (Companyid = " & GintCompanyID & " )" & _

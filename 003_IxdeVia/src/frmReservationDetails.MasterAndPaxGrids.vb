@@ -267,13 +267,13 @@ Partial Friend Class frmReservationDetails
             Exit Sub
         End If
         ' The rate view opens at most once per form instance, before the first room exists.
-        ' Ratefalg is set even when blnMresort skips it, so it never opens later.
+        ' Rateflag is set even when blnMresort skips it, so it never opens later.
         If ugMasterGrid.Rows.Count <= 0 Then
-            If Ratefalg = False Then
+            If Rateflag = False Then
                 If blnMresort = False Then
                     FfrmRateViewEx.ShowDialog()
                 End If
-                Ratefalg = True
+                Rateflag = True
             End If
         End If
         FfrmResEntry.Tag = "new"
@@ -394,8 +394,8 @@ Partial Friend Class frmReservationDetails
             PersonType = UgpaxDetails.Rows(UgpaxDetails.ActiveRow.Index).Cells("PersonType").Value
             ArrTrnfer = UgpaxDetails.Rows(UgpaxDetails.ActiveRow.Index).Cells("Arr Transfer").Value
             DepTranfer = UgpaxDetails.Rows(UgpaxDetails.ActiveRow.Index).Cells("Dep Transfer").Value
-            ArrFifgt = UgpaxDetails.Rows(UgpaxDetails.ActiveRow.Index).Cells("Arr Flight").Value
-            Depifgt = UgpaxDetails.Rows(UgpaxDetails.ActiveRow.Index).Cells("Dep Flight").Value
+            strArrFlight = UgpaxDetails.Rows(UgpaxDetails.ActiveRow.Index).Cells("Arr Flight").Value
+            strDepFlight = UgpaxDetails.Rows(UgpaxDetails.ActiveRow.Index).Cells("Dep Flight").Value
             TourLeader = UgpaxDetails.Rows(UgpaxDetails.ActiveRow.Index).Cells("TL").Value
         End If
         paxDeatils()

@@ -834,11 +834,11 @@ Partial Friend Class frmReservationDetails
                     If SharingID <> objfrmReservationDetails1.UgpaxDetails.Rows(index).Cells(0).Value Then
                         strHistory = strHistory & " Sharing ID " & SharingID & " changed to " & UgpaxDetails.Rows(index).Cells(0).Value.ToString & " - "
                     End If
-                    If ArrFifgt <> UgpaxDetails.Rows(index).Cells(3).Value Then
-                        strHistory = strHistory & "Arrival Flight " & ArrFifgt & " changed to " & UgpaxDetails.Rows(index).Cells(3).Value.ToString & " - "
+                    If strArrFlight <> UgpaxDetails.Rows(index).Cells(3).Value Then
+                        strHistory = strHistory & "Arrival Flight " & strArrFlight & " changed to " & UgpaxDetails.Rows(index).Cells(3).Value.ToString & " - "
                     End If
-                    If Depifgt <> UgpaxDetails.Rows(index).Cells(4).Value Then
-                        strHistory = strHistory & " Departure Flight " & Depifgt & " changed to " & UgpaxDetails.Rows(index).Cells(4).Value.ToString & " - "
+                    If strDepFlight <> UgpaxDetails.Rows(index).Cells(4).Value Then
+                        strHistory = strHistory & " Departure Flight " & strDepFlight & " changed to " & UgpaxDetails.Rows(index).Cells(4).Value.ToString & " - "
                     End If
                     If ArrTrnfer <> UgpaxDetails.Rows(index).Cells(5).Value Then
                         strHistory = strHistory & "Arrival Transfer " & ArrTrnfer & " changed to " & UgpaxDetails.Rows(index).Cells(5).Value.ToString & " - "

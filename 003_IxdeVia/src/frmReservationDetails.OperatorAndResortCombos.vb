@@ -283,8 +283,8 @@ Partial Friend Class frmReservationDetails
                     Exit Sub
                 End If
             End If
-            If Ratefalg = True Then
-                Ratefalg = False
+            If Rateflag = True Then
+                Rateflag = False
             End If
             If ugMasterGrid.Rows.Count Then
                 If cboResortIndex <> cmbResortName.SelectedValue Then

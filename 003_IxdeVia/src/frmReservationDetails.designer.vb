@@ -87,7 +87,7 @@ Partial Friend Class frmReservationDetails
 	Public chk As Boolean = False
 	Public mutiIndex As Integer = 0
 	Public StrPrefix As String
-	Private Ratefalg As Boolean = False
+	Private Rateflag As Boolean = False
 	Public MArrTime As Date
 	Public MdepTime As Date
 	Public multiMarketID As Integer
@@ -204,8 +204,8 @@ Partial Friend Class frmReservationDetails
 	Private intresort As Integer
 	Public firsttime As Boolean
 	Private intGridAccid As Integer
-	Private ArrFifgt As String
-	Private Depifgt As String
+	Private strArrFlight As String
+	Private strDepFlight As String
 	Private Resort As String
 	Private Topr As String
 	Private ArrTrnfer As String
