@@ -12,7 +12,7 @@ Partial Friend Class frmReservationDetails
     Private Sub Fill_pax(ByVal intresId As Integer)
         Dim intr As Integer
         Dim K As Integer
-        Dim wkd As String
+        Dim strDepFlightSql As String
         Dim sdr1 As SqlDataReader
         Dim dtPax As DataTable
         Dim dtPaxLast As DataTable
@@ -98,25 +98,25 @@ Partial Friend Class frmReservationDetails
         ' not loaded.
         dtPax = objclscommRes.fnReturnDataTable("SELECT     dbo.ReservationPaxDetails.RoomSlNo as Sharing, dbo.ReservationPaxDetails.PaxName as [Pax Name], dbo.PersonType.PersonTypeDetails as [PersonType],   ''  AS [Arr Flight],                     ''  AS [Dep Flight], '' AS [Arr Transfer],             '' AS [Dep Transfer], dbo.Country.Nationality AS [Nationality], '' AS [Arr Resort],'' as [Dep Resort], CASE WHEN dbo.ReservationPaxDetails.TourLeader  = 1 THEN '1' WHEN  dbo.ReservationPaxDetails.TourLeader = 0 THEN '0' ELSE '1' END AS TL ,                       dbo.ReservationPaxDetails.PaxRemarks as [Remarks], dbo.ReservationPaxDetails.ResAccID, dbo.ReservationPaxDetails.ArrFlightNo,                       dbo.ReservationPaxDetails.ArrTransfer, dbo.ReservationPaxDetails.ArrResortID, dbo.ReservationPaxDetails.DepFlightNo,                       dbo.ReservationPaxDetails.CountryID, dbo.ReservationPaxDetails.DepTransfer, dbo.ReservationPaxDetails.DepResortID,             dbo.ReservationPaxDetails.PaxTypeID,    CASE WHEN dbo.ReservationPaxDetails.TicketHandling = 1 THEN '1' WHEN  dbo.ReservationPaxDetails.TicketHandling= 0 THEN '0' ELSE '' END AS Ticket  FROM         dbo.ReservationPaxDetails INNER JOIN                      dbo.PersonType ON dbo.ReservationPaxDetails.CompanyID = dbo.PersonType.CompanyID AND                      dbo.ReservationPaxDetails.PaxTypeID = dbo.PersonType.PersonTypeID  INNER JOIN                      dbo.Country ON dbo.ReservationPaxDetails.CompanyID = dbo.Country.CompanyId AND             dbo.ReservationPaxDetails.CountryID = dbo.Country.CountryID WHERE     (dbo.ReservationPaxDetails.CompanyID =" & GintCompanyID & ") AND (dbo.ReservationPaxDetails.ReservationID =" & Val(intresId) & " )")
         Dim intrCout As Integer = dtPax.Rows.Count - 1
-        Dim S As String = Nothing
+        Dim strDayName As String = Nothing
 
         ' This reads the first booking row, so at least one accommodation row must exist or this
         ' throws. The weekday name is matched against DepFltDay text.
         Select Case CDate(ugMasterGrid.Rows(0).Cells(8).Value).DayOfWeek
             Case DayOfWeek.Sunday
-                S = "Sunday"
+                strDayName = "Sunday"
             Case DayOfWeek.Monday
-                S = "Monday"
+                strDayName = "Monday"
             Case DayOfWeek.Tuesday
-                S = "Tuesday"
+                strDayName = "Tuesday"
             Case DayOfWeek.Wednesday
-                S = "Wednesday"
+                strDayName = "Wednesday"
             Case DayOfWeek.Thursday
-                S = "Thursday"
+                strDayName = "Thursday"
             Case DayOfWeek.Friday
-                S = "Friday"
+                strDayName = "Friday"
             Case DayOfWeek.Saturday
-                S = "Saturday"
+                strDayName = "Saturday"
         End Select
         For intr = 0 To intrCout
             Try
@@ -127,7 +127,7 @@ Partial Friend Class frmReservationDetails
             Catch ex As Exception
             End Try
         Next
-        wkd = " select FlightsheduleID,(DepFltNo   +' ' + CONVERT(varchar(8), isnull(DepTime,''), 114)) as [pp] from FlightSchedules where  Companyid = " & GintCompanyID & " and  DepFltDay='" & S & "' and ('" & Format(CDate(objfrmReservationDetails1.ugMasterGrid.Rows(0).Cells(9).Value), "yyyy/MM/dd") & "'  between ValidFrom    and   ValidTo  or ( ValidFrom is null or validTo is null) and  DepFltNo is not null ) order by DepTime"
+        strDepFlightSql = " select FlightsheduleID,(DepFltNo   +' ' + CONVERT(varchar(8), isnull(DepTime,''), 114)) as [pp] from FlightSchedules where  Companyid = " & GintCompanyID & " and  DepFltDay='" & strDayName & "' and ('" & Format(CDate(objfrmReservationDetails1.ugMasterGrid.Rows(0).Cells(9).Value), "yyyy/MM/dd") & "'  between ValidFrom    and   ValidTo  or ( ValidFrom is null or validTo is null) and  DepFltNo is not null ) order by DepTime"
         For intr = 0 To intrCout
             Try
                 sdr1 = objclscommRes.fnReturnRecordset("select (DepFltNo   +' ' + CONVERT(varchar(8), isnull(DepTime,''), 114)) as [pp] from FlightSchedules where   FlightsheduleID=" & Val(dtPax.Rows(intr).Item(16)) & "  and  Companyid = " & GintCompanyID)
