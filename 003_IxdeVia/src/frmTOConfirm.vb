@@ -349,22 +349,22 @@ Friend Class frmTOConfirm
     End Sub
 
     Private Sub meDeparture_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles meDeparture.KeyPress
-        Dim d As Date
+        Dim dtMinDate As Date
         Dim arrdate As Date
         Try
             If IsDate(meDeparture.Text) = False Then Exit Sub
 
             ' Enter (13) triggers the search. An arrival date before 01/01/1980 is refused first.
             If Asc(eventArgs.KeyChar) = 13 Then
-                d = "01/01/1980"
+                dtMinDate = "01/01/1980"
                 ' This reads meArrival, not meDeparture. If the arrival box does not hold a date,
                 ' the check is skipped and the search runs on the departure date alone.
                 If IsDate(meArrival.Text) Then
                     arrdate = CDate(Format(CDate(meArrival.Text), "yyyy/MM/dd"))
                 Else
-                    arrdate = d
+                    arrdate = dtMinDate
                 End If
-                If arrdate < d Then
+                If arrdate < dtMinDate Then
                     FiesMessageBox.FiesMsgBox.Show("Data Not Available In This Period", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.CYOK, FiesMessageBox.FiesMsgBox.CYIcon.CYExclamation)
                     meArrival.Focus()
                     Exit Sub
@@ -772,16 +772,16 @@ Friend Class frmTOConfirm
     End Sub
 
     Private Sub meArrival_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles meArrival.KeyPress
-        Dim d As Date
+        Dim dtMinDate As Date
         Dim arrdate As Date
         Try
             If IsDate(meArrival.Text) = False Then Exit Sub
             If Asc(e.KeyChar) = 13 Then
                 ' The boundary is 01/01/1980, which reads the same in day-first and month-first
                 ' order.
-                d = "01/01/1980"
+                dtMinDate = "01/01/1980"
                 arrdate = CDate(Format(CDate(meArrival.Text), "yyyy/MM/dd"))
-                If arrdate < d Then
+                If arrdate < dtMinDate Then
                     FiesMessageBox.FiesMsgBox.Show("Data Not Available In This Period", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.CYOK, FiesMessageBox.FiesMsgBox.CYIcon.CYExclamation)
                     meArrival.Focus()
                     Exit Sub
