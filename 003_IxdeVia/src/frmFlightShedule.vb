@@ -55,10 +55,10 @@ Friend Class frmFlightShedule
         Me.Close()
     End Sub
     Private Sub CmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        Dim z As Short
+        Dim intAnswer As Short
 
-        z = MsgBox("Are you sure to Save", MsgBoxStyle.YesNo + MsgBoxStyle.Information, gstrMsgBoxCaption)
-        If z = MsgBoxResult.Yes Then
+        intAnswer = MsgBox("Are you sure to Save", MsgBoxStyle.YesNo + MsgBoxStyle.Information, gstrMsgBoxCaption)
+        If intAnswer = MsgBoxResult.Yes Then
             UpdateRecords()
         End If
 
@@ -107,10 +107,10 @@ Friend Class frmFlightShedule
         End If
     End Sub
     Private Sub cmdOK_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        Dim z As Short
+        Dim intAnswer As Short
 
-        z = MsgBox("Are you sure to Save", MsgBoxStyle.YesNo + MsgBoxStyle.Information, gstrMsgBoxCaption)
-        If z = MsgBoxResult.Yes Then
+        intAnswer = MsgBox("Are you sure to Save", MsgBoxStyle.YesNo + MsgBoxStyle.Information, gstrMsgBoxCaption)
+        If intAnswer = MsgBoxResult.Yes Then
             UpdateRecords()
             ' The save is logged whenever the user confirms, even if UpdateRecords stops at a
             ' duplicate or a prompt.
@@ -121,38 +121,38 @@ Friend Class frmFlightShedule
     Public Sub UpdateRecords()
         Dim rsTmp As SqlClient.SqlDataReader
 
-        Dim str As String
-        str = "select count(*)  as [rdc] from flightschedules where companyid =" & GintCompanyID
+        Dim strSql As String
+        strSql = "select count(*)  as [rdc] from flightschedules where companyid =" & GintCompanyID
         If Trim(txtArrFlt.Text) <> "" Then
-            str = str & " and ArrFltNo = '" & Replace(Trim(txtArrFlt.Text), "'", "''") & "'"
+            strSql = strSql & " and ArrFltNo = '" & Replace(Trim(txtArrFlt.Text), "'", "''") & "'"
         End If
         If Trim(txtDeptFlt.Text) <> "" Then
-            str = str & " and DepFltNo = '" & Replace(Trim(txtDeptFlt.Text), "'", "''") & "'"
+            strSql = strSql & " and DepFltNo = '" & Replace(Trim(txtDeptFlt.Text), "'", "''") & "'"
         End If
         ' A blank flight must match a null day. A filled flight with no day chosen also matches a
         ' null day, so partial entries are checked against the same shape.
         If Trim(txtArrFlt.Text) <> "" Then
             If Trim(cboArrDay.Text) = "" Then
-                str = str & " and ArrFltDay is null "
+                strSql = strSql & " and ArrFltDay is null "
             Else
                 ' Day text comes only from the fixed weekday list, so it is not quote-escaped like
                 ' the flight numbers.
-                str = str & " and ArrFltDay = '" & Trim(cboArrDay.Text) & "'"
+                strSql = strSql & " and ArrFltDay = '" & Trim(cboArrDay.Text) & "'"
             End If
         Else
-            str = str & " and ArrFltDay is null "
+            strSql = strSql & " and ArrFltDay is null "
         End If
         If Trim(txtDeptFlt.Text) <> "" Then
             If Trim(cboDeptDay.Text) = "" Then
-                str = str & " and DepFltDay is null "
+                strSql = strSql & " and DepFltDay is null "
             Else
-                str = str & " and DepFltDay = '" & Trim(cboDeptDay.Text) & "'"
+                strSql = strSql & " and DepFltDay = '" & Trim(cboDeptDay.Text) & "'"
             End If
         Else
-            str = str & " and DepFltDay is null "
+            strSql = strSql & " and DepFltDay is null "
         End If
 
-        rsTmp = objclscommRes.fnReturnRecordset(str)
+        rsTmp = objclscommRes.fnReturnRecordset(strSql)
         Dim dblRdc As Double = Val(rsTmp.GetValue(0))
         rsTmp.Close()
         ' Any nonzero count means a matching schedule already exists for this company.
