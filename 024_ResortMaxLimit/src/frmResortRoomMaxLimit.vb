@@ -91,8 +91,7 @@ Public Class frmResortRoomMaxLimit
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         blnFormClosing = False
         If strMode = "new" Then
-            Dim blnValue As Boolean = validateFields()
-            If blnValue = True Then
+            If validateFields() = True Then
                 Exit Sub
             End If
         ElseIf strMode = "edit" AndAlso txtMaxLimitRate.Text = "" Then
