@@ -75,12 +75,12 @@ Public Class frmOccupancy
     End Sub
     Private Sub generateChart()
         Dim blnskip_RoomType As Boolean, blnFirstRow As Boolean, intNoRC As Integer, blnFirst_RowType As Boolean
-        Dim blnisFirstResortCategory As Boolean, strStopSalesText As String, intAddCursor As Integer
+        Dim blnisFirstResortCategory As Boolean, strLastRoomType As String, intAddCursor As Integer
         Dim blnFirstPreAlloted As Boolean, blnAddLegendRows As Boolean
         Dim intRCcount As Integer, intRCindex2 As Integer, dataTable1 As New DataTable, dataTable2 As New DataTable
         Dim intCountColHeader As Integer, intCountRowHeader As Integer
         Dim strresortcategory As String, intIndex As Integer, strPreAlloted As String
-        Dim intRCCursorPos As Integer, intStopSales As Integer, intAllotted As Integer
+        Dim intRCCursorPos As Integer, intAllotted As Integer, intOccupied As Integer
         Dim strRoomType As String, sSQLQuery As String, intSelResortID As Integer
 
         intCountColHeader = 0
@@ -263,8 +263,8 @@ Public Class frmOccupancy
                         ' each group holding one row per date in the same order as the date rows
                         ' built above. Cells are reached by position, not by matching the date.
                         For intRCcount = 0 To dataTable2.Rows.Count - 1
-                            intAllotted = dataTable2.Rows(intRCcount)("occupied")
-                            intStopSales = dataTable2.Rows(intRCcount)("rcalloted")
+                            intOccupied = dataTable2.Rows(intRCcount)("occupied")
+                            intAllotted = dataTable2.Rows(intRCcount)("rcalloted")
                             ' The outer For limit was evaluated once on entry, so reusing this
                             ' variable as the end column does not change how many resorts are
                             ' visited.
@@ -281,40 +281,40 @@ Public Class frmOccupancy
                                 For intRCindex2 = intRCCursorPos To intMaximumLvwResort - 1
                                     If ugresort.DisplayLayout.Bands(0).Columns(intRCindex2).Header.Caption = dataTable2.Rows(intRCcount)("roomtype") Then
                                         ugresort.Rows(intCountRowHeader).Cells(intRCindex2).Appearance.BackColor = Color.FromArgb(127, 127, 127)
-                                        ' strStopSalesText holds the previous room type, so the
+                                        ' strLastRoomType holds the previous room type, so the
                                         ' release period label is written once per room type, in
                                         ' legend row 0 above its first column.
-                                        If dataTable2.Rows(intRCcount)("roomtype") <> strStopSalesText Then
+                                        If dataTable2.Rows(intRCcount)("roomtype") <> strLastRoomType Then
                                             If Not IsDBNull(dataTable2.Rows(intRCcount)("relperiod")) Then
                                                 If dataTable2.Rows(intRCcount)("relperiod") <> 0 Then
                                                     ugresort.Rows(0).Cells(intRCindex2).Value = "RP-" & dataTable2.Rows(intRCcount)("relperiod")
                                                 End If
                                             End If
                                         End If
-                                        strStopSalesText = dataTable2.Rows(intRCcount)("roomtype")
-                                    End If
-                                Next
-
-                                For intRCindex2 = intRCCursorPos To intMaximumLvwResort - 1
-                                    If intStopSales <> 0 Then
-                                        ugresort.Rows(intCountRowHeader).Cells(intRCindex2).Appearance.BackColor = Color.White
-                                        intStopSales = intStopSales - 1
+                                        strLastRoomType = dataTable2.Rows(intRCcount)("roomtype")
                                     End If
                                 Next
 
                                 For intRCindex2 = intRCCursorPos To intMaximumLvwResort - 1
                                     If intAllotted <> 0 Then
-                                        ugresort.Rows(intCountRowHeader).Cells(intRCindex2).Appearance.BackColor = Color.FromArgb(146, 208, 80)
+                                        ugresort.Rows(intCountRowHeader).Cells(intRCindex2).Appearance.BackColor = Color.White
                                         intAllotted = intAllotted - 1
                                     End If
                                 Next
 
-                                Dim strsql As String = Format(dataTable2.Rows(intRCcount)("dtdate"), "yyyyMMdd")
+                                For intRCindex2 = intRCCursorPos To intMaximumLvwResort - 1
+                                    If intOccupied <> 0 Then
+                                        ugresort.Rows(intCountRowHeader).Cells(intRCindex2).Appearance.BackColor = Color.FromArgb(146, 208, 80)
+                                        intOccupied = intOccupied - 1
+                                    End If
+                                Next
+
+                                Dim strDate As String = Format(dataTable2.Rows(intRCcount)("dtdate"), "yyyyMMdd")
                                 ' Val turns the returned text into a number. The lookup matches
                                 ' this date, as yyyyMMdd, against confirmed, uncancelled
                                 ' stop-sales periods for the row's room category.
                                 intAssignSoSS = Val(objsto.fnReturnField("select NoOfRooms from StopSalesDetails ssd inner join StopSalesHeader ssh on ssd.StopSalesHeadId=ssh.StopSalesID where ssd.dRoomcategoryid=" & _
-                                                                         dataTable2.Rows(intRCcount)("roomcatid") & " and ssd.Companyid=" & intCompanyID & " and '" & strsql & "' between ssd.FromDate and ssd.todate " & _
+                                                                         dataTable2.Rows(intRCcount)("roomcatid") & " and ssd.Companyid=" & intCompanyID & " and '" & strDate & "' between ssd.FromDate and ssd.todate " & _
                                                                          "and ssh.Cancelled=0 and ssh.Confirmed=1"))
                                 If intAssignSoSS <> 0 Then
                                     For intRCindex2 = intRCCursorPos To intMaximumLvwResort - 1
