@@ -77,7 +77,7 @@ Public Class frmOccupancy
         Dim blnskip_RoomType As Boolean, blnFirstRow As Boolean, intNoRC As Integer, blnFirst_RowType As Boolean
         Dim blnisFirstResortCategory As Boolean, strLastRoomType As String, intAddCursor As Integer
         Dim blnFirstPreAlloted As Boolean, blnAddLegendRows As Boolean
-        Dim intRCcount As Integer, intRCindex2 As Integer, dataTable1 As New DataTable, dataTable2 As New DataTable
+        Dim intRCcount As Integer, intRCindex2 As Integer, dtLayout As New DataTable, dtColouring As New DataTable
         Dim intCountColHeader As Integer, intCountRowHeader As Integer
         Dim strresortcategory As String, intIndex As Integer, strPreAlloted As String
         Dim intRCCursorPos As Integer, intAllotted As Integer, intOccupied As Integer
@@ -124,19 +124,19 @@ Public Class frmOccupancy
                     sSQLQuery = "spResortOccupancy '" & Format(dtpFromDate.Value, "yyyy/MM/dd") & "','" & Format(dtpToDate.Value, "yyyy/MM/dd") & "'," & _
                     intSelResortID & " ," & intCompanyID & ",'" & strRoomCategoryID & "'"
 
-                    ' The same query fills two tables: dataTable1 builds columns and rows, and
-                    ' dataTable2 drives the colouring.
-                    dataTable1 = objsto.fnReturnDataTable(sSQLQuery)
-                    dataTable2 = objsto.fnReturnDataTable(sSQLQuery)
+                    ' The same query fills two tables: dtLayout builds columns and rows, and
+                    ' dtColouring drives the colouring.
+                    dtLayout = objsto.fnReturnDataTable(sSQLQuery)
+                    dtColouring = objsto.fnReturnDataTable(sSQLQuery)
                     strRoomType = ""
                     blnFirstRow = True
-                    For intCountRowHeader = 0 To dataTable1.Rows.Count - 1
+                    For intCountRowHeader = 0 To dtLayout.Rows.Count - 1
                         ' A room type with no rooms ends this resort's first pass and makes the
                         ' colouring pass skip the resort. Columns already added stay in the grid.
-                        If dataTable1.Rows(intCountRowHeader)("noofrooms") <> 0 Then
+                        If dtLayout.Rows(intCountRowHeader)("noofrooms") <> 0 Then
                             blnskip_RoomType = False
-                            If dataTable1.Rows(intCountRowHeader)("roomtype") <> strRoomType Then
-                                intNoRC = dataTable1.Rows(intCountRowHeader)("noofrooms")
+                            If dtLayout.Rows(intCountRowHeader)("roomtype") <> strRoomType Then
+                                intNoRC = dtLayout.Rows(intCountRowHeader)("noofrooms")
                                 If intNoRC <> 0 Then
                                     If blnFirst_RowType Then
                                         ugresort.DisplayLayout.Bands(0).Columns.Add(0, "Date")
@@ -214,7 +214,7 @@ Public Class frmOccupancy
                                     'Column ranges for a roomcategory
                                     intIndex = intCountColHeader
                                     For intCountColHeader = intIndex To intNoRC - 1
-                                        ugresort.DisplayLayout.Bands(0).Columns.Add(intCountColHeader, dataTable1.Rows(intCountRowHeader)("roomtype"))
+                                        ugresort.DisplayLayout.Bands(0).Columns.Add(intCountColHeader, dtLayout.Rows(intCountRowHeader)("roomtype"))
                                         ugresort.DisplayLayout.Bands(0).Columns(intCountColHeader).Width = 35
                                         ugresort.DisplayLayout.Bands(0).Columns(intCountColHeader).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
                                         ugresort.DisplayLayout.Bands(0).Columns(intCountColHeader).Header.Appearance.FontData.SizeInPoints = 6
@@ -222,19 +222,19 @@ Public Class frmOccupancy
 
                                     intCountColHeader = intCountColHeader
                                 End If
-                                strRoomType = dataTable1.Rows(intCountRowHeader)("roomtype")
+                                strRoomType = dtLayout.Rows(intCountRowHeader)("roomtype")
                             End If
                             If ugresort.DisplayLayout.Bands(0).Columns.Count > 3 Then
                                 If blnFirstPreAlloted Then
-                                    strPreAlloted = dataTable1.Rows(intCountRowHeader)("roomtype")
+                                    strPreAlloted = dtLayout.Rows(intCountRowHeader)("roomtype")
                                     blnFirstPreAlloted = False
                                 End If
                                 ' Date rows are added only for the first room type seen across all
                                 ' selected resorts. That type's dates define the rows for every
                                 ' resort and room type.
-                                If dataTable1.Rows(intCountRowHeader)("roomtype") = strPreAlloted Then
+                                If dtLayout.Rows(intCountRowHeader)("roomtype") = strPreAlloted Then
                                     ugresort.DisplayLayout.Bands(0).AddNew()
-                                    ugresort.Rows(ugresort.Rows.Count - 1).Cells(0).Value = Format(dataTable1.Rows(intCountRowHeader)("dtdate"), "dd-MMM-yy")
+                                    ugresort.Rows(ugresort.Rows.Count - 1).Cells(0).Value = Format(dtLayout.Rows(intCountRowHeader)("dtdate"), "dd-MMM-yy")
                                 End If
 
                             End If
@@ -259,16 +259,16 @@ Public Class frmOccupancy
                         End If
                         intCountRowHeader = 4
 
-                        ' Second pass: colouring. It assumes dataTable2 is grouped by room type,
+                        ' Second pass: colouring. It assumes dtColouring is grouped by room type,
                         ' each group holding one row per date in the same order as the date rows
                         ' built above. Cells are reached by position, not by matching the date.
-                        For intRCcount = 0 To dataTable2.Rows.Count - 1
-                            intOccupied = dataTable2.Rows(intRCcount)("occupied")
-                            intAllotted = dataTable2.Rows(intRCcount)("rcalloted")
+                        For intRCcount = 0 To dtColouring.Rows.Count - 1
+                            intOccupied = dtColouring.Rows(intRCcount)("occupied")
+                            intAllotted = dtColouring.Rows(intRCcount)("rcalloted")
                             ' The outer For limit was evaluated once on entry, so reusing this
                             ' variable as the end column does not change how many resorts are
                             ' visited.
-                            intMaximumLvwResort = dataTable2.Rows(intRCcount)("noofrooms")
+                            intMaximumLvwResort = dtColouring.Rows(intRCcount)("noofrooms")
                             If intMaximumLvwResort <> 0 Then
                                 ' The end bound is exclusive. With the cursor at 5 and 3 rooms,
                                 ' columns 5 to 7 are painted.
@@ -279,19 +279,19 @@ Public Class frmOccupancy
                                 ' 6 rooms, rcalloted 3, occupied 2, stop sales 1 gives red, green,
                                 ' white, then three grey cells.
                                 For intRCindex2 = intRCCursorPos To intMaximumLvwResort - 1
-                                    If ugresort.DisplayLayout.Bands(0).Columns(intRCindex2).Header.Caption = dataTable2.Rows(intRCcount)("roomtype") Then
+                                    If ugresort.DisplayLayout.Bands(0).Columns(intRCindex2).Header.Caption = dtColouring.Rows(intRCcount)("roomtype") Then
                                         ugresort.Rows(intCountRowHeader).Cells(intRCindex2).Appearance.BackColor = Color.FromArgb(127, 127, 127)
                                         ' strLastRoomType holds the previous room type, so the
                                         ' release period label is written once per room type, in
                                         ' legend row 0 above its first column.
-                                        If dataTable2.Rows(intRCcount)("roomtype") <> strLastRoomType Then
-                                            If Not IsDBNull(dataTable2.Rows(intRCcount)("relperiod")) Then
-                                                If dataTable2.Rows(intRCcount)("relperiod") <> 0 Then
-                                                    ugresort.Rows(0).Cells(intRCindex2).Value = "RP-" & dataTable2.Rows(intRCcount)("relperiod")
+                                        If dtColouring.Rows(intRCcount)("roomtype") <> strLastRoomType Then
+                                            If Not IsDBNull(dtColouring.Rows(intRCcount)("relperiod")) Then
+                                                If dtColouring.Rows(intRCcount)("relperiod") <> 0 Then
+                                                    ugresort.Rows(0).Cells(intRCindex2).Value = "RP-" & dtColouring.Rows(intRCcount)("relperiod")
                                                 End If
                                             End If
                                         End If
-                                        strLastRoomType = dataTable2.Rows(intRCcount)("roomtype")
+                                        strLastRoomType = dtColouring.Rows(intRCcount)("roomtype")
                                     End If
                                 Next
 
@@ -309,12 +309,12 @@ Public Class frmOccupancy
                                     End If
                                 Next
 
-                                Dim strDate As String = Format(dataTable2.Rows(intRCcount)("dtdate"), "yyyyMMdd")
+                                Dim strDate As String = Format(dtColouring.Rows(intRCcount)("dtdate"), "yyyyMMdd")
                                 ' Val turns the returned text into a number. The lookup matches
                                 ' this date, as yyyyMMdd, against confirmed, uncancelled
                                 ' stop-sales periods for the row's room category.
                                 intAssignSoSS = Val(objsto.fnReturnField("select NoOfRooms from StopSalesDetails ssd inner join StopSalesHeader ssh on ssd.StopSalesHeadId=ssh.StopSalesID where ssd.dRoomcategoryid=" & _
-                                                                         dataTable2.Rows(intRCcount)("roomcatid") & " and ssd.Companyid=" & intCompanyID & " and '" & strDate & "' between ssd.FromDate and ssd.todate " & _
+                                                                         dtColouring.Rows(intRCcount)("roomcatid") & " and ssd.Companyid=" & intCompanyID & " and '" & strDate & "' between ssd.FromDate and ssd.todate " & _
                                                                          "and ssh.Cancelled=0 and ssh.Confirmed=1"))
                                 If intAssignSoSS <> 0 Then
                                     For intRCindex2 = intRCCursorPos To intMaximumLvwResort - 1
@@ -333,8 +333,8 @@ Public Class frmOccupancy
                             ' When the next row starts a new room type, the cursor moves one past
                             ' this range. The row counter is set to 3 so the increment below
                             ' brings it back to the first date row, 4.
-                            If intRCcount <> dataTable2.Rows.Count - 1 Then
-                                If dataTable2.Rows(intRCcount)("roomtype") <> dataTable2.Rows(intRCcount + 1)("roomtype") Then
+                            If intRCcount <> dtColouring.Rows.Count - 1 Then
+                                If dtColouring.Rows(intRCcount)("roomtype") <> dtColouring.Rows(intRCcount + 1)("roomtype") Then
                                     intRCCursorPos = intRCindex2
                                     intCountRowHeader = 3
                                     intAddCursor = intRCindex2
