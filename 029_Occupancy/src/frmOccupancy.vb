@@ -28,8 +28,8 @@ Public Class frmOccupancy
         ' range, and builds the chart at once.
         If intResortID <> 0 Then
             lvwResort.View = View.SmallIcon
-            dtpFromDate.Value = CDate(dtArrdate).Date
-            dtpToDate.Value = CDate(dtDepdate).Date
+            dtpFromDate.Value = dtArrdate.Date
+            dtpToDate.Value = dtDepdate.Date
             Dim intCount As Integer
             For intCount = 0 To lvwResort.Items.Count - 1
                 ' Item Text holds the resort name and SubItems(1) its ID, as generateChart also
