@@ -219,8 +219,6 @@ Public Class frmOccupancy
                                         ugresort.DisplayLayout.Bands(0).Columns(intCountColHeader).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
                                         ugresort.DisplayLayout.Bands(0).Columns(intCountColHeader).Header.Appearance.FontData.SizeInPoints = 6
                                     Next
-
-                                    intCountColHeader = intCountColHeader
                                 End If
                                 strRoomType = dtLayout.Rows(intCountRowHeader)("roomtype")
                             End If
