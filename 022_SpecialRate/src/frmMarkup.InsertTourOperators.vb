@@ -226,7 +226,7 @@ Partial Friend Class frmMarkup
                             Dim intToresortid As Long
                             Dim strMarketID As String
                             Dim sngValue As Double
-                            Dim x As Integer
+                            Dim iRow As Integer
                             Dim intRoomTypeID As Integer
                             ' Inside this block this local hides the field of the same name.
                             Dim intRoomCatID As Integer
@@ -235,27 +235,27 @@ Partial Friend Class frmMarkup
                             Dim sngRate As Double
                             Dim sngMarkup As Double
                             Dim strstring As String
-                            Dim m As Integer
+                            Dim shtRow As Integer
 
                             Dim n As Long
                             intMarketID = objclsComnRes.fnReturnField("select MarketID from ratesheetheader where companyID = " & GintCompanyID & " and ratesheetID = " & refID & "")
                             intToresortid = objfrmRates.cboToResort.SelectedValue
                             ' Every room category row is crossed with every meal-plan markup row.
-                            For m = 0 To ugTourRoomRate.Rows.Count - 1
-                                For x = 0 To ugMealPlanMarkup.Rows.Count - 1
+                            For shtRow = 0 To ugTourRoomRate.Rows.Count - 1
+                                For iRow = 0 To ugMealPlanMarkup.Rows.Count - 1
                                     Dim Markup As Boolean = False
                                     ' A meal-plan name shorter than 6 characters cannot end in
                                     ' "-CHILD", so it counts as adult. Longer names compare their
                                     ' last 6 characters, case-sensitively. For example, "BB-CHILD"
                                     ' has length 8, so Remove(0, 2) leaves "-CHILD" and the row
                                     ' counts as child.
-                                    If ugMealPlanMarkup.Rows(x).Cells(1).Text.Length < 6 Then
+                                    If ugMealPlanMarkup.Rows(iRow).Cells(1).Text.Length < 6 Then
                                         strstring = "Adult"
                                         Markup = True
                                     End If
 
                                     If Markup = False Then
-                                        If ugMealPlanMarkup.Rows(x).Cells(1).Text.Remove(0, ugMealPlanMarkup.Rows(x).Cells(1).Text.Length - 6) = "-CHILD" Then
+                                        If ugMealPlanMarkup.Rows(iRow).Cells(1).Text.Remove(0, ugMealPlanMarkup.Rows(iRow).Cells(1).Text.Length - 6) = "-CHILD" Then
                                             strstring = "Child"
                                         Else
                                             strstring = "Adult"
@@ -264,7 +264,7 @@ Partial Friend Class frmMarkup
                                     ' The source sheet's rows for this meal plan and category are
                                     ' read in period order. Their rates decide whether the markup
                                     ' applies, while the update targets the new sheet.
-                                    dr = objclsComnRes1.fnReturnRecordset("select RoomCategoryID, RoomTypeID, Rate,ChildRate,RateSheetPeriodID from ratesheetAccodetail (nolock) where CompanyID = " & GintCompanyID & " and RateSheetID = " & refID & " and MealPlanID = " & ugMealPlanMarkup.Rows(x).Cells(0).Value & " and roomcategoryid=" & ugTourRoomRate.Rows(m).Cells(0).Value & " order by RatesheetPeriodID ")
+                                    dr = objclsComnRes1.fnReturnRecordset("select RoomCategoryID, RoomTypeID, Rate,ChildRate,RateSheetPeriodID from ratesheetAccodetail (nolock) where CompanyID = " & GintCompanyID & " and RateSheetID = " & refID & " and MealPlanID = " & ugMealPlanMarkup.Rows(iRow).Cells(0).Value & " and roomcategoryid=" & ugTourRoomRate.Rows(shtRow).Cells(0).Value & " order by RatesheetPeriodID ")
                                     If dr.HasRows Then
                                         While True
 
@@ -286,9 +286,9 @@ Partial Friend Class frmMarkup
                                             ' greater than 0, and the source rate is at least that
                                             ' value. For example, with a threshold of 50, a source
                                             ' rate of 40 is skipped and 60 is marked up.
-                                            If Not ugTourRoomRate.Rows(m).Cells(2).Text = "" Then
-                                                If CDbl(ugTourRoomRate.Rows(m).Cells(2).Text) > 0 Then
-                                                    If sngValue >= CDbl(ugTourRoomRate.Rows(m).Cells(2).Text) Then
+                                            If Not ugTourRoomRate.Rows(shtRow).Cells(2).Text = "" Then
+                                                If CDbl(ugTourRoomRate.Rows(shtRow).Cells(2).Text) > 0 Then
+                                                    If sngValue >= CDbl(ugTourRoomRate.Rows(shtRow).Cells(2).Text) Then
                                                         ' The number of adults comes from the room type. A
                                                         ' null NoOfAdult or a missing room type both count
                                                         ' as 1.
@@ -302,7 +302,7 @@ Partial Friend Class frmMarkup
                                                             ' The child rate is read from the new sheet, which
                                                             ' already carries the spUpdateToAcco markup, and a
                                                             ' missing row counts as 0.
-                                                            dr3 = objclsComnRes.fnReturnRecordset("Select ChildRate from ratesheetAccodetail (nolock) where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & ugMealPlanMarkup.Rows(x).Cells(0).Value & " and RoomCategoryID = " & intRoomCatID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intRCategoryPeriodID & "")
+                                                            dr3 = objclsComnRes.fnReturnRecordset("Select ChildRate from ratesheetAccodetail (nolock) where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & ugMealPlanMarkup.Rows(iRow).Cells(0).Value & " and RoomCategoryID = " & intRoomCatID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intRCategoryPeriodID & "")
                                                             If dr3.HasRows Then
                                                                 sngRate = dr3.Item("childrate")
                                                             Else
@@ -310,14 +310,14 @@ Partial Friend Class frmMarkup
                                                             End If
                                                             ' The child markup is added once per row and is not
                                                             ' scaled by the number of adults.
-                                                            sngMarkup = ugMealPlanMarkup.Rows(x).Cells(2).Text
+                                                            sngMarkup = ugMealPlanMarkup.Rows(iRow).Cells(2).Text
                                                             sngRate = sngRate + sngMarkup
 
-                                                            objclsComnRes.fnUpdateSelectedRecord("Update ratesheetAccodetail set ChildRate = " & sngRate & " where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & ugMealPlanMarkup.Rows(x).Cells(0).Value & " and RoomCategoryID = " & intRoomCatID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intRCategoryPeriodID)
+                                                            objclsComnRes.fnUpdateSelectedRecord("Update ratesheetAccodetail set ChildRate = " & sngRate & " where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & ugMealPlanMarkup.Rows(iRow).Cells(0).Value & " and RoomCategoryID = " & intRoomCatID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intRCategoryPeriodID)
                                                         ElseIf strstring = "Adult" Then
                                                             ' The adult rate is also read from the new sheet,
                                                             ' and an empty result counts as 0.
-                                                            strMarketID = objclsComnRes.fnReturnField("Select Rate from ratesheetAccodetail (nolock) where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & ugMealPlanMarkup.Rows(x).Cells(0).Value & " and RoomCategoryID = " & intRoomCatID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intRCategoryPeriodID & "")
+                                                            strMarketID = objclsComnRes.fnReturnField("Select Rate from ratesheetAccodetail (nolock) where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & ugMealPlanMarkup.Rows(iRow).Cells(0).Value & " and RoomCategoryID = " & intRoomCatID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intRCategoryPeriodID & "")
                                                             If strMarketID = "" Then
                                                                 sngRate = 0
                                                             Else
@@ -326,12 +326,12 @@ Partial Friend Class frmMarkup
                                                             ' The adult markup is scaled by occupancy. For
                                                             ' example, a rate of 200 with a markup of 15 and 2
                                                             ' adults becomes 200 + 15 × 2 = 230.
-                                                            sngMarkup = ugMealPlanMarkup.Rows(x).Cells(2).Text * intAdult
+                                                            sngMarkup = ugMealPlanMarkup.Rows(iRow).Cells(2).Text * intAdult
                                                             sngRate = sngRate + sngMarkup
 
                                                             ' Only the matching row of the new sheet is updated,
                                                             ' and the source sheet is left unchanged.
-                                                            objclsComnRes.fnUpdateSelectedRecord("Update ratesheetAccodetail set Rate = " & sngRate & " where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & ugMealPlanMarkup.Rows(x).Cells(0).Value & " and RoomCategoryID = " & intRoomCatID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intRCategoryPeriodID)
+                                                            objclsComnRes.fnUpdateSelectedRecord("Update ratesheetAccodetail set Rate = " & sngRate & " where RateSheetID = " & intRateSheetID & " and companyID = " & GintCompanyID & " and MealPlanID = " & ugMealPlanMarkup.Rows(iRow).Cells(0).Value & " and RoomCategoryID = " & intRoomCatID & " and RoomTypeID = " & intRoomTypeID & " and RateSheetPeriodID = " & intRCategoryPeriodID)
                                                         End If
                                                     End If
                                                 End If
