@@ -15,7 +15,7 @@ Partial Friend Class frmMarkup
         Dim strChildAdult As String
         Dim strrate As String
         Dim lngNewMarketID, lngExistingMarketID As Long
-        Dim lngMealPlanID As Long
+        Dim lngAdultRoomTypeID As Long
         Try
 
 
@@ -278,16 +278,16 @@ Partial Friend Class frmMarkup
 
                                         Do While True
                                             If strChildAdult = "Child" Then
-                                                lngMealPlanID = 0
+                                                lngAdultRoomTypeID = 0
                                                 dblAdultRate = dr("childrate")
                                                 intRoomTypeID = dr("roomtypeid")
                                                 intRoomCategoryID = dr("roomcategoryid")
                                                 intSheetPeriodID = dr("ratesheetperiodid")
                                             ElseIf strChildAdult = "Adult" Then
-                                                ' For adults lngMealPlanID takes the room type
+                                                ' For adults lngAdultRoomTypeID takes the room type
                                                 ' value, and for children it stays 0. Rate is read
                                                 ' for adults and childrate for children.
-                                                lngMealPlanID = dr("roomtypeid")
+                                                lngAdultRoomTypeID = dr("roomtypeid")
                                                 dblAdultRate = dr("Rate")
                                                 intRoomTypeID = dr("roomtypeid")
                                                 intRoomCategoryID = dr("roomcategoryid")

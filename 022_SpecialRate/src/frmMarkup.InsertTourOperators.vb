@@ -237,7 +237,7 @@ Partial Friend Class frmMarkup
                             Dim strstring As String
                             Dim shtRow As Integer
 
-                            Dim n As Long
+                            Dim lngAdultRoomTypeID As Long
                             intMarketID = objclsComnRes.fnReturnField("select MarketID from ratesheetheader where companyID = " & GintCompanyID & " and ratesheetID = " & refID & "")
                             intToresortid = objfrmRates.cboToResort.SelectedValue
                             ' Every room category row is crossed with every meal-plan markup row.
@@ -269,13 +269,13 @@ Partial Friend Class frmMarkup
                                         While True
 
                                             If strstring = "Child" Then
-                                                n = 0
+                                                lngAdultRoomTypeID = 0
                                                 sngValue = dr.Item("childrate")
                                                 intRoomTypeID = dr.Item("roomtypeid")
                                                 intRoomCatID = dr.Item("roomcategoryid")
                                                 intRCategoryPeriodID = dr.Item("ratesheetperiodid")
                                             ElseIf strstring = "Adult" Then
-                                                n = dr.Item("roomtypeid")
+                                                lngAdultRoomTypeID = dr.Item("roomtypeid")
                                                 sngValue = dr.Item("Rate")
                                                 intRoomTypeID = dr.Item("roomtypeid")
                                                 intRoomCatID = dr.Item("roomcategoryid")
