@@ -25,7 +25,7 @@ Partial Friend Class frmMarkup
 
     Private Sub ugTourFacilityRate_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ugTourFacilityRate.KeyDown
         Dim ind As Integer
-        Dim a As Integer
+        Dim rowIndex As Integer
         Dim s As Exception
         Try
             If e.KeyCode = Keys.Escape Then
@@ -51,9 +51,9 @@ Partial Friend Class frmMarkup
                     ' Enter moves on only while blnFirst is True, and each move clears it. A key
                     ' press in this grid sets it again.
                     If blnFirst = True Then
-                        a = ugTourFacilityRate.ActiveRow.Index
+                        rowIndex = ugTourFacilityRate.ActiveRow.Index
                         If ugTourFacilityRate.ActiveRow.Index <> intrCount - 1 Then
-                            ugTourFacilityRate.Rows(a + 1).Cells(2).Activated = True
+                            ugTourFacilityRate.Rows(rowIndex + 1).Cells(2).Activated = True
                             ' SendKeys goes to the focused control, so the cell must be active
                             ' before F2 is sent to open it for editing.
                             System.Windows.Forms.SendKeys.Send("{F2}")
@@ -165,7 +165,7 @@ Partial Friend Class frmMarkup
 
     Private Sub ugTourSuppRate_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ugTourSuppRate.KeyDown
         Dim ind As Integer
-        Dim a As Integer
+        Dim rowIndex As Integer
         Dim s As Exception
         Try
             If e.KeyCode = Keys.Escape Then
@@ -185,9 +185,9 @@ Partial Friend Class frmMarkup
                 intrCount = ugTourSuppRate.Rows.Count
                 If intrCount > 0 Then
                     If blnFirst = True Then
-                        a = ugTourSuppRate.ActiveRow.Index
+                        rowIndex = ugTourSuppRate.ActiveRow.Index
                         If ugTourSuppRate.ActiveRow.Index <> intrCount - 1 Then
-                            ugTourSuppRate.Rows(a + 1).Cells(2).Activated = True
+                            ugTourSuppRate.Rows(rowIndex + 1).Cells(2).Activated = True
                             System.Windows.Forms.SendKeys.Send("{F2}")
                             blnFirst = False
                         Else
