@@ -4,7 +4,7 @@ Partial Friend Class frmRates
     Inherits System.Windows.Forms.Form
     Private Sub fillUgChildRate()
         Try
-            Dim a, c As Integer
+            Dim intLastCol, intFirstPeriodID As Integer
             intrCount = 0
             Dim intPeriodCount As Integer
             blnVeryFirst = True
@@ -13,14 +13,14 @@ Partial Friend Class frmRates
             ' rows.
             intIdCount = objclsComnRes.fnReturnField("select count(RateCodePeriodID) from RateSheetDetail where ratesheetid=" & MasterID & " and companyid=" & GintCompanyID & "")
             If strSelectedMode = "Tour Operator" Then
-                c = objclsComnRes.fnReturnField("select min(RateCodePeriodID) from RateSheetDetail where ratesheetid=" & MasterID & " and companyid=" & GintCompanyID & "")
+                intFirstPeriodID = objclsComnRes.fnReturnField("select min(RateCodePeriodID) from RateSheetDetail where ratesheetid=" & MasterID & " and companyid=" & GintCompanyID & "")
                 intPeriodCount = objclsComnRes.fnReturnField("select max(RateCodePeriodID) from RateSheetDetail where ratesheetid=" & MasterID & " and companyid=" & GintCompanyID & "")
             Else
-                c = 1
+                intFirstPeriodID = 1
                 intPeriodCount = intIdCount
             End If
             intChildrow = -1
-            For i = c To intPeriodCount
+            For i = intFirstPeriodID To intPeriodCount
                 blnEditEntry = True
                 blnFirst = True
                 ' RateSheetDetail is matched on RateCodePeriodid, and RateSheetAccoDetail below is
@@ -77,9 +77,9 @@ Partial Friend Class frmRates
                                     ' This loop runs from 3 to 3 + intDrCount, which also reaches
                                     ' the Start Date column. A column is unhidden only if its
                                     ' caption equals a meal code used by this rate sheet.
-                                    a = 3 + intDrCount
+                                    intLastCol = 3 + intDrCount
                                     j = 3
-                                    For j = j To a
+                                    For j = j To intLastCol
                                         If ugChildRateMstr.DisplayLayout.Bands(0).Columns(j).Header.Caption = dr3.GetValue(0) Then
                                             ugChildRateMstr.DisplayLayout.Bands(0).Columns(j).Hidden = False
                                         End If
@@ -132,8 +132,8 @@ Partial Friend Class frmRates
                             ugChildRateMstr.Rows(intChildrow).Cells(intcCount - 1).Value = strEndDate
                         End If
                         j = 3
-                        a = 3 + intDrCount
-                        For j = j To a
+                        intLastCol = 3 + intDrCount
+                        For j = j To intLastCol
                             ' The rate is written only when the meal column's caption matches and
                             ' column j+2 of ugRoomRateMstr is visible. That grid is read at an
                             ' index two to the right of this one.
