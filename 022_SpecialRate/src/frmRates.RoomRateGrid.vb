@@ -20,8 +20,8 @@ Partial Friend Class frmRates
     ''' </summary>
     Private Sub ugRoomRateMstr_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ugRoomRateMstr.KeyDown
 
-        Dim intDummy As Integer
-        Dim intDummy1 As Integer
+        Dim intCol As Integer
+        Dim intGroupFirstRow As Integer
         Dim intAllowedChngs1 As Integer
         Dim blnFlag As Boolean
         Dim intNextIdCnt As Integer
@@ -94,17 +94,17 @@ Partial Friend Class frmRates
                         End If
 
                     End If
-                    ' intDummy ends as the last visible unlocked cell of the active row; Tab there
+                    ' intCol ends as the last visible unlocked cell of the active row; Tab there
                     ' on the last row also opens the second tab.
                     For i = 4 To ugRoomRateMstr.DisplayLayout.Bands(0).Columns.Count - 1
                         If ugRoomRateMstr.DisplayLayout.Bands(0).Columns(i).Hidden = False Then
                             If ugRoomRateMstr.ActiveRow.Cells(i).Appearance.BackColor <> CellColor Then
-                                intDummy = i
+                                intCol = i
                             End If
                         End If
                     Next
                     If ugRoomRateMstr.ActiveRow.Index = intrCount - 1 Then
-                        If ugRoomRateMstr.ActiveCell.Column.Index = intDummy Then
+                        If ugRoomRateMstr.ActiveCell.Column.Index = intCol Then
                             ugMstrTab.Tabs(1).Selected = True
                         End If
                     End If
@@ -117,7 +117,7 @@ Partial Friend Class frmRates
                 intcCount = ugRoomRateMstr.DisplayLayout.Bands(0).Columns.Count
 
                 intrCount = ugRoomRateMstr.Rows.Count
-                intDummy = ugRoomRateMstr.ActiveCell.Column.Index
+                intCol = ugRoomRateMstr.ActiveCell.Column.Index
 
                 intMealID = 0 'if no datas in the row
 
@@ -148,11 +148,11 @@ Partial Friend Class frmRates
 
                 j = -1
 
-                ' intDummy1 becomes the first row of the group and intNextIdCnt one past its last
+                ' intGroupFirstRow becomes the first row of the group and intNextIdCnt one past its last
                 ' row. For example, with rows 3 to 5 in the group they are 3 and 6.
                 For i = 0 To intrCount - 1
                     If ugRoomRateMstr.Rows(i).Cells(2).Value = strPeriod Then
-                        If blnFlag = True Then intDummy1 = i
+                        If blnFlag = True Then intGroupFirstRow = i
                         blnFlag = False
                         intNextIdCnt = i + 1
                     End If
@@ -163,23 +163,23 @@ Partial Friend Class frmRates
                 If intIdCount = intNextIdCnt - 1 Then 'checking the ID is last row of same ID
                     intMealID = 0
 
-                    For i = intDummy + 1 To intcCount - 1
+                    For i = intCol + 1 To intcCount - 1
                         If ugRoomRateMstr.DisplayLayout.Bands(0).Columns(i).Hidden = False Then
-                            intDummy = i
+                            intCol = i
                             intMealID = 1
                             Exit For
                         End If
                     Next
 
                     If intMealID = 1 Then
-                        ugRoomRateMstr.Rows(intDummy1).Cells(intDummy).Activated = True
+                        ugRoomRateMstr.Rows(intGroupFirstRow).Cells(intCol).Activated = True
                         ' F2 puts the newly activated cell into edit mode so typing can continue.
                         SendKeys.Send("{F2}")
                         If intDoneFlag = 1 Then SendKeys.Send("{F2}") 'pressing f2 further
 
                     End If
                 Else
-                    ugRoomRateMstr.Rows(intIdCount + 1).Cells(intDummy).Activated = True
+                    ugRoomRateMstr.Rows(intIdCount + 1).Cells(intCol).Activated = True
                     SendKeys.Send("{F2}")
                 End If
             End If
@@ -264,18 +264,18 @@ Partial Friend Class frmRates
     ''' When a locked child-rate cell is activated, focus jumps on to the next editable cell.
     ''' </summary>
     Private Sub ugChildRateMstr_AfterCellActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles ugChildRateMstr.AfterCellActivate
-        Dim intDummy As Integer
-        Dim intDummy1 As Integer
+        Dim intLastVisibleCol As Integer
+        Dim intLastUnlockedCol As Integer
         Dim intFlag As Integer
 
 
         If ugChildRateMstr.ActiveCell.Appearance.BackColor = CellColor Then
-            ' intDummy ends as the last visible column from index 2 on.
+            ' intLastVisibleCol ends as the last visible column from index 2 on.
             For i = 2 To ugChildRateMstr.DisplayLayout.Bands(0).Columns.Count - 1
                 If ugChildRateMstr.DisplayLayout.Bands(0).Columns(i).Hidden = False Then
-                    intDummy = i
+                    intLastVisibleCol = i
                     If ugChildRateMstr.ActiveRow.Cells(i).Appearance.BackColor <> CellColor Then
-                        intDummy1 = i
+                        intLastUnlockedCol = i
                     End If
                 End If
             Next
@@ -285,7 +285,7 @@ Partial Friend Class frmRates
 
             ' On the last visible column of any row except the last, focus goes to the next row at
             ' intFirstChildCol + 1.
-            If j = intDummy And k <> ugChildRateMstr.Rows.Count - 1 Then
+            If j = intLastVisibleCol And k <> ugChildRateMstr.Rows.Count - 1 Then
                 ugChildRateMstr.Rows(k + 1).Cells(intFirstChildCol + 1).Activated = True
                 SendKeys.Send("{F2}")
             Else
