@@ -85,7 +85,7 @@ Partial Friend Class frmMarkup
             ' activate.
             If ugTourFacilityRate.ActiveCell.Column.Index = 2 Then
                 Select Case e.KeyValue
-                    Case 38
+                    Case Keys.Up
                         ' Up from the first row jumps to the last row of ugTourTransChildRate, the
                         ' grid before this one in the chain.
                         If ugTourFacilityRate.ActiveRow.Index = 0 Then
@@ -104,7 +104,7 @@ Partial Friend Class frmMarkup
                             e.Handled = True
                             ugTourFacilityRate.PerformAction(UltraGridAction.EnterEditMode, False, False)
                         End If
-                    Case 40
+                    Case Keys.Down
                         ' Down from the last row follows the same chain as Enter.
                         If ugTourFacilityRate.ActiveRow.Index = ugTourFacilityRate.Rows.Count - 1 Then
                             If Val(ugTourFacilityRate.ActiveCell.Text.ToString.Substring(ugTourFacilityRate.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
@@ -208,7 +208,7 @@ Partial Friend Class frmMarkup
             End If
             If ugTourSuppRate.ActiveCell.Column.Index = 2 Then
                 Select Case e.KeyValue
-                    Case 38
+                    Case Keys.Up
                         ' Up from the first row goes to the last row of ugTourFacilityRate. If
                         ' that grid is empty, it goes to ugTourTransChildRate instead.
                         If ugTourSuppRate.ActiveRow.Index = 0 Then
@@ -233,7 +233,7 @@ Partial Friend Class frmMarkup
                             e.Handled = True
                             ugTourSuppRate.PerformAction(UltraGridAction.EnterEditMode, False, False)
                         End If
-                    Case 40
+                    Case Keys.Down
                         If ugTourSuppRate.ActiveRow.Index = ugTourSuppRate.Rows.Count - 1 Then
                             If Val(ugTourSuppRate.ActiveCell.Text.ToString.Substring(ugTourSuppRate.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
                                 ugTourSuppRate.ActiveCell.Value = Format(Val(ugTourSuppRate.ActiveCell.Text), "###.00")
@@ -391,7 +391,7 @@ Partial Friend Class frmMarkup
     End Sub
 
     ''' <summary>
-    ''' Last grid in the chain. Enter (13) behaves like Down here, without the blnFirst check the
+    ''' Last grid in the chain. Enter behaves like Down here, without the blnFirst check the
     ''' other grids use.
     ''' </summary>
     Private Sub ugMealPlanMarkup_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ugMealPlanMarkup.KeyDown
@@ -404,7 +404,7 @@ Partial Friend Class frmMarkup
         Try
             If ugMealPlanMarkup.ActiveCell.Column.Index = 2 Then
                 Select Case e.KeyValue
-                    Case 38
+                    Case Keys.Up
                         ' Up from the first row falls back to the last row of the nearest
                         ' non-empty grid above: supplement, then facility, then
                         ' ugTourTransChildRate.
@@ -434,7 +434,7 @@ Partial Friend Class frmMarkup
                             e.Handled = True
                             ugMealPlanMarkup.PerformAction(UltraGridAction.EnterEditMode, False, False)
                         End If
-                    Case 40
+                    Case Keys.Down
                         If ugMealPlanMarkup.ActiveRow.Index = ugMealPlanMarkup.Rows.Count - 1 Then
                             If Val(ugMealPlanMarkup.ActiveCell.Text.ToString.Substring(ugMealPlanMarkup.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
                                 ugMealPlanMarkup.ActiveCell.Value = Format(Val(ugMealPlanMarkup.ActiveCell.Text), "###.00")
@@ -450,7 +450,7 @@ Partial Friend Class frmMarkup
                             ugMealPlanMarkup.PerformAction(UltraGridAction.EnterEditMode, False, False)
                         End If
                     ' From the last row, Enter leaves the grids for chkVerified.
-                    Case 13
+                    Case Keys.Enter
                         If ugMealPlanMarkup.ActiveRow.Index = ugMealPlanMarkup.Rows.Count - 1 Then
                             If Val(ugMealPlanMarkup.ActiveCell.Text.ToString.Substring(ugMealPlanMarkup.ActiveCell.Text.ToString.LastIndexOf(".")).Remove(0, 1)) = 0 Then
                                 ugMealPlanMarkup.ActiveCell.Value = Format(Val(ugMealPlanMarkup.ActiveCell.Text), "###.00")

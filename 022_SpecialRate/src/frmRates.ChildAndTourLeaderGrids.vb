@@ -157,7 +157,7 @@ Partial Friend Class frmRates
                 ' Key values 38 and 40 are Up and Down. Before moving, the rate gets the same
                 ' two-decimal formatting as on Tab and Enter.
                 Select Case e.KeyValue
-                    Case 38
+                    Case Keys.Up
                         If HasZeroFraction(ugChildRateMstr.ActiveCell.Text.ToString) Then
                             ugChildRateMstr.ActiveCell.Value = Format(Val(ugChildRateMstr.ActiveCell.Text), "###.00")
                         End If
@@ -169,7 +169,7 @@ Partial Friend Class frmRates
                         ugChildRateMstr.PerformAction(UltraGridAction.AboveCell, False, False)
                         e.Handled = True
                         ugChildRateMstr.PerformAction(UltraGridAction.EnterEditMode, False, False)
-                    Case 40
+                    Case Keys.Down
                         If HasZeroFraction(ugChildRateMstr.ActiveCell.Text.ToString) Then
                             ugChildRateMstr.ActiveCell.Value = Format(Val(ugChildRateMstr.ActiveCell.Text), "###.00")
                         End If
@@ -244,7 +244,7 @@ Partial Friend Class frmRates
 
             If ugTourLeader.ActiveCell.Column.Index = 1 Then
                 Select Case e.KeyValue
-                    Case 38
+                    Case Keys.Up
                         If HasZeroFraction(ugTourLeader.ActiveCell.Text.ToString) Then
                             ugTourLeader.ActiveCell.Value = Format(Val(ugTourLeader.ActiveCell.Text), "###.00")
                         End If
@@ -253,7 +253,7 @@ Partial Friend Class frmRates
                         ugTourLeader.PerformAction(UltraGridAction.AboveCell, False, False)
                         e.Handled = True
                         ugTourLeader.PerformAction(UltraGridAction.EnterEditMode, False, False)
-                    Case 40
+                    Case Keys.Down
                         If HasZeroFraction(ugTourLeader.ActiveCell.Text.ToString) Then
                             ugTourLeader.ActiveCell.Value = Format(Val(ugTourLeader.ActiveCell.Text), "###.00")
                         End If

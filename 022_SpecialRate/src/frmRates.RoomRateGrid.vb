@@ -187,7 +187,7 @@ Partial Friend Class frmRates
                 ' 38 and 40 are the Up and Down arrows. The move is done here and the key is
                 ' marked handled, so the grid does not move the cell a second time.
                 Select Case e.KeyValue
-                    Case 38
+                    Case Keys.Up
                         If HasZeroFraction(ugRoomRateMstr.ActiveCell.Text.ToString) Then
                             ugRoomRateMstr.ActiveCell.Value = Format(Val(ugRoomRateMstr.ActiveCell.Text), "###.00")
                         End If
@@ -195,7 +195,7 @@ Partial Friend Class frmRates
                         ugRoomRateMstr.PerformAction(UltraWinGrid.UltraGridAction.AboveCell, False, False)
                         e.Handled = True
                         ugRoomRateMstr.PerformAction(UltraWinGrid.UltraGridAction.EnterEditMode, False, False)
-                    Case 40
+                    Case Keys.Down
                         If HasZeroFraction(ugRoomRateMstr.ActiveCell.Text.ToString) Then
                             ugRoomRateMstr.ActiveCell.Value = Format(Val(ugRoomRateMstr.ActiveCell.Text), "###.00")
                         End If
