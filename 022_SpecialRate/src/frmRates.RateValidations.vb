@@ -35,7 +35,7 @@ Partial Friend Class frmRates
                         l = l + 1
                     End If
                 Next j
-                Dim flg As Boolean = True
+                Dim blnRatesComplete As Boolean = True
                 For j = m To intrCount - 1
                     If sDate = ugRoomRateMstr.Rows(j).Cells(intcCount - 2).Value And eDate = ugRoomRateMstr.Rows(j).Cells(intcCount - 1).Value Then
                         ' Rate columns run from index 5 to the third from last. The first five
@@ -67,13 +67,13 @@ Partial Friend Class frmRates
                                     ' empty. Any other zero in a visible column marks the period
                                     ' as incomplete.
                                     If Val(ugRoomRateMstr.Rows(j).Cells(k).Text) = 0 And ugRoomRateMstr.Rows(j).Cells(k).Appearance.BackColor <> clrSkip Then
-                                        flg = False
+                                        blnRatesComplete = False
                                         Exit For
                                     End If
                                 End If
                             End If
                         Next k
-                        If flg = False Then
+                        If blnRatesComplete = False Then
                             Exit For
                         End If
                     Next j
@@ -91,7 +91,7 @@ Partial Friend Class frmRates
                 ' user accepted. A period that shares either date with it is not asked about.
                 If Not strPrevSDate = sDate And Not strPrevEDate = eDate Then
 
-                    If flg = False Then
+                    If blnRatesComplete = False Then
                         If CaldanixMessageBox.CaldanixMsgBox.Show("Adult Rate for some rooms are not entered for the period :" & Format(CDate(sDate), "dd/MMM/yyyy") & " to " & Format(CDate(eDate), "dd/MMM/yyyy") & " .Do you want to continue ?", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.YesNo, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Question) = DialogResult.No Then
                             ugMstrTab.Tabs(0).Selected = True
                             ugRoomRateMstr.Focus()
@@ -156,7 +156,7 @@ Partial Friend Class frmRates
                 End If
             Next i
             ''--------------TRANSFER------------
-            Dim blnFlan As Boolean = False
+            Dim blnTransfersDone As Boolean = False
             intrCount = ugTransferDetails.Rows.Count
             l = 0
             For i = l To intrCount - 1
@@ -169,7 +169,7 @@ Partial Friend Class frmRates
                     End If
                 Next j
                 ' This loop does not filter by period, so the first pass already walks every
-                ' transfer row from m to the end. blnFlan then ends the outer loop.
+                ' transfer row from m to the end. blnTransfersDone then ends the outer loop.
                 For j = m To intrCount - 1
                     If ugTransferDetails.Rows(j).Cells(2).Value = Nothing Then
                         CaldanixMessageBox.CaldanixMsgBox.Show("Enter Transfer Details", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.OK, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Exclamation)
@@ -199,7 +199,7 @@ Partial Friend Class frmRates
                                 Exit Function
                             End If
                         Else
-                            blnFlan = True
+                            blnTransfersDone = True
                         End If
                     Else
                         If CaldanixMessageBox.CaldanixMsgBox.Show("Adult rate for some transfer(s) is not entered" & vbCrLf & "Do you want to continue?", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.YesNo, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Question) = DialogResult.No Then
@@ -207,13 +207,13 @@ Partial Friend Class frmRates
                             rateValidations = True
                             Exit Function
                         Else
-                            blnFlan = True
+                            blnTransfersDone = True
                         End If
                     End If
                     If Not IsDBNull(Val(ugTransferDetails.Rows(j).Cells(4).Text)) Then
                         If Val(ugTransferDetails.Rows(j).Cells(4).Text) = 0 Or Val(ugTransferDetails.Rows(j).Cells(4).Value) = 0 Then
                             If CaldanixMessageBox.CaldanixMsgBox.Show("Child rate for some transfer(s) is not entered" & vbCrLf & "Do you want to continue?", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.YesNo, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Question) = DialogResult.Yes Then
-                                blnFlan = True
+                                blnTransfersDone = True
                             Else
                                 ugMstrTab.Tabs(3).Selected = True
                                 rateValidations = True
@@ -222,7 +222,7 @@ Partial Friend Class frmRates
                         End If
                     Else
                         If CaldanixMessageBox.CaldanixMsgBox.Show("Child rate for some transfer(s) is not entered" & vbCrLf & "Do you want to continue?", GStrMsgBoxCaption, CaldanixMessageBox.CaldanixMsgBox.CYButtons.YesNo, CaldanixMessageBox.CaldanixMsgBox.CYIcon.Question) = DialogResult.Yes Then
-                            blnFlan = True
+                            blnTransfersDone = True
                         Else
                             ugMstrTab.Tabs(3).Selected = True
                             rateValidations = True
@@ -232,7 +232,7 @@ Partial Friend Class frmRates
                 Next j
                 If l = intrCount Then
                     Exit For
-                ElseIf blnFlan = True Then
+                ElseIf blnTransfersDone = True Then
                     Exit For
                 End If
             Next i
