@@ -15,7 +15,7 @@ Partial Friend Class frmRates
 
         Try
             If chkVerified.Checked = False Then
-                Dim intCount, m, intRelIntNum As Integer
+                Dim intCount, intColCount, intRelIntNum As Integer
                 Dim dtFrom, dtTo As Date
 
 
@@ -34,16 +34,16 @@ Partial Friend Class frmRates
 
                         ' The last two columns of band 0 hold the period's From and To dates. With
                         ' 10 columns, they are cells 8 and 9.
-                        m = ugRoomRateMstr.DisplayLayout.Bands(0).Columns.Count
+                        intColCount = ugRoomRateMstr.DisplayLayout.Bands(0).Columns.Count
                         intRelIntNum = ugRoomRateMstr.ActiveRow.Index
-                        dtFrom = CDate(ugRoomRateMstr.Rows(intRelIntNum).Cells(m - 2).Value)
-                        dtTo = CDate(ugRoomRateMstr.Rows(intRelIntNum).Cells(m - 1).Value)
+                        dtFrom = CDate(ugRoomRateMstr.Rows(intRelIntNum).Cells(intColCount - 2).Value)
+                        dtTo = CDate(ugRoomRateMstr.Rows(intRelIntNum).Cells(intColCount - 1).Value)
                         k = 0
                         For i = 0 To ugRoomRateMstr.Rows.Count - 1
                             ' First count the rows in this period, so the delete loop can stop
                             ' once that many are gone. The loop bound is fixed when it starts and
                             ' rows shrink with each delete.
-                            If ugRoomRateMstr.Rows(i).Cells(m - 2).Value = dtFrom And dtTo = ugRoomRateMstr.Rows(i).Cells(m - 1).Value Then
+                            If ugRoomRateMstr.Rows(i).Cells(intColCount - 2).Value = dtFrom And dtTo = ugRoomRateMstr.Rows(i).Cells(intColCount - 1).Value Then
                                 k = k + 1
                             End If
                         Next
@@ -55,7 +55,7 @@ Partial Friend Class frmRates
                             If intCount = 1 Then
                                 i = i - 1
                             End If
-                            If ugRoomRateMstr.Rows(i).Cells(m - 2).Value = dtFrom And dtTo = ugRoomRateMstr.Rows(i).Cells(m - 1).Value Then
+                            If ugRoomRateMstr.Rows(i).Cells(intColCount - 2).Value = dtFrom And dtTo = ugRoomRateMstr.Rows(i).Cells(intColCount - 1).Value Then
                                 ugRoomRateMstr.Rows(i).Delete(False)
                                 intCount = 1
                                 j = j + 1
@@ -72,10 +72,10 @@ Partial Friend Class frmRates
                             End If
 
                         Next
-                        m = ugChildRateMstr.DisplayLayout.Bands(0).Columns.Count
+                        intColCount = ugChildRateMstr.DisplayLayout.Bands(0).Columns.Count
                         k = 0
                         For i = 0 To ugChildRateMstr.Rows.Count - 1
-                            If ugChildRateMstr.Rows(i).Cells(m - 2).Value = dtFrom And dtTo = ugChildRateMstr.Rows(i).Cells(m - 1).Value Then
+                            If ugChildRateMstr.Rows(i).Cells(intColCount - 2).Value = dtFrom And dtTo = ugChildRateMstr.Rows(i).Cells(intColCount - 1).Value Then
                                 k = k + 1
                             End If
                         Next
@@ -88,7 +88,7 @@ Partial Friend Class frmRates
                             If intCount = 1 Then
                                 i = i - 1
                             End If
-                            If ugChildRateMstr.Rows(i).Cells(m - 2).Value = dtFrom And dtTo = ugChildRateMstr.Rows(i).Cells(m - 1).Value Then
+                            If ugChildRateMstr.Rows(i).Cells(intColCount - 2).Value = dtFrom And dtTo = ugChildRateMstr.Rows(i).Cells(intColCount - 1).Value Then
                                 ugChildRateMstr.Rows(i).Delete(False)
                                 intCount = 1
                                 j = j + 1
