@@ -48,7 +48,7 @@ Partial Friend Class frmRates
         blnFormClosing = False
         marketId = cbomarket.SelectedValue
         Dim blnPeriodBind As Boolean = True
-        Dim strRateSheetSmass1, strRateSheetDMass1 As String
+        Dim strTariffDateSql, strRevisedDateSql As String
         Dim intBedCategoryID, intAccomodationID, intChildBed As Integer
         Dim strBedCategory As String
         Dim intRatesheetNetID As Integer
@@ -62,14 +62,14 @@ Partial Friend Class frmRates
         ' Holds either a quoted yyyy/MM/dd literal or the bare word NULL, so it is joined into the
         ' SQL without extra quotes.
         If dtpTariffDate.Checked Then
-            strRateSheetSmass1 = "'" & Format(dtpTariffDate.Value, "yyyy/MM/dd") & "'"
+            strTariffDateSql = "'" & Format(dtpTariffDate.Value, "yyyy/MM/dd") & "'"
         Else
-            strRateSheetSmass1 = "NULL"
+            strTariffDateSql = "NULL"
         End If
         If dtpRevisedDate.Checked Then
-            strRateSheetDMass1 = "'" & Format(dtpRevisedDate.Value, "yyyy/MM/dd") & "'"
+            strRevisedDateSql = "'" & Format(dtpRevisedDate.Value, "yyyy/MM/dd") & "'"
         Else
-            strRateSheetDMass1 = "NULL"
+            strRevisedDateSql = "NULL"
         End If
         ' The resort is checked here only for new sheets; the check further down covers every
         ' mode.
@@ -200,10 +200,10 @@ Partial Friend Class frmRates
             intFNoOfRows = 0
             strNotes = txtNotes.Text
             'Checking LastModified Date
-            Dim strSmass As String
-            strSmass = objclsComnRes.fnReturnField("select username from userheader where userid=" & GintUserID & " and companyid=" & GintCompanyID & "")
+            Dim strUserName As String
+            strUserName = objclsComnRes.fnReturnField("select username from userheader where userid=" & GintUserID & " and companyid=" & GintCompanyID & "")
             ' The user name is put inside a quoted SQL literal, so single quotes are doubled.
-            strSmass = Replace(strSmass, "'", "''")
+            strUserName = Replace(strUserName, "'", "''")
             'Getting canellationID from database
             intCancelID = objclsComnRes.fnGetNextMaxNo("cancellationpolicytype", "cancellationId", "companyid=" & GintCompanyID & " ")
             Res = objclsComnRes.ConString()
@@ -236,8 +236,8 @@ Partial Friend Class frmRates
 
                         ' The "###0.00" format writes two decimals with no thousands separator, so
                         ' 1234.5 becomes 1234.50.
-                        sql = "update RateSheetHeader set CompanyId= " & GintCompanyID & ",RateSheetId=" & rateSheetID & ",ResortID=" & resId & ",ToId=NULL,MarketId=" & marketId & ",RateSheetCode='" & Replace(txtRateCode.Text.Trim, "'", "''") & "',RateSheetDesc='" & Replace(txtDesc.Text.Trim, "'", "''") & "',infantBedRate=" & VB6.Format(txtInfentRate.Text, "###0.00") & ",ToBit=" & intto & ",RefNo=NULL,EditToBit=" & edTo & ",ToGen=" & inttogen & ",sprate=" & intSpRate & ",verified=" & intVerified & ",RType='" & strType & "',notes='" & strNotes & "',lastmodified='" & strSmass & "',currencyid=" & cboCrrency.SelectedValue & "" & _
-                        ",TariffDate=" & strRateSheetSmass1 & ",RevisedDate=" & strRateSheetDMass1 & "  where ratesheetid=" & rateSheetID & " and companyid=" & GintCompanyID & ""
+                        sql = "update RateSheetHeader set CompanyId= " & GintCompanyID & ",RateSheetId=" & rateSheetID & ",ResortID=" & resId & ",ToId=NULL,MarketId=" & marketId & ",RateSheetCode='" & Replace(txtRateCode.Text.Trim, "'", "''") & "',RateSheetDesc='" & Replace(txtDesc.Text.Trim, "'", "''") & "',infantBedRate=" & VB6.Format(txtInfentRate.Text, "###0.00") & ",ToBit=" & intto & ",RefNo=NULL,EditToBit=" & edTo & ",ToGen=" & inttogen & ",sprate=" & intSpRate & ",verified=" & intVerified & ",RType='" & strType & "',notes='" & strNotes & "',lastmodified='" & strUserName & "',currencyid=" & cboCrrency.SelectedValue & "" & _
+                        ",TariffDate=" & strTariffDateSql & ",RevisedDate=" & strRevisedDateSql & "  where ratesheetid=" & rateSheetID & " and companyid=" & GintCompanyID & ""
 
                     Else
                         edTo = 1
@@ -245,8 +245,8 @@ Partial Friend Class frmRates
 
                         ' In Tour Operator mode the sheet is linked through ToId and RefNo, while
                         ' the resort branch writes NULL to both.
-                        sql = "update RateSheetHeader set CompanyId= " & GintCompanyID & ",RateSheetId=" & rateSheetID & ",ResortID=" & resId & ",ToId=" & intToId & ",MarketId=" & marketId & ",RateSheetCode='" & Replace(txtRateCode.Text.Trim, "'", "''") & "',RateSheetDesc='" & Replace(txtDesc.Text.Trim, "'", "''") & "',infantBedRate=" & VB6.Format(txtInfentRate.Text, "###0.00") & ",ToBit=" & intto & ",RefNo=" & intTourOpID & ",EditToBit=" & edTo & ",ToGen=" & inttogen & ",sprate=" & intSpRate & ",verified=" & intVerified & ",RType='" & strType & "',notes='" & strNotes & "',lastmodified='" & strSmass & "',currencyid=" & cboCrrency.SelectedValue & "" & _
-                        ",TariffDate=" & strRateSheetSmass1 & ",RevisedDate=" & strRateSheetDMass1 & "  where ratesheetid=" & rateSheetID & " and companyid=" & GintCompanyID & ""
+                        sql = "update RateSheetHeader set CompanyId= " & GintCompanyID & ",RateSheetId=" & rateSheetID & ",ResortID=" & resId & ",ToId=" & intToId & ",MarketId=" & marketId & ",RateSheetCode='" & Replace(txtRateCode.Text.Trim, "'", "''") & "',RateSheetDesc='" & Replace(txtDesc.Text.Trim, "'", "''") & "',infantBedRate=" & VB6.Format(txtInfentRate.Text, "###0.00") & ",ToBit=" & intto & ",RefNo=" & intTourOpID & ",EditToBit=" & edTo & ",ToGen=" & inttogen & ",sprate=" & intSpRate & ",verified=" & intVerified & ",RType='" & strType & "',notes='" & strNotes & "',lastmodified='" & strUserName & "',currencyid=" & cboCrrency.SelectedValue & "" & _
+                        ",TariffDate=" & strTariffDateSql & ",RevisedDate=" & strRevisedDateSql & "  where ratesheetid=" & rateSheetID & " and companyid=" & GintCompanyID & ""
                     End If
                     objclsComnRes.TransactionfnInsertRecord(sql, Restrans, Res)
                     'Remove Previous Rate grid Details
@@ -298,7 +298,7 @@ Partial Friend Class frmRates
                                 ' An edited sheet already updated its header above, so the header
                                 ' is inserted only for new sheets and only on the first row.
                                 If intEditFlag <> 1 Then
-                                    sql = "insert into RateSheetHeader(CompanyId,RateSheetId,ResortID,ToId,MarketId,RateSheetCode,RateSheetDesc,infantBedRate,ToBit,RefNo,EditToBit,ToGen,sprate,verified,RType,notes,lastmodified,currencyid,TariffDate,RevisedDate) values(" & GintCompanyID & "," & rateSheetID & "," & resId & "," & IIf(strSelectedMode = "Tour Operator", intToId, "NULL") & "," & marketId & ",'" & Replace(txtRateCode.Text.Trim, "'", "''") & "','" & Replace(txtDesc.Text.Trim, "'", "''") & "'," & VB6.Format(txtInfentRate.Text, "###0.00") & "," & intto & "," & IIf(strSelectedMode = "Tour Operator", intTourOpID, "NULL") & "," & edTo & "," & inttogen & "," & intSpRate & "," & intVerified & ",'" & strType & "','" & Replace(strNotes, "'", "''") & "','" & strSmass & "','" & cboCrrency.SelectedValue & "' ," & strRateSheetSmass1 & "," & strRateSheetDMass1 & " )"
+                                    sql = "insert into RateSheetHeader(CompanyId,RateSheetId,ResortID,ToId,MarketId,RateSheetCode,RateSheetDesc,infantBedRate,ToBit,RefNo,EditToBit,ToGen,sprate,verified,RType,notes,lastmodified,currencyid,TariffDate,RevisedDate) values(" & GintCompanyID & "," & rateSheetID & "," & resId & "," & IIf(strSelectedMode = "Tour Operator", intToId, "NULL") & "," & marketId & ",'" & Replace(txtRateCode.Text.Trim, "'", "''") & "','" & Replace(txtDesc.Text.Trim, "'", "''") & "'," & VB6.Format(txtInfentRate.Text, "###0.00") & "," & intto & "," & IIf(strSelectedMode = "Tour Operator", intTourOpID, "NULL") & "," & edTo & "," & inttogen & "," & intSpRate & "," & intVerified & ",'" & strType & "','" & Replace(strNotes, "'", "''") & "','" & strUserName & "','" & cboCrrency.SelectedValue & "' ," & strTariffDateSql & "," & strRevisedDateSql & " )"
                                     objclsComnRes.TransactionfnInsertRecord(sql, Restrans, Res)
                                 End If
                                 blnPeriodBind = False
