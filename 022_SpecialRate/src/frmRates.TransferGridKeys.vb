@@ -21,9 +21,9 @@ Partial Friend Class frmRates
             End If
             If e.KeyCode = Keys.Enter Then
                 Dim cntr As Integer = -1
-                Dim clear As Boolean = True
-                Dim StartRow As Integer
+                Dim blnFirstMatch As Boolean = True
                 Dim EndRow As Integer
+                Dim StartRow As Integer
                 Dim Column As Integer
                 Dim flag As Integer
                 ' Column keeps the column focused when Enter was pressed (2, 3 or 7, else 0).
@@ -40,17 +40,17 @@ Partial Friend Class frmRates
                 strPeriod = ugTransferDetails.ActiveRow.Cells(1).Value
                 For i = 0 To ugTransferDetails.Rows.Count - 1
                     If ugTransferDetails.Rows(i).Cells(1).Value = strPeriod Then
-                        If clear = True Then
-                            EndRow = i
-                            clear = False
+                        If blnFirstMatch = True Then
+                            StartRow = i
+                            blnFirstMatch = False
                         End If
                         cntr = cntr + 1
                     End If
                 Next
-                ' EndRow ends on the first row of the active period and StartRow on its last,
-                ' provided the period's rows are contiguous. Period rows 4, 5 and 6 give EndRow 4,
-                ' cntr 2 and StartRow 6.
-                StartRow = EndRow + cntr
+                ' StartRow ends on the first row of the active period and EndRow on its last,
+                ' provided the period's rows are contiguous. Period rows 4, 5 and 6 give StartRow 4,
+                ' cntr 2 and EndRow 6.
+                EndRow = StartRow + cntr
                 If ugTransferDetails.ActiveRow.Cells(2).IsActiveCell Then
                     Me.ugTransferDetails.ActiveRow.Cells(3).Activated = True
                     SendKeys.Send("{F2}")
@@ -58,14 +58,14 @@ Partial Friend Class frmRates
                 End If
                 intrCount = ugTransferDetails.ActiveCell.Row.Index
                 If ugTransferDetails.ActiveRow.Cells(3).IsActiveCell Then
-                    If intrCount = StartRow Then
+                    If intrCount = EndRow Then
                         ' flag records that this keypress already wrapped to column 4. Without it,
                         ' the column-4 step below would see the newly active cell and move it
                         ' again.
                         flag = 1
                         ' Enter on the last row of a period in column 3 wraps to the first row of
                         ' that period in column 4, so a period is filled one column at a time.
-                        Me.ugTransferDetails.Rows(EndRow).Cells(4).Activated = True
+                        Me.ugTransferDetails.Rows(StartRow).Cells(4).Activated = True
                         SendKeys.Send("{F2}")
                     Else
                         ' Only a zero fraction is rewritten. "12.0" and "12." become "12.00",
@@ -82,10 +82,10 @@ Partial Friend Class frmRates
                 End If
                 If flag <> 1 Then
                     If ugTransferDetails.ActiveRow.Cells(4).IsActiveCell Then
-                        If intrCount = StartRow Then
+                        If intrCount = EndRow Then
                             flag = 1
                             ' Column 4 wraps the same way to column 7 at the top of the period.
-                            Me.ugTransferDetails.Rows(EndRow).Cells(7).Activated = True
+                            Me.ugTransferDetails.Rows(StartRow).Cells(7).Activated = True
                             SendKeys.Send("{F2}")
                             Exit Sub
                         Else
