@@ -42,7 +42,7 @@ Partial Friend Class frmRates
 
                                         strStartDat = ugFacilityDetails.Rows(ugFacilityDetails.Rows.Count - 1).Cells(4).Value
                                         strEndDat = ugFacilityDetails.Rows(ugFacilityDetails.Rows.Count - 1).Cells(5).Value
-                                        Dim bFlg As Boolean = False
+                                        Dim blnPeriodRepeated As Boolean = False
                                         ' Checks whether the last row's date range also appears on
                                         ' an earlier row. If it does, the empty last row is a
                                         ' spare copy of an existing period and is dropped. If its
@@ -51,11 +51,11 @@ Partial Friend Class frmRates
                                         For i = 0 To ugFacilityDetails.Rows.Count - 1
                                             If Not i = ugFacilityDetails.Rows.Count - 1 Then
                                                 If strStartDat = ugFacilityDetails.Rows(i).Cells(4).Value And strEndDat = ugFacilityDetails.Rows(i).Cells(5).Value Then
-                                                    bFlg = True
+                                                    blnPeriodRepeated = True
                                                 End If
                                             End If
                                         Next i
-                                        If bFlg Then
+                                        If blnPeriodRepeated Then
                                             ugFacilityDetails.Rows(ugFacilityDetails.Rows.Count - 1).Delete(False)
 
                                         End If
@@ -207,15 +207,15 @@ Partial Friend Class frmRates
 
                                     strStartDat = ugFacilityDetails.Rows(ugFacilityDetails.Rows.Count - 1).Cells(4).Value
                                     strEndDat = ugFacilityDetails.Rows(ugFacilityDetails.Rows.Count - 1).Cells(5).Value
-                                    Dim bFlg As Boolean = False
+                                    Dim blnPeriodRepeated As Boolean = False
                                     For i = 0 To ugFacilityDetails.Rows.Count - 1
                                         If Not i = ugFacilityDetails.Rows.Count - 1 Then
                                             If strStartDat = ugFacilityDetails.Rows(i).Cells(4).Value And strEndDat = ugFacilityDetails.Rows(i).Cells(5).Value Then
-                                                bFlg = True
+                                                blnPeriodRepeated = True
                                             End If
                                         End If
                                     Next i
-                                    If bFlg Then
+                                    If blnPeriodRepeated Then
                                         ugFacilityDetails.Rows(ugFacilityDetails.Rows.Count - 1).Delete(False)
                                     End If
                                 End If
