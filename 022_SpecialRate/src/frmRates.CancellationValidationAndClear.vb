@@ -12,18 +12,18 @@ Partial Friend Class frmRates
     '*********************************************************
 	Private Function CancellationPolicyValidation() As Boolean
 		Dim FROMDAY, TODAY, FROMDAY1, TODAY1, TransfeType As Integer
-		Dim FacilBlank, Flag As Boolean
+		Dim blnDaysEntered, blnPolicyEntered As Boolean
 		' Stays True when the grid has no rows or only blank rows.
 		CancellationPolicyValidation = True
 		For i = 0 To ugCancellationGrid.Rows.Count - 1
-			FacilBlank = True
+			blnDaysEntered = True
 			TransfeType = ugCancellationGrid.Rows(i).Cells(11).Value
 			' A row whose From Day and To Day are both empty or "___" is skipped by every check
 			' below.
 			If (ugCancellationGrid.Rows(i).Cells(1).Text = "" Or ugCancellationGrid.Rows(i).Cells(1).Text = "___") And (ugCancellationGrid.Rows(i).Cells(2).Text = "" Or ugCancellationGrid.Rows(i).Cells(2).Text = "___") Then
-				FacilBlank = False
+				blnDaysEntered = False
 			End If
-			If FacilBlank = True Then
+			If blnDaysEntered = True Then
                 If ugCancellationGrid.Rows(i).Cells(1).Text = "" Or ugCancellationGrid.Rows(i).Cells(1).Text = "___" Then
                     CaldanixMsgBox.Show("Please enter From Day", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.Critical)
                     ' The public flag is True only while the message, tab switch and refocus run.
@@ -110,29 +110,29 @@ Partial Friend Class frmRates
                                 End If
                             End If
                         Next
-                        Flag = True
-                        ' Any one filled column from 3 to 10 sets Flag True and ends the loop.
+                        blnPolicyEntered = True
+                        ' Any one filled column from 3 to 10 sets blnPolicyEntered True and ends the loop.
                         ' Column 5 counts when its text is not blank, the others when their value
                         ' is numeric.
                         For j = 3 To 10
                             Select Case j
                                 Case 5
                                     If ugCancellationGrid.Rows(i).Cells(j).Text = "" Or ugCancellationGrid.Rows(i).Cells(j).Text = " " Then
-                                        Flag = False
+                                        blnPolicyEntered = False
                                     Else
-                                        Flag = True
+                                        blnPolicyEntered = True
                                         Exit For
                                     End If
                                 Case Else
                                     If Not (IsNumeric(ugCancellationGrid.Rows(i).Cells(j).Value)) Then
-                                        Flag = False
+                                        blnPolicyEntered = False
                                     Else
-                                        Flag = True
+                                        blnPolicyEntered = True
                                         Exit For
                                     End If
                             End Select
                         Next
-                        If Flag = False Then
+                        If blnPolicyEntered = False Then
                             CaldanixMsgBox.Show("Please enter one Cancellation Policy", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.OK, CaldanixMsgBox.CYIcon.Critical)
                             blnOKbtnOverLap = True
                             ugMstrTab.Tabs(7).Selected = True
