@@ -22,7 +22,7 @@ Partial Friend Class frmRates
 
         Dim intCol As Integer
         Dim intGroupFirstRow As Integer
-        Dim intAllowedChngs1 As Integer
+        Dim intLastUnlockedCol As Integer
         Dim blnFlag As Boolean
         Dim intNextIdCnt As Integer
         Dim intDoneFlag As Integer
@@ -132,7 +132,7 @@ Partial Friend Class frmRates
                 For i = 4 To ugRoomRateMstr.DisplayLayout.Bands(0).Columns.Count - 1
                     If ugRoomRateMstr.DisplayLayout.Bands(0).Columns(i).Hidden = False Then
                         If ugRoomRateMstr.ActiveRow.Cells(i).Appearance.BackColor <> CellColor Then
-                            intAllowedChngs1 = i
+                            intLastUnlockedCol = i
                         Else
                             intDoneFlag = 1
                         End If
@@ -141,7 +141,7 @@ Partial Friend Class frmRates
                 intrCount = ugRoomRateMstr.Rows.Count
                 If ugRoomRateMstr.ActiveRow.Index = intrCount - 1 Then
                     'exit when all rows over
-                    If ugRoomRateMstr.ActiveCell.Column.Index = intAllowedChngs1 Then
+                    If ugRoomRateMstr.ActiveCell.Column.Index = intLastUnlockedCol Then
                         ugMstrTab.Tabs(1).Selected = True
                     End If
                 End If
