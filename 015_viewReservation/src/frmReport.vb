@@ -54,8 +54,7 @@ Public Class frmReport
         End Try
     End Sub
     Private Sub frmReport_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' 27 is the Escape key code.
-        If Asc(e.KeyChar) = 27 Then Me.Close()
+        If Asc(e.KeyChar) = Keys.Escape Then Me.Close()
     End Sub
     Private Sub frmReport_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         CrystalReportViewer.ReportSource = Nothing
