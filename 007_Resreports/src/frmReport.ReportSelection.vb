@@ -66,7 +66,7 @@ Partial Public Class frmReport
             Else
                 strvoucherno = Val(strvoucherno) + 1
             End If
-            strvoucherno = P_strprefix & CStr(strvoucherno)
+            strvoucherno = P_strprefix & strvoucherno
         End If
         Return strvoucherno
     End Function

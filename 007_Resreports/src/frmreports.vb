@@ -12,7 +12,7 @@ Partial Public Class frmReport
         ' Length of the month-wise range. Starting on the 1st of a 31-day month, one month later
         ' minus one day later is 30 days, so To lands on the 31st. A 30-day month gives 29 and
         ' ends on the 30th.
-        ty = CDate(dtpGfrom.Value.AddMonths(1)) - (dtpGfrom.Value.AddDays(1))
+        ty = dtpGfrom.Value.AddMonths(1) - (dtpGfrom.Value.AddDays(1))
 
         ' If no mode is checked, To keeps its current value.
         If optMonthWise.Checked = True Then
@@ -150,7 +150,7 @@ Partial Public Class frmReport
     ''' </summary>
     Private Sub optMonthWise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMonthWise.Click
         Dim ty As TimeSpan
-        ty = CDate(dtpGfrom.Value.AddMonths(1)) - (dtpGfrom.Value.AddDays(1))
+        ty = dtpGfrom.Value.AddMonths(1) - (dtpGfrom.Value.AddDays(1))
         If optMonthWise.Checked = True Then
 
             dtpGTO.Value = dtpGfrom.Value.AddDays(ty.Days)
