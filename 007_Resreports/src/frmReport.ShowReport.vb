@@ -21,9 +21,8 @@ Partial Public Class frmReport
         Dim intCount1 As Integer
         Dim strcondition As String
         Dim strType As String
-        Dim clsForm As ClsCommonDB = objclsRes
 
-        Dim rstUsername As String = clsForm.fnReturnField("Select username from userheader where userid = " & _
+        Dim rstUsername As String = objclsRes.fnReturnField("Select username from userheader where userid = " & _
                           GintuserId & " and companyid=" & Gintcompanyid & "")
 
         flgchk = True
