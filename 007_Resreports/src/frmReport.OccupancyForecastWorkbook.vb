@@ -191,10 +191,10 @@ Partial Public Class frmReport
         colrooms = (noofrows * 4) + 2
         oSheet.Range("a1").ColumnWidth = 11
 
-        Dim temp, sumrooms, pscen, sumoccupied, sumAlloted As Integer
+        Dim catCol, sumrooms, pscen, sumoccupied, sumAlloted As Integer
 
         col = 2
-        temp = col
+        catCol = col
         curtotalrooms = 0
         totaloccupied = 0
         If rs.HasRows Then
@@ -213,22 +213,22 @@ Partial Public Class frmReport
 
                         oSheet.Cells(noofresort + k + 1, 1) = "Total"
                         oSheet.Cells(noofresort + k + 1, 1).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
-                        oSheet.Cells(noofresort + k + 1, temp) = sumAlloted
-                        oSheet.Cells(noofresort + k + 1, temp).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+                        oSheet.Cells(noofresort + k + 1, catCol) = sumAlloted
+                        oSheet.Cells(noofresort + k + 1, catCol).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
 
-                        oSheet.Cells(noofresort + k + 1, temp + 1) = sumoccupied
-                        oSheet.Cells(noofresort + k + 1, temp + 1).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+                        oSheet.Cells(noofresort + k + 1, catCol + 1) = sumoccupied
+                        oSheet.Cells(noofresort + k + 1, catCol + 1).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
 
-                        oSheet.Cells(noofresort + k + 1, temp + 2) = sumAlloted - sumoccupied
-                        oSheet.Cells(noofresort + k + 1, temp + 2).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+                        oSheet.Cells(noofresort + k + 1, catCol + 2) = sumAlloted - sumoccupied
+                        oSheet.Cells(noofresort + k + 1, catCol + 2).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
 
                         ' A category with no allotted rooms shows 0 instead of dividing by zero.
                         If sumAlloted = 0 Then
-                            oSheet.Cells(noofresort + k + 1, temp + 3) = 0
+                            oSheet.Cells(noofresort + k + 1, catCol + 3) = 0
                         Else
-                            oSheet.Cells(noofresort + k + 1, temp + 3) = Format((sumoccupied / sumAlloted * 100), "###0.00")
+                            oSheet.Cells(noofresort + k + 1, catCol + 3) = Format((sumoccupied / sumAlloted * 100), "###0.00")
                         End If
-                        oSheet.Cells(noofresort + k + 1, temp + 3).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+                        oSheet.Cells(noofresort + k + 1, catCol + 3).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
                         curtotalrooms = curtotalrooms + sumAlloted
                         totaloccupied = totaloccupied + sumoccupied
                     End If
@@ -290,26 +290,26 @@ Partial Public Class frmReport
                     oSheet.Cells(k, colrooms + 3).ColumnWidth = 12
                     oSheet.Cells(k, colrooms + 3).HorizontalAlignment = Excel.Constants.xlRight
 
-                    ' temp keeps the start column of the category being filled; col already points
+                    ' catCol keeps the start column of the category being filled; col already points
                     ' at the next block.
-                    temp = col
+                    catCol = col
                     col = col + 4
                 End If
                 oSheet.Cells(row, 1) = Format(CDate(rs.Item("dtDate")), "yyyy/MM/dd")
                 oSheet.Cells(row, 1).ColumnWidth = oSheet.Cells(row, 1).ColumnWidth + 0.07
 
-                oSheet.Cells(row, temp) = rs.Item("alloted")
+                oSheet.Cells(row, catCol) = rs.Item("alloted")
                 sumAlloted = sumAlloted + rs.Item("alloted")
 
-                oSheet.Cells(row, temp + 1) = rs.Item("occupied")
+                oSheet.Cells(row, catCol + 1) = rs.Item("occupied")
                 sumoccupied = sumoccupied + rs.Item("occupied")
 
-                oSheet.Cells(row, temp + 2) = rs.Item("alloted") - rs.Item("occupied")
+                oSheet.Cells(row, catCol + 2) = rs.Item("alloted") - rs.Item("occupied")
                 ' The same zero guard applies per day.
                 If rs.Item("alloted") = 0 Then
-                    oSheet.Cells(row, temp + 3) = 0
+                    oSheet.Cells(row, catCol + 3) = 0
                 Else
-                    oSheet.Cells(row, temp + 3) = Format((rs.Item("occupied") / rs.Item("alloted")) * 100, "###0.00")
+                    oSheet.Cells(row, catCol + 3) = Format((rs.Item("occupied") / rs.Item("alloted")) * 100, "###0.00")
                 End If
                 ' The totals block accumulates each date row across all categories. Column
                 ' colrooms+3 temporarily holds the summed allotted rooms; the second pass below
@@ -329,21 +329,21 @@ Partial Public Class frmReport
 
         oSheet.Cells(noofresort + k + 1, 1) = "Total"
         oSheet.Cells(noofresort + k + 1, 1).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
-        oSheet.Cells(noofresort + k + 1, temp) = sumAlloted
-        oSheet.Cells(noofresort + k + 1, temp).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+        oSheet.Cells(noofresort + k + 1, catCol) = sumAlloted
+        oSheet.Cells(noofresort + k + 1, catCol).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
 
-        oSheet.Cells(noofresort + k + 1, temp + 1) = sumoccupied
-        oSheet.Cells(noofresort + k + 1, temp + 1).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+        oSheet.Cells(noofresort + k + 1, catCol + 1) = sumoccupied
+        oSheet.Cells(noofresort + k + 1, catCol + 1).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
 
-        oSheet.Cells(noofresort + k + 1, temp + 2) = sumAlloted - sumoccupied
-        oSheet.Cells(noofresort + k + 1, temp + 2).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+        oSheet.Cells(noofresort + k + 1, catCol + 2) = sumAlloted - sumoccupied
+        oSheet.Cells(noofresort + k + 1, catCol + 2).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
 
         If sumAlloted = 0 Then
-            oSheet.Cells(noofresort + k + 1, temp + 3) = 0
+            oSheet.Cells(noofresort + k + 1, catCol + 3) = 0
         Else
-            oSheet.Cells(noofresort + k + 1, temp + 3) = Format((sumoccupied / sumAlloted * 100), "###0.00")
+            oSheet.Cells(noofresort + k + 1, catCol + 3) = Format((sumoccupied / sumAlloted * 100), "###0.00")
         End If
-        oSheet.Cells(noofresort + k + 1, temp + 3).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+        oSheet.Cells(noofresort + k + 1, catCol + 3).Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
         curtotalrooms = curtotalrooms + sumAlloted
         totaloccupied = totaloccupied + sumoccupied
 

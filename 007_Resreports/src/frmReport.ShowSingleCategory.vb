@@ -6,10 +6,10 @@ Partial Public Class frmReport
     ''' Sets ChkOneResort to match the company's ShowSingleCategory setting.
     ''' </summary>
     Public Sub ShowSingleCategory()
-        Dim b As Boolean
+        Dim blnShowSingle As Boolean
         ' CInt turns the company id into a number before it is joined into the query text.
-        b = CBool(BasResReport.objclsres.fnReturnField("select ShowSingleCategory from settings where companyid= " & CInt(BasResReport.Gintcompanyid)))
-        If b = True Then
+        blnShowSingle = CBool(BasResReport.objclsres.fnReturnField("select ShowSingleCategory from settings where companyid= " & CInt(BasResReport.Gintcompanyid)))
+        If blnShowSingle = True Then
             ChkOneResort.Checked = True
         Else
             ChkOneResort.Checked = False

@@ -8,15 +8,15 @@ Partial Public Class frmReport
     ''' reloads the list for the chosen report.
     ''' </summary>
     Private Sub dtpGfrom_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpGfrom.TextChanged, dtpGfrom.ValueChanged
-        Dim ty As TimeSpan
+        Dim monthSpan As TimeSpan
         ' Length of the month-wise range. Starting on the 1st of a 31-day month, one month later
         ' minus one day later is 30 days, so To lands on the 31st. A 30-day month gives 29 and
         ' ends on the 30th.
-        ty = dtpGfrom.Value.AddMonths(1) - (dtpGfrom.Value.AddDays(1))
+        monthSpan = dtpGfrom.Value.AddMonths(1) - (dtpGfrom.Value.AddDays(1))
 
         ' If no mode is checked, To keeps its current value.
         If optMonthWise.Checked = True Then
-            dtpGTO.Value = dtpGfrom.Value.AddDays(ty.Days)
+            dtpGTO.Value = dtpGfrom.Value.AddDays(monthSpan.Days)
         End If
         If optWeekWise.Checked = True Then
 
@@ -149,11 +149,11 @@ Partial Public Class frmReport
     ''' Same month-wise end as the From handler, applied when the mode is picked.
     ''' </summary>
     Private Sub optMonthWise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMonthWise.Click
-        Dim ty As TimeSpan
-        ty = dtpGfrom.Value.AddMonths(1) - (dtpGfrom.Value.AddDays(1))
+        Dim monthSpan As TimeSpan
+        monthSpan = dtpGfrom.Value.AddMonths(1) - (dtpGfrom.Value.AddDays(1))
         If optMonthWise.Checked = True Then
 
-            dtpGTO.Value = dtpGfrom.Value.AddDays(ty.Days)
+            dtpGTO.Value = dtpGfrom.Value.AddDays(monthSpan.Days)
 
         End If
     End Sub
