@@ -5,7 +5,7 @@ Partial Public Class Reports
     Inherits System.Windows.Forms.Form
 
     Private Sub cboTouroperator_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTouroperator.SelectedIndexChanged
-        Dim P As New DataTable
+        Dim emptyTable As New DataTable
         ' Clearing the selection raises this event with index -1. The lists for the current key
         ' are emptied, and returning here keeps an empty SelectedValue out of the queries below.
         If cboTouroperator.SelectedIndex = -1 Then
@@ -14,7 +14,7 @@ Partial Public Class Reports
                     Case "cToConfirm"
                         lstRoomcategory.Items.Clear()
                     Case "CTorate", "cToSpRate"
-                        cboFlight.DataSource = P
+                        cboFlight.DataSource = emptyTable
                 End Select
             End If
             Exit Sub
@@ -67,7 +67,7 @@ Partial Public Class Reports
                         End If
                     Else
                         ' Binding an empty table clears the rate sheet list.
-                        cboFlight.DataSource = P
+                        cboFlight.DataSource = emptyTable
                     End If
                 ' Special rate sheets (sprate = 1) are filtered the same way as the standard case.
                 Case "cToSpRate"
@@ -78,7 +78,7 @@ Partial Public Class Reports
                             objclsres.PopulateComboMultipleTable(cboFlight, " select DISTINCT ratesheetid,RateSheetCode from ratesheetheader where Companyid=" & Gintcompanyid & " and tobit = 1 and sprate=1 and toid=" & cboTouroperator.SelectedValue & "")
                         End If
                     Else
-                        cboFlight.DataSource = P
+                        cboFlight.DataSource = emptyTable
                     End If
             End Select
         End If
