@@ -81,7 +81,7 @@ Public Class frmChart
     Private Sub FillResortAllotment()
 
         Dim dtFrom As Date
-        Dim sStuAS4FromDate, sStuAS4ToDate As String
+        Dim sFromDate, sToDate As String
         Dim dt As New DataTable
         Dim tempD As Date
         Dim NewRow As DataRow
@@ -101,8 +101,8 @@ Public Class frmChart
         Dim outsideTmp As Integer = 0
 
         ' Dates are passed as quoted yyyy/MM/dd literals in the procedure call text.
-        sStuAS4FromDate = "'" & Format(dtpFromDate.Value, "yyyy/MM/dd") & "'"
-        sStuAS4ToDate = "'" & Format(dtpToDate.Value, "yyyy/MM/dd") & "'"
+        sFromDate = "'" & Format(dtpFromDate.Value, "yyyy/MM/dd") & "'"
+        sToDate = "'" & Format(dtpToDate.Value, "yyyy/MM/dd") & "'"
 
         Dim CatId As String = Nothing
 
@@ -111,7 +111,7 @@ Public Class frmChart
         CatId = Me.cboCategory.SelectedValue
         Dim sSql As String
         Try
-            sSql = "spresortRoomStatus " & sStuAS4FromDate & "," & sStuAS4ToDate & "," & Me.cboResort.SelectedValue & "," & GintCompanyID & "," & CatId & " "
+            sSql = "spresortRoomStatus " & sFromDate & "," & sToDate & "," & Me.cboResort.SelectedValue & "," & GintCompanyID & "," & CatId & " "
             dr = objclscommRes.fnReturnRecordset(sSql)
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -299,7 +299,7 @@ Public Class frmChart
     Private Sub FillToAllotment()
 
         Dim dtFrom As Date
-        Dim sStuAS4FromDate, sStuAS4ToDate As String
+        Dim sFromDate, sToDate As String
         Dim dt As New DataTable
         Dim tempD As Date
         Dim NewRow As DataRow
@@ -316,8 +316,8 @@ Public Class frmChart
         Dim lastRT As String
         Dim Allocated As String
 
-        sStuAS4FromDate = "'" & Format(dtpFromDate.Value, "yyyy/MM/dd") & "'"
-        sStuAS4ToDate = "'" & Format(dtpToDate.Value, "yyyy/MM/dd") & "'"
+        sFromDate = "'" & Format(dtpFromDate.Value, "yyyy/MM/dd") & "'"
+        sToDate = "'" & Format(dtpToDate.Value, "yyyy/MM/dd") & "'"
 
         Dim CatId As String = Nothing
 
@@ -334,7 +334,7 @@ Public Class frmChart
 
             Dim sSql As String
 
-            sSql = "spToRoomStatus " & sStuAS4FromDate & "," & sStuAS4ToDate & "," & Me.cboResort.SelectedValue & "," & GintCompanyID & "," & CatId & " ," & Me.cboTouroperator.SelectedValue
+            sSql = "spToRoomStatus " & sFromDate & "," & sToDate & "," & Me.cboResort.SelectedValue & "," & GintCompanyID & "," & CatId & " ," & Me.cboTouroperator.SelectedValue
 
             dr = objclscommRes.fnReturnRecordset(sSql)
         Catch ex As Exception
