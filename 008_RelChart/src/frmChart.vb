@@ -20,8 +20,7 @@ Public Class frmChart
     Private Sub frmChart_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyData includes modifier keys, so only a bare Escape matches. KeyPreview is set on the
         ' form, so this fires whichever control has focus.
-        Dim KeyCode As Integer = e.KeyData
-        Select Case KeyCode
+        Select Case e.KeyData
             Case System.Windows.Forms.Keys.Escape
                 Me.Close()
             Case Else
