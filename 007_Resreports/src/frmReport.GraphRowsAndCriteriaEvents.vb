@@ -77,7 +77,7 @@ Partial Public Class frmReport
         Dim rs As SqlDataReader
         Dim i As Integer
         Dim imgid As String
-        Dim lstview As ListViewItem
+        Dim voucherItem As ListViewItem
         If Asc(e.KeyChar) = Keys.Enter Then
             If BlnvoucherReprint = True Then
                 rs = BasResReport.objclsres.fnReturnRecordset("Select rh.reservationID,rh.ReservationStatus,rh.ReservationNo, rad.arrdate,rad.depdate,rpax.paxname,rh.ConfirmChk, rh.CancelledBit,rh.RejectChk, resort.resortcode from reservationheader rh,reservationaccomodationdetails rad, Reservationpaxdetails rpax,resort Where rh.companyid = " & BasResReport.Gintcompanyid & " And rh.reservationid = rad.reservationid And rh.companyid = rad.companyid and  Rh.resortid = resort.resortid And rh.companyid=resort.companyid and  rpax.companyid = Rh.companyid And rpax.paxid = 1 and rpax.reservationid=  rh.reservationid and rh.ConfirmChk=1 And rh.cancelledbit = 0 and rpax.resaccid=rad.resaccid and rh.amend=0  and rh.reservationno   = '" & Replace(Trim(txtResno.Text), "'", "''") & "' order by rh.ReservationID")
@@ -99,22 +99,22 @@ Partial Public Class frmReport
                         imgid = "RQ"
                     End If
 
-                    lstview = lvwVoucher.Items.Add(imgid, 0)
-                    lstview.SubItems.Add(rs("reservationno").ToString())
-                    lstview.SubItems.Add(rs("ResortCode").ToString())
-                    lstview.SubItems.Add(Format(rs("arrdate"), "dd-MM-yy"))
-                    lstview.SubItems.Add(Format(rs("depdate"), "dd-MM-yy"))
-                    lstview.SubItems.Add(rs("paxname"))
+                    voucherItem = lvwVoucher.Items.Add(imgid, 0)
+                    voucherItem.SubItems.Add(rs("reservationno").ToString())
+                    voucherItem.SubItems.Add(rs("ResortCode").ToString())
+                    voucherItem.SubItems.Add(Format(rs("arrdate"), "dd-MM-yy"))
+                    voucherItem.SubItems.Add(Format(rs("depdate"), "dd-MM-yy"))
+                    voucherItem.SubItems.Add(rs("paxname"))
                     If intSepratevoucherno > 0 Then
                         If Trim(rs("VoucherNo").ToString) <> "" AndAlso (Val(rs("VoucherNo")) <> 0 OrElse Not IsNumeric(rs("VoucherNo"))) Then
-                            lstview.SubItems.Add(rs("VoucherNo"))
+                            voucherItem.SubItems.Add(rs("VoucherNo"))
                         Else
-                            lstview.SubItems.Add("")
+                            voucherItem.SubItems.Add("")
                         End If
                     Else
-                        lstview.SubItems.Add(strVoucehrPrefix & rs("reservationno"))
+                        voucherItem.SubItems.Add(strVoucehrPrefix & rs("reservationno"))
                     End If
-                    lstview.SubItems.Add(rs("reservationid"))
+                    voucherItem.SubItems.Add(rs("reservationid"))
                     i = i + 1
                 Loop Until rs.read = False
             Else
