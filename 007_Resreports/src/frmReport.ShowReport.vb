@@ -1438,11 +1438,11 @@ Partial Public Class frmReport
                 intCount1 = 0
                 For i As Integer = 0 To lvwVoucher.Items.Count - 1
                     If lvwVoucher.Items(i).Checked = True Then
-                        If lvwVoucher.Items(i).SubItems(6).Text = "" Then
-                            lvwVoucher.Items(i).SubItems(6).Text = Generatevoucherno()
+                        If lvwVoucher.Items(i).SubItems(cVoucherNo).Text = "" Then
+                            lvwVoucher.Items(i).SubItems(cVoucherNo).Text = Generatevoucherno()
                         End If
-                        objclsRes.fnInsertRecord("Update REservationHeader set voucherchkbit = voucherchkbit + 1 , VoucherNo='" & lvwVoucher.Items(i).SubItems(6).Text.Replace("'", "''") & "' where companyid=" & Gintcompanyid & " and REservationid=" & Val(lvwVoucher.Items(i).SubItems(7).Text))
-                        strcondition = strcondition & Val(lvwVoucher.Items(i).SubItems(7).Text) & " , "
+                        objclsRes.fnInsertRecord("Update REservationHeader set voucherchkbit = voucherchkbit + 1 , VoucherNo='" & lvwVoucher.Items(i).SubItems(cVoucherNo).Text.Replace("'", "''") & "' where companyid=" & Gintcompanyid & " and REservationid=" & Val(lvwVoucher.Items(i).SubItems(cReservationid).Text))
+                        strcondition = strcondition & Val(lvwVoucher.Items(i).SubItems(cReservationid).Text) & " , "
                         intCount1 = intCount1 + 1
                     End If
                 Next
