@@ -30,11 +30,11 @@ Partial Public Class frmReport
         Dim RecCnt As Integer
         Dim objAccessible As System.Windows.Forms.AccessibleObject
 
-        Dim strcurrentdate As String
+        Dim strtodate As String
         Dim TotTotalroomsavailable As Integer
         Dim Tottotaloccupied As Integer
         Dim Calcolno As Integer
-        Dim strToCurrentdate As String
+        Dim strfromdate As String
         Dim strsql As String
         Dim strcategory As String
         Dim strcompanyname As String
@@ -83,10 +83,9 @@ Partial Public Class frmReport
             FiesMessageBox.FiesMsgBox.Show("To date should be greater than from date", GstrMsgboxCaption, FiesMessageBox.FiesMsgBox.CYButtons.YesNo, FiesMessageBox.FiesMsgBox.CYIcon.Exclamation)
             Exit Sub
         End If
-        ' This variable holds the From date and strcurrentdate holds the To date. The From date is
-        ' passed to the procedure first.
-        strToCurrentdate = "'" & Format(dtpFrom.Value, "yyyy/MM/dd") & "'"
-        strcurrentdate = "'" & Format(dtpTo.Value, "yyyy/MM/dd") & "'"
+        ' Both dates go to the procedure as quoted literals, the From date first.
+        strfromdate = "'" & Format(dtpFrom.Value, "yyyy/MM/dd") & "'"
+        strtodate = "'" & Format(dtpTo.Value, "yyyy/MM/dd") & "'"
 
         dtrrptdata = Nothing
         objReport = New CrystalDecisions.CrystalReports.Engine.ReportDocument
@@ -104,10 +103,10 @@ Partial Public Class frmReport
         ' The case strings, including their trailing space, must match strselectedtext exactly.
         Select Case strselectedtext
             Case "Occupancy Forecast Resort wise "
-                strsql = "spresortoccupancyforecast " & strToCurrentdate & "," & strcurrentdate & "," & Val(cboresortname.SelectedValue) & ",'" & strcategory & "'," & Gintcompanyid & ""
-                dtrrptdata = objclsres.fnReturnRecordset("spresortoccupancyforecast " & strToCurrentdate & "," & strcurrentdate & "," & Val(cboresortname.SelectedValue) & ",'" & strcategory & "'," & Gintcompanyid & "")
+                strsql = "spresortoccupancyforecast " & strfromdate & "," & strtodate & "," & Val(cboresortname.SelectedValue) & ",'" & strcategory & "'," & Gintcompanyid & ""
+                dtrrptdata = objclsres.fnReturnRecordset("spresortoccupancyforecast " & strfromdate & "," & strtodate & "," & Val(cboresortname.SelectedValue) & ",'" & strcategory & "'," & Gintcompanyid & "")
             Case Is = "Occupancy forecast Tour Operator wise "
-                dtrrptdata = objclsres.fnReturnRecordset("sptooccupancyforecast " & strToCurrentdate & "," & strcurrentdate & "," & Val(cboresortname.SelectedValue) & ",'" & strcategory & "'," & Val(cboTouroperator.SelectedValue) & "," & Gintcompanyid & "")
+                dtrrptdata = objclsres.fnReturnRecordset("sptooccupancyforecast " & strfromdate & "," & strtodate & "," & Val(cboresortname.SelectedValue) & ",'" & strcategory & "'," & Val(cboTouroperator.SelectedValue) & "," & Gintcompanyid & "")
         End Select
         If dtrrptdata.HasRows Then
             ' Columns are read here before any Read call, so the reader is expected to already be
