@@ -140,9 +140,9 @@ Partial Public Class frmReport
     ''' A user with no rows for it gets no groups.
     ''' </summary>
     Private Sub SetRootNodes()
-        Dim chk As Boolean
+        Dim blnBookingSet As Boolean
         Dim selectRs As SqlClient.SqlDataReader
-        Dim bln1822 As Boolean
+        Dim blnOccpSet As Boolean
         Dim blnOther As Boolean
         Dim blnVoucher As Boolean
         ' count(*) always returns exactly one row, so blnTicketing is set on every call. It is
@@ -197,12 +197,12 @@ Partial Public Class frmReport
                             .Groups("CDep").ItemSettings.AppearancesSmall.Appearance.Image = My.Resources.Transfer
 
                         Case 1803
-                            ' chk marks that the Bookings group exists. Whichever of 1803 to 1806
+                            ' blnBookingSet marks that the Bookings group exists. Whichever of 1803 to 1806
                             ' arrives first creates it, and the later ones only add their items to
                             ' it.
-                            If Not chk Then .Groups.Add("CBook", "Bookings ")
+                            If Not blnBookingSet Then .Groups.Add("CBook", "Bookings ")
                             .Groups("CBook").Settings.AppearancesSmall.HeaderAppearance.Image = My.Resources.reserve
-                            chk = True
+                            blnBookingSet = True
                             .Groups("CBook").Items.Add("cBookings", "Bookings ")
                             .Groups("CBook").Items.Add("cConfirm", "Confirmed ")
                             .Groups("CBook").Items.Add("cCancel", "Cancelled ")
@@ -219,27 +219,27 @@ Partial Public Class frmReport
                             .Groups("CBook").Items("cArrivalCntResort").Settings.AppearancesSmall.Appearance.Image = My.Resources.BookingGraph
                             .Groups("CBook").ItemSettings.AppearancesSmall.Appearance.Image = My.Resources.reserve
                         Case 1804
-                            If Not chk Then .Groups.Add("CBook", "Bookings ")
+                            If Not blnBookingSet Then .Groups.Add("CBook", "Bookings ")
                             .Groups("CBook").Settings.AppearancesSmall.HeaderAppearance.Image = My.Resources.reserve
                             .Groups("CBook").ItemSettings.AppearancesSmall.Appearance.Image = My.Resources.reserve
-                            chk = True
+                            blnBookingSet = True
                             .Groups("CBook").Items.Add("cResortRequest", "Resort Request ")
                         Case 1805
-                            If Not chk Then .Groups.Add("CBook", "Bookings ")
+                            If Not blnBookingSet Then .Groups.Add("CBook", "Bookings ")
                             .Groups("CBook").Settings.AppearancesSmall.HeaderAppearance.Image = My.Resources.reserve
                             .Groups("CBook").ItemSettings.AppearancesSmall.Appearance.Image = My.Resources.reserve
-                            chk = True
+                            blnBookingSet = True
                             .Groups("CBook").Items.Add("cToConfirm", "Operator Confirmation ")
                         Case 1806
-                            If Not chk Then .Groups.Add("CBook", "Bookings ")
+                            If Not blnBookingSet Then .Groups.Add("CBook", "Bookings ")
                             .Groups("CBook").Settings.AppearancesSmall.HeaderAppearance.Image = My.Resources.reserve
-                            chk = True
+                            blnBookingSet = True
                             .Groups("CBook").Items.Add("Cvoucher", "Vouchers ")
                             blnVoucher = True
                         ' 1807 adds no menu item. It only makes sure the Bookings group exists and
                         ' sets the voucher reprint flag.
                         Case 1807
-                            If Not chk Then .Groups.Add("CBook", "Bookings ")
+                            If Not blnBookingSet Then .Groups.Add("CBook", "Bookings ")
                             .Groups("CBook").Settings.AppearancesSmall.HeaderAppearance.Image = My.Resources.reserve
                             .Groups("CBook").ItemSettings.AppearancesSmall.Appearance.Image = My.Resources.reserve
                             blnVoucher = True
@@ -263,7 +263,7 @@ Partial Public Class frmReport
                             .Groups.Add("Coccp", "Occupancy ")
                             .Groups("Coccp").Settings.AppearancesSmall.HeaderAppearance.Image = My.Resources.chart
                             .Groups("Coccp").ItemSettings.AppearancesSmall.Appearance.Image = My.Resources.chart
-                            bln1822 = True
+                            blnOccpSet = True
 
                             .Groups("Coccp").Items.Add("COccpStat", "Occupancy Status ")
                             .Groups("Coccp").Items.Add("cOccpNation", "Nationality Wise Occupancy ")
@@ -275,22 +275,22 @@ Partial Public Class frmReport
                             .Groups("Coccp").Items.Add("cOccpancyGraphTO", "Occupancy Analysis Graph T/O Wise")
 
                         Case 1822
-                            ' bln1822 is shared by 1810, 1821 and 1822, so Occupancy is created
+                            ' blnOccpSet is shared by 1810, 1821 and 1822, so Occupancy is created
                             ' once whichever of them the user holds.
-                            If Not bln1822 Then .Groups.Add("Coccp", "Occupancy ")
+                            If Not blnOccpSet Then .Groups.Add("Coccp", "Occupancy ")
                             .Groups("Coccp").Settings.AppearancesSmall.HeaderAppearance.Image = My.Resources.chart
                             .Groups("Coccp").ItemSettings.AppearancesSmall.Appearance.Image = My.Resources.chart
-                            bln1822 = True
+                            blnOccpSet = True
                             .Groups("Coccp").Items.Add("cCompRoomstatus", "Company Room Status ")
 
                         ' 1821 adds no item of its own. It only makes sure the Occupancy group
                         ' exists with its images, so a user holding only 1821 sees an empty
                         ' Occupancy group.
                         Case 1821
-                            If Not bln1822 Then .Groups.Add("Coccp", "Occupancy ")
+                            If Not blnOccpSet Then .Groups.Add("Coccp", "Occupancy ")
                             .Groups("Coccp").Settings.AppearancesSmall.HeaderAppearance.Image = My.Resources.chart
                             .Groups("Coccp").ItemSettings.AppearancesSmall.Appearance.Image = My.Resources.chart
-                            bln1822 = True
+                            blnOccpSet = True
 
                         Case 1811
                             .Groups.Add("CRate", "Rates ")
