@@ -40,7 +40,7 @@ start_mariadb() {
   echo "MariaDB did not start, see $DATA/mysqld.err" >&2; exit 1
 }
 
-# The admin password is stored as 023_Main's frmLogin compares it: clscryptor.EnCrypt(password, key & UCase(user)).
+# The admin password is stored as Main's frmLogin compares it: clscryptor.EnCrypt(password, key & UCase(user)).
 set_admin_password() {
   local dll
   dll=$(find "$APP" "$BUILD" -name DotnetEncoding.dll -print -quit 2>/dev/null || true)

@@ -1,6 +1,6 @@
 -- Reference rows the programs need to start. No settinglog row: the installation stays unregistered.
 -- The admin password (users.UserPwd, userheader.UserPwd) is set by the start script with the
--- program's own DotnetEncoding.clscryptor, the way 023_Main's frmLogin encodes it.
+-- program's own DotnetEncoding.clscryptor, the way Main's frmLogin encodes it.
 use reservation;
 insert into build (BuildID, Version) values (1, 'Albatross 2008');
 insert into company (CompanyID, CompanyName, CompanyAddress1, CompanyAddress2, CompanyAddress3, Email)
