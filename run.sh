@@ -87,7 +87,7 @@ start_smtp() {
 }
 
 # conres/conacc as mdlReservation and Module1 read them (appSettings, user=;database=;pwd=;server=),
-# SMTP/Port as 023's frmConfig writes them and lib/Email's MailSettings reads them.
+# SMTP/Port as Main's frmConfig writes them and lib/Email's MailSettings reads them.
 write_config() {
   local cfg=$1 server=127.0.0.1
   [ "$TDS_PORT" = 1433 ] || server="127.0.0.1,$TDS_PORT"

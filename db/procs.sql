@@ -172,7 +172,7 @@ begin
     where rc.companyid = pCompany and find_in_set(rc.roomcategoryid, vCats) > 0;
 end//
 
--- The rows of tmp_roomstatus as the room status charts read them (003, 008, 021, 007):
+-- The rows of tmp_roomstatus as the room status charts read them (IxdeVia, RelChart, ReservationSystem, Resreports):
 -- roomcatid, roomtype, dtDate, rcAlloted/alloted, occupied, noofpax, Available, OccPer,
 -- noofroomtype (categories in the result) and noofrecord (dates per category).
 create or replace procedure roomstatus_rows()
@@ -188,7 +188,7 @@ begin
   order by t.catorder, t.roomcatid, t.dtDate;
 end//
 
--- With Summary = 1 (021 front page): one row of totals over the period and categories.
+-- With Summary = 1 (ReservationSystem front page): one row of totals over the period and categories.
 create or replace procedure roomstatus_summary()
 begin
   select cast(coalesce(sum(t.rcAlloted), 0) as signed) as rcalloted, cast(coalesce(sum(t.occupied), 0) as signed) as occupied,
@@ -225,7 +225,7 @@ begin
   call roomstatus_rows();
 end//
 
--- 007 graphs: one row per date, column 1 the rooms occupied that night (all listed categories).
+-- Resreports graphs: one row per date, column 1 the rooms occupied that night (all listed categories).
 create or replace procedure spToRoomStatusTest(FromDate date, ToDate date, ResortID varchar(4000), CompanyID int,
                                                RoomCategoryID varchar(4000), TOID int)
 begin
@@ -241,7 +241,7 @@ begin
   from tmp_roomstatus t group by t.dtDate order by t.dtDate;
 end//
 
--- 021 frmRoomAllocationChart (resort-wise): one row per resort and date, read by ordinal:
+-- ReservationSystem frmRoomAllocationChart (resort-wise): one row per resort and date, read by ordinal:
 -- 0 resortid, 1 companyid, 2 date, 3 resort name, 4 occupied, 5 pax, 6 alloted, 7 available.
 create or replace procedure roomstatus_resortwise(pFrom date, pTo date, pResort int, pCompany int, pCats varchar(4000), pAllot int)
 begin
@@ -268,7 +268,7 @@ begin
   call roomstatus_resortwise(FromDate, ToDate, ResortID, CompanyID, RoomCategoryID, 0);
 end//
 
--- 007/010 "Room Category Status Resort wise": the resort's categories, per date, before its report is shown.
+-- Resreports/ResReport "Room Category Status Resort wise": the resort's categories, per date, before its report is shown.
 create or replace procedure spResortRoomcategoryStatus(FromDate date, ToDate date, ResortID int, CompanyID int)
 begin
   declare vCats varchar(4000);
@@ -278,7 +278,7 @@ begin
   call roomstatus_rows();
 end//
 
--- 029 occupancy chart: per category and date, the resort's rooms (noofrooms), allotment, occupied
+-- Occupancy's chart: per category and date, the resort's rooms (noofrooms), allotment, occupied
 -- rooms and the release period of the contract covering the date.
 create or replace procedure spResortOccupancy(FromDate date, ToDate date, ResortID int, CompanyID int, RoomCategoryID varchar(4000))
 begin
@@ -287,7 +287,7 @@ begin
   from tmp_roomstatus t order by t.catorder, t.roomcatid, t.dtDate;
 end//
 
--- 007 occupancy forecast (Excel): grouped by roomCategory, one row per date;
+-- Resreports occupancy forecast (Excel): grouped by roomCategory, one row per date;
 -- noofRoomcategory = categories in the result, noofRecords = dates per category.
 create or replace procedure occupancyforecast_rows()
 begin
@@ -311,7 +311,7 @@ begin
   call occupancyforecast_rows();
 end//
 
--- 007 T/O occupancy status: for each resort and room category the tour operator has a contract
+-- Resreports T/O occupancy status: for each resort and room category the tour operator has a contract
 -- allotment or reservations in, one row per date of the period that has either.
 create or replace procedure spToOccupancystatus(FromDate date, ToDate date, TOID int, CompanyID int)
 begin
@@ -335,7 +335,7 @@ begin
 end//
 
 -- ---------------------------------------------------------------------------------------------
--- 022 frmMarkup: a tour operator's rate sheet made from a resort rate sheet (rsheetid) under a new
+-- SpecialRate frmMarkup: a tour operator's rate sheet made from a resort rate sheet (rsheetid) under a new
 -- id (rsheetidnew), with markups. opmode 1 adds incr percent, otherwise incr as an amount
 -- (for adult room rates times the room type's adults when Perpax = 1); Round = 1 rounds to whole
 -- numbers; a rate of 0 or none stays as it is. The ...Splitted forms copy one rate period only.
@@ -482,8 +482,8 @@ begin
 end//
 
 -- ---------------------------------------------------------------------------------------------
--- spReservationRates CompanyID, ReservationID, MarketID, SpecialRate, 'R' (003 on saving a booking,
--- 009 when rates are applied): rewrites the reservation's accommodation rates, bill rates and transfer
+-- spReservationRates CompanyID, ReservationID, MarketID, SpecialRate, 'R' (IxdeVia on saving a booking,
+-- EvraRix when rates are applied): rewrites the reservation's accommodation rates, bill rates and transfer
 -- rates, which nothing else writes.
 -- Selling rates come from the tour operator's rate sheet for the booking's resort and the market, with
 -- SpRate = SpecialRate; bill rates from the resort's sheet the operator's sheet was made from (RefNo),

@@ -40,7 +40,7 @@ insert into interfaces (InterfaceID, InterfaceName, InterfaceCaption, ModuleCode
  (1825,'Graph Tour Operators','Graph Tour Operators','resR',0),(1826,'Graph Profit','Graph Profit','resR',0),(1827,'Room Allocation Chart','Room Allocation Chart','resR',0),
  (1900,'Ticketing','Ticketing','resR',0);
 
--- 001's user screen keeps the rights of 1831 (listed with 'res') under 'resR', where 007 reads them.
+-- Admin's user screen keeps the rights of 1831 (listed with 'res') under 'resR', where Resreports reads them.
 insert into userrightsdetails (UserID, CompanyID, ModuleCode, InterfaceID, FunctionRights)
   select 1, 1, if(InterfaceID = 1831, 'resR', ModuleCode), InterfaceID, 'NEDCPVAU' from interfaces where InterfaceID not in (1828, 1829, 1832, 1833);
 insert into userrightsdetails (UserID, CompanyID, ModuleCode, InterfaceID, FunctionRights) values

@@ -17,7 +17,7 @@ create or replace view vwnofpax as
 create or replace view vwreservationaccomodationdetails as
   select * from reservationaccomodationdetails;
 
--- one row per room line; the flights are those of the line's first guest (007/010 select by them).
+-- one row per room line; the flights are those of the line's first guest (Resreports/ResReport select by them).
 create or replace view vwtoreplay as
   select rh.CompanyID, rh.ReservationID, t.TOName, rad.NoOfAdults, rad.ArrDate, rad.DepDate, rh.ConfirmChk, rh.CancelledBit,
          rh.TOID, rh.ResortID, rad.ResAccID, rh.PaxBit, rad.RoomCategoryID, rh.ModeOfPayments,
@@ -40,7 +40,7 @@ create or replace view vwclienthandling as
   left join flightschedules df on df.CompanyID = cd.CompanyID and df.FlightSheduleID = cd.DepFlightID;
 
 create or replace view vwhandlingclient as
-  -- 025's frmView reads this view by position as well as by name: 2 BookingDate, 4 UserID, 5 Remarks,
+  -- ViewClientHandling's frmView reads this view by position as well as by name: 2 BookingDate, 4 UserID, 5 Remarks,
   -- 6 ClientHandlingNo, 19 TOName, 23 Name (pax), 26 ArrDate, 27 DepDate, 37 and 41 the nationality.
   select ch.CompanyID, ch.ClientHeaderID, ch.BookingDate, ch.TOID, ch.UserID, ch.Remarks, ch.ClientHandlingNo,
          ch.BookingRefNo, ch.Cancelled, ch.TicketHandling, ch.InvoiceChk, cd.ClientDetailID, cd.ResortID,
@@ -111,8 +111,8 @@ create or replace view vwratesheetrep as
   left join roomtype rt on rt.CompanyID = ra.CompanyID and rt.RoomTypeID = ra.RoomTypeID
   left join mealplans mp on mp.CompanyID = ra.CompanyID and mp.MealID = ra.MealPlanID;
 
--- Contract periods. 012's T/O contracts list: one row per contract, its whole period (first from, last to).
--- 030's resort contracts list: one row per contract detail line.
+-- Contract periods. ElriTec's T/O contracts list: one row per contract, its whole period (first from, last to).
+-- SolviVik's resort contracts list: one row per contract detail line.
 create or replace view vwtocontractsubperiod as
   select cd.CompanyID, cd.TOContractID, min(cd.ResortID) as ResortID, min(cd.FromDate) as FromDate, max(cd.ToDate) as ToDate
   from tocontractdetail cd
@@ -144,7 +144,7 @@ create or replace view vwresortcontract as
   left join resort r on r.CompanyID = ch.CompanyID and r.ResortID = ch.ResortID
   left join roomcategory rc on rc.CompanyID = a.CompanyID and rc.RoomCategoryID = a.RoomCategoryID;
 
--- 007 T/O occupancy: the operators' room category allotments (uncancelled contracts) and confirmed, live bookings.
+-- Resreports T/O occupancy: the operators' room category allotments (uncancelled contracts) and confirmed, live bookings.
 create or replace view vwtoroomcategoryalloment as
   select ch.CompanyID, ch.TOID, ch.TOContractID, cd.TOContractDetailID, cd.ResortID, a.RoomCategoryID, a.NoOfRooms, cd.FromDate, cd.ToDate,
          cd.ReleasePeriod
@@ -189,13 +189,13 @@ create or replace view vwvoucher as
 
 use accounts;
 
--- 003 reservation details: the invoices (first column InvoiceID) that carry a reservation's rates.
+-- IxdeVia reservation details: the invoices (first column InvoiceID) that carry a reservation's rates.
 create or replace view vwinvoicereservations as
   select distinct x.InvoiceID, x.CompanyID, x.ReservationID
   from (select InvoiceID, CompanyID, ReservationID from resaccomodationrates
         union select InvoiceID, CompanyID, ReservationID from restransferrates) x;
 
--- Customer ledger (003 credit check, 002 difference tool): the invoiced amounts of the customer whose
+-- Customer ledger (IxdeVia credit check, CustomerDifferenceTool): the invoiced amounts of the customer whose
 -- tour operator made the reservation. The accounts tables hold no receipt amounts or invoice dates,
 -- so payments are 0 and tDate is empty; c-columns equal the plain ones (no exchange rates held).
 create or replace view vwcustomerledgerdetailed as
@@ -212,7 +212,7 @@ create or replace view vwcustomerledgerdetailed as
 create or replace view vwcustomerledger as
   select tDate, tNo, CompanyID, CustomerID, invamt, PmtAmt, cinvamt, cPmtAmt from vwcustomerledgerdetailed;
 
--- Supplier ledger (006 difference tool): the billed amounts of the resort's vendor; same limits as above.
+-- Supplier ledger (VendorDifferenceToolDataLayer): the billed amounts of the resort's vendor; same limits as above.
 create or replace view vwsupplierledgerdetailed as
   select cast(null as datetime) as tDate, b.BillID as tNo, b.CompanyID, vm.VendorID,
          sum(coalesce(br.Amount, 0)) as BillAmt, cast(0 as decimal(18,4)) as PmtAmt,
@@ -224,7 +224,7 @@ create or replace view vwsupplierledgerdetailed as
   where coalesce(b.Cancelled, 0) = 0
   group by b.BillID, b.CompanyID, vm.VendorID;
 
--- 018 performance graphs: one row per reservation with its invoiced and billed amounts (uncancelled
+-- graphtoprofit performance graphs: one row per reservation with its invoiced and billed amounts (uncancelled
 -- invoices and bills), dated by its first invoice. The accounts tables hold no miscellaneous charges
 -- (the Misc amounts are 0); bed nights are the invoiced accommodation nights times rooms.
 create or replace view vwreservationprofit as
@@ -271,7 +271,7 @@ use reservation;
 
 use reservation;
 
--- 007/010 meal-plan-wise arrival and departure lists: one row per room line with its meal plan.
+-- Resreports/ResReport meal-plan-wise arrival and departure lists: one row per room line with its meal plan.
 create or replace view vwbookingsmpwise as
   select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortID, r.Name as ResortName, rh.TOID, t.TOName,
          rpd.PaxName, rad.ResAccID, rad.MealPlanID, mp.MealCode, mp.MealDescription, rc.RoomCategoryCode, rt.RoomTypeCode,
@@ -285,8 +285,8 @@ create or replace view vwbookingsmpwise as
   left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
   left join reservationpaxdetails rpd on rpd.CompanyID = rh.CompanyID and rpd.ReservationID = rh.ReservationID and rpd.PaxID = 1;
 
--- 007/010 ticket handling departure list: the tickets of reservations (ClientHeaderID null) and of client
--- handlings (ReservationID null), with their resort, T/O and departure flight, as 021's ticket list joins them.
+-- Resreports/ResReport ticket handling departure list: the tickets of reservations (ClientHeaderID null) and of client
+-- handlings (ReservationID null), with their resort, T/O and departure flight, as ReservationSystem's ticket list joins them.
 create or replace view vwtickethandling as
   select th.CompanyID, th.THID, th.ReservationID, th.ClientHeaderID, th.ClientDetailID, rh.ReservationNo,
          coalesce(th.ContactPerson, rpd.PaxName) as PaxName, th.ContactNo, rh.ResortID, r.Name as ResortName, rh.TOID, t.TOName,
@@ -310,7 +310,7 @@ create or replace view vwtickethandling as
   left join flightschedules f on f.CompanyID = th.CompanyID and f.FlightSheduleID = th.DepFltID
   where th.ReservationID is null;
 
--- 007/010 reservations not invoiced: the reservations that no uncancelled accounts invoice carries.
+-- Resreports/ResReport reservations not invoiced: the reservations that no uncancelled accounts invoice carries.
 create or replace view vwbookingnotinvoiced as
   select rh.CompanyID, rh.ReservationID, rh.ReservationNo
   from reservationheader rh
@@ -323,7 +323,7 @@ create or replace view vwbookingnotinvoiced as
     join accounts.resaccountsinvoice i on i.CompanyID = x.CompanyID and i.InvoiceID = x.InvoiceID
     where x.CompanyID = rh.CompanyID and x.ReservationID = rh.ReservationID and coalesce(i.Cancelled, 0) = 0);
 
--- 007/010 rooming list: one row per guest of each room line of a reservation.
+-- Resreports/ResReport rooming list: one row per guest of each room line of a reservation.
 create or replace view vwarrivals as
   select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortID, r.Name as ResortName, rh.TOID, t.TOName, rh.ToReqNo,
          rh.ResortConfirmRefNo, rad.ResAccID, rc.RoomCategoryCode, rc.RoomCategoryDescription, rt.RoomTypeCode, rt.RoomDescription,
@@ -342,7 +342,7 @@ create or replace view vwarrivals as
   left join flightschedules af on af.CompanyID = rpd.CompanyID and af.FlightSheduleID = rpd.ArrFlightNo
   left join flightschedules df on df.CompanyID = rpd.CompanyID and df.FlightSheduleID = rpd.DepFlightNo;
 
--- 007 nationality-wise arrivals: one row per guest of the live (uncancelled) bookings, with the guest's country.
+-- Resreports nationality-wise arrivals: one row per guest of the live (uncancelled) bookings, with the guest's country.
 create or replace view vwarrivalforecastnationalitywise as
   select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortID, r.Name as ResortName, rh.TOID, t.TOName,
          rad.ResAccID, rad.ArrDate, rad.DepDate, rpd.PaxID, rpd.PaxName, rpd.CountryID, c.CountryName, c.Nationality,
@@ -355,7 +355,7 @@ create or replace view vwarrivalforecastnationalitywise as
   left join touroperator t on t.CompanyID = rh.CompanyID and t.TOID = rh.TOID
   where coalesce(rh.CancelledBit, 0) = 0;
 
--- 007/010 T/O rate list: each rate sheet with the whole span of its periods (one row per sheet).
+-- Resreports/ResReport T/O rate list: each rate sheet with the whole span of its periods (one row per sheet).
 create or replace view vwratesheetperiod as
   select rh.CompanyID, rh.RateSheetID, rh.RateSheetCode, rh.RateSheetDesc, rh.TOID, rh.ResortID,
          min(rd.StartDate) as StartDate, max(rd.EndDate) as EndDate
@@ -363,12 +363,12 @@ create or replace view vwratesheetperiod as
   join ratesheetdetail rd on rd.CompanyID = rh.CompanyID and rd.RateSheetID = rh.RateSheetID
   group by rh.CompanyID, rh.RateSheetID, rh.RateSheetCode, rh.RateSheetDesc, rh.TOID, rh.ResortID;
 
--- 007 report heading subreport (selected on the company alone): the company's name, address and logo.
+-- Resreports report heading subreport (selected on the company alone): the company's name, address and logo.
 create or replace view vwresheader as
   select CompanyID, CompanyName, CompanyAddress1, CompanyAddress2, CompanyAddress3, Email, CompanyLogo
   from company;
 
--- 007 accounts and airport remarks of chosen reservations.
+-- Resreports accounts and airport remarks of chosen reservations.
 create or replace view vwresaccountsremarks as
   select rh.CompanyID, rh.ReservationID, rh.ReservationNo, rh.ResortID, r.Name as ResortName, rh.TOID, t.TOName, rpd.PaxName,
          (select min(rad.ArrDate) from reservationaccomodationdetails rad where rad.CompanyID = rh.CompanyID and rad.ReservationID = rh.ReservationID) as ArrDate,

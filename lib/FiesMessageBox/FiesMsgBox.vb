@@ -4,7 +4,7 @@
 ''' </summary>
 Partial Public Class FiesMsgBox
 
-    ' 022 passes these button sets and icons on the class itself
+    ' SpecialRate passes these button sets and icons on the class itself
     Public Const CYOk As CYButtons = CYButtons.CYOK
     Public Const CYYesNo As CYButtons = CYButtons.CYYesNo
     Public Const CYWarning As CYIcon = CYIcon.CYWarning

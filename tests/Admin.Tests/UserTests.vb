@@ -80,7 +80,7 @@ Public Class UserTests
         Assert.Equal(Stored("pw1", name), CStr(Scalar("conacc", "select userpwd from users where userid = @p0 and companyid = 1", id)))
         Assert.Equal(name, CStr(Scalar("conres", "select username from userheader where userid = @p0 and companyid = 1", id)))
         Dim screens = CInt(Scalar("conres", "select count(*) from interfaces where modulecode = 'res' and InterfaceID not in (1828, 1829, 1832, 1835, 1836, 1837)"))
-        ' 1831 (Audit Reports) is listed with the screens but saved under 'resR', where 007 reads it
+        ' 1831 (Audit Reports) is listed with the screens but saved under 'resR', where Resreports reads it
         Dim granted = CInt(Scalar("conres", "select count(*) from userrightsdetails where userid = @p0 and companyid = 1 and (modulecode = 'res' or (modulecode = 'resR' and interfaceid = 1831)) and functionrights like '%N%'", id))
         Assert.True(screens > 0)
         Assert.Equal(screens, granted)

@@ -109,7 +109,7 @@ Public Class CommonDBTests
         End If
     End Sub
 
-    ''' <summary>As 011 and 001 do: a SqlCommand on ConString with AddWithValue parameters.</summary>
+    ''' <summary>As StopSales and Admin do: a SqlCommand on ConString with AddWithValue parameters.</summary>
     <Fact>
     Public Sub Parameterised_command_stores_and_finds_values_as_given()
         Dim con As SqlConnection = db.ConString
@@ -133,7 +133,7 @@ Public Class CommonDBTests
         Assert.Equal(name, db.fnReturnField("select MarketName from Market where CompanyID = " & Company & " and MarketID = 5"))
     End Sub
 
-    ''' <summary>As 021's frmResort.checkUsage calls spCheckMealPlanUsed: typed inputs and a smallint output.</summary>
+    ''' <summary>As ReservationSystem's frmResort.checkUsage calls spCheckMealPlanUsed: typed inputs and a smallint output.</summary>
     <Fact>
     Public Sub Stored_procedure_returns_its_output_parameter()
         Const resort As Integer = 11, meal As Integer = 4

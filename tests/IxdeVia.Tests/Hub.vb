@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports System.Threading
 
 ''' <summary>
-''' What the hub (021 frmMain) does before it calls the reservation module: it fills an
+''' What the hub (ReservationSystem frmMain) does before it calls the reservation module: it fills an
 ''' IxdeVia.Class1 with the connection, company, user and date, then calls one of its jobs.
 ''' The database is the SQL Server stand-in on this machine (TDS_PORT, default 1433).
 ''' </summary>

@@ -4,7 +4,7 @@ Imports Xunit
 Imports TestData
 
 ''' <summary>
-''' The other jobs of ResReports.exe, started as 021 starts it and driven through its explorer, criteria
+''' The other jobs of ResReports.exe, started as ReservationSystem starts it and driven through its explorer, criteria
 ''' panel, OK button and tab menu: the Excel occupancy forecast and company room status (written into
 ''' the Excel stand-in's workbook, read back from the window it shows), a chart report, the explorer
 ''' a user with few resR rights gets, and the tab context menu. All against the SQL Server stand-in.

@@ -4,14 +4,14 @@ Imports Xunit
 Imports TestData
 
 ''' <summary>
-''' Each job started as the programs start it: ResReports.exe with its command-line argument (021
-''' starts it), clsOccupancy.show(mdi) as 003's F9 opens it on a booking's resort and dates, and
-''' ChartLauncher.Show as 003 opens the release period chart. All against the SQL Server stand-in.
+''' Each job started as the programs start it: ResReports.exe with its command-line argument (ReservationSystem
+''' starts it), clsOccupancy.show(mdi) as IxdeVia's F9 opens it on a booking's resort and dates, and
+''' ChartLauncher.Show as IxdeVia opens the release period chart. All against the SQL Server stand-in.
 ''' </summary>
 <Collection("database")>
 Public Class ReportScreenTests
 
-    ''' <summary>Gives ResReports the argument that 021 starts it with (My.Application.CommandLineArgs).</summary>
+    ''' <summary>Gives ResReports the argument that ReservationSystem starts it with (My.Application.CommandLineArgs).</summary>
     Friend Shared Sub StartArgument(ByVal arg As String)
         Dim asm As Assembly = GetType(Resreports.frmReport).Assembly
         Dim app As Object = asm.GetType("Resreports.My.MyProject").GetProperty("Application", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing, Nothing)
@@ -96,7 +96,7 @@ Public Class ReportScreenTests
         End Try
     End Sub
 
-    ''' <summary>The occupancy chart of the booking's resort and dates, as 003's F9 opens it (show with an MDI host); returns the host.</summary>
+    ''' <summary>The occupancy chart of the booking's resort and dates, as IxdeVia's F9 opens it (show with an MDI host); returns the host.</summary>
     Private Shared Function ShowOccupancy() As Form
         Dim host As New Form With {.IsMdiContainer = True}
         host.Show()

@@ -118,7 +118,7 @@ namespace Search.Tests
 
         /// <summary>
         /// A found flight schedule, double-clicked in the result grid, opens in the flight schedule
-        /// editor (016's launcher) for that schedule, when the user may edit flight schedules.
+        /// editor (FlightSchedule's launcher) for that schedule, when the user may edit flight schedules.
         /// </summary>
         [Fact]
         public void DoubleClickedFlightOpensInItsEditor()
