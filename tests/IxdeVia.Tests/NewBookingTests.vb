@@ -93,7 +93,7 @@ Public Class NewBookingTests
                 Assert.Contains(s.Messages, Function(m) m.Contains("Booking  number is:  " & maxResNo & "/24"))
                 ' The list shows the new booking.
                 Dim listed As Object = UiSession.Part(list, "ugMasterGrid")
-                s.WaitUntil("the booking in the list", Function() CStr(listed.Rows(0).Cells(2).Value) = maxResNo & "/24")
+                s.WaitUntil("the booking in the list", Function() listed.Rows.Count > 0 AndAlso CStr(listed.Rows(0).Cells(2).Value) = maxResNo & "/24")
             End Sub)
         Dim h As DataTable = Table("select reservationid, reservationno, resortrequestno, reservationstatus, resortid, toid, modeofpayments, marketid from reservationheader where companyid = @p0 and reservationid > @p1", CompanyID, lastID)
         Assert.Equal(1, h.Rows.Count)
