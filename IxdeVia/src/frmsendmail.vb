@@ -74,18 +74,18 @@ Public Class frmsendmail
 
     Private Sub cmdview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdview.Click
         If ResevationFlag = "Reservation" Then
-            Dim obj As New Email.Clsdatabase
+            Dim objmail As New Email.Clsdatabase
             Dim FRM As New frmviewmail
-            obj.Companyid = Companyid
-            obj.reservationid = reservationid
-            obj.emailidfrom = emailidfrom
-            obj.emailidto = emailidto
-            obj.heading = heading
-            obj.emailtype = emailtype
-            obj.contactperson = contactperson
-            obj.faxno = faxno
-            obj.toaddressinmail = toaddressinmail
-            obj.username = username
+            objmail.Companyid = Companyid
+            objmail.reservationid = reservationid
+            objmail.emailidfrom = emailidfrom
+            objmail.emailidto = emailidto
+            objmail.heading = heading
+            objmail.emailtype = emailtype
+            objmail.contactperson = contactperson
+            objmail.faxno = faxno
+            objmail.toaddressinmail = toaddressinmail
+            objmail.username = username
             ' ShowDialog blocks, so Tag is set and the activity logged only after the preview is
             ' closed.
             FRM.ShowDialog()

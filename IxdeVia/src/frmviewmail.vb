@@ -57,18 +57,18 @@ Public Class frmviewmail
     End Sub
 
     Private Sub cmdsendmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdsendmail.Click
-        Dim exceptionhandler As New Email.Clsdatabase
+        Dim objmail As New Email.Clsdatabase
         Dim FromEmailAddress As String = GstrresortAdr
         Dim ToEmailAddress As String = CType(Me.UltraToolbarsManager1.Tools("txtCc"), Infragistics.Win.UltraWinToolbars.TextBoxTool).Text & ";"
         'Validate the email ids before passing on to method
         If ToEmailAddress.Length > 1 Then
             Dim sEmailList() As String = ToEmailAddress.Split(";"c)
-            Dim s As String
-            For Each s In sEmailList
+            Dim strEmail As String
+            For Each strEmail In sEmailList
                 'To avoid error of validating null string
-                If s.Length > 0 Then
-                    If Not (System.Text.RegularExpressions.Regex.IsMatch(s, "^([a-zA-Z0-9_\-\.]+)@((\[[0-9]{1,3}\.[0-9]{1,3}\.[0-9]{1,3}\.)|(([a-zA-Z0-9\-]+\.)+))([a-zA-Z]{2,4}|[0-9]{1,3})(\]?)$")) Then
-                        FiesMessageBox.FiesMsgBox.Show("The email address " + s + " is not recognized. Please fix it and try again..", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Error)
+                If strEmail.Length > 0 Then
+                    If Not (System.Text.RegularExpressions.Regex.IsMatch(strEmail, "^([a-zA-Z0-9_\-\.]+)@((\[[0-9]{1,3}\.[0-9]{1,3}\.[0-9]{1,3}\.)|(([a-zA-Z0-9\-]+\.)+))([a-zA-Z]{2,4}|[0-9]{1,3})(\]?)$")) Then
+                        FiesMessageBox.FiesMsgBox.Show("The email address " + strEmail + " is not recognized. Please fix it and try again..", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Error)
                         ' The first bad address stops the send, so no mail goes out and the form
                         ' stays open.
                         Exit Sub
@@ -81,19 +81,19 @@ Public Class frmviewmail
             ' The "Res" path closes and exits, so the TO and Resort branches below never run for
             ' it.
             If Me.Tag = "Res" Then
-                exceptionhandler.Companyid = Companyid
-                exceptionhandler.reservationid = reservationid
-                exceptionhandler.emailidfrom = emailidfrom
-                exceptionhandler.emailidto = emailidto
-                exceptionhandler.heading = heading
-                exceptionhandler.emailtype = emailtype
-                exceptionhandler.contactperson = contactperson
-                exceptionhandler.faxno = faxno
-                exceptionhandler.toaddressinmail = toaddressinmail
-                exceptionhandler.username = username
+                objmail.Companyid = Companyid
+                objmail.reservationid = reservationid
+                objmail.emailidfrom = emailidfrom
+                objmail.emailidto = emailidto
+                objmail.heading = heading
+                objmail.emailtype = emailtype
+                objmail.contactperson = contactperson
+                objmail.faxno = faxno
+                objmail.toaddressinmail = toaddressinmail
+                objmail.username = username
                 ' The CC list goes in with its trailing ";".
-                exceptionhandler.emailIdCc = ToEmailAddress
-                If Not (exceptionhandler.sendmessage()) Then
+                objmail.emailIdCc = ToEmailAddress
+                If Not (objmail.sendmessage()) Then
                     FiesMessageBox.FiesMsgBox.Show("Email sending failed.", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Error)
                 Else
                     FiesMessageBox.FiesMsgBox.Show("Email sent successfully.", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Information)
