@@ -138,8 +138,8 @@ Partial Friend Class frmReservationDetails
 
     Private Sub cmbTOName_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTOName.SelectedIndexChanged
         Dim i As Integer
-        Dim P As Integer
-        Dim tstr As String
+        Dim intProformaInvoiceId As Integer
+        Dim strProformaSql As String
         Call CReditLimit()
         ' A new reservation made from the multiple-resort form with a reservation prefix skips
         ' every check below, and the operator is never recorded in cboTourIndex.
@@ -154,11 +154,11 @@ Partial Friend Class frmReservationDetails
                         ' Any non-cancelled proforma invoice for this reservation and company,
                         ' reached through its accommodation rates, blocks the change. Val turns an
                         ' empty result into 0, which allows the change.
-                        tstr = "select ri.invoiceid from accounts.dbo.ResAccountsInvoice ri inner join accounts.dbo.ResAccomodationRates rr  " & _
+                        strProformaSql = "select ri.invoiceid from accounts.dbo.ResAccountsInvoice ri inner join accounts.dbo.ResAccomodationRates rr  " & _
                         "on ri.InvoiceId= rr.InvoiceId	and ri.companyid=rr.companyid  where rr.reservationid = " & intReservationid & " and ri.companyid =  " & GintCompanyID & " and ri.cancelled = 0 and ri.proforma = 1"
 
-                        P = Val(objclscommRes.fnReturnField(tstr))
-                        If P Then
+                        intProformaInvoiceId = Val(objclscommRes.fnReturnField(strProformaSql))
+                        If intProformaInvoiceId Then
                             FiesMessageBox.FiesMsgBox.Show("Proforma invoice generated,cannot change Tour Operator " & vbCrLf & "Cancel the proforma for change T/O", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Exclamation)
                             intx = 1
                             ' Setting SelectedValue raises this handler again; intx = 1 skips both
@@ -247,8 +247,8 @@ Partial Friend Class frmReservationDetails
     Private Sub cmbResortName_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbResortName.SelectedIndexChanged
         Dim rsl As SqlDataReader
         Dim i As Integer
-        Dim P As Integer
-        Dim tstr As String
+        Dim intProformaInvoiceId As Integer
+        Dim strProformaSql As String
         Try
             ' In multi-resort new mode only the transfer lists and cboResortIndex are updated. The
             ' proforma check, the prompt and the agent lookup are all skipped.
@@ -291,11 +291,11 @@ Partial Friend Class frmReservationDetails
                     If intx = 0 Then
                         ' Same proforma rule as for the tour operator: an open proforma invoice on
                         ' this reservation locks the resort.
-                        tstr = "select ri.invoiceid from accounts.dbo.ResAccountsInvoice ri inner join accounts.dbo.ResAccomodationRates rr  " & _
+                        strProformaSql = "select ri.invoiceid from accounts.dbo.ResAccountsInvoice ri inner join accounts.dbo.ResAccomodationRates rr  " & _
                         "on ri.InvoiceId= rr.InvoiceId	and ri.companyid=rr.companyid  where rr.reservationid = " & intReservationid & " and ri.companyid =  " & GintCompanyID & " and ri.cancelled = 0 and ri.proforma = 1"
 
-                        P = Val(objclscommRes.fnReturnField(tstr))
-                        If P Then
+                        intProformaInvoiceId = Val(objclscommRes.fnReturnField(strProformaSql))
+                        If intProformaInvoiceId Then
                             FiesMessageBox.FiesMsgBox.Show("Proforma Invoice generated,cannot change Resort " & vbCrLf & "Cancel the proforma for change Resort", gstrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.OK, FiesMessageBox.FiesMsgBox.CYIcon.Exclamation)
                             intx = 1
                             ' Setting SelectedValue raises this handler again; intx = 1 suppresses
