@@ -138,7 +138,7 @@ Friend Class frmFaci
             For ind = 0 To objfrmReservationDetails1.ultraFecilites.Rows.Count - 2
                 ' The row being edited (idx) is skipped so that saving it with its own facility is
                 ' not flagged as a duplicate.
-                If cboFacilities.SelectedValue = Val(objfrmReservationDetails1.ultraFecilites.Rows(ind).Cells(0).Value.ToString) And idx <> ind Then
+                If cboFacilities.SelectedValue = Val(objfrmReservationDetails1.ultraFecilites.Rows(ind).Cells(cFacId).Value.ToString) And idx <> ind Then
                     statusbar.Panels.Item(0).Text = "Duplicate entry in Facilities"
                     cboFacilities.Focus()
                     Exit Sub
@@ -146,7 +146,7 @@ Friend Class frmFaci
             Next
         Else
             For ind = 0 To objfrmReservationDetails1.ultraFecilites.Rows.Count - 2
-                If cboFacilities.SelectedValue = Val(objfrmReservationDetails1.ultraFecilites.Rows(ind).Cells(0).Value.ToString) Then
+                If cboFacilities.SelectedValue = Val(objfrmReservationDetails1.ultraFecilites.Rows(ind).Cells(cFacId).Value.ToString) Then
                     statusbar.Panels.Item(0).Text = "Duplicate entry in Facilities"
                     cboFacilities.Focus()
                     Exit Sub
@@ -158,22 +158,22 @@ Friend Class frmFaci
         ' the last one.
         Cnt = objfrmReservationDetails1.ultraFecilites.Rows.Count
         If Me.Tag = "edit" Then
-            objfrmReservationDetails1.ultraFecilites.Rows(idx).Cells(0).Value = CStr(cboFacilities.SelectedValue)
-            objfrmReservationDetails1.ultraFecilites.Rows(idx).Cells(1).Value = cboFacilities.Text
-            objfrmReservationDetails1.ultraFecilites.Rows(idx).Cells(2).Value = txtNo.Text
+            objfrmReservationDetails1.ultraFecilites.Rows(idx).Cells(cFacId).Value = CStr(cboFacilities.SelectedValue)
+            objfrmReservationDetails1.ultraFecilites.Rows(idx).Cells(cFacility).Value = cboFacilities.Text
+            objfrmReservationDetails1.ultraFecilites.Rows(idx).Cells(cNo).Value = txtNo.Text
             ' Rates are stored with two decimals, e.g. "12.5" becomes "12.50" and an empty field
             ' becomes "0.00".
-            objfrmReservationDetails1.ultraFecilites.Rows(idx).Cells(3).Value = Format(Val(txtInvRate.Text), "0.00")
-            objfrmReservationDetails1.ultraFecilites.Rows(idx).Cells(4).Value = Format(Val(txtBillRate.Text), "0.00")
+            objfrmReservationDetails1.ultraFecilites.Rows(idx).Cells(cIRate).Value = Format(Val(txtInvRate.Text), "0.00")
+            objfrmReservationDetails1.ultraFecilites.Rows(idx).Cells(cBRate).Value = Format(Val(txtBillRate.Text), "0.00")
             Me.Close()
         Else
             ' A new entry fills the trailing blank row (Cnt - 1), and AddNew then appends the next
             ' blank one, so these writes must come before AddNew.
-            objfrmReservationDetails1.ultraFecilites.Rows(Cnt - 1).Cells(0).Value = CStr(cboFacilities.SelectedValue)
-            objfrmReservationDetails1.ultraFecilites.Rows(Cnt - 1).Cells(1).Value = cboFacilities.Text
-            objfrmReservationDetails1.ultraFecilites.Rows(Cnt - 1).Cells(2).Value = txtNo.Text
-            objfrmReservationDetails1.ultraFecilites.Rows(Cnt - 1).Cells(3).Value = Format(Val(txtInvRate.Text), "0.00")
-            objfrmReservationDetails1.ultraFecilites.Rows(Cnt - 1).Cells(4).Value = Format(Val(txtBillRate.Text), "0.00")
+            objfrmReservationDetails1.ultraFecilites.Rows(Cnt - 1).Cells(cFacId).Value = CStr(cboFacilities.SelectedValue)
+            objfrmReservationDetails1.ultraFecilites.Rows(Cnt - 1).Cells(cFacility).Value = cboFacilities.Text
+            objfrmReservationDetails1.ultraFecilites.Rows(Cnt - 1).Cells(cNo).Value = txtNo.Text
+            objfrmReservationDetails1.ultraFecilites.Rows(Cnt - 1).Cells(cIRate).Value = Format(Val(txtInvRate.Text), "0.00")
+            objfrmReservationDetails1.ultraFecilites.Rows(Cnt - 1).Cells(cBRate).Value = Format(Val(txtBillRate.Text), "0.00")
             ' This keeps one empty row at the end of the grid, which both duplicate loops rely on.
             objfrmReservationDetails1.ultraFecilites.DisplayLayout.Bands(0).AddNew()
             ' In add mode the form stays open and is reset for the next entry.

@@ -45,10 +45,10 @@ Friend Class frmSupp
 		Call Supplement_Load()
 		If Me.Tag = "edit" Then
 			'            Find the Selected Row and Populate the values
-			cboSupplements.SelectedValue = objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(0).Value
+			cboSupplements.SelectedValue = objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(cSuppId).Value
 			' cboType is a drop-down list, so this text must match an item exactly, including the
 			' double space in the room item.
-			cboType.Text = objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(2).Value
+			cboType.Text = objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(cType_Renamed).Value
 		End If
 	End Sub
 
@@ -115,7 +115,7 @@ Friend Class frmSupp
 
 					' Cell 0 holds the id as a string (see below), so Val turns it back into a
 					' number before comparing it with SelectedValue.
-					If cboSupplements.SelectedValue = Val(objfrmReservationDetails1.UltraSupplmtts.Rows(j).Cells(0).Value.ToString) And (j <> idx) Then
+					If cboSupplements.SelectedValue = Val(objfrmReservationDetails1.UltraSupplmtts.Rows(j).Cells(cSuppId).Value.ToString) And (j <> idx) Then
 						statubar1.Panels(0).Text = "Duplicate entry in Supplements"
 						cboSupplements.Focus()
 						Exit Sub
@@ -123,7 +123,7 @@ Friend Class frmSupp
 				Next j
             Else
                 For j = 0 To objfrmReservationDetails1.UltraSupplmtts.Rows.Count - 2
-                    If cboSupplements.SelectedValue = Val(objfrmReservationDetails1.UltraSupplmtts.Rows(j).Cells(0).Value.ToString) Then
+                    If cboSupplements.SelectedValue = Val(objfrmReservationDetails1.UltraSupplmtts.Rows(j).Cells(cSuppId).Value.ToString) Then
                         statubar1.Panels(0).Text = "Duplicate entry in Supplements"
                         cboSupplements.Focus()
                         Exit Sub
@@ -135,9 +135,9 @@ Friend Class frmSupp
 
 			objUserActivity.LogActivity(GintCompanyID, GintUserID, mReservation.GintInterfaceID, CommonModule.ClsCommonDB.Activity.Txt_Entry, Me, "None", "None")
 			If Me.Tag = "edit" Then
-				objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(0).Value = CStr(cboSupplements.SelectedValue)
-				objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(1).Value = cboSupplements.Text
-				objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(2).Value = cboType.Text
+				objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(cSuppId).Value = CStr(cboSupplements.SelectedValue)
+				objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(cSupplement).Value = cboSupplements.Text
+				objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(cType_Renamed).Value = cboType.Text
 				' Cell 3 is read from the Supplements table by id and company, not from the type
 				' the user chose.
 				objfrmReservationDetails1.UltraSupplmtts.Rows(idx).Cells(3).Value = objclscommRes.fnReturnField("select SupType from   Supplements where  companyid = " & GintCompanyID & " and SupplementID = " & cboSupplements.SelectedValue)
@@ -146,9 +146,9 @@ Friend Class frmSupp
 				' Add mode fills the last, blank row and then appends a new blank row. rowcount is
 				' taken before AddNew, so the values always land in the old last row. If the grid
 				' is empty, Rows(-1) throws and the error is shown in the message box.
-				objfrmReservationDetails1.UltraSupplmtts.Rows(rowcount - 1).Cells(0).Value = CStr(cboSupplements.SelectedValue)
-				objfrmReservationDetails1.UltraSupplmtts.Rows(rowcount - 1).Cells(1).Value = cboSupplements.Text
-                objfrmReservationDetails1.UltraSupplmtts.Rows(rowcount - 1).Cells(2).Value = cboType.Text
+				objfrmReservationDetails1.UltraSupplmtts.Rows(rowcount - 1).Cells(cSuppId).Value = CStr(cboSupplements.SelectedValue)
+				objfrmReservationDetails1.UltraSupplmtts.Rows(rowcount - 1).Cells(cSupplement).Value = cboSupplements.Text
+                objfrmReservationDetails1.UltraSupplmtts.Rows(rowcount - 1).Cells(cType_Renamed).Value = cboType.Text
 				objfrmReservationDetails1.UltraSupplmtts.Rows(rowcount - 1).Cells(3).Value = objclscommRes.fnReturnField("select SupType from   Supplements where  companyid = " & GintCompanyID & " and SupplementID = " & cboSupplements.SelectedValue)
 				objfrmReservationDetails1.UltraSupplmtts.DisplayLayout.Bands(0).AddNew()
 				' Add mode keeps the window open and clears it for the next supplement; edit mode
