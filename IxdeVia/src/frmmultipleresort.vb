@@ -23,8 +23,7 @@ Friend Class frmmultipleresort
     Const cReservationArrDate As Short = 9
     Const cReservationDepDate As Short = 10
     ''' <summary>
-    ''' intsave holds the last MsgBox answer, where 6 is MsgBoxResult.Yes and 7 is No. Once it is
-    ''' Yes, later change checks do not ask again.
+    ''' intsave holds the last MsgBox answer. Once it is Yes, later change checks do not ask again.
     ''' </summary>
     Dim intsave As Short
     Dim strResotVL As New Infragistics.Win.ValueList
@@ -105,29 +104,29 @@ Friend Class frmmultipleresort
             Exit Sub
         End If
         If Not (VB6.GetItemData(cboMarket, cboMarket.SelectedIndex) = Val(cboMarket.Tag)) Then
-            If intsave <> 6 Then
+            If intsave <> MsgBoxResult.Yes Then
                 intsave = MsgBox("save changes", MsgBoxStyle.Question + MsgBoxStyle.YesNo, gstrMsgBoxCaption)
             End If
         End If
-        If intsave = 7 Then
+        If intsave = MsgBoxResult.No Then
             Me.Close()
             Exit Sub
         End If
 
         If Not (VB6.GetItemData(cboTo, cboTo.SelectedIndex) = Val(cboTo.Tag)) Then
-            If intsave <> 6 Then
+            If intsave <> MsgBoxResult.Yes Then
                 intsave = MsgBox("save changes", MsgBoxStyle.Question + MsgBoxStyle.YesNo, gstrMsgBoxCaption)
             End If
 
         End If
 
         If chkClientHandling.CheckState <> Val(chkClientHandling.Tag) Then
-            If intsave <> 6 Then
+            If intsave <> MsgBoxResult.Yes Then
                 intsave = MsgBox("save changes", MsgBoxStyle.Question + MsgBoxStyle.YesNo, gstrMsgBoxCaption)
             End If
 
         End If
-        If intsave = 7 Then
+        If intsave = MsgBoxResult.No Then
             Me.Close()
             Exit Sub
         End If
@@ -472,7 +471,7 @@ Friend Class frmmultipleresort
         blnOk = True
         blnKeyPress = False
         Me.Close()
-        If intsave = 7 Then
+        If intsave = MsgBoxResult.No Then
             Me.Close()
             Exit Sub
         Else
