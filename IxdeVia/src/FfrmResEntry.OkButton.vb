@@ -1094,7 +1094,7 @@ Partial Friend Class FfrmResEntry
                             noofchild = 0
                             noofinfant = 0
                             For row = 0 To objfrmReservationDetails1.UgpaxDetails.Rows.Count - 1
-                                If CInt(adultcount) > noofadults And objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(12).Value = (count + 1) Then
+                                If adultcount > noofadults And objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(12).Value = (count + 1) Then
                                     objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(20).Value = intPersonType
                                     objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(2).Value = strPersonType
                                     noofadults = noofadults + 1
@@ -1107,7 +1107,7 @@ Partial Friend Class FfrmResEntry
                             ' only when a line's pax rows sit next to each other.
                             k = firstrowid + 1
                             For row = k To objfrmReservationDetails1.UgpaxDetails.Rows.Count - 1
-                                If CInt(childcount) > noofchild And objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(12).Value = (count + 1) Then
+                                If childcount > noofchild And objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(12).Value = (count + 1) Then
                                     objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(20).Value = intChildType
                                     objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(2).Value = strChildType
                                     noofchild = noofchild + 1
@@ -1117,7 +1117,7 @@ Partial Friend Class FfrmResEntry
 
                             k = firstrowid + 1
                             For row = k To objfrmReservationDetails1.UgpaxDetails.Rows.Count - 1
-                                If CInt(infantcount) > noofinfant And objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(12).Value = (count + 1) Then
+                                If infantcount > noofinfant And objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(12).Value = (count + 1) Then
                                     objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(20).Value = intInfantType
                                     objfrmReservationDetails1.UgpaxDetails.Rows(row).Cells(2).Value = strInfantType
                                     noofinfant = noofinfant + 1

@@ -68,7 +68,7 @@ Public Class frmAlotmentChart
                 If .strAction = "E" Then
                     dr = objclscommRes.fnReturnRecordset("select roomcategoryid " & _
                     "from Roomcategory  where roomcategorycode='" & _
-                    Replace(CStr(.ugMasterGrid.Rows(0).Cells(1).Value & ""), "'", "''") & "'")
+                    Replace(.ugMasterGrid.Rows(0).Cells(1).Value & "", "'", "''") & "'")
                     introomctgyid = dr.GetValue(0)
                 End If
                 lblresortname.Text = "Resort Name :  " & .cmbResortName.Text

@@ -1354,7 +1354,7 @@ Partial Friend Class frmReservationDetails
                 For I = 0 To UgpaxDetails.Rows.Count - 1
                     ' Ticket handling rows use the pax's grid position + 1 as both PaxID and THID.
                     ' That matches the PaxID given to the same pax at 1271.
-                    intTOCC = CLng(I + 1)
+                    intTOCC = I + 1
                     If Val(UgpaxDetails.Rows(I).Cells(21).Value.ToString) = 1 Then
 
                         If strAction = "N" Then
@@ -1389,7 +1389,7 @@ Partial Friend Class frmReservationDetails
                     i1 = 0
                     ' Pax ids are reassigned from grid order on every save, because an edit
                     ' deletes all pax rows first at 970.
-                    intPaxID = CLng(I + 1)
+                    intPaxID = I + 1
                     StrSql = Checknull(CStr(Val(UgpaxDetails.Rows(I).Cells(13).Value.ToString)))
 
                     strTemp = Checknull(CStr(Val(UgpaxDetails.Rows(I).Cells(16).Value.ToString)))
