@@ -444,21 +444,21 @@ Partial Friend Class FfrmResEntry
 
     Private Sub ugItemDetails_Error(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.ErrorEventArgs) Handles ugItemDetails.Error
 
-        Dim s As String
+        Dim strBadDate As String
         ' The message and the cell that is reactivated both depend on whether the arrival cell is
         ' active. Any other active cell is treated as a departure error.
         If ugItemDetails.ActiveRow.Cells("Arr Date").IsActiveCell Then
 
             FiesMsgBox.Show("Enter a valid Arrival Date", gstrMsgBoxCaption, FiesMsgBox.CYButtons.CYOK, FiesMsgBox.CYIcon.CYSTOP)
-            s = "a"
+            strBadDate = "a"
 
         Else
             FiesMsgBox.Show("Enter a valid Departure Date", gstrMsgBoxCaption, FiesMsgBox.CYButtons.CYOK, FiesMsgBox.CYIcon.CYSTOP)
-            s = "b"
+            strBadDate = "b"
 
         End If
 
-        If s = "a" Then
+        If strBadDate = "a" Then
             ugItemDetails.ActiveRow.Cells("Arr Date").Activated = True
         Else
             ugItemDetails.ActiveRow.Cells("Dep Date").Activated = True

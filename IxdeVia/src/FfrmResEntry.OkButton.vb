@@ -933,10 +933,10 @@ Partial Friend Class FfrmResEntry
                 objfrmReservationDetails1.ugMasterGrid.DisplayLayout.Bands(0).Columns(12).Width = 75
 
                 If strdeleterowid <> "" Then
-                    Dim fg() As String
-                    fg = strdeleterowid.Split(","c)
-                    For k = 0 To fg.Length - 1
-                        intDeleteRowid = fg(k)
+                    Dim strDeleteRowIds() As String
+                    strDeleteRowIds = strdeleterowid.Split(","c)
+                    For k = 0 To strDeleteRowIds.Length - 1
+                        intDeleteRowid = strDeleteRowIds(k)
                         If intDeleteRowid <> 0 Then
                             If objfrmReservationDetails1.UgpaxDetails.Rows.Count > 0 Then
                                 If intDeleteRowid = 1 Then

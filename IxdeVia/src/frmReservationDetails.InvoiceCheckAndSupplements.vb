@@ -16,7 +16,7 @@ Partial Friend Class frmReservationDetails
         Dim blnBillingRates, blnProforma, blnTransfer1, blnFaci1, blnsupp1 As Boolean
         Dim Accvalue, resValue As Double
         Dim inv As Long
-        Dim dop, dopACc As Date
+        Dim dtmResDate, dtmAccDate As Date
         MdrMain = objclscommAcc1.fnReturnRecordset("select  ih.InvoiceID,ih.Proforma" & _
         " from  resaccomodationrates iaR ," & _
         "   resaccountsinvoice Ih" & _
@@ -87,24 +87,24 @@ Partial Friend Class frmReservationDetails
                     " and  iar.invoiceid=" & inv & "")
                     ' Only the first FromDate each query returns is compared, and Date equality
                     ' includes the time part.
-                    dopACc = mdrMAin1.GetValue(0)
+                    dtmAccDate = mdrMAin1.GetValue(0)
                     mdrMAin1 = objclscommRes.fnReturnRecordset(" select" & _
                                           " FromDate   from reservationaccomodationrates where reservationid = " & intReservationid & _
                                         " and companyid=  " & GintCompanyID & "")
-                    dop = mdrMAin1.GetValue(0)
-                    If Not dopACc = dop Then
+                    dtmResDate = mdrMAin1.GetValue(0)
+                    If Not dtmAccDate = dtmResDate Then
                         blnBillingRates = True
                     End If
                     mdrMAin1 = objclscommAcc.fnReturnRecordset("select ToDate" & _
               " from  resaccomodationrates iaR where  " & _
                " iar.reservationid = " & intReservationid & " and iar.companyid= " & GintCompanyID & _
                     " and  iar.invoiceid=" & inv & "")
-                    dopACc = mdrMAin1.GetValue(0)
+                    dtmAccDate = mdrMAin1.GetValue(0)
                     mdrMAin1 = objclscommRes.fnReturnRecordset(" select" & _
                                " ToDate   from reservationaccomodationrates where reservationid = " & intReservationid & _
                            " and companyid=  " & GintCompanyID & "")
-                    dop = mdrMAin1.GetValue(0)
-                    If Not dopACc = dop Then
+                    dtmResDate = mdrMAin1.GetValue(0)
+                    If Not dtmAccDate = dtmResDate Then
                         blnBillingRates = True
                     End If
                     'TRansfer Rates

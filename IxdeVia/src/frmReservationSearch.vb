@@ -83,7 +83,7 @@ PROC_ERR:
     Private Sub frmReservationSearch_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
 
-        Dim rCmdTemp As SqlClient.SqlDataReader
+        Dim rsRights As SqlClient.SqlDataReader
         Dim ex As Exception
 
         Me.KeyPreview = True
@@ -91,31 +91,31 @@ PROC_ERR:
         ' This interface id is used for the rights lookup and for every activity log written from
         ' this form.
         GintInterfaceID = 1503
-        rCmdTemp = objclscommRes.fnReturnRecordset("Select FunctionRights from userrightsdetails where companyid = " & GintCompanyID & " and userid = " & GintUserID & " and interfaceid = " & GintInterfaceID)
+        rsRights = objclscommRes.fnReturnRecordset("Select FunctionRights from userrightsdetails where companyid = " & GintCompanyID & " and userid = " & GintUserID & " and interfaceid = " & GintInterfaceID)
         Try
-            strRights = rCmdTemp.GetValue(0)
+            strRights = rsRights.GetValue(0)
         Catch ex
         End Try
         cmdNew.Enabled = True
         ' Each right found enables its own button: 1804 enables the resort request, 1805 the T/O
         ' confirmation, and both 1806 and 1807 enable vouchers. Only 1807 also sets intvou to 1.
-        rCmdTemp = objclscommRes.fnReturnRecordset("select InterfaceID from userrightsdetails where companyid = " & GintCompanyID & " and InterfaceID in (1804,1805,1806,1807) and userid = " & GintUserID)
-        If rCmdTemp.HasRows = True Then
+        rsRights = objclscommRes.fnReturnRecordset("select InterfaceID from userrightsdetails where companyid = " & GintCompanyID & " and InterfaceID in (1804,1805,1806,1807) and userid = " & GintUserID)
+        If rsRights.HasRows = True Then
             Do
-                If Val(rCmdTemp("Interfaceid")) = 1804 Then
+                If Val(rsRights("Interfaceid")) = 1804 Then
                     cmdGenResortRequest.Enabled = True
                 End If
-                If Val(rCmdTemp("Interfaceid")) = 1805 Then
+                If Val(rsRights("Interfaceid")) = 1805 Then
                     cmdTOConfirmReq.Enabled = True
                 End If
-                If Val(rCmdTemp("Interfaceid")) = 1806 Then
+                If Val(rsRights("Interfaceid")) = 1806 Then
                     cmdVouchers.Enabled = True
                 End If
-                If Val(rCmdTemp("Interfaceid")) = 1807 Then
+                If Val(rsRights("Interfaceid")) = 1807 Then
                     cmdVouchers.Enabled = True
                     intvou = 1
                 End If
-            Loop While rCmdTemp.Read
+            Loop While rsRights.Read
         End If
         ' cmdWait is enabled for every user, whatever rights are returned.
         cmdWait.Enabled = True
