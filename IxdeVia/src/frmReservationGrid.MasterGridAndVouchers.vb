@@ -546,20 +546,20 @@ Partial Friend Class frmReservationGrid
         ' The voucher form opens on the day after dtmProductDateR. AddDays rolls over month and
         ' year ends, so the last day of a month gives the first of the next.
         Dim dtm As Date = dtmProductDateR.AddDays(1)
-        Dim adform As New frmVouchers
-        adform.dtpCurrentDate.Value = dtm
-        adform.ShowDialog()
+        Dim frmVoucher As New frmVouchers
+        frmVoucher.dtpCurrentDate.Value = dtm
+        frmVoucher.ShowDialog()
     End Sub
 
     Private Sub btnVoucher_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVoucher.Click
-        Dim Dartr As SqlDataReader
+        Dim rsRights As SqlDataReader
         ' Looks up rights for interface 1807 for this user and company.
-        Dartr = objclscommRes.fnReturnRecordset("select InterfaceID from userrightsdetails where companyid = " & GintCompanyID & " and InterfaceID in (1807) and userid = " & GintUserID)
-        If Dartr.HasRows Then
+        rsRights = objclscommRes.fnReturnRecordset("select InterfaceID from userrightsdetails where companyid = " & GintCompanyID & " and InterfaceID in (1807) and userid = " & GintUserID)
+        If rsRights.HasRows Then
             ' The loop body runs once before Read, so the reader must already be on its first row
             ' when fnReturnRecordset returns it.
             Do
-                If Val(Dartr("Interfaceid")) = 1807 Then
+                If Val(rsRights("Interfaceid")) = 1807 Then
                     Me.btnVoucher.Enabled = True
                     ' The button is enabled and intvou set to 1 only when the right is found;
                     ' neither is cleared otherwise.
@@ -567,17 +567,17 @@ Partial Friend Class frmReservationGrid
                 End If
 
 
-            Loop While Dartr.Read
+            Loop While rsRights.Read
 
         End If
-        Dartr.Close()
+        rsRights.Close()
         ' Activity is logged before the voucher form opens, so it is recorded however the form is
         ' closed.
         objUserActivity.LogActivity(GintCompanyID, GintUserID, mReservation.GintInterfaceID, CommonModule.ClsCommonDB.Activity.VOUCHERS, Me, "None", "None")
         Dim dtm As Date = dtmProductDateR.AddDays(1)
-        Dim adform As New frmVouchers
-        adform.dtpCurrentDate.Value = dtm
-        adform.ShowDialog()
+        Dim frmVoucher As New frmVouchers
+        frmVoucher.dtpCurrentDate.Value = dtm
+        frmVoucher.ShowDialog()
     End Sub
 
     Private Sub tpGenaralVouchers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tpGenaralVouchers.Click

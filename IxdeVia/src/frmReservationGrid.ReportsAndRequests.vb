@@ -479,13 +479,13 @@ Partial Friend Class frmReservationGrid
 
             objviewEmail.username = objclscommRes.fnReturnField("select UserName from  UserHeader where  UserId=" & GintUserID & " and CompanyId=" & GintCompanyID)
             objviewEmail.senddate = dtmProductDateR
-            Dim f As New frmviewmail
+            Dim frmvmail As New frmviewmail
             ' getemail returns the body, which is shown as HTML. The window is modeless, so
             ' several can be open at once.
-            f.WebBrowser1.DocumentText = objviewEmail.getemail
-            f.StartPosition = FormStartPosition.CenterScreen
-            f.FormBorderStyle = FormBorderStyle.FixedDialog
-            f.Show()
+            frmvmail.WebBrowser1.DocumentText = objviewEmail.getemail
+            frmvmail.StartPosition = FormStartPosition.CenterScreen
+            frmvmail.FormBorderStyle = FormBorderStyle.FixedDialog
+            frmvmail.Show()
         Catch ex As Exception
             objEventLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceID, "", gstrMsgBoxCaption, ex, Err)
             objEventLog.DisplayMessage(Err, gstrMsgBoxCaption)
