@@ -24,20 +24,20 @@ Partial Class frmReservationGrid
     ''' </summary>
     Private Function fnNoupdateMissing() As Boolean
         Try
-            Dim GintNoupdate As Integer
+            Dim intSamePaxCount As Integer
             ' The count itself is not used. The query only checks that the column exists, and a
             ' failing query lands in the Catch.
-            GintNoupdate = Val(objclscommRes.fnReturnField("select count(SamePaxBit) from ReservationAccomodationDetails where companyid =" & GintCompanyID & ""))
+            intSamePaxCount = Val(objclscommRes.fnReturnField("select count(SamePaxBit) from ReservationAccomodationDetails where companyid =" & GintCompanyID & ""))
         Catch ex As Exception
             FiesMsgBox.Show("Column missing. Use the update of ticket WDE-861639.", gstrMsgBoxCaption, FiesMsgBox.CYButtons.CYOK, FiesMsgBox.CYIcon.CYStop)
             Exit Function
         End Try
 
-        Dim GintNull As Integer
+        Dim intNullCount As Integer
         ' Any null SamePaxBit row for the company, for example a count of 3, shows the stop
         ' message.
-        GintNull = Val(objclscommRes.fnReturnField("select count(Reservationid) from ReservationAccomodationDetails where SamePaxBit is null and companyid =" & GintCompanyID & ""))
-        If GintNull > 0 Then
+        intNullCount = Val(objclscommRes.fnReturnField("select count(Reservationid) from ReservationAccomodationDetails where SamePaxBit is null and companyid =" & GintCompanyID & ""))
+        If intNullCount > 0 Then
             FiesMsgBox.Show("Error due to Null value. Use the update of ticket WDE-861639.", gstrMsgBoxCaption, FiesMsgBox.CYButtons.CYOK, FiesMsgBox.CYIcon.CYStop)
         Else
             Return True
@@ -51,19 +51,19 @@ Partial Class frmReservationGrid
             If ugMasterGrid.ActiveRow IsNot Nothing AndAlso ugMasterGrid.ActiveRow.Index > -1 Then
                 ContextMenuStrip1.Enabled = True
 
-                Dim SqlDs As SqlDataReader
+                Dim rsConfirmChk As SqlDataReader
                 ' Cell 0 of the active row is used as the ReservationID.
-                SqlDs = objclscommRes.fnReturnRecordset("Select ConfirmChk from ReservationHeader  where companyid=" & GintCompanyID & " and ReservationID=" & ugMasterGrid.Rows(ugMasterGrid.ActiveRow.Index).Cells(0).Value & "")
+                rsConfirmChk = objclscommRes.fnReturnRecordset("Select ConfirmChk from ReservationHeader  where companyid=" & GintCompanyID & " and ReservationID=" & ugMasterGrid.Rows(ugMasterGrid.ActiveRow.Index).Cells(0).Value & "")
                 ' A ConfirmChk that Val reads as 0 disables both tour-operator confirmation items.
                 ' Any other number enables them.
-                If Val(SqlDs!ConfirmChk) = 0 Then
+                If Val(rsConfirmChk!ConfirmChk) = 0 Then
                     t_SendTOConfirm.Enabled = False
                     TourOperatorToolStripMenuItem.Enabled = False
                 Else
                     t_SendTOConfirm.Enabled = True
                     TourOperatorToolStripMenuItem.Enabled = True
                 End If
-                SqlDs.Close()
+                rsConfirmChk.Close()
             Else
                 ContextMenuStrip1.Enabled = False
             End If
