@@ -200,13 +200,13 @@ Public Class frmPerson
     Private Sub frmPerson_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Cancel keeps the form open, and Yes runs the save. No closes the form without saving.
         If keyprv = True Then
-            Dim Str As System.Windows.Forms.DialogResult
-            Str = CaldanixMsgBox.Show("Do you want to save the changes ?", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.CYYesNoCancel, CaldanixMsgBox.CYIcon.QUESTION)
-            If Str = Windows.Forms.DialogResult.Cancel Then
+            Dim result As System.Windows.Forms.DialogResult
+            result = CaldanixMsgBox.Show("Do you want to save the changes ?", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.CYYesNoCancel, CaldanixMsgBox.CYIcon.QUESTION)
+            If result = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
                 cmdOK.Enabled = True
             End If
-            If Str = Windows.Forms.DialogResult.Yes Then
+            If result = Windows.Forms.DialogResult.Yes Then
                 ' Close calls made inside the save re-enter this handler, but keyprv is already
                 ' False by then, so no second prompt appears.
                 cmdOK_Click(cmdOK, New System.EventArgs)

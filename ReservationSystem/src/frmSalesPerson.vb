@@ -61,11 +61,11 @@ Public Class frmSalesPerson
 
     Private Sub frmSalesPerson_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If keyprv = True Then
-            Dim Str As System.Windows.Forms.DialogResult
-            Str = CaldanixMsgBox.Show("Do you want to save the changes ?", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.CYYesNoCancel, CaldanixMsgBox.CYIcon.QUESTION)
-            If Str = Windows.Forms.DialogResult.Cancel Then
+            Dim result As System.Windows.Forms.DialogResult
+            result = CaldanixMsgBox.Show("Do you want to save the changes ?", GStrMsgBoxCaption, CaldanixMsgBox.CYButtons.CYYesNoCancel, CaldanixMsgBox.CYIcon.QUESTION)
+            If result = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
-            ElseIf Str = Windows.Forms.DialogResult.Yes Then
+            ElseIf result = Windows.Forms.DialogResult.Yes Then
                 keyprv = False
                 cmdOK_Click(cmdOK, New System.EventArgs)
                 If blnOK = False Then e.Cancel = True
