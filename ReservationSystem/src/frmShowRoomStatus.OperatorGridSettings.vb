@@ -155,25 +155,25 @@ Partial Public Class frmShowRoomStatus
                 intRoomCnt = ugTourOperator.DisplayLayout.Bands(0).Groups.Count - 2
                 intsubHeadCnt = intRoomCnt * 4
                 intsubTotalHeadCnt = intsubHeadCnt + 5
-                Dim c As Integer = 1
+                Dim intColNo As Integer = 1
                 k = 1
                 For i = 1 To intRoomCnt
-                    ugTourOperator.DisplayLayout.Bands(0).Columns.Add(c, "Altd")
-                    ugTourOperator.DisplayLayout.Bands(0).Columns(c).Width = 40
-                    ugTourOperator.DisplayLayout.Bands(0).Columns(c).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(k)
-                    c = c + 1
-                    ugTourOperator.DisplayLayout.Bands(0).Columns.Add(c, "Occ")
-                    ugTourOperator.DisplayLayout.Bands(0).Columns(c).Width = 40
-                    ugTourOperator.DisplayLayout.Bands(0).Columns(c).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(k)
-                    c = c + 1
-                    ugTourOperator.DisplayLayout.Bands(0).Columns.Add(c, "Avl")
-                    ugTourOperator.DisplayLayout.Bands(0).Columns(c).Width = 40
-                    ugTourOperator.DisplayLayout.Bands(0).Columns(c).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(k)
-                    c = c + 1
-                    ugTourOperator.DisplayLayout.Bands(0).Columns.Add(c, "Occ%")
-                    ugTourOperator.DisplayLayout.Bands(0).Columns(c).Width = 40
-                    ugTourOperator.DisplayLayout.Bands(0).Columns(c).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(k)
-                    c = c + 1
+                    ugTourOperator.DisplayLayout.Bands(0).Columns.Add(intColNo, "Altd")
+                    ugTourOperator.DisplayLayout.Bands(0).Columns(intColNo).Width = 40
+                    ugTourOperator.DisplayLayout.Bands(0).Columns(intColNo).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(k)
+                    intColNo = intColNo + 1
+                    ugTourOperator.DisplayLayout.Bands(0).Columns.Add(intColNo, "Occ")
+                    ugTourOperator.DisplayLayout.Bands(0).Columns(intColNo).Width = 40
+                    ugTourOperator.DisplayLayout.Bands(0).Columns(intColNo).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(k)
+                    intColNo = intColNo + 1
+                    ugTourOperator.DisplayLayout.Bands(0).Columns.Add(intColNo, "Avl")
+                    ugTourOperator.DisplayLayout.Bands(0).Columns(intColNo).Width = 40
+                    ugTourOperator.DisplayLayout.Bands(0).Columns(intColNo).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(k)
+                    intColNo = intColNo + 1
+                    ugTourOperator.DisplayLayout.Bands(0).Columns.Add(intColNo, "Occ%")
+                    ugTourOperator.DisplayLayout.Bands(0).Columns(intColNo).Width = 40
+                    ugTourOperator.DisplayLayout.Bands(0).Columns(intColNo).Group = ugTourOperator.DisplayLayout.Bands(0).Groups(k)
+                    intColNo = intColNo + 1
                     k = k + 1
                 Next
                 i = intsubHeadCnt + 1
