@@ -361,11 +361,11 @@ Partial Public Class frmmain
             'clearing of array
 
             Dim ds As New DataTable
-            ' Clears every slot of aa before a new search, because stiretoarraysearchresult only
-            ' appends to a slot. aa must already be allocated, since GetUpperBound fails on an
+            ' Clears every slot of strFoundInColumns before a new search, because stiretoarraysearchresult only
+            ' appends to a slot. strFoundInColumns must already be allocated, since GetUpperBound fails on an
             ' unset array.
-            For counter = 0 To aa.GetUpperBound(0)
-                aa(counter) = ""
+            For counter = 0 To strFoundInColumns.GetUpperBound(0)
+                strFoundInColumns(counter) = ""
             Next
             ' Child node indexes are fixed: 0 Flight Schedule, 1 Rates, 2 Special Offer, 3 Stop
             ' Sales, 4 Resort Contracts, 5 To Contracts, 6 Reservation, 7 Client Handling, 8
@@ -512,34 +512,34 @@ Partial Public Class frmmain
     End Sub
     'stre the database result to respective position in array
     Private Sub stiretoarraysearchresult(ByVal result As String, ByVal transaction As String)
-        ' Each transaction name has its own aa slot, with entries ending in "-". The duplicate
+        ' Each transaction name has its own strFoundInColumns slot, with entries ending in "-". The duplicate
         ' check matches whole entries: with "123-" already held, "12" is still appended. Names not
         ' listed here are ignored.
         Select Case transaction
 
             Case "Flight Schedule"
-                If Not ("-" & aa(0)).Contains("-" & result & "-") Then aa(0) = aa(0) & result & "-"
+                If Not ("-" & strFoundInColumns(0)).Contains("-" & result & "-") Then strFoundInColumns(0) = strFoundInColumns(0) & result & "-"
             Case "Rates"
-                If Not ("-" & aa(1)).Contains("-" & result & "-") Then aa(1) = aa(1) & result & "-"
+                If Not ("-" & strFoundInColumns(1)).Contains("-" & result & "-") Then strFoundInColumns(1) = strFoundInColumns(1) & result & "-"
             Case "Special Offer"
-                If Not ("-" & aa(2)).Contains("-" & result & "-") Then aa(2) = aa(2) & result & "-"
+                If Not ("-" & strFoundInColumns(2)).Contains("-" & result & "-") Then strFoundInColumns(2) = strFoundInColumns(2) & result & "-"
             Case "Stop Sales"
-                If Not ("-" & aa(3)).Contains("-" & result & "-") Then aa(3) = aa(3) & result & "-"
+                If Not ("-" & strFoundInColumns(3)).Contains("-" & result & "-") Then strFoundInColumns(3) = strFoundInColumns(3) & result & "-"
             Case "Resort Contracts"
-                If Not ("-" & aa(4)).Contains("-" & result & "-") Then aa(4) = aa(4) & result & "-"
+                If Not ("-" & strFoundInColumns(4)).Contains("-" & result & "-") Then strFoundInColumns(4) = strFoundInColumns(4) & result & "-"
             Case "To Contracts"
-                If Not ("-" & aa(5)).Contains("-" & result & "-") Then aa(5) = aa(5) & result & "-"
+                If Not ("-" & strFoundInColumns(5)).Contains("-" & result & "-") Then strFoundInColumns(5) = strFoundInColumns(5) & result & "-"
             Case "Reservation"
-                If Not ("-" & aa(6)).Contains("-" & result & "-") Then aa(6) = aa(6) & result & "-"
+                If Not ("-" & strFoundInColumns(6)).Contains("-" & result & "-") Then strFoundInColumns(6) = strFoundInColumns(6) & result & "-"
             Case "Client Handling"
-                If Not ("-" & aa(7)).Contains("-" & result & "-") Then aa(7) = aa(7) & result & "-"
+                If Not ("-" & strFoundInColumns(7)).Contains("-" & result & "-") Then strFoundInColumns(7) = strFoundInColumns(7) & result & "-"
             Case "Ticket Handling"
-                If Not ("-" & aa(8)).Contains("-" & result & "-") Then aa(8) = aa(8) & result & "-"
+                If Not ("-" & strFoundInColumns(8)).Contains("-" & result & "-") Then strFoundInColumns(8) = strFoundInColumns(8) & result & "-"
         End Select
     End Sub
     'send the transaction name and get the image
     Private Function LoadSearchGridRowIamge(ByVal TranType As String) As Image
-        ' Resort Contracts uses image 5 and To Contracts image 6, the reverse of their aa slots.
+        ' Resort Contracts uses image 5 and To Contracts image 6, the reverse of their strFoundInColumns slots.
         ' Both Special Offer variants share image 3, and image 0 is not used. Any other name,
         ' including plain "Special Offer", gets Nothing. The image list needs at least ten images.
         Select Case TranType

@@ -67,10 +67,10 @@ Partial Public Class frmmain
     Private strExeArgs As String
     Private strAlert As String
     ''' <summary>
-    ''' VB array bounds are upper indexes, not counts, so aa(9) holds ten elements, aa(0) through
-    ''' aa(9); a loop over it runs To 9, or To aa.Length - 1, which is also 9.
+    ''' VB array bounds are upper indexes, not counts, so strFoundInColumns(9) holds ten elements, strFoundInColumns(0) through
+    ''' strFoundInColumns(9); a loop over it runs To 9, or To strFoundInColumns.Length - 1, which is also 9.
     ''' </summary>
-    Private aa(9) As String
+    Private strFoundInColumns(9) As String
     ''' <summary>
     ''' A Boolean field starts as False, so a search loop that checks this flag runs until something
     ''' sets it to True, and the flag must be reset before each new search.
