@@ -14,8 +14,8 @@ Partial Public Class frmmain
     Private Function gridsearchresult(ByRef ds As DataTable) As DataTable
         Dim tempds As New DataTable
         Dim i As Integer
-        Dim j As String
-        Dim temps As String = "<-->"
+        Dim strMatchingData As String
+        Dim strFoundIn As String = "<-->"
         tempds.Columns.Add("intreid", GetType(Integer))
         tempds.Columns.Add("trnmid", GetType(Integer))
         tempds.Columns.Add("", GetType(Drawing.Image))
@@ -31,8 +31,8 @@ Partial Public Class frmmain
         End If
         ultraProgressBarFimd.Text = "Formating Searched Data"
         For i = 0 To ds.Rows.Count - 1
-            temps = "--"
-            j = "--"
+            strFoundIn = "--"
+            strMatchingData = "--"
             Application.DoEvents()
             ultraProgressBarFimd.Value = i
             If stopsearch = True Then
@@ -44,24 +44,24 @@ Partial Public Class frmmain
                 If ds.Rows(i)(m).ToString.Trim.ToUpper = (cboSearchText.Text.ToUpper) And optMatchesLike.Checked = True Then
 
                     Call stiretoarraysearchresult(ds.Columns(m).ColumnName, ds.Rows(i)(2).ToString)
-                    temps = temps & ds.Columns(m).ColumnName & "--"
-                    j = j + ds.Rows(i)(m) + "--"
+                    strFoundIn = strFoundIn & ds.Columns(m).ColumnName & "--"
+                    strMatchingData = strMatchingData + ds.Rows(i)(m) + "--"
                     Dim dr As DataRow
                     dr = tempds.NewRow
                     dr(0) = ds.Rows(i)(0)
                     dr(1) = ds.Rows(i)(1)
                     dr(2) = LoadSearchGridRowIamge(ds.Rows(i)(2))
                     dr(3) = ds.Rows(i)(2)
-                    dr(4) = temps
-                    dr(5) = j
+                    dr(4) = strFoundIn
+                    dr(5) = strMatchingData
                     tempds.Rows.Add(dr)
 
                 End If
                 If ds.Rows(i)(m).ToString.Trim.ToUpper.StartsWith(cboSearchText.Text.ToUpper) And optStartsLike.Checked = True Then
 
                     Call stiretoarraysearchresult(ds.Columns(m).ColumnName, ds.Rows(i)(2).ToString)
-                    temps = temps & ds.Columns(m).ColumnName & "--"
-                    j = j + ds.Rows(i)(m) + "--"
+                    strFoundIn = strFoundIn & ds.Columns(m).ColumnName & "--"
+                    strMatchingData = strMatchingData + ds.Rows(i)(m) + "--"
 
                     Dim dr As DataRow
                     dr = tempds.NewRow
@@ -69,8 +69,8 @@ Partial Public Class frmmain
                     dr(1) = ds.Rows(i)(1)
                     dr(2) = LoadSearchGridRowIamge(ds.Rows(i)(2))
                     dr(3) = ds.Rows(i)(2)
-                    dr(4) = temps
-                    dr(5) = j
+                    dr(4) = strFoundIn
+                    dr(5) = strMatchingData
                     tempds.Rows.Add(dr)
 
 
@@ -78,16 +78,16 @@ Partial Public Class frmmain
                 If ds.Rows(i)(m).ToString.Trim.ToUpper.Contains(cboSearchText.Text.ToUpper) And optContains.Checked = True Then
 
                     Call stiretoarraysearchresult(ds.Columns(m).ColumnName, ds.Rows(i)(2).ToString)
-                    temps = temps & ds.Columns(m).ColumnName & "--"
-                    j = j + ds.Rows(i)(m) + "--"
+                    strFoundIn = strFoundIn & ds.Columns(m).ColumnName & "--"
+                    strMatchingData = strMatchingData + ds.Rows(i)(m) + "--"
                     Dim dr As DataRow
                     dr = tempds.NewRow
                     dr(0) = ds.Rows(i)(0)
                     dr(1) = ds.Rows(i)(1)
                     dr(2) = LoadSearchGridRowIamge(ds.Rows(i)(2))
                     dr(3) = ds.Rows(i)(2)
-                    dr(4) = temps
-                    dr(5) = j
+                    dr(4) = strFoundIn
+                    dr(5) = strMatchingData
                     tempds.Rows.Add(dr)
 
 
