@@ -10,9 +10,9 @@ Partial Public Class frmmain
     ''' tool, including keys such as "Romm Category" and "Reportss".
     ''' </summary>
     Private Sub UltraToolbarsManager1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles UltraToolbarsManager1.ToolClick
-        Dim mainform As frmBrowser
-        Dim mainform2 As frmBrowser
-        Dim mainform3 As frmBrowser
+        Dim objTicketBrowser As frmBrowser
+        Dim objForumBrowser As frmBrowser
+        Dim objOnlineBrowser As frmBrowser
         Dim selectname As String
         selectname = e.Tool.Key.ToString
         Select Case selectname
@@ -111,22 +111,22 @@ Partial Public Class frmmain
             Case "Online Ticket"
                 ' Each click builds a new browser form, so repeated clicks open separate child
                 ' windows rather than reusing one.
-                mainform = New frmBrowser()
+                objTicketBrowser = New frmBrowser()
                 ' MdiParent is set before URLPath so the page loads in a window that already sits
                 ' inside this main window.
-                mainform.MdiParent = Me
-                mainform.Text = "Vendor Online Ticket"
-                mainform.URLPath("http://www.vendor.example/index.php?option=com_pro_desk&include_file=ticket_submit.php")
+                objTicketBrowser.MdiParent = Me
+                objTicketBrowser.Text = "Vendor Online Ticket"
+                objTicketBrowser.URLPath("http://www.vendor.example/index.php?option=com_pro_desk&include_file=ticket_submit.php")
             Case "Online Forum"
-                mainform2 = New frmBrowser()
-                mainform2.MdiParent = Me
-                mainform2.Text = "Vendor Online Forum"
-                mainform2.URLPath("http://www.vendor.example/component/option,com_fireboard/Itemid,0/")
+                objForumBrowser = New frmBrowser()
+                objForumBrowser.MdiParent = Me
+                objForumBrowser.Text = "Vendor Online Forum"
+                objForumBrowser.URLPath("http://www.vendor.example/component/option,com_fireboard/Itemid,0/")
             Case "Caldanix Online"
-                mainform3 = New frmBrowser()
-                mainform3.MdiParent = Me
-                mainform3.Text = "Vendor Online"
-                mainform3.URLPath("http://www.vendor.example")
+                objOnlineBrowser = New frmBrowser()
+                objOnlineBrowser.MdiParent = Me
+                objOnlineBrowser.Text = "Vendor Online"
+                objOnlineBrowser.URLPath("http://www.vendor.example")
             Case "About"
                 ' This uses the My.Forms default instance and shows it modally, so the main window
                 ' is blocked until the dialog closes.
