@@ -87,25 +87,25 @@ Module Module1
         configurationString = System.Configuration.ConfigurationManager.AppSettings("conres")
         Dim resdata(5) As String
         resdata = configurationString.Split(";")
-        Dim tmpstring(1) As String
-        Dim InsaConn As String
+        Dim strNameValue(1) As String
+        Dim strConnPart As String
         server = ""
         resdatabase = ""
         resuserid = ""
         respassword = ""
         Dim cnt As Integer
         For cnt = 0 To resdata.GetUpperBound(0) Step 1
-            InsaConn = resdata(cnt)
-            tmpstring = InsaConn.Split("=")
-            Select Case tmpstring(0)
+            strConnPart = resdata(cnt)
+            strNameValue = strConnPart.Split("=")
+            Select Case strNameValue(0)
                 Case "user"
-                    resuserid = tmpstring(1)
+                    resuserid = strNameValue(1)
                 Case "database"
-                    resdatabase = tmpstring(1)
+                    resdatabase = strNameValue(1)
                 Case "pwd"
-                    respassword = tmpstring(1)
+                    respassword = strNameValue(1)
                 Case "server"
-                    server = tmpstring(1)
+                    server = strNameValue(1)
             End Select
 
         Next
@@ -126,17 +126,17 @@ Module Module1
         accuserid = ""
         accpassword = ""
         For cnt = 0 To Accdata.GetUpperBound(0) Step 1
-            InsaConn = Accdata(cnt)
-            tmpstring = InsaConn.Split("=")
-            Select Case tmpstring(0)
+            strConnPart = Accdata(cnt)
+            strNameValue = strConnPart.Split("=")
+            Select Case strNameValue(0)
                 Case "user"
-                    accuserid = tmpstring(1)
+                    accuserid = strNameValue(1)
                 Case "database"
-                    accdatabase = tmpstring(1)
+                    accdatabase = strNameValue(1)
                 Case "pwd"
-                    accpassword = tmpstring(1)
+                    accpassword = strNameValue(1)
                 Case "server"
-                    server = tmpstring(1)
+                    server = strNameValue(1)
             End Select
         Next
 
