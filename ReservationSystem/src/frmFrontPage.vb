@@ -231,7 +231,7 @@ Public Class frmFrontPage
     Private Sub fillResortRoomStatus()
         Dim ResortID As Integer
         Dim RoomCategoryCode As String
-        Dim str As String
+        Dim strSql As String
         Dim dt As New DataTable
         Dim ds2 As New DataSet
         ' Clearing the columns also removes every row, so each call starts from an empty grid.
@@ -285,8 +285,8 @@ Public Class frmFrontPage
                 Loop
             End If
 
-            str = "spresortRoomStatusDupForQualaLor '" & Format(dtmProductDateR, "yyyy/MM/dd") & "','" & Format(dtmProductDateR.AddMonths(1), "yyyy/MM/dd") & "'," & ResortID & " ," & GintCompanyID & ",'" & RoomCategoryCode & "',1"
-            dr = objclscommRes2.fnReturnRecordset(str)
+            strSql = "spresortRoomStatusDupForQualaLor '" & Format(dtmProductDateR, "yyyy/MM/dd") & "','" & Format(dtmProductDateR.AddMonths(1), "yyyy/MM/dd") & "'," & ResortID & " ," & GintCompanyID & ",'" & RoomCategoryCode & "',1"
+            dr = objclscommRes2.fnReturnRecordset(strSql)
             Do
                 DgGridView.Rows.Add()
 
