@@ -221,16 +221,14 @@ Partial Public Class frmRoomAllocationChart
             ugStatusTab.Tabs(1).Text = "T/O Status"
             ' Both branches clear the grid with an empty DataTable, so a mode change never leaves
             ' old results on screen.
-            Dim dta As New DataTable
-            ugResortStatus.DataSource = dta
+            ugResortStatus.DataSource = New DataTable
             invisibleAll()
         Else
             ' Unchecking hides the results and the allotment filter. The option being checked then
             ' sets its own layout.
             ugStatusTab.Visible = False
             cmdClose.Visible = False
-            Dim dta As New DataTable
-            ugResortStatus.DataSource = dta
+            ugResortStatus.DataSource = New DataTable
             cmdShowAll.Visible = False
             fraAllotment.Visible = False
         End If
@@ -250,8 +248,7 @@ Partial Public Class frmRoomAllocationChart
         cmdGo.Visible = True
         cmdFullScreen.Visible = False
         fraAllotment.Visible = True
-        Dim grdds As New DataSet
-        ugResortStatus.DataSource = grdds
+        ugResortStatus.DataSource = New DataSet
         ugStatusTab.Tabs(1).Visible = False
         ugStatusTab.Visible = False
         ' With dtpToDate.Right = 300 and a Go width of 100, Go sits at x = 325, level with the
@@ -265,15 +262,13 @@ Partial Public Class frmRoomAllocationChart
         If optTo.Checked = True Then
             ugStatusTab.Tabs(0).Text = "Resort Status"
             ugStatusTab.Tabs(1).Text = "T/O Status"
-            Dim dta As New DataTable
-            ugResortStatus.DataSource = dta
+            ugResortStatus.DataSource = New DataTable
             invisibleAll()
         Else
             ugStatusTab.Visible = False
             cmdClose.Visible = False
             fraAllotment.Visible = False
-            Dim dta As New DataTable
-            ugResortStatus.DataSource = dta
+            ugResortStatus.DataSource = New DataTable
             cmdShowAll.Visible = False
         End If
     End Sub

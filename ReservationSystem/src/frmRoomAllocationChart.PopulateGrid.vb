@@ -104,12 +104,10 @@ Partial Public Class frmRoomAllocationChart
     ''' </summary>
     Private Sub populateGrid()
 
-        Dim rsTemp As New DataTable
-        ugResortStatus.DataSource = rsTemp
+        ugResortStatus.DataSource = New DataTable
         ugResortStatus.DisplayLayout.Bands(0).Reset()
 
-        Dim rsTempTO As New DataTable
-        ugTourOperator.DataSource = rsTempTO
+        ugTourOperator.DataSource = New DataTable
         ugTourOperator.DisplayLayout.Bands(0).Reset()
 
         If lstRoomcategory.Items.Count = 0 Then
