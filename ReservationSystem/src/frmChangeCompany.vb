@@ -7,7 +7,7 @@ Public Class frmChangeCompany
         listcompany()
     End Sub
     Private Sub listcompany()
-        Dim objcmd As SqlClient.SqlDataReader = Nothing
+        Dim objReader As SqlClient.SqlDataReader = Nothing
         Dim strCompanyId As String
         Dim strQuery As String
         Try
@@ -20,11 +20,11 @@ Public Class frmChangeCompany
             'to fetch all the company to which the user is allowed except to the company 
             'from which user LoggedIn to the system 
 
-            objcmd = objclscommAcc.fnReturnRecordset(strQuery)
-            If objcmd.HasRows Then
+            objReader = objclscommAcc.fnReturnRecordset(strQuery)
+            If objReader.HasRows Then
                 Do
-                    strCompanyId = strCompanyId & objcmd("companyid") & ","
-                Loop While (objcmd.Read())
+                    strCompanyId = strCompanyId & objReader("companyid") & ","
+                Loop While (objReader.Read())
                 If Len(strCompanyId) > 0 Then
                     strCompanyId = strCompanyId.Remove(Len(strCompanyId) - 1, 1)
                 End If
@@ -47,8 +47,8 @@ Public Class frmChangeCompany
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
         Finally
-            If objcmd IsNot Nothing Then
-                objcmd.Close()
+            If objReader IsNot Nothing Then
+                objReader.Close()
             End If
         End Try
     End Sub
@@ -58,22 +58,22 @@ Public Class frmChangeCompany
     End Sub
 
     Private Sub cmdChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChange.Click
-        Dim strNewCompany As String
+        Dim strExeName As String
         Dim intNewUser As Integer
         Dim intNewCompanyId As Integer
         Dim strParameters As String
 
-        strNewCompany = ""
+        strExeName = ""
         intNewUser = 0
         intNewCompanyId = 0
 
-        strNewCompany = "\ReservationSystem.exe "
+        strExeName = "\ReservationSystem.exe "
         intNewCompanyId = ugcompany.Selected.Rows(0).Cells(0).Text.ToString().Trim() 'Changed for changing User Permission - 08/20/2009
         intNewUser = objclscommAcc.fnReturnField("Select UserID From Users Where CompanyID=" & intNewCompanyId & " And UserName='" & Replace(strUserName, "'", "''") & "' And UserPwd='" & Replace(strUserPassword, "'", "''") & "'") 'Changed for changing User Permission - 08/20/2009
         strParameters = intNewCompanyId & ":" & intNewUser & ":" & Format(gdtProcessDate, "yyyy/MM/dd") & ":" & "CALDANIX/VB/PROJ/002"
         If (FiesMessageBox.FiesMsgBox.Show("If you change the company,any related or unsaved data will be lost. Do you wish to continue ?", GStrMsgBoxCaption, FiesMessageBox.FiesMsgBox.CYButtons.YNy, FiesMessageBox.FiesMsgBox.CYIcon.Question) = Windows.Forms.DialogResult.Yes) Then
             GblnChangeCompany = True
-            Shell(My.Application.Info.DirectoryPath & strNewCompany & strParameters, AppWinStyle.NormalFocus)
+            Shell(My.Application.Info.DirectoryPath & strExeName & strParameters, AppWinStyle.NormalFocus)
             End
         Else
             GblnChangeCompany = False
