@@ -21,7 +21,7 @@ Partial Public Class frmReport
         Dim xlsheet As Microsoft.Office.Interop.Excel.Application
         Dim objWb As Object        ' Excel workbook
         Dim objSheet As Object
-        Dim i, Colcount, Rowcount, richildirrow, tot, ch2 As Integer
+        Dim i, Colcount, Rowcount, richildirrow, totCol, dateRow As Integer
         Dim RowIndex As Long
         Dim totaltotoccupied, totaltotoccupied1, intTotatale As Integer
         Dim strroomtype As String
@@ -160,11 +160,11 @@ Partial Public Class frmReport
         ' places the total row after that many data rows.
         intTotatale = rsroomtype.Item("noofRecord")
         Rowcount = 10
-        ch2 = Rowcount
-        ' Tot is the first column after all room-type blocks. Each type takes four columns
-        ' starting at column 2, so with 3 types the blocks use columns 2 to 13 and tot is 14,
+        dateRow = Rowcount
+        ' totCol is the first column after all room-type blocks. Each type takes four columns
+        ' starting at column 2, so with 3 types the blocks use columns 2 to 13 and totCol is 14,
         ' putting Tot Pax to Tot Occ % in columns 14 to 18.
-        tot = (richildirrow * 4) + 2
+        totCol = (richildirrow * 4) + 2
         objSheet.Range("a1").ColumnWidth = 11
         intcolumncount = 2
         i = intcolumncount
@@ -211,7 +211,7 @@ Partial Public Class frmReport
                     ' Every type restarts at row 11. Each type is therefore expected to return the
                     ' same dates in the same order, since all types share the date column and the
                     ' Tot columns on each row.
-                    ch2 = Rowcount + 1
+                    dateRow = Rowcount + 1
                     Colcount = 0
                     ' The type name sits on row 9, merged over its Allo, Occp, Avl and Occp %
                     ' columns.
@@ -251,78 +251,78 @@ Partial Public Class frmReport
                     objSheet.Cells(Rowcount, intcolumncount + 3).ColumnWidth = 10 'to change the width of the column
                     objSheet.Cells(Rowcount, intcolumncount + 3).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
 
-                    objSheet.Cells(Rowcount, tot) = "Tot Pax"
-                    objSheet.Cells(Rowcount, tot).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
-                    objSheet.Cells(Rowcount, tot).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
-                    objSheet.Cells(Rowcount, tot).ColumnWidth = 10 'to change the width of the column
-                    objSheet.Cells(Rowcount, tot).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
+                    objSheet.Cells(Rowcount, totCol) = "Tot Pax"
+                    objSheet.Cells(Rowcount, totCol).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+                    objSheet.Cells(Rowcount, totCol).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
+                    objSheet.Cells(Rowcount, totCol).ColumnWidth = 10 'to change the width of the column
+                    objSheet.Cells(Rowcount, totCol).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
 
-                    objSheet.Cells(Rowcount, tot + 1) = " Tot Occ"
-                    objSheet.Cells(Rowcount, tot + 1).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
-                    objSheet.Cells(Rowcount, tot + 1).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
-                    objSheet.Cells(Rowcount, tot + 1).ColumnWidth = 10 'to change the width of the column
-                    objSheet.Cells(Rowcount, tot + 1).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
+                    objSheet.Cells(Rowcount, totCol + 1) = " Tot Occ"
+                    objSheet.Cells(Rowcount, totCol + 1).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+                    objSheet.Cells(Rowcount, totCol + 1).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
+                    objSheet.Cells(Rowcount, totCol + 1).ColumnWidth = 10 'to change the width of the column
+                    objSheet.Cells(Rowcount, totCol + 1).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
 
-                    objSheet.Cells(Rowcount, tot + 2) = "Tot Avl  "
-                    objSheet.Cells(Rowcount, tot + 2).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
-                    objSheet.Cells(Rowcount, tot + 2).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
-                    objSheet.Cells(Rowcount, tot + 2).ColumnWidth = 10 'to change the width of the column
-                    objSheet.Cells(Rowcount, tot + 2).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
+                    objSheet.Cells(Rowcount, totCol + 2) = "Tot Avl  "
+                    objSheet.Cells(Rowcount, totCol + 2).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+                    objSheet.Cells(Rowcount, totCol + 2).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
+                    objSheet.Cells(Rowcount, totCol + 2).ColumnWidth = 10 'to change the width of the column
+                    objSheet.Cells(Rowcount, totCol + 2).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
 
-                    objSheet.Cells(Rowcount, tot + 3) = "Tot Altd  "
-                    objSheet.Cells(Rowcount, tot + 3).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
-                    objSheet.Cells(Rowcount, tot + 3).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
-                    objSheet.Cells(Rowcount, tot + 3).ColumnWidth = 10 'to change the width of the column
-                    objSheet.Cells(Rowcount, tot + 3).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
+                    objSheet.Cells(Rowcount, totCol + 3) = "Tot Altd  "
+                    objSheet.Cells(Rowcount, totCol + 3).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+                    objSheet.Cells(Rowcount, totCol + 3).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
+                    objSheet.Cells(Rowcount, totCol + 3).ColumnWidth = 10 'to change the width of the column
+                    objSheet.Cells(Rowcount, totCol + 3).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
 
-                    objSheet.Cells(Rowcount, tot + 4) = "Tot Occ %"
-                    objSheet.Cells(Rowcount, tot + 4).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
-                    objSheet.Cells(Rowcount, tot + 4).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
-                    objSheet.Cells(Rowcount, tot + 4).ColumnWidth = 12  'to change the width of the column
-                    objSheet.Cells(Rowcount, tot + 4).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
+                    objSheet.Cells(Rowcount, totCol + 4) = "Tot Occ %"
+                    objSheet.Cells(Rowcount, totCol + 4).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1
+                    objSheet.Cells(Rowcount, totCol + 4).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).LineStyle = 1
+                    objSheet.Cells(Rowcount, totCol + 4).ColumnWidth = 12  'to change the width of the column
+                    objSheet.Cells(Rowcount, totCol + 4).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlRight
                     i = intcolumncount
                     intcolumncount = intcolumncount + 4
                 End If
 
                 ' Each type rewrites the date in column 1 for the same rows.
-                objSheet.Cells(ch2, 1) = Format(CDate(rsroomtype.Item("dtDate")), "yyyy/MM/dd")
-                objSheet.Cells(ch2, 1).ColumnWidth = objSheet.Cells(ch2, 1).ColumnWidth + 0.07
-                objSheet.Cells(ch2, i) = rsroomtype.Item("rcalloted")
+                objSheet.Cells(dateRow, 1) = Format(CDate(rsroomtype.Item("dtDate")), "yyyy/MM/dd")
+                objSheet.Cells(dateRow, 1).ColumnWidth = objSheet.Cells(dateRow, 1).ColumnWidth + 0.07
+                objSheet.Cells(dateRow, i) = rsroomtype.Item("rcalloted")
                 ' This and the occupied sum give the type's total row.
                 Protyperoom = Protyperoom + rsroomtype.Item("rcalloted")
 
 
-                objSheet.Cells(ch2, i + 1) = rsroomtype.Item("occupied")
+                objSheet.Cells(dateRow, i + 1) = rsroomtype.Item("occupied")
                 Protypetotoccupid1 = Protypetotoccupid1 + rsroomtype.Item("occupied")
 
-                objSheet.Cells(ch2, i + 2) = rsroomtype.Item("rcalloted") - rsroomtype.Item("occupied")
+                objSheet.Cells(dateRow, i + 2) = rsroomtype.Item("rcalloted") - rsroomtype.Item("occupied")
                 If rsroomtype.Item("rcalloted") = 0 Then
-                    objSheet.Cells(ch2, i + 3) = 0
+                    objSheet.Cells(dateRow, i + 3) = 0
                 Else
                     ' For example, 18 occupied of 24 allotted gives 75.00.
-                    objSheet.Cells(ch2, i + 3) = Format((rsroomtype.Item("occupied") / rsroomtype.Item("rcalloted")) * 100, "###0.00")
+                    objSheet.Cells(dateRow, i + 3) = Format((rsroomtype.Item("occupied") / rsroomtype.Item("rcalloted")) * 100, "###0.00")
                 End If
 
                 'For pax no
-                objSheet.Cells(ch2, tot) = objSheet.Cells(ch2, tot).value + Val(rsroomtype.Item("noofpax"))
+                objSheet.Cells(dateRow, totCol) = objSheet.Cells(dateRow, totCol).value + Val(rsroomtype.Item("noofpax"))
                 'For Occc
-                objSheet.Cells(ch2, tot + 1) = objSheet.Cells(ch2, tot + 1).value + rsroomtype.Item("occupied")
+                objSheet.Cells(dateRow, totCol + 1) = objSheet.Cells(dateRow, totCol + 1).value + rsroomtype.Item("occupied")
                 'For Avl
-                objSheet.Cells(ch2, tot + 2) = objSheet.Cells(ch2, tot + 2).value + _
+                objSheet.Cells(dateRow, totCol + 2) = objSheet.Cells(dateRow, totCol + 2).value + _
                 (rsroomtype.Item("rcalloted") - rsroomtype.Item("occupied"))
                 'For Altd
-                objSheet.Cells(ch2, tot + 3) = objSheet.Cells(ch2, tot + 3).value + rsroomtype.Item("rcalloted")
+                objSheet.Cells(dateRow, totCol + 3) = objSheet.Cells(dateRow, totCol + 3).value + rsroomtype.Item("rcalloted")
                 'For occpc
-                If objSheet.Cells(ch2, tot + 3).value = 0 Then
-                    objSheet.Cells(ch2, tot + 4) = 0
+                If objSheet.Cells(dateRow, totCol + 3).value = 0 Then
+                    objSheet.Cells(dateRow, totCol + 4) = 0
                 Else
-                    objSheet.Cells(ch2, tot + 4) = (objSheet.Cells(ch2, tot + 1).value / objSheet.Cells(ch2, tot + 3).value) * 100
+                    objSheet.Cells(dateRow, totCol + 4) = (objSheet.Cells(dateRow, totCol + 1).value / objSheet.Cells(dateRow, totCol + 3).value) * 100
                 End If
                 ' The Tot cells above build up across room types by adding to what earlier types
                 ' left on the same row; an empty cell adds as 0. Tot Occ % is recomputed from the
                 ' running cells each time, so after the last type it covers all types for that
                 ' date.
-                ch2 = ch2 + 1
+                dateRow = dateRow + 1
                 strroomtype = CStr(rsroomtype.Item("roomtype"))
             Loop While rsroomtype.Read
         End If
@@ -355,38 +355,38 @@ Partial Public Class frmReport
         Protypetotoccupid1 = 0
         rcalloted = 0
 
-        ch2 = Rowcount + 1
+        dateRow = Rowcount + 1
         ' The grand totals of the Tot columns are summed back from the sheet, one row per date.
         ' Each row's Tot Occ % is reformatted to two decimals on the way.
         For f = 1 To intTotatale
-            noofpax = noofpax + objSheet.Cells(ch2, tot).value
-            Protypetotoccupid1 = Protypetotoccupid1 + objSheet.Cells(ch2, tot + 1).value
-            Protyperoom = Protyperoom + objSheet.Cells(ch2, tot + 2).value
-            rcalloted = rcalloted + objSheet.Cells(ch2, tot + 3).value
-            objSheet.Cells(ch2, tot + 4).value = Format(objSheet.Cells(ch2, tot + 4).value, "###0.00")
-            ch2 = ch2 + 1
+            noofpax = noofpax + objSheet.Cells(dateRow, totCol).value
+            Protypetotoccupid1 = Protypetotoccupid1 + objSheet.Cells(dateRow, totCol + 1).value
+            Protyperoom = Protyperoom + objSheet.Cells(dateRow, totCol + 2).value
+            rcalloted = rcalloted + objSheet.Cells(dateRow, totCol + 3).value
+            objSheet.Cells(dateRow, totCol + 4).value = Format(objSheet.Cells(dateRow, totCol + 4).value, "###0.00")
+            dateRow = dateRow + 1
         Next
 
-        objSheet.Cells(intTotatale + Rowcount + 1, tot) = noofpax
-        objSheet.Cells(intTotatale + Rowcount + 1, tot).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1 'For border line
-        objSheet.Cells(intTotatale + Rowcount + 1, tot + 1) = Protypetotoccupid1
-        objSheet.Cells(intTotatale + Rowcount + 1, tot + 1).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1 'For border line
-        objSheet.Cells(intTotatale + Rowcount + 1, tot + 2) = Protyperoom
-        objSheet.Cells(intTotatale + Rowcount + 1, tot + 2).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1 'For border line
-        objSheet.Cells(intTotatale + Rowcount + 1, tot + 3) = rcalloted
-        objSheet.Cells(intTotatale + Rowcount + 1, tot + 3).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1 'For border line
+        objSheet.Cells(intTotatale + Rowcount + 1, totCol) = noofpax
+        objSheet.Cells(intTotatale + Rowcount + 1, totCol).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1 'For border line
+        objSheet.Cells(intTotatale + Rowcount + 1, totCol + 1) = Protypetotoccupid1
+        objSheet.Cells(intTotatale + Rowcount + 1, totCol + 1).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1 'For border line
+        objSheet.Cells(intTotatale + Rowcount + 1, totCol + 2) = Protyperoom
+        objSheet.Cells(intTotatale + Rowcount + 1, totCol + 2).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1 'For border line
+        objSheet.Cells(intTotatale + Rowcount + 1, totCol + 3) = rcalloted
+        objSheet.Cells(intTotatale + Rowcount + 1, totCol + 3).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1 'For border line
 
         ' The overall percentage uses the allotted and occupied sums built from the per-type
         ' totals, not the sheet pass above; a zero allotment gives 0.
         If totaltotoccupied = 0 Then
-            objSheet.Cells(intTotatale + Rowcount + 1, tot + 4) = 0
+            objSheet.Cells(intTotatale + Rowcount + 1, totCol + 4) = 0
         Else
-            objSheet.Cells(intTotatale + Rowcount + 1, tot + 4) = Format((totaltotoccupied1 / totaltotoccupied) * 100, "###0.00")
+            objSheet.Cells(intTotatale + Rowcount + 1, totCol + 4) = Format((totaltotoccupied1 / totaltotoccupied) * 100, "###0.00")
         End If
-        objSheet.Cells(intTotatale + Rowcount + 1, tot + 4).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1 'For border line
+        objSheet.Cells(intTotatale + Rowcount + 1, totCol + 4).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle = 1 'For border line
 
         xlsheet.FixedDecimalPlaces = 2
-        For f = 1 To tot + 2
+        For f = 1 To totCol + 2
             objSheet.Cells(Rowcount + 1, f).EntireColumn.AutoFit()
         Next
         ' Marking the workbook as saved stops Excel asking to save it when the user closes it.
