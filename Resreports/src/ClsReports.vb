@@ -20,7 +20,7 @@ Public Class ClsReports
 
         connection = ConfigurationManager.AppSettings("conres")
         Dim j, i As Integer
-        Dim Ent, Loc, Comp, issuinPoint, CurrValue As String
+        Dim Ent, Loc, Comp, issuinPoint As String
         arr = New String(5) {}
         Arrcon = connection.Split(";"c)
         ArrCompanyDet = New String(1) {}
@@ -28,8 +28,7 @@ Public Class ClsReports
         ' leaves its field unchanged.
         For i = 0 To Arrcon.GetUpperBound(0)
             ArrCompanyDet = Arrcon(i).Split("="c)
-            CurrValue = ArrCompanyDet(0)
-            Select Case CurrValue
+            Select Case ArrCompanyDet(0)
                 Case "user"
                     userid = ArrCompanyDet(1)
                 Case "database"
