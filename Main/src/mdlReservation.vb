@@ -100,7 +100,7 @@ Module mdlReservation
             Dim ArrConnStr(5) As String
             Dim ArrConnStr1() As String
             Dim ServerName, DatabaseName, passWord, UserName As String
-            Dim val As Integer
+            Dim i As Integer
             ' Example: "server=S1;database=D1;user=u1;pwd=p1" gives ServerName S1, DatabaseName
             ' D1, UserName u1, passWord p1. Keys match case-sensitively, unknown keys and the
             ' empty segment after a trailing ';' are ignored, and a key not present keeps the
@@ -111,10 +111,10 @@ Module mdlReservation
             passWord = ""
             UserName = ""
             ArrConnStr1 = New String(1) {}
-            For val = 0 To ArrConnStr.GetUpperBound(0)
+            For i = 0 To ArrConnStr.GetUpperBound(0)
                 ' A matched key with no '=' makes index 1 out of range, and that exception lands
                 ' in the Catch. A value holding '=' keeps only the text before its second '='.
-                ArrConnStr1 = ArrConnStr(val).Split("=")
+                ArrConnStr1 = ArrConnStr(i).Split("=")
                 Select Case ArrConnStr1(0)
                     Case "user"
                         UserName = ArrConnStr1(1)
@@ -146,15 +146,15 @@ Module mdlReservation
             Dim ArrConnStr(5) As String
             Dim ArrConnStr1() As String
             Dim ServerName, DatabaseName, passWord, UserName As String
-            Dim val As Integer
+            Dim i As Integer
             ArrConnStr = strConStr.Split(";")
             ServerName = ""
             DatabaseName = ""
             passWord = ""
             UserName = ""
             ArrConnStr1 = New String(1) {}
-            For val = 0 To ArrConnStr.GetUpperBound(0)
-                ArrConnStr1 = ArrConnStr(val).Split("=")
+            For i = 0 To ArrConnStr.GetUpperBound(0)
+                ArrConnStr1 = ArrConnStr(i).Split("=")
                 Select Case ArrConnStr1(0)
                     Case "user"
                         UserName = ArrConnStr1(1)
