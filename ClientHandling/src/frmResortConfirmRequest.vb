@@ -674,7 +674,7 @@ Friend Class frmResortConfirmRequest
         Me.Cursor = Cursors.WaitCursor
         objUserActivity.LogActivity(intCompanyID, intUserID, intInterfaceid, CommonModule.ClsCommonDB.Activity.Print, Me, "None", "None")
 
-        Dim int, intTicked As Integer
+        Dim i, intTicked As Integer
         Dim strResvId As String
         Dim strComments As String
 
@@ -710,12 +710,12 @@ Friend Class frmResortConfirmRequest
 
         ' Only ticked rows count, not highlighted ones. Each id is followed by a comma, and the
         ' last comma is removed before use.
-        For int = 0 To lstResvDetails.Items.Count - 1
-            If lstResvDetails.Items(int).Checked = True Then
+        For i = 0 To lstResvDetails.Items.Count - 1
+            If lstResvDetails.Items(i).Checked = True Then
                 ' intTicked is 1 only when at least one row is ticked. It matches the non-empty
                 ' strResvId check above.
                 intTicked = 1
-                strResvId = strResvId & lstResvDetails.Items(int).SubItems(1).Text & ","
+                strResvId = strResvId & lstResvDetails.Items(i).SubItems(1).Text & ","
             End If
         Next
 
