@@ -12,8 +12,8 @@ Public Class frmDate
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         Try
             'Validation for Period
-            Dim Counti As Integer
-            Dim Countj As Integer
+            Dim intMstrColCount As Integer
+            Dim intMstrRowCount As Integer
             ' Equal dates pass, so a one-day period is allowed.
             If dtpFrmDt.Value > dtpToDt.Value Then
                 FiesMsgBox.Show(("From date should be less than To date"), GStrMsgBoxCaption, FiesMsgBox.CYButtons.OK, FiesMsgBox.CYIcon.ERR)
@@ -107,12 +107,12 @@ Public Class frmDate
                 End If
             Next
             'Update the Labels for Period
-            Counti = objfrmRates.ugRoomRateMstr.DisplayLayout.Bands(0).Columns.Count
-            Countj = objfrmRates.ugRoomRateMstr.Rows.Count
+            intMstrColCount = objfrmRates.ugRoomRateMstr.DisplayLayout.Bands(0).Columns.Count
+            intMstrRowCount = objfrmRates.ugRoomRateMstr.Rows.Count
             ' This takes the From of the first row and the To of the last row. It expects at least
             ' one row, sorted by period.
-            objfrmRates.lblFromDate.Text = CStr(objfrmRates.ugRoomRateMstr.Rows(0).Cells(Counti - 2).Value)
-            objfrmRates.lblToDate.Text = CStr(objfrmRates.ugRoomRateMstr.Rows(Countj - 1).Cells(Counti - 1).Value)
+            objfrmRates.lblFromDate.Text = CStr(objfrmRates.ugRoomRateMstr.Rows(0).Cells(intMstrColCount - 2).Value)
+            objfrmRates.lblToDate.Text = CStr(objfrmRates.ugRoomRateMstr.Rows(intMstrRowCount - 1).Cells(intMstrColCount - 1).Value)
             ' This prefills the next period on the parent form. A new To of 31/05/2024 gives
             ' 01/06/2024 to 30/06/2024.
             objfrmRates.dtpFrmDt.Value = dtpToDt.Value.AddDays(1)
