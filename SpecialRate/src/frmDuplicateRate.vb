@@ -18,7 +18,7 @@ Public Class frmDuplicateRate
             Dim intColumnCount As Integer
             Dim intRow As Integer
             Dim intColumn As Integer
-            Dim intSuppCount As Integer
+            Dim intCancelPeriodId As Integer
 
             '-------------------CHECKS IF THE SELECTED PERIOD IS ALREADY ADDED --------------------------------------
             intCount = objfrmRates.ugRoomRateMstr.Rows.Count
@@ -216,8 +216,8 @@ Public Class frmDuplicateRate
             ' Cell 11 of the new rows continues from the last row of the grid; an empty grid has
             ' no rows to copy. If the last row holds 4, every row copied in this run gets 5,
             ' because the number is worked out once before the loop.
-            If intCount >= 0 Then intSuppCount = CInt(objfrmRates.ugCancellationGrid.Rows(intCount).Cells(11).Value)
-            intSuppCount = intSuppCount + 1
+            If intCount >= 0 Then intCancelPeriodId = CInt(objfrmRates.ugCancellationGrid.Rows(intCount).Cells(11).Value)
+            intCancelPeriodId = intCancelPeriodId + 1
             For intRow = 0 To objfrmRates.ugCancellationGrid.Rows.Count - 1
                 If objfrmRates.ugCancellationGrid.Rows(intRow).Cells(12).Value = dteFrom And objfrmRates.ugCancellationGrid.Rows(intRow).Cells(13).Value = dteTo Then
                     objfrmRates.ugCancellationGrid.DisplayLayout.Bands(0).AddNew()
@@ -229,7 +229,7 @@ Public Class frmDuplicateRate
                             Case 0
                                 objfrmRates.ugCancellationGrid.Rows(intCount).Cells(intColumn).Value = Format(dtpFrmDt.Value, "dd/MMM/yyy") & " to " & Format(dtpToDt.Value, "dd/MMM/yyy")
                             Case 11
-                                objfrmRates.ugCancellationGrid.Rows(intCount).Cells(intColumn).Value = intSuppCount
+                                objfrmRates.ugCancellationGrid.Rows(intCount).Cells(intColumn).Value = intCancelPeriodId
                             Case 12
                                 ' Cells 12 and 13 receive formatted date strings, not Date values.
                                 objfrmRates.ugCancellationGrid.Rows(intCount).Cells(intColumn).Value = Format(dtpFrmDt.Value, "dd/MMM/yyy")
