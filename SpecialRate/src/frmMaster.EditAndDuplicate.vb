@@ -63,7 +63,7 @@ Partial Friend Class frmMaster
             Dim irow9 As Integer
             Dim irow10 As Integer
             Dim irow11 As Integer
-            Dim metype As Integer
+            Dim irow6 As Integer
             Dim irow12 As Integer
             Dim irow13 As Integer
 
@@ -149,7 +149,7 @@ Partial Friend Class frmMaster
 
                 objfrmMarkup.ugTourTransChildRate.DisplayLayout.Bands(0).Reset()
                 If objfrmMarkup.ugTourTransChildRate.Rows.Count > 0 Then
-                    For metype = 0 To objfrmMarkup.ugTourTransChildRate.Rows.Count - 1
+                    For irow6 = 0 To objfrmMarkup.ugTourTransChildRate.Rows.Count - 1
                         objfrmMarkup.ugTourTransChildRate.Rows(0).Delete(False)
                     Next
                 End If
@@ -334,14 +334,14 @@ Partial Friend Class frmMaster
                         MasterID = row.Cells(0).Value
                         ' Cell 0 holds the sheet id, cell 3 the rate code and cell 9 the active
                         ' flag. Reordering the grid columns would change what is read here.
-                        blnRowId = row.Cells(9).Value
+                        blnRowActive = row.Cells(9).Value
                         strRateCode = row.Cells(3).Value
                         ' Delete is only switched here when intRights is 0. Active sheets (cell 9)
                         ' then have every delete control disabled. For other rights values the
                         ' delete controls keep their current state.
                         If intRights = 0 Then
 
-                            Dim blnActive As Boolean = (blnRowId = "True")
+                            Dim blnActive As Boolean = (blnRowActive = "True")
                             If blnActive = True Then
                                 CmdDelete.Enabled = False
                                 ToolStripDelete.Enabled = False

@@ -70,7 +70,7 @@ Partial Friend Class frmMaster
     ''' </summary>
     Private intNoofRows As Short
     Private searchText As String
-    Private blnRowId As Boolean
+    Private blnRowActive As Boolean
     Private strRateCode As String
     Private sql As String
     ''' <summary>
