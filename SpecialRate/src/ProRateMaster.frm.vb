@@ -5,17 +5,17 @@ Partial Friend Class frmMaster
 
 #Region " frmMaster_Load "
     Private Sub frmMaster_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim strGridVisible As String
+        Dim strDetailedRateSheet As String
         Try
 
-            strGridVisible = ""
+            strDetailedRateSheet = ""
             ' A null setting comes back as an empty string and counts as off. Any other value goes
             ' through CBool, and a value it cannot convert raises and skips the rest of the load.
-            strGridVisible = objclsComnRes.fnReturnField("select IsNull(detailedRatesheet,'') from settings where companyid=" & GintCompanyID & "")
-            If strGridVisible = "" Then
+            strDetailedRateSheet = objclsComnRes.fnReturnField("select IsNull(detailedRatesheet,'') from settings where companyid=" & GintCompanyID & "")
+            If strDetailedRateSheet = "" Then
                 blnRateSheetType = False
             Else
-                blnRateSheetType = CBool(strGridVisible)
+                blnRateSheetType = CBool(strDetailedRateSheet)
             End If
             ' The max limit button appears only when the detailedRatesheet setting is on.
             If blnRateSheetType = False Then
