@@ -11,14 +11,14 @@ Partial Friend Class frmRateSheetPopup
     ''' </summary>
     Private Sub fnInsertAccomodation()
         Dim intIndex As Integer
-        Dim roomType As String
+        Dim strActivePeriod As String
 
         Try
             'Accomodation
             If intAccoFlag = 2 Then
                 ' Cell 2 of the active row is the key that ties rows to a period: cell 2 in the
                 ' room grid and cell 1 in the child grid are compared with it throughout.
-                roomType = CStr(objfrmRates.ugRoomRateMstr.ActiveRow.Cells(2).Value)
+                strActivePeriod = CStr(objfrmRates.ugRoomRateMstr.ActiveRow.Cells(2).Value)
                 ' Meal-plan columns are expected to start at column 5 in the room grid and column
                 ' 3 in the child grid, with as many columns as the list has items; otherwise the
                 ' index runs past the band's columns and the Catch handles it.
@@ -32,7 +32,7 @@ Partial Friend Class frmRateSheetPopup
                             If lvwMealPlans.Items(i).Checked = True Then
                                 objfrmRates.ugRoomRateMstr.DisplayLayout.Bands(0).Columns(intCnt).Hidden = False
                                 For j = 0 To objfrmRates.ugRoomRateMstr.Rows.Count - 1
-                                    If objfrmRates.ugRoomRateMstr.Rows(j).Cells(2).Value = roomType Then
+                                    If objfrmRates.ugRoomRateMstr.Rows(j).Cells(2).Value = strActivePeriod Then
                                         ' Only cells of the active period's rows are whitened, so
                                         ' other periods keep their colours.
                                         objfrmRates.ugRoomRateMstr.Rows(j).Cells(intCnt).Appearance.BackColor = System.Drawing.Color.White
@@ -45,7 +45,7 @@ Partial Friend Class frmRateSheetPopup
                                     If lvwMealPlans.Items(i).Checked = True Then
                                         objfrmRates.ugRoomRateMstr.DisplayLayout.Bands(0).Columns(intCnt).Hidden = False
                                         For j = 0 To objfrmRates.ugRoomRateMstr.Rows.Count - 1
-                                            If objfrmRates.ugRoomRateMstr.Rows(j).Cells(2).Value = roomType Then
+                                            If objfrmRates.ugRoomRateMstr.Rows(j).Cells(2).Value = strActivePeriod Then
                                                 objfrmRates.ugRoomRateMstr.Rows(j).Cells(intCnt).Appearance.BackColor = System.Drawing.Color.White
                                             End If
                                         Next
@@ -62,7 +62,7 @@ Partial Friend Class frmRateSheetPopup
                             If lvwMealPlans.Items(i).Checked = True Then
                                 objfrmRates.ugChildRateMstr.DisplayLayout.Bands(0).Columns(intCnt).Hidden = False
                                 For j = 0 To objfrmRates.ugChildRateMstr.Rows.Count - 1
-                                    If objfrmRates.ugChildRateMstr.Rows(j).Cells(1).Value = roomType Then
+                                    If objfrmRates.ugChildRateMstr.Rows(j).Cells(1).Value = strActivePeriod Then
                                         objfrmRates.ugChildRateMstr.Rows(j).Cells(intCnt).Appearance.BackColor = System.Drawing.Color.White
                                     End If
                                 Next
@@ -72,7 +72,7 @@ Partial Friend Class frmRateSheetPopup
                                 If mealplan = objfrmRates.ugChildRateMstr.DisplayLayout.Bands(0).Columns(intCnt).Header.Caption Then
                                     objfrmRates.ugChildRateMstr.DisplayLayout.Bands(0).Columns(intCnt).Hidden = False
                                     For j = 0 To objfrmRates.ugChildRateMstr.Rows.Count - 1
-                                        If objfrmRates.ugChildRateMstr.Rows(j).Cells(1).Value = roomType Then
+                                        If objfrmRates.ugChildRateMstr.Rows(j).Cells(1).Value = strActivePeriod Then
                                             objfrmRates.ugChildRateMstr.Rows(j).Cells(intCnt).Appearance.BackColor = System.Drawing.Color.White
                                         End If
                                     Next
@@ -86,7 +86,7 @@ Partial Friend Class frmRateSheetPopup
                 ' Despite its name this holds the column count; the last two columns are the start
                 ' and end dates.
                 intOldRowCount = objfrmRates.ugRoomRateMstr.DisplayLayout.Bands(0).Columns.Count
-                roomType = CStr(objfrmRates.ugRoomRateMstr.ActiveRow.Cells(2).Value)
+                strActivePeriod = CStr(objfrmRates.ugRoomRateMstr.ActiveRow.Cells(2).Value)
                 strStartDat = CStr(objfrmRates.ugRoomRateMstr.ActiveRow.Cells(intOldRowCount - 2).Value)
                 strEndDate = CStr(objfrmRates.ugRoomRateMstr.ActiveRow.Cells(intOldRowCount - 1).Value)
 
@@ -96,7 +96,7 @@ Partial Friend Class frmRateSheetPopup
                 ' one.
                 For i = 0 To objfrmRates.ugRoomRateMstr.Rows.Count - 1
                     strCheckPeriod = CStr(objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value)
-                    If roomType = strCheckPeriod Then
+                    If strActivePeriod = strCheckPeriod Then
                         If blnFirstTime Then
                             intStartIndex = objfrmRates.ugRoomRateMstr.Rows(i).Index
                         End If
@@ -118,14 +118,14 @@ Partial Friend Class frmRateSheetPopup
                             If lvwRoomType.Items(roomCatCount).Checked = True Then
                                 For i = 0 To objfrmRates.ugRoomRateMstr.Rows.Count - 1
                                     ' A pair already present in the period is skipped.
-                                    If ((objfrmRates.ugRoomRateMstr.Rows(i).Cells(3).Value = lvwRoomCategory.Items(rcount).Text) And (objfrmRates.ugRoomRateMstr.Rows(i).Cells(4).Value = lvwRoomType.Items(roomCatCount).Text)) And (roomType = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value) Then
+                                    If ((objfrmRates.ugRoomRateMstr.Rows(i).Cells(3).Value = lvwRoomCategory.Items(rcount).Text) And (objfrmRates.ugRoomRateMstr.Rows(i).Cells(4).Value = lvwRoomType.Items(roomCatCount).Text)) And (strActivePeriod = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value) Then
                                         intChkedFlag = 1
                                         GoTo sk
                                     Else
                                         ' The flag is reset only by rows of this period. If the
                                         ' period has no rows it keeps whatever value it had
                                         ' before.
-                                        If roomType = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value Then
+                                        If strActivePeriod = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value Then
                                             intChkedFlag = 0
                                         End If
                                     End If
@@ -164,11 +164,11 @@ sk:
                         For roomCatCount = 0 To lvwRoomType.Items.Count - 1
                             If lvwRoomType.Items(roomCatCount).Checked = True Then
                                 For i = 0 To objfrmRates.ugRoomRateMstr.Rows.Count - 1
-                                    If ((objfrmRates.ugRoomRateMstr.Rows(i).Cells(3).Value = lvwRoomCategory.Items(rcount).Text) And (objfrmRates.ugRoomRateMstr.Rows(i).Cells(4).Value = lvwRoomType.Items(roomCatCount).Text)) And (roomType = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value) Then
+                                    If ((objfrmRates.ugRoomRateMstr.Rows(i).Cells(3).Value = lvwRoomCategory.Items(rcount).Text) And (objfrmRates.ugRoomRateMstr.Rows(i).Cells(4).Value = lvwRoomType.Items(roomCatCount).Text)) And (strActivePeriod = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value) Then
                                         intChkedFlag = 1
                                         GoTo sk1
                                     Else
-                                        If roomType = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value Then
+                                        If strActivePeriod = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value Then
                                             intChkedFlag = 0
                                         End If
                                     End If
@@ -176,7 +176,7 @@ sk:
 sk1:                            If intChkedFlag = 0 Then
                                     objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(0).Value = lvwRoomCategory.Items(rcount).SubItems(2).Text
                                     objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(1).Value = lvwRoomType.Items(roomCatCount).SubItems(2).Text
-                                    objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(2).Value = roomType
+                                    objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(2).Value = strActivePeriod
                                     objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(3).Value = lvwRoomCategory.Items(rcount).Text
                                     objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(4).Value = lvwRoomType.Items(roomCatCount).Text
 
@@ -195,7 +195,7 @@ sk1:                            If intChkedFlag = 0 Then
                 ' of the period. It stops at the first row of another period, so the period's rows
                 ' must be contiguous.
                 For i = intStartIndex + 1 To objfrmRates.ugRoomRateMstr.Rows.Count - 1
-                    If objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value = roomType Then
+                    If objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value = strActivePeriod Then
                         For j = 4 To objfrmRates.ugRoomRateMstr.DisplayLayout.Bands(0).Columns.Count - 2
                             objfrmRates.ugRoomRateMstr.Rows(i).Cells(j).Appearance.BackColor = objfrmRates.ugRoomRateMstr.Rows(intStartIndex).Cells(j).Appearance.BackColor
                         Next
@@ -213,7 +213,7 @@ sk1:                            If intChkedFlag = 0 Then
                 ' the period as the colour source.
                 For i = 0 To objfrmRates.ugChildRateMstr.Rows.Count - 1
                     strCheckPeriod = CStr(objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value)
-                    If roomType = strCheckPeriod Then
+                    If strActivePeriod = strCheckPeriod Then
                         If blnFirstTime Then
                             intStartIndex = objfrmRates.ugChildRateMstr.Rows(i).Index
                         End If
@@ -243,11 +243,11 @@ sk1:                            If intChkedFlag = 0 Then
                         For i = 0 To objfrmRates.ugChildRateMstr.Rows.Count - 1
                             ' Child rows are matched by category only; room types play no part in
                             ' this grid.
-                            If ((objfrmRates.ugChildRateMstr.Rows(i).Cells(2).Value = lvwRoomCategory.Items(rcount).Text)) And (roomType = objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value) Then
+                            If ((objfrmRates.ugChildRateMstr.Rows(i).Cells(2).Value = lvwRoomCategory.Items(rcount).Text)) And (strActivePeriod = objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value) Then
                                 intChkedFlag = 1
                                 GoTo sk2
                             Else
-                                If roomType = objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value Then
+                                If strActivePeriod = objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value Then
                                     intChkedFlag = 0
                                 End If
                             End If
@@ -275,11 +275,11 @@ sk2:
                 For rcount = 0 To lvwRoomCategory.Items.Count - 1
                     If lvwRoomCategory.Items(rcount).Checked Then
                         For i = 0 To objfrmRates.ugChildRateMstr.Rows.Count - 1
-                            If ((objfrmRates.ugChildRateMstr.Rows(i).Cells(2).Value = lvwRoomCategory.Items(rcount).Text)) And (roomType = objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value) Then
+                            If ((objfrmRates.ugChildRateMstr.Rows(i).Cells(2).Value = lvwRoomCategory.Items(rcount).Text)) And (strActivePeriod = objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value) Then
                                 intChkedFlag = 1
                                 GoTo sk3
                             Else
-                                If roomType = objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value Then
+                                If strActivePeriod = objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value Then
                                     intChkedFlag = 0
                                 End If
                             End If
@@ -288,7 +288,7 @@ sk3:
                         If intChkedFlag = 0 Then
 
                             objfrmRates.ugChildRateMstr.Rows(CInt(strIndex)).Cells(0).Value = lvwRoomCategory.Items(rcount).SubItems(2).Text
-                            objfrmRates.ugChildRateMstr.Rows(CInt(strIndex)).Cells(1).Value = roomType
+                            objfrmRates.ugChildRateMstr.Rows(CInt(strIndex)).Cells(1).Value = strActivePeriod
                             objfrmRates.ugChildRateMstr.Rows(CInt(strIndex)).Cells(2).Value = lvwRoomCategory.Items(rcount).Text
                             objfrmRates.ugChildRateMstr.Rows(CInt(strIndex)).Cells(intColumnCount - 2).Value = strStartDat
                             objfrmRates.ugChildRateMstr.Rows(CInt(strIndex)).Cells(intColumnCount - 1).Value = strEndDate
@@ -301,7 +301,7 @@ sk3:
                 ' Colours for columns 1 to second-last come from the period's first child row,
                 ' stopping at the first row of another period.
                 For i = intIndex + 1 To objfrmRates.ugChildRateMstr.Rows.Count - 1
-                    If objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value = roomType Then
+                    If objfrmRates.ugChildRateMstr.Rows(i).Cells(1).Value = strActivePeriod Then
                         For j = 1 To objfrmRates.ugChildRateMstr.DisplayLayout.Bands(0).Columns.Count - 2
                             objfrmRates.ugChildRateMstr.Rows(i).Cells(j).Appearance.BackColor = objfrmRates.ugChildRateMstr.Rows(intIndex).Cells(j).Appearance.BackColor
                         Next
