@@ -419,8 +419,8 @@ Partial Friend Class frmRateSheetPopup
                     ' One room row is made for each checked room type within each checked
                     ' category. Example: 2 categories and 3 types give 6 room rows and 2 child
                     ' rows.
-                    For roomCatCount = 0 To lvwRoomType.CheckedItems.Count - 1
-                        roomTypeText = lvwRoomType.CheckedItems(roomCatCount).Text
+                    For roomTypeIndex = 0 To lvwRoomType.CheckedItems.Count - 1
+                        roomTypeText = lvwRoomType.CheckedItems(roomTypeIndex).Text
                         roomType = objclsComnRes.fnReturnField("select roomtypecode from RoomType where roomdescription='" & Replace(roomTypeText, "'", "''") & "' and companyId=" & GintCompanyID & "")
                         RoomCatID = CInt(Val(objclsComnRes.fnReturnField("select roomcategoryId from RoomCategory where roomcategorydescription='" & Replace(roomCategoryText, "'", "''") & "'and companyId=" & GintCompanyID & "")))
 
@@ -461,7 +461,7 @@ Partial Friend Class frmRateSheetPopup
                         Next
 
                         rcnt = rcnt + 1
-                        If roomCatCount = lvwRoomType.CheckedItems.Count - 1 Then Exit For
+                        If roomTypeIndex = lvwRoomType.CheckedItems.Count - 1 Then Exit For
                     Next
                     If rcount = lvwRoomCategory.CheckedItems.Count - 1 Then
                         Exit For

@@ -114,11 +114,11 @@ Partial Friend Class frmRateSheetPopup
 
                 For rcount = 0 To lvwRoomCategory.Items.Count - 1
                     If lvwRoomCategory.Items(rcount).Checked Then
-                        For roomCatCount = 0 To lvwRoomType.Items.Count - 1
-                            If lvwRoomType.Items(roomCatCount).Checked = True Then
+                        For roomTypeIndex = 0 To lvwRoomType.Items.Count - 1
+                            If lvwRoomType.Items(roomTypeIndex).Checked = True Then
                                 For i = 0 To objfrmRates.ugRoomRateMstr.Rows.Count - 1
                                     ' A pair already present in the period is skipped.
-                                    If ((objfrmRates.ugRoomRateMstr.Rows(i).Cells(3).Value = lvwRoomCategory.Items(rcount).Text) And (objfrmRates.ugRoomRateMstr.Rows(i).Cells(4).Value = lvwRoomType.Items(roomCatCount).Text)) And (strActivePeriod = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value) Then
+                                    If ((objfrmRates.ugRoomRateMstr.Rows(i).Cells(3).Value = lvwRoomCategory.Items(rcount).Text) And (objfrmRates.ugRoomRateMstr.Rows(i).Cells(4).Value = lvwRoomType.Items(roomTypeIndex).Text)) And (strActivePeriod = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value) Then
                                         intChkedFlag = 1
                                         GoTo sk
                                     Else
@@ -161,10 +161,10 @@ sk:
                 strIndex = CType((intEndIndex + 1), String)
                 For rcount = 0 To lvwRoomCategory.Items.Count - 1
                     If lvwRoomCategory.Items(rcount).Checked Then
-                        For roomCatCount = 0 To lvwRoomType.Items.Count - 1
-                            If lvwRoomType.Items(roomCatCount).Checked = True Then
+                        For roomTypeIndex = 0 To lvwRoomType.Items.Count - 1
+                            If lvwRoomType.Items(roomTypeIndex).Checked = True Then
                                 For i = 0 To objfrmRates.ugRoomRateMstr.Rows.Count - 1
-                                    If ((objfrmRates.ugRoomRateMstr.Rows(i).Cells(3).Value = lvwRoomCategory.Items(rcount).Text) And (objfrmRates.ugRoomRateMstr.Rows(i).Cells(4).Value = lvwRoomType.Items(roomCatCount).Text)) And (strActivePeriod = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value) Then
+                                    If ((objfrmRates.ugRoomRateMstr.Rows(i).Cells(3).Value = lvwRoomCategory.Items(rcount).Text) And (objfrmRates.ugRoomRateMstr.Rows(i).Cells(4).Value = lvwRoomType.Items(roomTypeIndex).Text)) And (strActivePeriod = objfrmRates.ugRoomRateMstr.Rows(i).Cells(2).Value) Then
                                         intChkedFlag = 1
                                         GoTo sk1
                                     Else
@@ -175,10 +175,10 @@ sk:
                                 Next
 sk1:                            If intChkedFlag = 0 Then
                                     objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(0).Value = lvwRoomCategory.Items(rcount).SubItems(2).Text
-                                    objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(1).Value = lvwRoomType.Items(roomCatCount).SubItems(2).Text
+                                    objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(1).Value = lvwRoomType.Items(roomTypeIndex).SubItems(2).Text
                                     objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(2).Value = strActivePeriod
                                     objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(3).Value = lvwRoomCategory.Items(rcount).Text
-                                    objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(4).Value = lvwRoomType.Items(roomCatCount).Text
+                                    objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(4).Value = lvwRoomType.Items(roomTypeIndex).Text
 
                                     objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(intColumnCount - 2).Value = strStartDat
                                     objfrmRates.ugRoomRateMstr.Rows(CInt(strIndex)).Cells(intColumnCount - 1).Value = strEndDate

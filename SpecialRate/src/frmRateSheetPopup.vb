@@ -43,7 +43,7 @@ Partial Friend Class frmRateSheetPopup
     Dim RoomTypeID As Integer
     Dim mealplan, roomCategory, roomCategoryText, roomType, roomTypeText As String
     Dim rcount As Integer
-    Dim roomCatCount As Integer
+    Dim roomTypeIndex As Integer
     Dim childrowcnt As Integer
     Dim intOldRowCount As Integer
     Dim intoldChildRowCnt As Integer
