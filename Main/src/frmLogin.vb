@@ -115,6 +115,7 @@ Friend Class frmLogin
                 objfrmCompanyEntry.ShowDialog()
                 If objfrmCompanyEntry.blnCloseClick = True Then
                     Me.Close()
+                    Exit Sub
                 End If
             End If
 
