@@ -26,6 +26,8 @@ Public Class clsClient
         intCompanyID = gintCompanyID
         gdtProcessDate = dtProcessDate
         intUserID = gintUserID
+        strDBUserID = userid
+        strDBPassword = password
         strCompany = strMsgboxCaption
         GStrMsgBoxCaption = strMsgboxCaption
 
@@ -48,6 +50,8 @@ Public Class clsClient
         intCompanyID = gintCompanyID
         gdtProcessDate = dtProcessDate
         intUserID = gintUserID
+        strDBUserID = userid
+        strDBPassword = password
         strCompany = strMsgboxCaption
         GStrMsgBoxCaption = strMsgboxCaption
         ' Set before the dialog opens, so the form sees which client to load.
@@ -69,6 +73,8 @@ Public Class clsClient
         intCompanyID = gintCompanyID
         gdtProcessDate = dtProcessDate
         intUserID = gintUserID
+        strDBUserID = userid
+        strDBPassword = password
         strCompany = strMsgboxCaption
         GStrMsgBoxCaption = strMsgboxCaption
 

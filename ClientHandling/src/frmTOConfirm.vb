@@ -822,8 +822,8 @@ Friend Class frmTOConfirm
     End Sub
     Sub LogonTOServer()
         conn_for_report = objClient.ConString() 'retrieving connection object
-        objReport.SetDatabaseLogon("reservation", "<DB_PASSWORD>", conn_for_report.Database, "reservation")
-        objReport.DataSourceConnections.Item(0).SetLogon("reservation", "<DB_PASSWORD>")
+        objReport.SetDatabaseLogon(strDBUserID, strDBPassword, conn_for_report.Database, "reservation")
+        objReport.DataSourceConnections.Item(0).SetLogon(strDBUserID, strDBPassword)
     End Sub
     Sub SetParameters(ByVal value As Object, ByVal strField As String)
         paraValue.Value = value

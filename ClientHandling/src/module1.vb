@@ -36,6 +36,11 @@ Module Module1
     Public objfrmTOconrim As New frmTOConfirm
     Public objfrmReport As frmReport
     Public conn_for_report As New System.Data.SqlClient.SqlConnection
+    ''' <summary>
+    ''' The reservation login the launcher was given; the letters' reports log on with it.
+    ''' </summary>
+    Public strDBUserID As String
+    Public strDBPassword As String
     Public intIntialindex As Integer
     Public id As Integer
 

@@ -361,6 +361,7 @@ Public Class ClientServiceTests
             Assert.Contains("Report: rptClientConfirm", shown)
             Assert.Contains("{vwClientHandling.ClientHeaderID} in [ " & Id & " ] and {vwClientHandling.CompanyID} =" & CompanyId & " and {vwClientHandling.TOId} = " & Id, shown)
             Assert.Contains("ReportHeading = '* Confirmed Booking *'", shown)
+            Assert.Contains("Log-on: user sa,", shown)
         Finally
             Remove()
         End Try
