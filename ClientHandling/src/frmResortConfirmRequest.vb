@@ -796,8 +796,8 @@ Friend Class frmResortConfirmRequest
         conn_for_report = objClient.ConString()
         ' Logon is applied both to the report tables and to the first data source connection. The
         ' database name comes from the application's connection string.
-        objReport.SetDatabaseLogon("reservation", "<db-password>", conn_for_report.Database, "reservation")
-        objReport.DataSourceConnections.Item(0).SetLogon("reservation", "<db-password>")
+        objReport.SetDatabaseLogon(strDBUserID, strDBPassword, conn_for_report.Database, "reservation")
+        objReport.DataSourceConnections.Item(0).SetLogon(strDBUserID, strDBPassword)
     End Sub
     ''' <summary>
     ''' paraValue and currValue are form-level fields shared by every call.

@@ -337,6 +337,7 @@ Public Class ClientServiceTests
             Assert.Contains("Report: rptClientHandRequest", shown)
             Assert.Contains("{vwClientHandling.ClientHeaderID} in [ " & Id & " ] and {vwClientHandling.CompanyID} =" & CompanyId, shown)
             Assert.Contains("ReportHeading = '* Booking  Request * '", shown)
+            Assert.Contains("Log-on: user sa,", shown)
             ' the letter's log-on names the data source "reservation": resolved through conres, its row is read
             Assert.Contains("Rows: 1" & vbCrLf, shown)
         Finally
