@@ -136,8 +136,8 @@ Partial Friend Class frmClientHandling
                 blnOk = True
                 blnformkeypress = False
                 Me.Close()
+                Restrans.Commit()
             End If
-            Restrans.Commit()
         Catch ex As Exception
             Restrans.Rollback()
             objLog.WriteEventLog(intCompanyID, intUserID, intInterfaceid, objfrmclinthan.Tag, "Albatross 2008", ex, Err)

@@ -187,6 +187,8 @@ Public Class ClientServiceTests
                     Select Case frm.Name
                         Case "frmClientHandling"
                             If stage = 0 AndAlso Grid(frm).Rows.Count = 1 Then
+                                ' no transaction is open in edit mode: updateClient saves nothing and commits nothing
+                                CType(frm, Object).updateClient()
                                 Find(frm, "txtRemarks").Text = "edited"
                                 stage = 1
                                 DoubleClickRowLater(Grid(frm), Grid(frm).Rows(0))
