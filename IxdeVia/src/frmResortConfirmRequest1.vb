@@ -776,8 +776,8 @@ Friend Class frmResortConfirmRequest1
         conn = objclscommRes.ConString
         ' Sets the logon on the report tables, using the database name from the program's
         ' connection, and on the first data source connection.
-        objReport.SetDatabaseLogon("reservation", "<db-password>", conn.Database, "reservation")
-        objReport.DataSourceConnections.Item(0).SetLogon("reservation", "<db-password>")
+        objReport.SetDatabaseLogon(RUserID, RPassword, conn.Database, "reservation")
+        objReport.DataSourceConnections.Item(0).SetLogon(RUserID, RPassword)
     End Sub
     Public Sub LoadReport()
         Dim Viewer As New frmReportVoucher
