@@ -284,6 +284,8 @@ Public Class Class1
         GintInetfaID = intInterFaceIDs
         GintInterfaceID = intInterFaceIDs
         dtmProductDateR = dtmProductDate
+        RUserID = userid
+        RPassword = password
         ' Follows the same single-instance rule for the tour-operator screen.
         If Not IsNothing(ObjTOconfirmrequest) Then
             If Not ObjTOconfirmrequest.IsDisposed Then

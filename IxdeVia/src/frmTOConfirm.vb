@@ -593,8 +593,8 @@ Friend Class frmTOConfirm
         Try
             adoCon = New SqlClient.SqlConnection
             adoCon = objclscommRes.ConString()
-            objReport.SetDatabaseLogon("reservation", "YOUR_DB_PASSWORD", adoCon.Database, "reservation")
-            objReport.DataSourceConnections.Item(0).SetLogon("reservation", "YOUR_DB_PASSWORD")
+            objReport.SetDatabaseLogon(RUserID, RPassword, adoCon.Database, "reservation")
+            objReport.DataSourceConnections.Item(0).SetLogon(RUserID, RPassword)
             Exit Sub
         Catch ex As Exception
             objEventLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceID, "", gstrMsgBoxCaption, ex, Err)

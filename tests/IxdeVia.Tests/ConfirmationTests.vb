@@ -32,6 +32,11 @@ Public Class ConfirmationTests
                 s.Answer("Yes")
                 s.Post(Sub() CType(UiSession.Part(frm, "cmdPrint"), Button).PerformClick())
                 s.WaitUntil("the booking to be marked", Function() Bookings.Flag(880021, "confirmprintbit"))
+                ' The report logs on with the program's own reservation login (user=sa in the tests).
+                Dim viewer As Form = s.WaitForm("frmReportVoucher")
+                Dim logon As String = s.OnUi(Function() CStr(UiSession.Part(viewer, "CrystalReportViewer1").ReportSource.Describe()))
+                Assert.Contains("Log-on: user sa", logon)
+                Assert.DoesNotContain("Log-on: user reservation", logon)
             End Sub)
     End Sub
 
