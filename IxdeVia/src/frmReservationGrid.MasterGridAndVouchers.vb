@@ -242,10 +242,10 @@ Partial Friend Class frmReservationGrid
         ObjConAcc = objclscommAcc.ConString
         ' As in LogonTOServer, the database names come from the two connection strings. Connection
         ' 0 ends up with the reservation logon because it is set last.
-        objReport.SetDatabaseLogon("accounts", "ACCOUNTS_DB_PASSWORD", ObjConAcc.Database, "accounts")
-        objReport.DataSourceConnections(0).SetLogon("accounts", "ACCOUNTS_DB_PASSWORD")
-        objReport.SetDatabaseLogon("reservation", "RESERVATION_DB_PASSWORD", ObjCon.Database, "reservation")
-        objReport.DataSourceConnections(0).SetLogon("reservation", "RESERVATION_DB_PASSWORD")
+        objReport.SetDatabaseLogon(ACClogin, ACCPassword, ObjConAcc.Database, "accounts")
+        objReport.DataSourceConnections(0).SetLogon(ACClogin, ACCPassword)
+        objReport.SetDatabaseLogon(RUserID, RPassword, ObjCon.Database, "reservation")
+        objReport.DataSourceConnections(0).SetLogon(RUserID, RPassword)
 
         Dim ReportVoucher As New frmReportVoucher
         ReportVoucher.CrystalReportViewer1.ReportSource = objReport
@@ -325,10 +325,10 @@ Partial Friend Class frmReservationGrid
         ObjConAcc = New SqlConnection
         ObjConAcc = objclscommAcc.ConString
         ' Same logon order as LogonTOServer: connection 0 ends up with the reservation logon.
-        ObjReportTO.SetDatabaseLogon("accounts", "ACCOUNTS_DB_PASSWORD", ObjConAcc.Database, "accounts")
-        ObjReportTO.DataSourceConnections(0).SetLogon("accounts", "ACCOUNTS_DB_PASSWORD")
-        ObjReportTO.SetDatabaseLogon("reservation", "RESERVATION_DB_PASSWORD", ObjCon.Database, "reservation")
-        ObjReportTO.DataSourceConnections(0).SetLogon("reservation", "RESERVATION_DB_PASSWORD")
+        ObjReportTO.SetDatabaseLogon(ACClogin, ACCPassword, ObjConAcc.Database, "accounts")
+        ObjReportTO.DataSourceConnections(0).SetLogon(ACClogin, ACCPassword)
+        ObjReportTO.SetDatabaseLogon(RUserID, RPassword, ObjCon.Database, "reservation")
+        ObjReportTO.DataSourceConnections(0).SetLogon(RUserID, RPassword)
 
         Dim ReportVoucher As New frmReportVoucher
         ReportVoucher.CrystalReportViewer1.ReportSource = ObjReportTO
@@ -621,9 +621,9 @@ Partial Friend Class frmReservationGrid
         ObjConAcc = objclscommAcc.ConString
         ' Connection 0 receives the accounts logon first and the reservation logon second. The
         ' later SetLogon decides what connection 0 uses, so the order of these two pairs matters.
-        objReport.SetDatabaseLogon("accounts", "ACCOUNTS_DB_PASSWORD", ObjConAcc.Database, "accounts")
-        objReport.DataSourceConnections(0).SetLogon("accounts", "ACCOUNTS_DB_PASSWORD")
-        objReport.SetDatabaseLogon("reservation", "RESERVATION_DB_PASSWORD", ObjCon.Database, "reservation")
-        objReport.DataSourceConnections(0).SetLogon("reservation", "RESERVATION_DB_PASSWORD")
+        objReport.SetDatabaseLogon(ACClogin, ACCPassword, ObjConAcc.Database, "accounts")
+        objReport.DataSourceConnections(0).SetLogon(ACClogin, ACCPassword)
+        objReport.SetDatabaseLogon(RUserID, RPassword, ObjCon.Database, "reservation")
+        objReport.DataSourceConnections(0).SetLogon(RUserID, RPassword)
     End Sub
 End Class
