@@ -209,6 +209,8 @@ Public Class Class1
         GintInetfaID = intInterFaceIDs
         GintInterfaceID = intInterFaceIDs
         dtmProductDateR = dtmProductDate
+        RUserID = userid
+        RPassword = password
         If Not IsNothing(objfrmVoucher) Then
             If Not objfrmVoucher.IsDisposed Then
                 objfrmVoucher.WindowState = FormWindowState.Normal

@@ -600,8 +600,8 @@ Friend Class frmVouchers
                 objConDB = New SqlClient.SqlConnection
                 objConDB = objclscommRes.ConString
 
-                crReportDocument.SetDatabaseLogon("reservation", "YOUR_DB_PASSWORD", objConDB.Database, "reservation")
-                crReportDocument.DataSourceConnections(0).SetLogon("reservation", "YOUR_DB_PASSWORD")
+                crReportDocument.SetDatabaseLogon(RUserID, RPassword, objConDB.Database, "reservation")
+                crReportDocument.DataSourceConnections(0).SetLogon(RUserID, RPassword)
 
                 dlgReportViewer.CrystalReportViewer1.ReportSource = crReportDocument
                 Me.Cursor = Cursors.Default

@@ -31,6 +31,11 @@ Public Class VoucherTests
                        End Sub)
                 s.Post(Sub() UiSession.Part(frm, "cmdPreview").PerformClick())
                 s.WaitUntil("the voucher to be recorded", Function() CInt(Scalar("select count(*) from vouchers where companyid = @p0 and reservationid = @p1", CompanyID, 880011)) = 1)
+                ' The voucher report logs on with the program's own reservation login (user=sa in the tests).
+                Dim viewer As Form = s.WaitForm("frmReportVoucher")
+                Dim logon As String = s.OnUi(Function() CStr(UiSession.Part(viewer, "CrystalReportViewer1").ReportSource.Describe()))
+                Assert.Contains("Log-on: user sa", logon)
+                Assert.DoesNotContain("Log-on: user reservation", logon)
             End Sub)
         Assert.Equal(prefix & "TT/880011", CStr(Bookings.Header(880011, "voucherno")))
         Assert.True(Bookings.Flag(880011, "voucherchkbit"))
