@@ -252,6 +252,10 @@ Public Class Class1
         GintInetfaID = intInterFaceIDs
         GintInterfaceID = intInterFaceIDs
         dtmProductDateR = dtmProductDate
+        RUserID = userid
+        RPassword = password
+        ACClogin = Auserid
+        ACCPassword = Apassword
         ' Follows the same single-instance rule as the voucher screen: an open form is restored,
         ' while a missing or closed one is recreated under mdiParent.
         If Not IsNothing(ObjResortConfirm) Then

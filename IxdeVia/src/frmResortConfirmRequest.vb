@@ -973,10 +973,10 @@ Friend Class frmResortConfirmRequest
             conReservation = objclscommRes.ConString
             Dim conAccounts As New SqlConnection
             conAccounts = objclscommAcc.ConString
-            ReportName1.SetDatabaseLogon("accounts", "YOUR_ACCOUNTS_DB_PASSWORD", conAccounts.Database, "accounts")
-            ReportName1.DataSourceConnections(0).SetLogon("accounts", "YOUR_ACCOUNTS_DB_PASSWORD")
-            ReportName1.SetDatabaseLogon("reservation", "YOUR_RESERVATION_DB_PASSWORD", conReservation.Database, "reservation")
-            ReportName1.DataSourceConnections(0).SetLogon("reservation", "YOUR_RESERVATION_DB_PASSWORD")
+            ReportName1.SetDatabaseLogon(ACClogin, ACCPassword, conAccounts.Database, "accounts")
+            ReportName1.DataSourceConnections(0).SetLogon(ACClogin, ACCPassword)
+            ReportName1.SetDatabaseLogon(RUserID, RPassword, conReservation.Database, "reservation")
+            ReportName1.DataSourceConnections(0).SetLogon(RUserID, RPassword)
 
             Dim objReportView As New frmReportVoucher
             objReportView.CrystalReportViewer1.ReportSource = ReportName1

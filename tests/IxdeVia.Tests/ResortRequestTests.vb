@@ -34,6 +34,12 @@ Public Class ResortRequestTests
                 s.OnUi(Sub() UiSession.Part(frm, "txtComment").Text = "Please add a baby cot")
                 s.Post(Sub() CType(UiSession.Part(frm, "cmdPreview"), Button).PerformClick())
                 s.WaitUntil("the amendment request to be recorded", Function() CInt(Scalar("select count(*) from reservationamendments where companyid = @p0 and reservationid = @p1", CompanyID, 880041)) = 1)
+                ' The request report logs on with the program's own logins (user=sa in the tests).
+                Dim viewer As Form = s.WaitForm("frmReportVoucher")
+                Dim logon As String = s.OnUi(Function() CStr(UiSession.Part(viewer, "CrystalReportViewer1").ReportSource.Describe()))
+                Assert.Contains("Log-on: user sa", logon)
+                Assert.DoesNotContain("Log-on: user reservation", logon)
+                Assert.DoesNotContain("Log-on: user accounts", logon)
             End Sub)
         Dim a As DataTable = Table("select amendid, resortamendmentdetail, toamendmentdetail, resortstatus, userid, requestdate from reservationamendments where companyid = @p0 and reservationid = @p1", CompanyID, 880041)
         Assert.Equal("Please add a baby cot", CStr(a.Rows(0)("resortamendmentdetail")))
