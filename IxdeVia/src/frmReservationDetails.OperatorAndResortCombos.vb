@@ -552,13 +552,13 @@ Partial Friend Class frmReservationDetails
         Dim objSqlconAcc As New SqlConnection
         objSqlconAcc = objclscommAcc.ConString
 
-        objReport.SetDatabaseLogon("accounts", "ACCOUNTS_PASSWORD_PLACEHOLDER", objSqlconAcc.Database, "accounts")
-        objReport.DataSourceConnections(0).SetLogon("accounts", "ACCOUNTS_PASSWORD_PLACEHOLDER")
+        objReport.SetDatabaseLogon(ACClogin, ACCPassword, objSqlconAcc.Database, "accounts")
+        objReport.DataSourceConnections(0).SetLogon(ACClogin, ACCPassword)
 
         ' This runs after the accounts logon, so the reservation credentials are the last ones set
         ' on data source connection 0.
-        objReport.SetDatabaseLogon("reservation", "RESERVATION_PASSWORD_PLACEHOLDER", objSqlconRes.Database, "reservation")
-        objReport.DataSourceConnections(0).SetLogon("reservation", "RESERVATION_PASSWORD_PLACEHOLDER")
+        objReport.SetDatabaseLogon(RUserID, RPassword, objSqlconRes.Database, "reservation")
+        objReport.DataSourceConnections(0).SetLogon(RUserID, RPassword)
 
     End Sub
 End Class
