@@ -233,8 +233,8 @@ Partial Friend Class frmReservationGrid
 
     Private Sub mnuChart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuChart.Click
         Dim objReser As New RelChart.ChartLauncher
-        objReser.Dsnlogin = "reservation"
-        objReser.DsnPassword = "YOUR_DSN_PASSWORD"
+        objReser.Dsnlogin = TDsnlogin
+        objReser.DsnPassword = TDsnPassword
         objReser.server = TDsnServer
         objReser.database = TDsnDatabase
         objReser.userid = RUserID
