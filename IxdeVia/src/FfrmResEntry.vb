@@ -65,7 +65,7 @@ Partial Friend Class FfrmResEntry
     Private Const cNoOfAdult As Short = 6
     Private Const cNoOfChild As Short = 7
     Private Const cNoOfInfants As Short = 8
-    Private Const cNoOfTLeaders As Short = 8
+    Private Const cNoOfTLeaders As Short = 12
     Private Const cArrDate As Short = 9
     Private Const cDepDate As Short = 10
     Private Const cBNights As Short = 11
