@@ -178,6 +178,7 @@ Partial Friend Class frmReservationDetails
                             Next
                             For i = 0 To UgpaxDetails.Rows.Count - 1
                             Next
+                            intx = 0
                         Else
                             ' Restore the previous operator and refresh the credit limit and
                             ' balance labels so they match it again.
@@ -331,6 +332,7 @@ Partial Friend Class frmReservationDetails
                                 UgpaxDetails.Rows(i).Cells(19).Value = Nothing
 
                             Next
+                            intx = 0
 
                         Else
                             ' When editing one resort of a multiple-resort booking, the old resort

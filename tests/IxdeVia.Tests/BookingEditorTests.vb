@@ -52,6 +52,39 @@ Public Class BookingEditorTests
     End Sub
 
     <Fact>
+    Public Sub Each_change_of_operator_or_resort_on_a_booking_with_rooms_is_asked()
+        Bookings.Create(880035, "TT/880035", "Confirmed", ProductDate.AddDays(24), 3, "Mr Cat")
+        For Each op As Object() In {New Object() {9202, "Other Travel"}, New Object() {9203, "Third Travel"}}
+            Exec("delete from touroperator where companyid = @p0 and toid = @p1", CompanyID, op(0))
+            Exec("insert into touroperator (companyid, toid, toname, tocode, stopsales, creditlimit, prefix, prelastnumber, invlastnumber, maxresno) values (@p0, @p1, @p2, 'OT', 0, 0, 'OT', 0, 0, 0)", CompanyID, op(0), op(1))
+        Next
+        Exec("delete from resort where companyid = @p0 and resortid = 9102", CompanyID)
+        Exec("insert into resort (companyid, resortid, name, resortcode, blockresort, noofrooms, prefix, prelastnumber, billlastnumber) values (@p0, 9102, 'Test Atoll Resort', 'TAR', 0, 20, 'TA', 0, 0)", CompanyID)
+        Try
+            UiSession.Run(Sub(mdi) Launcher().Show(mdi),
+                Sub(s)
+                    Dim frm As Form = s.Amend(880035)
+                    Dim operators As ComboBox = CType(UiSession.Part(frm, "cmbTOName"), ComboBox)
+                    ' "Changing the Operator will clear off all the booking details... Continue ?" Yes, and at the next change No.
+                    s.Answer("Yes")
+                    s.OnUi(Sub() operators.SelectedValue = 9202)
+                    s.Answer("No")
+                    s.OnUi(Sub() operators.SelectedValue = 9203)
+                    Assert.Equal(2, s.Messages.Where(Function(m) m.Contains("Changing the Operator")).Count())
+                    Dim resorts As ComboBox = CType(UiSession.Part(frm, "cmbResortName"), ComboBox)
+                    s.Answer("Yes")
+                    s.OnUi(Sub() resorts.SelectedValue = 9102)
+                    s.Answer("No")
+                    s.OnUi(Sub() resorts.SelectedValue = Bookings.ResortID)
+                    Assert.Equal(2, s.Messages.Where(Function(m) m.Contains("Changing the Resort")).Count())
+                End Sub)
+        Finally
+            Exec("delete from touroperator where companyid = @p0 and toid in (9202, 9203)", CompanyID)
+            Exec("delete from resort where companyid = @p0 and resortid = 9102", CompanyID)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Adults_added_to_a_room_line_get_guests_numbered_on_from_the_line_s_last_guest()
         Bookings.Create(880032, "TT/880032", "Confirmed", ProductDate.AddDays(25), 4, "Mr Rimmer")
         Bookings.EnsureResortRooms()
