@@ -182,7 +182,7 @@ Partial Friend Class frmReservationDetails
                         Else
                             ' Restore the previous operator and refresh the credit limit and
                             ' balance labels so they match it again.
-                            cmbTOName.SelectedValue = intoperatorid
+                            cmbTOName.SelectedValue = cboTourIndex
                             Call CReditLimit()
                         End If
                     End If

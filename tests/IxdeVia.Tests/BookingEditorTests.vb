@@ -52,9 +52,9 @@ Public Class BookingEditorTests
     End Sub
 
     <Fact>
-    Public Sub Each_change_of_operator_or_resort_on_a_booking_with_rooms_is_asked()
+    Public Sub Each_change_of_operator_or_resort_on_a_booking_with_rooms_is_asked_and_No_keeps_the_last_one_taken()
         Bookings.Create(880035, "TT/880035", "Confirmed", ProductDate.AddDays(24), 3, "Mr Cat")
-        For Each op As Object() In {New Object() {9202, "Other Travel"}, New Object() {9203, "Third Travel"}}
+        For Each op As Object() In {New Object() {9202, "Ubu Travel"}, New Object() {9203, "Vega Travel"}}
             Exec("delete from touroperator where companyid = @p0 and toid = @p1", CompanyID, op(0))
             Exec("insert into touroperator (companyid, toid, toname, tocode, stopsales, creditlimit, prefix, prelastnumber, invlastnumber, maxresno) values (@p0, @p1, @p2, 'OT', 0, 0, 'OT', 0, 0, 0)", CompanyID, op(0), op(1))
         Next
@@ -71,6 +71,7 @@ Public Class BookingEditorTests
                     s.Answer("No")
                     s.OnUi(Sub() operators.SelectedValue = 9203)
                     Assert.Equal(2, s.Messages.Where(Function(m) m.Contains("Changing the Operator")).Count())
+                    Assert.Equal(9202, s.OnUi(Function() CInt(operators.SelectedValue)))
                     Dim resorts As ComboBox = CType(UiSession.Part(frm, "cmbResortName"), ComboBox)
                     s.Answer("Yes")
                     s.OnUi(Sub() resorts.SelectedValue = 9102)
