@@ -58,7 +58,8 @@ Public Class clsSpecialRate
         objclsComnRes4.initializeConnection(Server, database, userid, password)
         objclsComnRes5.initializeConnection(Server, database, userid, password)
         objclsComnRes6.initializeConnection(Server, database, userid, password)
-        objclsComnAcc.initializeConnection(Server, "accounts", "accounts", "accounts")
+        Dim accLogin As New SqlClient.SqlConnectionStringBuilder(Configuration.ConfigurationManager.AppSettings("conacc"))
+        objclsComnAcc.initializeConnection(Server, "accounts", accLogin.UserID, accLogin.Password)
         GServer = Server
         Gpassword = password
         Gdatabase = database
@@ -108,7 +109,8 @@ Public Class clsSpecialRate
         objclsComnRes4.initializeConnection(Server, database, userid, password)
         objclsComnRes5.initializeConnection(Server, database, userid, password)
         objclsComnRes6.initializeConnection(Server, database, userid, password)
-        objclsComnAcc.initializeConnection(Server, "accounts", "accounts", "accounts")
+        Dim accLogin As New SqlClient.SqlConnectionStringBuilder(Configuration.ConfigurationManager.AppSettings("conacc"))
+        objclsComnAcc.initializeConnection(Server, "accounts", accLogin.UserID, accLogin.Password)
         GdtProcessDate = CDate(Format([dtProcessDate], "yyyy/MM/dd"))
         GStrMsgBoxCaption = strMsgBoxCaption
         GintCompanyID = intCompanyID
@@ -181,7 +183,8 @@ Public Class clsSpecialRate
         objclsComnRes4.initializeConnection(Server, database, userid, password)
         objclsComnRes5.initializeConnection(Server, database, userid, password)
         objclsComnRes6.initializeConnection(Server, database, userid, password)
-        objclsComnAcc.initializeConnection(Server, "accounts", "accounts", "accounts")
+        Dim accLogin As New SqlClient.SqlConnectionStringBuilder(Configuration.ConfigurationManager.AppSettings("conacc"))
+        objclsComnAcc.initializeConnection(Server, "accounts", accLogin.UserID, accLogin.Password)
 
         GdtProcessDate = CDate(Format([dtProcessDate], "yyyy/MM/dd"))
         GStrMsgBoxCaption = strMsgBoxCaption

@@ -46,6 +46,8 @@ Public Class RateSheetTests
         Assert.Contains(9202, ids)
         Assert.DoesNotContain(9203, ids)
         Assert.Equal(New Boolean() {False, True}, enabled.ToArray())
+        Dim acc As CommonModule.ClsCommonDB = CType(GetType(SpecialRate.clsSpecialRate).Assembly.GetType("SpecialRate.mdlSpecialRate").GetField("objclsComnAcc").GetValue(Nothing), CommonModule.ClsCommonDB)
+        Assert.Equal("sa", New SqlClient.SqlConnectionStringBuilder(acc.ConString().ConnectionString).UserID)
     End Sub
 
     <Fact>
