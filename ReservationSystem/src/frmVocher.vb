@@ -431,8 +431,8 @@ Public Class frmVocher
             Dim objclsDBConnect As SqlClient.SqlConnection
             objclsDBConnect = New SqlClient.SqlConnection
             objclsDBConnect = objclscommRes.ConString
-            clsreport.SetDatabaseLogon("reservation", "DB_PASSWORD", objclsDBConnect.Database, "reservation")
-            clsreport.DataSourceConnections(0).SetLogon("reservation", "DB_PASSWORD")
+            clsreport.SetDatabaseLogon(resuserid, respassword, objclsDBConnect.Database, "reservation")
+            clsreport.DataSourceConnections(0).SetLogon(resuserid, respassword)
             frmrptVoucher.CrystalReportViewer1.ReportSource = clsreport
             ' The dialog is modal, so the form waits until the report window closes.
             frmrptVoucher.ShowDialog()
