@@ -314,8 +314,8 @@ Friend Class frmTOConfirm
         Dim objTabs As Tables
         Dim objToDbConn As New SqlConnection
         objToDbConn = objclscommRes.ConString
-        objReport.SetDatabaseLogon("reservation", "YOUR_DB_PASSWORD", objToDbConn.Database, "reservation")
-        objReport.DataSourceConnections(0).SetLogon("reservation", "YOUR_DB_PASSWORD")
+        objReport.SetDatabaseLogon(resuserid, respassword, objToDbConn.Database, "reservation")
+        objReport.DataSourceConnections(0).SetLogon(resuserid, respassword)
     End Sub
     Public Sub LoadReport()
         Dim obj As New frmReportVoucher
