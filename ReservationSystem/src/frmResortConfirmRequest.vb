@@ -599,8 +599,8 @@ error_Renamed:
 
 		conn = objclscommRes.ConString()
 
-		objReport.SetDatabaseLogon("reservation", "YOUR_DB_PASSWORD", conn.Database, "reservation")
-		objReport.DataSourceConnections.Item(0).SetLogon("reservation", "YOUR_DB_PASSWORD")
+		objReport.SetDatabaseLogon(resuserid, respassword, conn.Database, "reservation")
+		objReport.DataSourceConnections.Item(0).SetLogon(resuserid, respassword)
 
 	End Sub
     Public Sub LoadReport()

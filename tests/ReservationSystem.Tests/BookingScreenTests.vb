@@ -267,6 +267,8 @@ Public Class BookingScreenTests
                 End Function)
             Assert.Equal("{vwResortReq.ReservationID} in [ 9701  ] and {vwResortReq.CompanyID} =1", letter.RecordSelectionFormula)
             Assert.Equal(" '* Booking  Amendments * '", letter.DataDefinition.FormulaFields("ReportHeading").Text)
+            Assert.Contains("Log-on: user sa, server reservation", letter.Describe())
+            Assert.Equal("sa", letter.DataSourceConnections(0).UserID)
             Assert.Equal("Late check-out please", Scalar("select resortamendmentdetail from reservationamendments where companyid = 1 and reservationid = @p0 and resortstatus = 'Request'", Booking.Id))
         Finally
             Exec("delete from reservationamendments where companyid = 1 and reservationid = @p0", Booking.Id)
