@@ -132,7 +132,7 @@ Partial Public Class frmmain
         End Try
     End Sub
     ''' <summary>
-    ''' Opens the booking view with a report file and a separate report login.
+    ''' Opens the booking view with a report file and the report's log-on: the reservation login on its own data source.
     ''' </summary>
     Public Sub TS_viewbooking()
         Me.Cursor = Cursors.WaitCursor
@@ -151,8 +151,8 @@ Partial Public Class frmmain
             ' The report is looked up under Report\Reports in the executable's folder, so it has
             ' to be deployed there.
             .Reportpath = My.Application.Info.DirectoryPath & "\" & "Report\Reports\rptViewBooking.rpt"
-            .Dsnlogin = "reservation"
-            .DsnPassword = "<DSN_PASSWORD>"
+            .Dsnlogin = resuserid
+            .DsnPassword = respassword
             .DsnServer = "dbhost.example"
             .DsnDatabase = "reservation"
             .Show(Me)
