@@ -417,9 +417,9 @@ Partial Friend Class frmRates
                     End If
                 End If
             End If
-            ' This runs after the rights check, so a duplicate always ends with the verify box
-            ' enabled.
-            If Strmode = "duplicate" Then
+            ' A duplicate gets the verify box only where the rights check above lets it: a special
+            ' offer sheet (no check), or a regular sheet for a user with "V".
+            If Strmode = "duplicate" And (intSpRate <> 0 Or InStr(1, strFunctionRights, "V") > 0) Then
                 chkVerified.Enabled = True
             End If
             ' The period menu items follow cmdPeriod. With no room rate rows they stay disabled.

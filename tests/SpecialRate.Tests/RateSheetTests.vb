@@ -101,6 +101,33 @@ Public Class RateSheetTests
         Assert.Equal(New Boolean() {True, False}, descLocked.ToArray())
     End Sub
 
+    ''' <summary>Duplicate on the list opens a regular sheet's copy with the verify box enabled only for a user with verify rights ("V").</summary>
+    <Fact>
+    Public Sub DuplicateLeavesVerifyToUsersWithVerifyRights()
+        Seed.Reference()
+        Seed.Sheet(9225, "TI-DUPV", False)
+        Ui.Exec("delete from userrightsdetails where companyid=1 and userid in (9273,9274)")
+        Ui.Exec("insert into userrightsdetails(userid,companyid,modulecode,interfaceid,functionrights) values(9273,1,'res',1508,'NE'),(9274,1,'res',1508,'NEV')")
+        Dim mayVerify As New List(Of Boolean)
+        For Each user As Short In {9273S, 9274S}
+            Dim ui As New Ui With {.Answer = "No"}
+            ui.OnForm("frmRates", Sub(f)
+                                      mayVerify.Add(Ui.Find(Of CheckBox)(f, "chkVerified").Enabled)
+                                      f.Close()
+                                  End Sub)
+            ui.Run(Sub(hub)
+                       Dim sheets As SpecialRate.clsSpecialRate = Ui.Launcher(0)
+                       sheets.intUserID = user
+                       sheets.Show(hub)
+                       Dim m As Form = Ui.Master(hub)
+                       SelectSheet(m, 9225)
+                       Ui.Find(Of Button)(m, "cmdDuplicate").PerformClick()
+                   End Sub)
+            Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
+        Next
+        Assert.Equal(New Boolean() {False, True}, mayVerify.ToArray())
+    End Sub
+
     <Fact>
     Public Sub SearchWithAnApostropheListsTheSheet()
         Seed.Reference()
