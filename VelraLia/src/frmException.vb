@@ -82,9 +82,9 @@ Public Class frmException
             message.Subject = "Albatross 2008 Exception."
             message.IsBodyHtml = True
             message.Body = EmailBody()
-            client.Port = 26
-            client.Credentials = New System.Net.NetworkCredential("helpdesk@mailer.example", "<smtp-password>")
-            client.Host = "smtp.mailer.example"
+            client.Port = Configuration.ConfigurationManager.AppSettings("Port")
+            client.Credentials = New System.Net.NetworkCredential(Configuration.ConfigurationManager.AppSettings("UserName"), Configuration.ConfigurationManager.AppSettings("Password"))
+            client.Host = Configuration.ConfigurationManager.AppSettings("SMTP")
             client.Send(message)
             ' Closes only after a successful send. On failure the dialog stays open.
             Me.Close()
