@@ -7,12 +7,14 @@ Partial Public Class Reports
     Inherits System.Windows.Forms.Form
 
     Public Sub LogonTOServer()
-        objReport.SetDatabaseLogon("accounts", "accounts", objclsres.ConString.DataSource, "accounts")
+        Dim acc As New SqlClient.SqlConnectionStringBuilder(Configuration.ConfigurationManager.AppSettings("conacc"))
+        Dim res As New SqlClient.SqlConnectionStringBuilder(Configuration.ConfigurationManager.AppSettings("conres"))
+        objReport.SetDatabaseLogon(acc.UserID, acc.Password, objclsres.ConString.DataSource, "accounts")
         ' DataSourceConnections(0) gets SetLogon twice. The later call, for the reservation
         ' database, is the one left on that connection.
-        objReport.DataSourceConnections(0).SetLogon("accounts", "accounts")
-        objReport.SetDatabaseLogon("reservation", "res", objclsres.ConString.DataSource, "reservation")
-        objReport.DataSourceConnections(0).SetLogon("reservation", "res")
+        objReport.DataSourceConnections(0).SetLogon(acc.UserID, acc.Password)
+        objReport.SetDatabaseLogon(res.UserID, res.Password, objclsres.ConString.DataSource, "reservation")
+        objReport.DataSourceConnections(0).SetLogon(res.UserID, res.Password)
     End Sub
 
     Public Sub SetParameters(ByVal value As Object, ByVal strField As String)
