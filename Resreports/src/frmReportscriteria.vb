@@ -183,10 +183,11 @@ Partial Public Class frmReport
     Public Sub LogonTOServer()
         ' This works on objReport's connections, so it must run after GetCompanyDetails has
         ' created and loaded the report.
-        objReport.SetDatabaseLogon("accounts", "<accounts-password>", ObjClsReports.Server, "accounts")
-        objReport.DataSourceConnections.Item(0).SetLogon("accounts", "<accounts-password>")
-        objReport.SetDatabaseLogon("reservation", "<reservation-password>", ObjClsReports.Server, "reservation")
-        objReport.DataSourceConnections.Item(0).SetLogon("reservation", "<reservation-password>")
+        Dim acc As New SqlConnectionStringBuilder(Configuration.ConfigurationManager.AppSettings("conacc"))
+        objReport.SetDatabaseLogon(acc.UserID, acc.Password, ObjClsReports.Server, "accounts")
+        objReport.DataSourceConnections.Item(0).SetLogon(acc.UserID, acc.Password)
+        objReport.SetDatabaseLogon(ObjClsReports.userid, ObjClsReports.password, ObjClsReports.Server, "reservation")
+        objReport.DataSourceConnections.Item(0).SetLogon(ObjClsReports.userid, ObjClsReports.password)
     End Sub
     Public Sub SetParameters(ByVal value As Object, ByVal strField As String)
         paraValue = New ParameterDiscreteValue

@@ -198,6 +198,9 @@ Public Class ReportJobsTests
                   End Sub, Nothing, 90)
             Assert.Contains("{vwToReplay.toid}= " & Id, viewerText)
             Assert.Contains("Rows: 1" & vbCrLf, viewerText)
+            ' the report logs on as the program's configured login (user=sa in the tests' settings)
+            Assert.Contains("Log-on: user sa", viewerText)
+            Assert.DoesNotMatch("Log-on: user (?!sa\b)", viewerText)
         Finally
             Remove()
         End Try
