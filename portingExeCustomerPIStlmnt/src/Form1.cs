@@ -136,11 +136,12 @@ namespace portingExe_CustomerPIStlmnt {
                     FiesMsgBox.Show("Select Company ", "Albatross", FiesMsgBox.CYButtons.btnOK, FiesMsgBox.CYIcon.Exclamation);
                 }
                 else {
-                    // All three helpers target the same server with fixed credentials and
-                    // database. objComnRes2 supplies the connection that carries the transaction.
-                    this.objComnRes.initializeConnection(Strings.Trim(this.txtServer.Text), "accounts", "accounts", "accounts");
-                    this.objComnRes1.initializeConnection(Strings.Trim(this.txtServer.Text), "accounts", "accounts", "accounts");
-                    this.objComnRes2.initializeConnection(Strings.Trim(this.txtServer.Text), "accounts", "accounts", "accounts");
+                    // All three helpers target the same server and database with the conacc login.
+                    // objComnRes2 supplies the connection that carries the transaction.
+                    SqlConnectionStringBuilder login = new SqlConnectionStringBuilder(System.Configuration.ConfigurationManager.AppSettings["conacc"]);
+                    this.objComnRes.initializeConnection(Strings.Trim(this.txtServer.Text), "accounts", login.UserID, login.Password);
+                    this.objComnRes1.initializeConnection(Strings.Trim(this.txtServer.Text), "accounts", login.UserID, login.Password);
+                    this.objComnRes2.initializeConnection(Strings.Trim(this.txtServer.Text), "accounts", login.UserID, login.Password);
                     // Conversions.ToBoolean throws if the company has no Miscsettings row or the
                     // value cannot be converted. This happens before any transaction is opened.
                     useBuyingRate = Conversions.ToBoolean(this.objComnRes.fnReturnField("select InvoiceBR from Miscsettings where companyid=" + Conversions.ToString(Operators.ConcatenateObject(this.cboCompany.SelectedValue, ""))));
@@ -257,7 +258,8 @@ namespace portingExe_CustomerPIStlmnt {
                     FiesMsgBox.Show("Enter server name ", "Albatross", FiesMsgBox.CYButtons.btnOK, FiesMsgBox.CYIcon.Exclamation);
                 }
                 else {
-                    this.objComnRes.initializeConnection(Strings.Trim(this.txtServer.Text), "accounts", "accounts", "accounts");
+                    SqlConnectionStringBuilder login = new SqlConnectionStringBuilder(System.Configuration.ConfigurationManager.AppSettings["conacc"]);
+                    this.objComnRes.initializeConnection(Strings.Trim(this.txtServer.Text), "accounts", login.UserID, login.Password);
                     this.objComnRes.PopulateCombo(this.cboCompany, "companymaster", "Name", "companyid", null);
                 }
             }

@@ -48,6 +48,9 @@ namespace Settlement.Tests
                         company.SelectedValue = 1;
                         Assert.Equal(1, Convert.ToInt32(company.SelectedValue));
                         Ui.Find<Button>(form, "cmdExe").PerformClick();
+                        // the tool logs on with the conacc login (user=sa in the tests' settings)
+                        var res = (System.Data.SqlClient.SqlConnection)form.GetType().GetField("Res", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).GetValue(form);
+                        Assert.Equal("sa", new System.Data.SqlClient.SqlConnectionStringBuilder(res.ConnectionString).UserID);
                     });
                     Assert.Contains(messages, m => m.Contains("Successfully Updated"));
                     Assert.Equal(9107, Convert.ToInt32(Ui.Scalar(acc, "select currencyid from customerpisettlementheader where csid=@p0 and companyid=1", 9101)));
