@@ -1059,7 +1059,7 @@ Partial Public Class frmReport
                 LoadReportTest(Objrpt)
             Case "Operator Confirmation "
                 If Trim(Replace(txtMessage.Text, Chr(13) & Chr(10), " ")) <> "" Then
-                    objReport.DataDefinition.FormulaFields("comment").Text = """" & Replace(EscapeFormulaQuote(txtMessage.Text, """"), Chr(13) & Chr(10), """ + Chr(13) + """) & """" & """"
+                    objReport.DataDefinition.FormulaFields("comment").Text = """" & Replace(EscapeFormulaQuote(txtMessage.Text, """"), Chr(13) & Chr(10), """ + Chr(13) + """) & """"
                 End If
                 optReq.Checked = True
                 If optReq.Checked = True Then

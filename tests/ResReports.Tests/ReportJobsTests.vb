@@ -270,6 +270,33 @@ Public Class ReportJobsTests
         Assert.False(covered)
     End Sub
 
+    ''' <summary>Operator Confirmation for the seeded operator's booking with a message: the comment formula is one closed string.</summary>
+    <Fact>
+    Public Sub OperatorConfirmationMessageIsAClosedFormulaString()
+        Seed()
+        Try
+            Dim viewerText As String = Nothing
+            RunUi(Sub()
+                      Dim frm As Resreports.frmReport = OpenReports(LaunchArgument)
+                      OpenItem(frm, "Operator Confirmation ")
+                      CType(Find(frm, "dtpTo"), DateTimePicker).Value = ProcessDate.AddDays(1)
+                      CType(Find(frm, "cboTouroperator"), ComboBox).SelectedValue = Id
+                      Pump()
+                      For Each it As ListViewItem In CType(Find(frm, "lstRoomcategory"), ListView).Items
+                          If it.SubItems(1).Text = CStr(Id) Then it.Checked = True
+                      Next
+                      Find(frm, "txtMessage").Text = "Please confirm"
+                      Click(Find(frm, "btnOK"))
+                      Pump()
+                      viewerText = AllText(CType(Find(frm, "UtabReportViewer"), Object).SelectedTab.TabPage)
+                      frm.Close()
+                  End Sub, Nothing, 90)
+            Assert.Contains("comment = ""Please confirm""" & vbCrLf, viewerText)
+        Finally
+            Remove()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TabMenuClosesOtherTabsAndTheSelectedOne()
         Seed()
