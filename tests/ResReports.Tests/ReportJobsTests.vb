@@ -297,6 +297,33 @@ Public Class ReportJobsTests
         End Try
     End Sub
 
+    ''' <summary>Scheduled Arrival on a machine whose week starts on Sunday: the Monday process date lists the Monday flight.</summary>
+    <Fact>
+    Public Sub ScheduledArrivalListsTheFlightsOfTheDateOnASundayFirstMachine()
+        Scalar("insert into flightschedules (CompanyID, FlightSheduleID, ArrFltNo, ArrFltDay) values (@p0, @p1, @p2, @p3)", CompanyId, Id, "TA9731", ProcessDate.DayOfWeek.ToString())
+        Try
+            Dim flights As New List(Of String)
+            RunUi(Sub()
+                      Dim frm As Resreports.frmReport = OpenReports(LaunchArgument)
+                      Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                      Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+                      Try
+                          OpenItem(frm, "Scheduled Arrival ")
+                          Dim box As ComboBox = CType(Find(frm, "cboFlight"), ComboBox)
+                          For Each item As Object In box.Items
+                              flights.Add(box.GetItemText(item))
+                          Next
+                      Finally
+                          Threading.Thread.CurrentThread.CurrentCulture = culture
+                          frm.Close()
+                      End Try
+                  End Sub, Nothing, 90)
+            Assert.Contains("TA9731", flights)
+        Finally
+            Scalar("delete from flightschedules where companyid = @p0 and flightsheduleid = @p1", CompanyId, Id)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TabMenuClosesOtherTabsAndTheSelectedOne()
         Seed()
