@@ -164,7 +164,7 @@ Partial Public Class frmmain
                 .dtProcessDate = dtmProductDateR
                 ' CType to Short throws OverflowException for any value outside -32,768 to 32,767.
                 ' The same applies to the two lines below. That exception lands in the Catch,
-                ' which closes this window.
+                ' which reports it and leaves this window open.
                 .intCompanyID = CType(intCompanyID, Short)
                 .intFinancialID = CType(intFinancialid, Short)
                 .intUserID = CType(intUserID, Short)
@@ -177,11 +177,8 @@ Partial Public Class frmmain
             ' Inside a Catch the VB Err object holds the caught exception, so objLog receives the
             ' same error that the message box shows.
             FiesMsgBox.Show(exp.Message, GStrMsgBoxCaption, FiesMsgBox.CYButtons.OK, FiesMsgBox.CYIcon.Error)
+            objLog.WriteEventLog(GintCompanyID, intUserID, intInterfaceid, Me.Tag, GStrMsgBoxCaption, exp, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
-
-            ' Any failure while setting up or showing the import closes this main window. That
-            ' includes a failure in the module's Show.
-            Me.Close()
         End Try
     End Sub
 

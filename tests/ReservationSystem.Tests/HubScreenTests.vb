@@ -152,4 +152,31 @@ Public Class HubScreenTests
             clean()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A contact import that fails (here a user id beyond the import's Short user field) is
+    ''' reported, and the hub stays open without asking to log off.
+    ''' </summary>
+    <Fact>
+    Public Sub FailedContactImportLeavesTheHubOpen()
+        Run(Sub() StartHub())
+        Dim oldUser As Integer = ReservationSystem.Module1.intUserID
+        Dim reported As Boolean = False
+        Run(Sub()
+                ReservationSystem.Module1.intUserID = 40000
+                Try
+                    MainForm.mnuImportContact.PerformClick()
+                Finally
+                    ReservationSystem.Module1.intUserID = oldUser
+                End Try
+                Dim errForm As Form = VisibleForm("frmException")
+                reported = errForm IsNot Nothing
+                If reported Then errForm.Close()
+            End Sub,
+            Function() Answer("OK"))
+        Assert.True(reported)
+        Assert.Contains("overflow", Messages(0).ToLower())
+        Assert.True(MainForm.Visible)
+        Assert.Null(VisibleForm("frmLogoffSystem"))
+    End Sub
 End Class
