@@ -363,26 +363,44 @@ Public Class frmTourOperatorDetails
                     Exit Sub
                 End If
 
+                ' TourOperator and its contacts go on the reservation connection, the customer on the
+                ' accounts one, each in its own transaction; a failed write rolls both back.
+                Dim Res As SqlClient.SqlConnection = objclscommRes.ConString
+                If Res.State = ConnectionState.Open Then Res.Close()
+                Res.Open()
+                Dim Acc As SqlClient.SqlConnection = objclscommAcc.ConString
+                If Acc.State = ConnectionState.Open Then Acc.Close()
+                Acc.Open()
+                Dim Restrans As SqlClient.SqlTransaction = Res.BeginTransaction
+                Dim Acctrans As SqlClient.SqlTransaction = Acc.BeginTransaction
+                Try
                 ' Val reads the leading number only, and credit is rounded to 2 places. For
                 ' example, "1234.567" is stored as 1234.57, and "12abc" as 12.
-                objclscommRes.fnInsertRecord("Insert into  TourOperator(CompanyID,TOID,TOCode,TOName,Address,countryid,CityID,PhoneNo,EmailId,FaxNo,ContactPerson,JobTitle,HandlingRate,Prefix,prelastnumber,invlastNumber,StopSales,CreditLimit,salespersonID) values( " & intCompanyID & "," & MaxNo & ",'" & Trim(txtcode.Text).Replace("'", "''") & "','" & Trim(txtname.Text).Replace("'", "''") & "' , '" & Trim(txtaddress.Text).Replace("'", "''") & "'," & strCountry & "," & strCity & ",'" & txtphoneno.Text.Replace("'", "''") & "', '" & txtemail.Text.Replace("'", "''") & "', '" & txtfaxno.Text.Replace("'", "''") & "','" & txtcontactperson.Text.Replace("'", "''") & "','" & txtJobTitle.Text.Replace("'", "''") & "' , " & Val(txtHR.Text) & " ,'" & txtPrefix.Text.Replace("'", "''") & "', " & Val(txtNextNo.Text) & ", " & Val(txtLastInvNum.Text) & "," & intStopSales & "," & Math.Round(Val(txtCredit.Text), 2) & ", " & strLocation & " )")
+                objclscommRes.TransactionfnInsertRecord("Insert into  TourOperator(CompanyID,TOID,TOCode,TOName,Address,countryid,CityID,PhoneNo,EmailId,FaxNo,ContactPerson,JobTitle,HandlingRate,Prefix,prelastnumber,invlastNumber,StopSales,CreditLimit,salespersonID) values( " & intCompanyID & "," & MaxNo & ",'" & Trim(txtcode.Text).Replace("'", "''") & "','" & Trim(txtname.Text).Replace("'", "''") & "' , '" & Trim(txtaddress.Text).Replace("'", "''") & "'," & strCountry & "," & strCity & ",'" & txtphoneno.Text.Replace("'", "''") & "', '" & txtemail.Text.Replace("'", "''") & "', '" & txtfaxno.Text.Replace("'", "''") & "','" & txtcontactperson.Text.Replace("'", "''") & "','" & txtJobTitle.Text.Replace("'", "''") & "' , " & Val(txtHR.Text) & " ,'" & txtPrefix.Text.Replace("'", "''") & "', " & Val(txtNextNo.Text) & ", " & Val(txtLastInvNum.Text) & "," & intStopSales & "," & Math.Round(Val(txtCredit.Text), 2) & ", " & strLocation & " )", Restrans, Res)
 
                 Dim intCustId As Integer
-                intCustId = objclscommAcc.fnGetNextMaxNo("customermaster", "customerid", " companyid =" & intCompanyID)
+                intCustId = objclscommAcc.TransactionfnGetNextMaxNo("customermaster", "customerid", Acctrans, Acc, " companyid =" & intCompanyID)
 
                 Dim strsql As String
 
                 strsql = "Insert into  customermaster(customerid,toid,customername,companyid,address1,countryid,city,currencyid,Contactname,phoneno,faxno,emailid,creditlimit,customercode) values( " & intCustId & "," & MaxNo & ",'" & Trim(txtname.Text).Replace("'", "''") & "'," & intCompanyID & ",'" & Trim(txtaddress.Text).Replace("'", "''") & "'," & strCountry & ", " & strCity & ", " & strcurrency & ", '" & txtcontactperson.Text.Replace("'", "''") & "', '" & txtphoneno.Text.Replace("'", "''") & "','" & txtfaxno.Text.Replace("'", "''") & "','" & txtemail.Text.Replace("'", "''") & "'," & Math.Round(Val(txtCredit.Text), 2) & ",'" & Trim(txtcode.Text).Replace("'", "''") & "')"
 
-                objclscommAcc.fnInsertRecord(strsql)
+                objclscommAcc.TransactionfnInsertRecord(strsql, Acctrans, Acc)
 
                 ' All three contact rows are always inserted, even when empty. Row 1 takes its
                 ' name from the main contact person box.
-                objclscommRes.fnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & MaxNo & ",1,'" & txtcontactperson.Text.Replace("'", "''") & "','" & txtCPersonemail1.Text.Replace("'", "''") & "','" & txtCpersonMob1.Text.Replace("'", "''") & "','" & txtCPersonDesig1.Text.Replace("'", "''") & "')")
+                objclscommRes.TransactionfnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & MaxNo & ",1,'" & txtcontactperson.Text.Replace("'", "''") & "','" & txtCPersonemail1.Text.Replace("'", "''") & "','" & txtCpersonMob1.Text.Replace("'", "''") & "','" & txtCPersonDesig1.Text.Replace("'", "''") & "')", Restrans, Res)
 
-                objclscommRes.fnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & MaxNo & ",2,'" & txtContactPerson2.Text.Replace("'", "''") & "','" & txtCPersonemail2.Text.Replace("'", "''") & "','" & txtCpersonMob2.Text.Replace("'", "''") & "','" & txtCPersonDesig2.Text.Replace("'", "''") & "')")
+                objclscommRes.TransactionfnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & MaxNo & ",2,'" & txtContactPerson2.Text.Replace("'", "''") & "','" & txtCPersonemail2.Text.Replace("'", "''") & "','" & txtCpersonMob2.Text.Replace("'", "''") & "','" & txtCPersonDesig2.Text.Replace("'", "''") & "')", Restrans, Res)
 
-                objclscommRes.fnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & MaxNo & ",3,'" & txtContactPerson3.Text.Replace("'", "''") & "','" & txtCPersonemail3.Text.Replace("'", "''") & "','" & txtCpersonMob3.Text.Replace("'", "''") & "','" & txtCPersonDesig3.Text.Replace("'", "''") & "')")
+                objclscommRes.TransactionfnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & MaxNo & ",3,'" & txtContactPerson3.Text.Replace("'", "''") & "','" & txtCPersonemail3.Text.Replace("'", "''") & "','" & txtCpersonMob3.Text.Replace("'", "''") & "','" & txtCPersonDesig3.Text.Replace("'", "''") & "')", Restrans, Res)
+                Restrans.Commit()
+                Acctrans.Commit()
+                Catch
+                    Restrans.Rollback()
+                    Acctrans.Rollback()
+                    Throw
+                End Try
 
             Else
                 If Me.Tag = "Editopretor" Then
@@ -390,20 +408,37 @@ Public Class frmTourOperatorDetails
                     ' operator's own row is excluded by TOID.
                     dr = objclscommRes.fnReturnRecordset("Select *  from TourOperator  where  companyid =" & intCompanyID & " and ( ToCode = '" & txtcode.Text.Replace("'", "''") & "' or ToName='" & txtname.Text.Replace("'", "''") & "' )  and TOID <>" & id & " ")
                     If dr.HasRows = False Then
-                        objclscommRes.fnUpdateSelectedRecord("Update TourOperator set TOCode= '" & Trim(txtcode.Text).Replace("'", "''") & "', TOName='" & Trim(txtname.Text).Replace("'", "''") & "' ,  Address='" & Trim(txtaddress.Text).Replace("'", "''") & "' ,countryid=" & strCountry & " ,  CityID=" & strCity & " ,  PhoneNo='" & txtphoneno.Text.Replace("'", "''") & "', EmailId ='" & txtemail.Text.Replace("'", "''") & "', FaxNo='" & txtfaxno.Text.Replace("'", "''") & "' , ContactPerson ='" & txtcontactperson.Text.Replace("'", "''") & "',JobTitle= '" & txtJobTitle.Text.Replace("'", "''") & "' , HandlingRate = " & Val(txtHR.Text) & " ,Prefix='" & txtPrefix.Text.Replace("'", "''") & "',prelastnumber=" & Val(txtNextNo.Text) & ",invlastNumber=" & Val(txtLastInvNum.Text) & " ,StopSales =" & intStopSales & "  , CreditLimit= " & Math.Round(Val(txtCredit.Text), 2) & ",salespersonID= " & strLocation & " where TOID=" & id & " And CompanyID =" & intCompanyID)
+                        ' The same two transactions as for a new operator.
+                        Dim Res As SqlClient.SqlConnection = objclscommRes.ConString
+                        If Res.State = ConnectionState.Open Then Res.Close()
+                        Res.Open()
+                        Dim Acc As SqlClient.SqlConnection = objclscommAcc.ConString
+                        If Acc.State = ConnectionState.Open Then Acc.Close()
+                        Acc.Open()
+                        Dim Restrans As SqlClient.SqlTransaction = Res.BeginTransaction
+                        Dim Acctrans As SqlClient.SqlTransaction = Acc.BeginTransaction
+                        Try
+                        objclscommRes.TransactionfnUpdateSelectedRecord("Update TourOperator set TOCode= '" & Trim(txtcode.Text).Replace("'", "''") & "', TOName='" & Trim(txtname.Text).Replace("'", "''") & "' ,  Address='" & Trim(txtaddress.Text).Replace("'", "''") & "' ,countryid=" & strCountry & " ,  CityID=" & strCity & " ,  PhoneNo='" & txtphoneno.Text.Replace("'", "''") & "', EmailId ='" & txtemail.Text.Replace("'", "''") & "', FaxNo='" & txtfaxno.Text.Replace("'", "''") & "' , ContactPerson ='" & txtcontactperson.Text.Replace("'", "''") & "',JobTitle= '" & txtJobTitle.Text.Replace("'", "''") & "' , HandlingRate = " & Val(txtHR.Text) & " ,Prefix='" & txtPrefix.Text.Replace("'", "''") & "',prelastnumber=" & Val(txtNextNo.Text) & ",invlastNumber=" & Val(txtLastInvNum.Text) & " ,StopSales =" & intStopSales & "  , CreditLimit= " & Math.Round(Val(txtCredit.Text), 2) & ",salespersonID= " & strLocation & " where TOID=" & id & " And CompanyID =" & intCompanyID, Restrans, Res)
 
 
-                        objclscommAcc.fnUpdateSelectedRecord("Update customermaster set  customername='" & Trim(txtname.Text).Replace("'", "''") & "',customercode= '" & Trim(txtcode.Text).Replace("'", "''") & "',address1='" & Trim(txtaddress.Text).Replace("'", "''") & "',countryid=" & strCountry & " ,city=" & strCity & " ,currencyid= " & strcurrency & ",Contactname= '" & txtcontactperson.Text.Replace("'", "''") & "' ,phoneno= '" & txtphoneno.Text.Replace("'", "''") & "' ,faxno='" & txtfaxno.Text.Replace("'", "''") & "' ,emailid ='" & txtemail.Text.Replace("'", "''") & "' ,creditlimit =" & Math.Round(Val(txtCredit.Text), 2) & "  where toid = " & id & " And companyid = " & intCompanyID)
+                        objclscommAcc.TransactionfnUpdateSelectedRecord("Update customermaster set  customername='" & Trim(txtname.Text).Replace("'", "''") & "',customercode= '" & Trim(txtcode.Text).Replace("'", "''") & "',address1='" & Trim(txtaddress.Text).Replace("'", "''") & "',countryid=" & strCountry & " ,city=" & strCity & " ,currencyid= " & strcurrency & ",Contactname= '" & txtcontactperson.Text.Replace("'", "''") & "' ,phoneno= '" & txtphoneno.Text.Replace("'", "''") & "' ,faxno='" & txtfaxno.Text.Replace("'", "''") & "' ,emailid ='" & txtemail.Text.Replace("'", "''") & "' ,creditlimit =" & Math.Round(Val(txtCredit.Text), 2) & "  where toid = " & id & " And companyid = " & intCompanyID, Acctrans, Acc)
 
                         ' Contact rows are replaced wholesale: delete all, then insert 1 to 3
                         ' again.
-                        objclscommRes.fnDeleteSelectedRecord("TOContactPerson", "toid = " & id & " And companyid = " & GintCompanyID & "")
+                        objclscommRes.TransactionfnDeleteSelectedRecord("TOContactPerson", Restrans, Res, "toid = " & id & " And companyid = " & GintCompanyID & "")
 
-                        objclscommRes.fnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & id & ",1,'" & txtcontactperson.Text.Replace("'", "''") & "','" & txtCPersonemail1.Text.Replace("'", "''") & "','" & txtCpersonMob1.Text.Replace("'", "''") & "','" & txtCPersonDesig1.Text.Replace("'", "''") & "')")
+                        objclscommRes.TransactionfnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & id & ",1,'" & txtcontactperson.Text.Replace("'", "''") & "','" & txtCPersonemail1.Text.Replace("'", "''") & "','" & txtCpersonMob1.Text.Replace("'", "''") & "','" & txtCPersonDesig1.Text.Replace("'", "''") & "')", Restrans, Res)
 
-                        objclscommRes.fnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & id & ",2,'" & txtContactPerson2.Text.Replace("'", "''") & "','" & txtCPersonemail2.Text.Replace("'", "''") & "','" & txtCpersonMob2.Text.Replace("'", "''") & "','" & txtCPersonDesig2.Text.Replace("'", "''") & "')")
+                        objclscommRes.TransactionfnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & id & ",2,'" & txtContactPerson2.Text.Replace("'", "''") & "','" & txtCPersonemail2.Text.Replace("'", "''") & "','" & txtCpersonMob2.Text.Replace("'", "''") & "','" & txtCPersonDesig2.Text.Replace("'", "''") & "')", Restrans, Res)
 
-                        objclscommRes.fnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & id & ",3,'" & txtContactPerson3.Text.Replace("'", "''") & "','" & txtCPersonemail3.Text.Replace("'", "''") & "','" & txtCpersonMob3.Text.Replace("'", "''") & "','" & txtCPersonDesig3.Text.Replace("'", "''") & "')")
+                        objclscommRes.TransactionfnInsertRecord("insert into TOContactPerson (companyid,TOid,personid,name,email,mobile,designation) values (" & GintCompanyID & "," & id & ",3,'" & txtContactPerson3.Text.Replace("'", "''") & "','" & txtCPersonemail3.Text.Replace("'", "''") & "','" & txtCpersonMob3.Text.Replace("'", "''") & "','" & txtCPersonDesig3.Text.Replace("'", "''") & "')", Restrans, Res)
+                        Restrans.Commit()
+                        Acctrans.Commit()
+                        Catch
+                            Restrans.Rollback()
+                            Acctrans.Rollback()
+                            Throw
+                        End Try
 
                         ' Cleared before Close so FormClosing does not prompt again.
                         keyprv = False
