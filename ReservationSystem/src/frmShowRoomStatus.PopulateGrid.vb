@@ -50,9 +50,9 @@ Partial Public Class frmShowRoomStatus
             ugStatusTab.Visible = False
             Exit Sub
         Else
-            ' The allotment chart receives the dates only after both checks have passed.
-            objfrmAllotmentChart.LblFromdate.Text = CType(dtpFromDate.Value, String)
-            objfrmAllotmentChart.lblToDate.Text = CType(dtpToDate.Value, String)
+            ' The form's From and To labels receive the dates only after both checks have passed.
+            LblFromdate.Text = CType(dtpFromDate.Value, String)
+            lblToDate.Text = CType(dtpToDate.Value, String)
         End If
         ugStatusTab.Tabs(0).Visible = True
         ugStatusTab.Tabs(1).Visible = True

@@ -1,0 +1,74 @@
+Imports System.Globalization
+Imports System.Threading
+Imports Xunit
+
+''' <summary>
+''' The room charts on the booking of Booking: the hub's Room Status (frmRoomAllocationChart) and
+''' frmShowRoomStatus, each grid read back as its rows' cell texts.
+''' </summary>
+Public Class RoomChartTests
+
+    Private Shared Function Pick(ByVal f As Form, ByVal combo As String, ByVal text As String) As Boolean
+        Dim cbo As ComboBox = CType(Ctl(f, combo), ComboBox)
+        Dim i As Integer = cbo.FindStringExact(text)
+        If i < 0 Then Return False
+        cbo.SelectedIndex = i
+        Return True
+    End Function
+
+    ''' <summary>A grid's rows, each as its cells' texts joined with "|", the rows joined with " / ".</summary>
+    Private Shared Function Dump(ByVal grid As Object) As String
+        Dim rows As New List(Of String)
+        For Each row As Object In grid.Rows
+            Dim cells As New List(Of String)
+            For Each c As Object In row.Cells
+                cells.Add(CStr(c.Text))
+            Next
+            rows.Add(String.Join("|", cells))
+        Next
+        Return String.Join(" / ", rows)
+    End Function
+
+    ''' <summary>
+    ''' frmShowRoomStatus (opened as frmRoomStatus opens it) for Zeta Bay Resort and Zeta Bay Tours
+    ''' on the process date, in the culture given: Show fills the resort chart with the Villa's 4
+    ''' allotted and 1 occupied, and the T/O chart with the tour operator's 1 occupied room.
+    ''' </summary>
+    <Theory>
+    <InlineData("en-GB")>
+    Public Sub ShowRoomStatusFillsTheResortAndOperatorCharts(ByVal culture As String)
+        Booking.Seed()
+        Dim saved As CultureInfo = Nothing
+        Try
+            Dim resort As String = Nothing, tour As String = Nothing
+            Run(AddressOf StartHub)
+            Run(Sub()
+                    Dim f As New ReservationSystem.frmShowRoomStatus
+                    f.ShowDialog()
+                End Sub,
+                Function()
+                    Dim f As Form = VisibleForm("frmShowRoomStatus")
+                    If f Is Nothing Then Return False
+                    Assert.True(Pick(f, "cboResort", "Zeta Bay Resort"))
+                    Assert.True(Pick(f, "cboTouroperator", "Zeta Bay Tours"))
+                    saved = Thread.CurrentThread.CurrentCulture
+                    Thread.CurrentThread.CurrentCulture = New CultureInfo(culture)
+                    CType(Ctl(f, "cmdOK"), Button).PerformClick()
+                    Return True
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmShowRoomStatus")
+                    If Not Ctl(f, "ugStatusTab").Visible Then Return False
+                    resort = Dump(Ctl(f, "ugResortStatus"))
+                    tour = Dump(Ctl(f, "ugTourOperator"))
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function() VisibleForm("frmShowRoomStatus") Is Nothing)
+            Assert.Equal("14/12/2026|4|1|3|25.00|2|4|1|3|25.00 / TOTAL|4|1|3|25.00|2|4|1|3|25.00", resort)
+            Assert.Equal("14/12/2026|0|1|-1|0.00|2|0|1|-1|0.00 / TOTAL|0|1|-1|0.00|2|0|1|-1|0.00", tour)
+        Finally
+            If saved IsNot Nothing Then Run(Sub() Thread.CurrentThread.CurrentCulture = saved)
+            Booking.Remove()
+        End Try
+    End Sub
+End Class
