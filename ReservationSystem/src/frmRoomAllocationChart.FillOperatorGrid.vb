@@ -58,7 +58,7 @@ Partial Public Class frmRoomAllocationChart
                     If intRoomId <> dr("roomcatid") Then
                         blnRow = True
                     End If
-                    If strGridDate = CDate(Format(dr("dtDate"), "dd/MM/yyyy")) Then
+                    If strGridDate = Format(dr("dtDate"), "dd/MM/yyyy") Then
 
                         If intRoomCatId = dr("roomcatid") Then
 
@@ -302,7 +302,7 @@ Partial Public Class frmRoomAllocationChart
                     End If
                     ' Same date lookup as in room-control mode, but each category fills a
                     ' single occupied column.
-                    If strGridDate = CDate(Format(dr("dtDate"), "dd/MM/yyyy")) Then
+                    If strGridDate = Format(dr("dtDate"), "dd/MM/yyyy") Then
 
                         If intRoomCatId = dr("roomcatid") Then
 

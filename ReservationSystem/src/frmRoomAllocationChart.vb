@@ -88,12 +88,12 @@ Partial Public Class frmRoomAllocationChart
     Dim sql As String
     Dim intCellCnt As Integer
     ''' <summary>
-    ''' Despite the str prefix, this and strGridDate are Date values.
+    ''' Despite the str prefix, this is a Date value.
     ''' </summary>
     Dim strDate As Date
     Dim blnFirst As Boolean = True
     Dim blnDate As Boolean = False
-    Dim strGridDate As Date
+    Dim strGridDate As String
     Dim intAvailabale As Integer
     Dim intRoomCatId As Integer
     Dim intRoomId As Integer

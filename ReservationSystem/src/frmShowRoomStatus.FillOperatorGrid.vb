@@ -32,7 +32,7 @@ Partial Public Class frmShowRoomStatus
                         blnRow = True
                     End If
 
-                    If strGridDate = CType(Format(dr("dtDate"), "dd/MM/yyyy"), Date) Then
+                    If strGridDate = Format(dr("dtDate"), "dd/MM/yyyy") Then
                         If intRoomCatId = dr("roomcatid") Then
                             If blnRow Then
                                 intRow = 0
@@ -206,7 +206,7 @@ Partial Public Class frmShowRoomStatus
                         blnRow = True
                     End If
 
-                    If strGridDate = CType(Format(dr("dtDate"), "dd/MM/yyyy"), Date) Then
+                    If strGridDate = Format(dr("dtDate"), "dd/MM/yyyy") Then
                         If intRoomCatId = dr("roomcatid") Then
                             If blnRow Then
                                 intRow = 0

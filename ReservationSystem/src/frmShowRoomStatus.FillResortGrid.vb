@@ -34,7 +34,7 @@ Partial Public Class frmShowRoomStatus
                     For j = 0 To Me.ugResortStatus.Rows.Count - 1
                         If Me.ugResortStatus.Rows(j).Cells(0).Value = Format(dr("dtDate"), "dd/MM/yyyy") Then
 
-                            strGridDate = CDate(Me.ugResortStatus.Rows(j).Cells(0).Value)
+                            strGridDate = Me.ugResortStatus.Rows(j).Cells(0).Value
                         End If
                     Next
                     ' A change of category means the next matched row starts again at grid row 0
@@ -45,7 +45,7 @@ Partial Public Class frmShowRoomStatus
                     ' If the date is already in the grid, this record belongs to a later category
                     ' and fills more cells of existing rows. Otherwise it comes from the first
                     ' category and adds a row.
-                    If strGridDate = CDate(Format(dr("dtDate"), "dd/MM/yyyy")) Then
+                    If strGridDate = Format(dr("dtDate"), "dd/MM/yyyy") Then
                         If intRoomCatId = dr("roomcatid") Then
                             If blnRow = True Then
                                 intRow = 0
@@ -240,13 +240,13 @@ Partial Public Class frmShowRoomStatus
                     For j = 0 To Me.ugResortStatus.Rows.Count - 1
                         If Me.ugResortStatus.Rows(j).Cells(0).Value = Format(dr("dtDate"), "dd/MM/yyyy") Then
 
-                            strGridDate = CDate(Me.ugResortStatus.Rows(j).Cells(0).Value)
+                            strGridDate = Me.ugResortStatus.Rows(j).Cells(0).Value
                         End If
                     Next
                     If intRoomId <> dr("roomcatid") Then
                         blnRow = True
                     End If
-                    If strGridDate = CDate(Format(dr("dtDate"), "dd/MM/yyyy")) Then
+                    If strGridDate = Format(dr("dtDate"), "dd/MM/yyyy") Then
                         If intRoomCatId = dr("roomcatid") Then
                             If blnRow = True Then
                                 intRow = 0

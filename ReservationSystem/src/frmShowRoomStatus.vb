@@ -77,7 +77,7 @@ Partial Public Class frmShowRoomStatus
     ''' </summary>
     Dim blnFirst As Boolean = True
     Dim blnDate As Boolean = False
-    Dim strGridDate As Date
+    Dim strGridDate As String
     Dim intAvailabale As Integer
     Dim intRoomCatId As Integer
     Dim intRoomId As Integer

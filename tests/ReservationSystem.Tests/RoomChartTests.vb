@@ -30,12 +30,50 @@ Public Class RoomChartTests
     End Function
 
     ''' <summary>
+    ''' Room Status for Zeta Bay Resort and Zeta Bay Tours on a machine set to a month-first culture
+    ''' (en-US): the resort and T/O charts get the 14th's row as under en-GB.
+    ''' </summary>
+    <Fact>
+    Public Sub RoomStatusChartFillsUnderAMonthFirstCulture()
+        Booking.Seed()
+        Dim saved As CultureInfo = Nothing
+        Try
+            Dim resort As String = Nothing, tour As String = Nothing
+            OpenTool("Room Status",
+                Function()
+                    Dim f As Form = VisibleForm("frmRoomAllocationChart")
+                    If f Is Nothing Then Return False
+                    Assert.True(Pick(f, "cboResort", "Zeta Bay Resort"))
+                    Assert.True(Pick(f, "cboTouroperator", "Zeta Bay Tours"))
+                    saved = Thread.CurrentThread.CurrentCulture
+                    Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+                    CType(Ctl(f, "cmdOK"), Button).PerformClick()
+                    Return True
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmRoomAllocationChart")
+                    If Not Ctl(f, "ugStatusTab").Visible Then Return False
+                    resort = Dump(Ctl(f, "ugResortStatus"))
+                    tour = Dump(Ctl(f, "ugTourOperator"))
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function() VisibleForm("frmRoomAllocationChart") Is Nothing)
+            Assert.Equal("14/12/2026|4|1|3|25.00|2|4|1|3|25.00 / TOTAL|4|1|3|25.00|2|4|1|3|25.00", resort)
+            Assert.Equal("14/12/2026|0|1|-1|0.00|2|0|1|-1|0.00 / TOTAL|0|1|-1|0.00|2|0|1|-1|0.00", tour)
+        Finally
+            If saved IsNot Nothing Then Run(Sub() Thread.CurrentThread.CurrentCulture = saved)
+            Booking.Remove()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' frmShowRoomStatus (opened as frmRoomStatus opens it) for Zeta Bay Resort and Zeta Bay Tours
     ''' on the process date, in the culture given: Show fills the resort chart with the Villa's 4
     ''' allotted and 1 occupied, and the T/O chart with the tour operator's 1 occupied room.
     ''' </summary>
     <Theory>
     <InlineData("en-GB")>
+    <InlineData("en-US")>
     Public Sub ShowRoomStatusFillsTheResortAndOperatorCharts(ByVal culture As String)
         Booking.Seed()
         Dim saved As CultureInfo = Nothing
