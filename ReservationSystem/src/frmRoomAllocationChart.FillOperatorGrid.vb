@@ -69,7 +69,7 @@ Partial Public Class frmRoomAllocationChart
                             If blnRow = True Then
                                 intRow = 0
                                 For k = 0 To intGridColCount - 1
-                                    If ugTourOperator.Rows(intRow).Cells(k).Value = Nothing Then
+                                    If ugTourOperator.Rows(intRow).Cells(k).Value Is Nothing Then
                                         i = k
                                         Exit For
                                     End If
@@ -311,7 +311,7 @@ Partial Public Class frmRoomAllocationChart
                             If blnRow = True Then
                                 intRow = 0
                                 For k = 0 To intGridColCount - 1
-                                    If ugTourOperator.Rows(intRow).Cells(k).Value = Nothing Then
+                                    If ugTourOperator.Rows(intRow).Cells(k).Value Is Nothing Then
                                         i = k
                                         Exit For
                                     End If

@@ -54,7 +54,7 @@ Partial Public Class frmRoomAllocationChart
                                 ' 0. k keeps that column so the later dates of the category reuse
                                 ' it.
                                 For k = 0 To intGridColCount - 1
-                                    If ugResortStatus.Rows(intRow).Cells(k).Value = Nothing Then
+                                    If ugResortStatus.Rows(intRow).Cells(k).Value Is Nothing Then
                                         i = k
                                         Exit For
                                     End If
@@ -260,7 +260,7 @@ Partial Public Class frmRoomAllocationChart
                             If blnRow Then
                                 intRow = 0
                                 For k = 0 To intGridColCount - 1
-                                    If ugResortStatus.Rows(intRow).Cells(k).Value = Nothing Then
+                                    If ugResortStatus.Rows(intRow).Cells(k).Value Is Nothing Then
                                         i = k
                                         Exit For
                                     End If

@@ -38,7 +38,7 @@ Partial Public Class frmShowRoomStatus
                                 intRow = 0
                                 For k = 0 To intGridColCount - 1
 
-                                    If ugTourOperator.Rows(intRow).Cells(k).Value = Nothing Then
+                                    If ugTourOperator.Rows(intRow).Cells(k).Value Is Nothing Then
                                         i = k
                                         Exit For
                                     End If
@@ -212,7 +212,7 @@ Partial Public Class frmShowRoomStatus
                                 intRow = 0
                                 For k = 0 To intGridColCount - 1
 
-                                    If ugTourOperator.Rows(intRow).Cells(k).Value = Nothing Then
+                                    If ugTourOperator.Rows(intRow).Cells(k).Value Is Nothing Then
                                         i = k
                                         Exit For
                                     End If

@@ -54,7 +54,7 @@ Partial Public Class frmShowRoomStatus
                                 ' starts. The For variable k keeps that start column for the rest
                                 ' of the category.
                                 For k = 0 To intGridColCount - 1
-                                    If Me.ugResortStatus.Rows(intRow).Cells(k).Value = Nothing Then
+                                    If Me.ugResortStatus.Rows(intRow).Cells(k).Value Is Nothing Then
                                         i = k
                                         Exit For
                                     End If
@@ -251,7 +251,7 @@ Partial Public Class frmShowRoomStatus
                             If blnRow = True Then
                                 intRow = 0
                                 For k = 0 To intGridColCount - 1
-                                    If Me.ugResortStatus.Rows(intRow).Cells(k).Value = Nothing Then
+                                    If Me.ugResortStatus.Rows(intRow).Cells(k).Value Is Nothing Then
                                         i = k
                                         Exit For
                                     End If
