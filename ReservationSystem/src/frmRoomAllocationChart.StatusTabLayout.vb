@@ -65,7 +65,7 @@ Partial Public Class frmRoomAllocationChart
             cmdShowAll.Text = "Reset"
         Else
 
-            ugResortStatus.DisplayLayout.ViewStyleBand = ViewStyleBand.Horizontal
+            ugResortStatus.DisplayLayout.ViewStyleBand = ViewStyleBand.OutlookGroupBy
             ugResortStatus.DisplayLayout.Bands(0).SortedColumns.Add("Date", False, True)
             ' Returning to the normal view also hides the group-by box.
             ugResortStatus.DisplayLayout.GroupByBox.Hidden = True
