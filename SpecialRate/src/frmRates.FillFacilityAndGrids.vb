@@ -187,13 +187,12 @@ Partial Class frmRates
                 End If
 
             End If
+            ' The mask allows up to six whole digits and two decimals.
+            ugFacilityDetails.DisplayLayout.Bands(0).Columns(3).MaskInput = "999999.99"
         Catch ex As Exception
             objLog.WriteEventLog(GintCompanyID, GintUserID, GintInterfaceid, " ", "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
         End Try
-        ' This runs after the Try block, so it also runs when loading failed, and it needs column
-        ' 3 to exist. The mask allows up to six whole digits and two decimals.
-        ugFacilityDetails.DisplayLayout.Bands(0).Columns(3).MaskInput = "999999.99"
 
     End Sub
 

@@ -218,4 +218,22 @@ Public Class RateSheetTests
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
         Assert.Equal(New String() {"1 01/Jan/2030 to 30/Jun/2030", "2 01/Jul/2030 to 31/Dec/2030"}, shown.ToArray())
     End Sub
+
+    ''' <summary>A sheet whose periods are all gone opens for edit with the rest of its header, its notes.</summary>
+    <Fact>
+    Public Sub SheetWithoutPeriodsOpensWithItsNotes()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.Sheet(9226, "TI-EMPTY", False)
+        Ui.Exec("delete from ratesheetaccodetail where companyid=1 and ratesheetid=9226")
+        Ui.Exec("delete from ratesheetdetail where companyid=1 and ratesheetid=9226")
+        Ui.Exec("update ratesheetheader set notes='Empty sheet notes' where companyid=1 and ratesheetid=9226")
+        Dim notes As String = Nothing
+        ui.OnForm("frmRates", Sub(f)
+                                  notes = Ui.Find(Of TextBox)(f, "txtNotes").Text
+                                  f.Close()
+                              End Sub)
+        ui.Run(Sub(hub) Ui.Edit(9226))
+        Assert.Equal("Empty sheet notes", notes)
+    End Sub
 End Class
