@@ -107,9 +107,8 @@ Partial Friend Class frmRates
                         End If
                     End If
                 End If
-                ' Here tab 6 is the cancellation grid and tab 7 the notes box. SelectedTabChanged
-                ' uses the opposite order.
-                If ugMstrTab.Tabs(6).Selected = True Then
+                ' Tab 6 is the notes box and tab 7 the cancellation grid, as in SelectedTabChanged.
+                If ugMstrTab.Tabs(7).Selected = True Then
                     If ugCancellationGrid.Rows.Count > 0 Then
                         ugCancellationGrid.Focus()
                         ugCancellationGrid.Rows(0).Cells(1).Activated = True
@@ -118,7 +117,7 @@ Partial Friend Class frmRates
                         SendKeys.Send("{F4}")
                     End If
                 End If
-                If ugMstrTab.Tabs(7).Selected = True Then
+                If ugMstrTab.Tabs(6).Selected = True Then
                     txtNotes.Focus()
                 End If
                 ' Only reached when no exception was thrown. After a failure the flag stays 1, so

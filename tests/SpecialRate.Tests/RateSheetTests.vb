@@ -236,4 +236,28 @@ Public Class RateSheetTests
         ui.Run(Sub(hub) Ui.Edit(9226))
         Assert.Equal("Empty sheet notes", notes)
     End Sub
+
+    ''' <summary>After an Alt shortcut (Alt+E, the resort label) the tab control gets the focus on the notes tab, then on the cancellation tab.</summary>
+    <Fact>
+    Public Sub AltShortcutFocusesTheNotesAndCancellationTabs()
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        Seed.Sheet(9227, "TI-ALTTAB", False)
+        Dim focused As New List(Of String)
+        ui.OnForm("frmRates", Sub(f)
+                                  Dim tabs As Infragistics.Win.UltraWinTabControl.UltraTabControl = Ui.Find(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(f, "ugMstrTab")
+                                  Dim keyDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                  For Each index As Integer In {6, 7}
+                                      Ui.Find(Of TextBox)(f, "txtRateCode").Focus()
+                                      tabs.Tabs(index).Selected = True
+                                      keyDown.Invoke(f, New Object() {New KeyEventArgs(Keys.E Or Keys.Alt)})
+                                      tabs.Focus()
+                                      Application.DoEvents()
+                                      focused.Add(If(f.ActiveControl Is Nothing, "", f.ActiveControl.Name))
+                                  Next
+                                  f.Close()
+                              End Sub)
+        ui.Run(Sub(hub) Ui.Edit(9227))
+        Assert.Equal(New String() {"txtNotes", "ugCancellationGrid"}, focused.ToArray())
+    End Sub
 End Class
