@@ -473,7 +473,7 @@ Friend Class FrmTO
                     objclsComnRes.TransactionfnDeleteSelectedRecord("TocontractTandC", Restrans, Res, "CompanyId=" & GintCompanyID & " and ToContractID = " & inttocontID & "")
                     objclsComnRes.TransactionfnDeleteSelectedRecord("TourOperatorResortDetail", Restrans, Res, "CompanyId=" & GintCompanyID & " and ToContractID = " & inttocontID & "")
                     objclsComnRes.TransactionfnDeleteSelectedRecord("TOContractRateSheet", Restrans, Res, "CompanyId=" & GintCompanyID & " and ToContractID = " & inttocontID & "")
-                    objclsComnRes.TransactionfnDeleteSelectedRecord("TOContractAllotmentDetail", Restrans, Res, "CompanyId=" & GintCompanyID & " and ToContractID = " & inttocontID & "")
+                    objclsComnRes.TransactionfnDeleteSelectedRecord("TOContractHeader", Restrans, Res, "CompanyId=" & GintCompanyID & " and ToContractID = " & inttocontID & "")
 
                     Restrans.Commit()
 

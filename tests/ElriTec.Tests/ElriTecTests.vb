@@ -274,4 +274,31 @@ Public Class ElriTecTests
             clean()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DeleteFromTheOperatorsListRemovesTheContractHeader()
+        Seed()
+        Try
+            Dim c As ElriTec.Clstoc = Launcher()
+            c.intTocontractID = Id
+            Dim f As Form = Nothing
+            Run(Sub() c.Edit(),
+                Function()
+                    f = VisibleForm("FrmTO")
+                    If f Is Nothing Then Return False
+                    CType(Ctl(f, "LstData"), ListBox).SelectedIndex = 0
+                    Return Click(Ctl(f, "CmdDelete"))
+                End Function,
+                Function() Answer("Yes"),
+                Function()
+                    If VisibleForm("frmCYMessage") IsNot Nothing Then Return False
+                    f.Close()
+                    Return True
+                End Function,
+                Function() VisibleForm("FrmTO") Is Nothing)
+            Assert.Equal("0|0|0", RowText("select (select count(*) from tocontractheader where tocontractid = @p0), (select count(*) from tocontractdetail where tocontractid = @p0), (select count(*) from tocontractallotmentdetail where tocontractid = @p0)", Id))
+        Finally
+            Cleanup()
+        End Try
+    End Sub
 End Class
