@@ -755,8 +755,8 @@ Friend Class frmTOContract
                                           "toContractAllotmentDetail ad where " & _
                                           "h.CompanyID = d.CompanyID And " & _
                                           "h.toContractID = d.toContractID and d.CompanyID = ad.CompanyID and  d.toContractID = ad.toContractID and d.toContractDetailID =  ad.toContractDetailID and " & _
-                                          "FromDate <= '" & Format(Ugperiod.Rows(lngrowcount).Cells(3).Value, "yyyyMMdd") & "' " & _
-                                          "and ToDate >= '" & Format(Ugperiod.Rows(lngrowcount).Cells(4).Value, "yyyyMMdd") & "'" & _
+                                          "FromDate <= '" & Format(Ugperiod.Rows(lngrowcount).Cells(4).Value, "yyyyMMdd") & "' " & _
+                                          "and ToDate >= '" & Format(Ugperiod.Rows(lngrowcount).Cells(3).Value, "yyyyMMdd") & "'" & _
                                           " and h.companyid = " & GintCompanyID & _
                                           " and RoomCategoryID = " & Ugperiod.Rows(lngrowcount).Cells(8).Value & _
                                           " and toid = " & CboTOList.SelectedItem.row(1) & _
@@ -783,8 +783,8 @@ Friend Class frmTOContract
                                           "toContractAllotmentDetail ad where " & _
                                           "h.CompanyID = d.CompanyID And " & _
                                           "h.toContractID = d.toContractID and d.CompanyID = ad.CompanyID and  d.toContractID = ad.toContractID and d.toContractDetailID =  ad.toContractDetailID and " & _
-                                          "FromDate <= '" & Format(Ugperiod.Rows(lngrowcount).Cells(3).Value, "yyyyMMdd") & "' " & _
-                                          "and ToDate >= '" & Format(Ugperiod.Rows(lngrowcount).Cells(4).Value, "yyyyMMdd") & "'" & _
+                                          "FromDate <= '" & Format(Ugperiod.Rows(lngrowcount).Cells(4).Value, "yyyyMMdd") & "' " & _
+                                          "and ToDate >= '" & Format(Ugperiod.Rows(lngrowcount).Cells(3).Value, "yyyyMMdd") & "'" & _
                                           " and h.companyid = " & GintCompanyID & _
                                           " and RoomCategoryID = " & Ugperiod.Rows(lngrowcount).Cells(8).Value & _
                                           " and toid = " & CboTOList.SelectedItem.row(1) & _

@@ -301,4 +301,101 @@ Public Class ElriTecTests
             Cleanup()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A new contract whose period (the resort contract's 2024-03-01 to 2024-06-30) partly overlaps,
+    ''' or encloses, a period that another contract of the same operator already holds for the same
+    ''' resort and room category is refused with the overlap message, and nothing is saved.
+    ''' </summary>
+    <Theory>
+    <InlineData("2024-06-01", "2024-08-31")>
+    <InlineData("2024-04-01", "2024-04-30")>
+    Public Sub NewContractOverlappingAnotherPeriodIsRefused(ByVal fromDate As String, ByVal toDate As String)
+        Const T As Integer = 9422, R As Integer = 9423
+        Dim clean As Action = Sub()
+                                  Exec("delete from tocontractallotmentdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
+                                  Exec("delete from tocontractdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
+                                  Exec("delete from tocontracttandc where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
+                                  Exec("delete from tocontractheader where toid = @p0", T)
+                                  Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", T)
+                                  Exec("delete from resortcontractdetail where rescontractid = @p0", T)
+                                  Exec("delete from resortcontractheader where rescontractid = @p0", T)
+                                  Exec("delete from roomcategory where roomcategoryid = @p0", T)
+                                  Exec("delete from touroperator where toid = @p0", T)
+                                  Exec("delete from resort where resortid = @p0", R)
+                                  Exec("delete from userrightsdetails where userid = @p0", T)
+                              End Sub
+        clean()
+        Exec("insert into resort (resortid, companyid, resortcode, name, prefix) values (@p0, 1, 'OVR', 'Overlap Resort', 'OR')", R)
+        Exec("insert into touroperator (toid, companyid, tocode, toname, prefix, creditlimit) values (@p0, 1, 'OVT', 'Overlap Tours', 'OT', 2500)", T)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'OVRC', 'Overlap room')", T)
+        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby) values (1, @p0, 'RC-9422', '2024-01-05', @p1, 0, 'Resort manager')", T, R)
+        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-03-01', '2024-06-30', 14, 2)", T)
+        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 6)", T)
+        Exec("insert into tocontractheader (companyid, tocontractid, contractno, contractdate, toid, cancelled, signedby, remarks) values (1, @p0, 'OT9422', '2024-01-10', @p0, 0, 'Signer', 'terms')", T)
+        Exec("insert into tocontractdetail (companyid, tocontractid, tocontractdetailid, resortid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, @p1, @p2, @p3, 7, 3)", T, R, fromDate, toDate)
+        Exec("insert into tocontractallotmentdetail (companyid, tocontractid, tocontractdetailid, tcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 5)", T)
+        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1502, 'NEDP')", T)
+        Try
+            Dim c As ElriTec.Clstoc = Launcher()
+            c.intUserID = T
+            Dim hub As Form = Nothing
+            Dim master As Form = Nothing
+            Dim lst As Form = Nothing
+            Dim entry As Form = Nothing
+            Run(Sub()
+                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                    hub.Show()
+                    c.show(hub)
+                End Sub,
+                Function()
+                    master = VisibleForm("FrmMaster")
+                    If master Is Nothing Then Return False
+                    Return Click(Ctl(master, "cmdnew"))
+                End Function,
+                Function()
+                    lst = VisibleForm("FrmTO")
+                    If lst Is Nothing Then Return False
+                    CType(Ctl(lst, "CboTOList"), ComboBox).SelectedValue = T
+                    Return Click(Ctl(lst, "cmdadd"))
+                End Function,
+                Function()
+                    Dim cbo As ComboBox = CType(Ctl(lst, "cboResortList"), ComboBox)
+                    If Not cbo.Visible Then Return False
+                    For i As Integer = 0 To cbo.Items.Count - 1
+                        If CInt(cbo.Items(i).Row(0)) = T Then cbo.SelectedIndex = i
+                    Next
+                    Return Press(cbo, Keys.Enter)
+                End Function,
+                Function()
+                    entry = VisibleForm("frmTOContract")
+                    If entry Is Nothing Then Return False
+                    Ctl(entry, "txtSignedBy").Text = "Sales head"
+                    Ctl(entry, "txtGeneralremarks").Text = "allotment terms"
+                    Ctl(entry, "txtRem").Text = "second season"
+                    Return Click(Ctl(entry, "CmdOK"))
+                End Function,
+                Function()
+                    If Answer("OK") Then Return True
+                    Assert.NotNull(VisibleForm("frmTOContract"))
+                    Return False
+                End Function,
+                Function()
+                    If VisibleForm("frmCYMessage") IsNot Nothing Then Return False
+                    Assert.Contains("is overlapping for roomcategory OVRC", Messages(0))
+                    Return Later(Sub() entry.Close())
+                End Function,
+                Function() Answer("No"),
+                Function()
+                    If VisibleForm("frmTOContract") IsNot Nothing Then Return False
+                    lst.Close()
+                    master.Close()
+                    hub.Close()
+                    Return True
+                End Function)
+            Assert.Equal(1, CInt(Scalar("select count(*) from tocontractheader where companyid = 1 and toid = @p0", T)))
+        Finally
+            clean()
+        End Try
+    End Sub
 End Class
