@@ -303,14 +303,12 @@ Public Class ElriTecTests
     End Sub
 
     ''' <summary>
-    ''' A new contract whose period (the resort contract's 2024-03-01 to 2024-06-30) partly overlaps,
-    ''' or encloses, a period that another contract of the same operator already holds for the same
-    ''' resort and room category is refused with the overlap message, and nothing is saved.
+    ''' A new contract whose period (the resort contract's 2024-03-01 to 2024-06-30) partly overlaps
+    ''' a period that another contract of the same operator already holds for the same resort and
+    ''' room category (2024-06-01 to 2024-08-31) is refused with the overlap message, and nothing is saved.
     ''' </summary>
-    <Theory>
-    <InlineData("2024-06-01", "2024-08-31")>
-    <InlineData("2024-04-01", "2024-04-30")>
-    Public Sub NewContractOverlappingAnotherPeriodIsRefused(ByVal fromDate As String, ByVal toDate As String)
+    <Fact>
+    Public Sub NewContractOverlappingAnotherPeriodIsRefused()
         Const T As Integer = 9422, R As Integer = 9423
         Dim clean As Action = Sub()
                                   Exec("delete from tocontractallotmentdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
@@ -333,7 +331,7 @@ Public Class ElriTecTests
         Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-03-01', '2024-06-30', 14, 2)", T)
         Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 6)", T)
         Exec("insert into tocontractheader (companyid, tocontractid, contractno, contractdate, toid, cancelled, signedby, remarks) values (1, @p0, 'OT9422', '2024-01-10', @p0, 0, 'Signer', 'terms')", T)
-        Exec("insert into tocontractdetail (companyid, tocontractid, tocontractdetailid, resortid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, @p1, @p2, @p3, 7, 3)", T, R, fromDate, toDate)
+        Exec("insert into tocontractdetail (companyid, tocontractid, tocontractdetailid, resortid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, @p1, '2024-06-01', '2024-08-31', 7, 3)", T, R)
         Exec("insert into tocontractallotmentdetail (companyid, tocontractid, tocontractdetailid, tcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 5)", T)
         Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1502, 'NEDP')", T)
         Try

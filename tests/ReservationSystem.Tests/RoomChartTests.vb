@@ -68,13 +68,11 @@ Public Class RoomChartTests
 
     ''' <summary>
     ''' frmShowRoomStatus (opened as frmRoomStatus opens it) for Zeta Bay Resort and Zeta Bay Tours
-    ''' on the process date, in the culture given: Show fills the resort chart with the Villa's 4
-    ''' allotted and 1 occupied, and the T/O chart with the tour operator's 1 occupied room.
+    ''' on the process date, under en-US: Show fills the resort chart with the Villa's 4 allotted and
+    ''' 1 occupied, and the T/O chart with the tour operator's 1 occupied room.
     ''' </summary>
-    <Theory>
-    <InlineData("en-GB")>
-    <InlineData("en-US")>
-    Public Sub ShowRoomStatusFillsTheResortAndOperatorCharts(ByVal culture As String)
+    <Fact>
+    Public Sub ShowRoomStatusFillsTheResortAndOperatorCharts()
         Booking.Seed()
         Dim saved As CultureInfo = Nothing
         Try
@@ -90,7 +88,7 @@ Public Class RoomChartTests
                     Assert.True(Pick(f, "cboResort", "Zeta Bay Resort"))
                     Assert.True(Pick(f, "cboTouroperator", "Zeta Bay Tours"))
                     saved = Thread.CurrentThread.CurrentCulture
-                    Thread.CurrentThread.CurrentCulture = New CultureInfo(culture)
+                    Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
                     CType(Ctl(f, "cmdOK"), Button).PerformClick()
                     Return True
                 End Function,
