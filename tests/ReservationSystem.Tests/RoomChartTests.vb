@@ -16,6 +16,20 @@ Public Class RoomChartTests
         Return True
     End Function
 
+    ''' <summary>
+    ''' Puts the window thread's culture back in a step: a Run's start is an invoked call, after
+    ''' which the thread's culture returns to what it was before the call.
+    ''' </summary>
+    Private Shared Sub RestoreCulture(ByVal saved As CultureInfo)
+        If saved Is Nothing Then Exit Sub
+        Run(Sub()
+            End Sub,
+            Function()
+                Thread.CurrentThread.CurrentCulture = saved
+                Return True
+            End Function)
+    End Sub
+
     ''' <summary>A grid's rows, each as its cells' texts joined with "|", the rows joined with " / ".</summary>
     Private Shared Function Dump(ByVal grid As Object) As String
         Dim rows As New List(Of String)
@@ -61,7 +75,7 @@ Public Class RoomChartTests
             Assert.Equal("14/12/2026|4|1|3|25.00|2|4|1|3|25.00 / TOTAL|4|1|3|25.00|2|4|1|3|25.00", resort)
             Assert.Equal("14/12/2026|0|1|-1|0.00|2|0|1|-1|0.00 / TOTAL|0|1|-1|0.00|2|0|1|-1|0.00", tour)
         Finally
-            If saved IsNot Nothing Then Run(Sub() Thread.CurrentThread.CurrentCulture = saved)
+            RestoreCulture(saved)
             Booking.Remove()
         End Try
     End Sub
@@ -103,7 +117,7 @@ Public Class RoomChartTests
             Assert.Equal("14/12/2026|4|1|3|25.00|2|4|1|3|25.00 / TOTAL|4|1|3|25.00|2|4|1|3|25.00", resort)
             Assert.Equal("14/12/2026|0|1|-1|0.00|2|0|1|-1|0.00 / TOTAL|0|1|-1|0.00|2|0|1|-1|0.00", tour)
         Finally
-            If saved IsNot Nothing Then Run(Sub() Thread.CurrentThread.CurrentCulture = saved)
+            RestoreCulture(saved)
             Booking.Remove()
         End Try
     End Sub
