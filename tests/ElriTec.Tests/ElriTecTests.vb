@@ -43,6 +43,36 @@ Public Class ElriTecTests
         Return c
     End Function
 
+    ''' <summary>
+    ''' For the new-contract tests: operator T with user T's rights, resort R, room category T and
+    ''' resort contract T, whose one period (2024-03-01 to 2024-06-30) holds 6 rooms of it.
+    ''' </summary>
+    Private Shared Sub SeedResortContract(ByVal T As Integer, ByVal R As Integer)
+        CleanResortContract(T, R)
+        Exec("insert into resort (resortid, companyid, resortcode, name, prefix) values (@p0, 1, 'NCR', 'New Contract Resort', 'NR')", R)
+        Exec("insert into touroperator (toid, companyid, tocode, toname, prefix, creditlimit) values (@p0, 1, 'NCT', 'New Contract Tours', 'NT', 2500)", T)
+        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'NCRC', 'New contract room')", T)
+        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby) values (1, @p0, @p2, '2024-01-05', @p1, 0, 'Resort manager')", T, R, "RC-" & T)
+        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-03-01', '2024-06-30', 14, 2)", T)
+        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 6)", T)
+        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1502, 'NEDP')", T)
+    End Sub
+
+    ''' <summary>Removes what SeedResortContract wrote and every contract of operator T.</summary>
+    Private Shared Sub CleanResortContract(ByVal T As Integer, ByVal R As Integer)
+        Exec("delete from tocontractallotmentdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
+        Exec("delete from tocontractdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
+        Exec("delete from tocontracttandc where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
+        Exec("delete from tocontractheader where toid = @p0", T)
+        Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", T)
+        Exec("delete from resortcontractdetail where rescontractid = @p0", T)
+        Exec("delete from resortcontractheader where rescontractid = @p0", T)
+        Exec("delete from roomcategory where roomcategoryid = @p0", T)
+        Exec("delete from touroperator where toid = @p0", T)
+        Exec("delete from resort where resortid = @p0", R)
+        Exec("delete from userrightsdetails where userid = @p0", T)
+    End Sub
+
     Private Shared Function ContractRow(ByVal grid As Object) As Object
         For i As Integer = 0 To grid.Rows.Count - 1
             If grid.Rows(i).Cells(0).Text = CStr(Id) Then Return grid.Rows(i)
@@ -171,27 +201,7 @@ Public Class ElriTecTests
     <Fact>
     Public Sub NewContractFromAResortContractSavesItsPeriod()
         Const T As Integer = 9412, R As Integer = 9413
-        Dim clean As Action = Sub()
-                                  Exec("delete from tocontractallotmentdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
-                                  Exec("delete from tocontractdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
-                                  Exec("delete from tocontracttandc where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
-                                  Exec("delete from tocontractheader where toid = @p0", T)
-                                  Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", T)
-                                  Exec("delete from resortcontractdetail where rescontractid = @p0", T)
-                                  Exec("delete from resortcontractheader where rescontractid = @p0", T)
-                                  Exec("delete from roomcategory where roomcategoryid = @p0", T)
-                                  Exec("delete from touroperator where toid = @p0", T)
-                                  Exec("delete from resort where resortid = @p0", R)
-                                  Exec("delete from userrightsdetails where userid = @p0", T)
-                              End Sub
-        clean()
-        Exec("insert into resort (resortid, companyid, resortcode, name, prefix) values (@p0, 1, 'NCR', 'New Contract Resort', 'NR')", R)
-        Exec("insert into touroperator (toid, companyid, tocode, toname, prefix, creditlimit) values (@p0, 1, 'NCT', 'New Contract Tours', 'NT', 2500)", T)
-        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'NCRC', 'New contract room')", T)
-        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby) values (1, @p0, 'RC-9412', '2024-01-05', @p1, 0, 'Resort manager')", T, R)
-        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-03-01', '2024-06-30', 14, 2)", T)
-        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 6)", T)
-        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1502, 'NEDP')", T)
+        SeedResortContract(T, R)
         Try
             Dim c As ElriTec.Clstoc = Launcher()
             c.intUserID = T
@@ -271,7 +281,7 @@ Public Class ElriTecTests
             Assert.Equal("1|1|" & T & "|4", RowText("select count(*), max(tocontractdetailid), max(roomcategoryid), max(noofrooms) from tocontractallotmentdetail where tocontractid = @p0", id))
             Assert.Equal("allotment terms", CStr(Scalar("select details from tocontracttandc where tocontractid = @p0", id)))
         Finally
-            clean()
+            CleanResortContract(T, R)
         End Try
     End Sub
 
@@ -310,30 +320,10 @@ Public Class ElriTecTests
     <Fact>
     Public Sub NewContractOverlappingAnotherPeriodIsRefused()
         Const T As Integer = 9422, R As Integer = 9423
-        Dim clean As Action = Sub()
-                                  Exec("delete from tocontractallotmentdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
-                                  Exec("delete from tocontractdetail where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
-                                  Exec("delete from tocontracttandc where tocontractid in (select tocontractid from tocontractheader where toid = @p0)", T)
-                                  Exec("delete from tocontractheader where toid = @p0", T)
-                                  Exec("delete from resortcontractallotmentdetail where rescontractid = @p0", T)
-                                  Exec("delete from resortcontractdetail where rescontractid = @p0", T)
-                                  Exec("delete from resortcontractheader where rescontractid = @p0", T)
-                                  Exec("delete from roomcategory where roomcategoryid = @p0", T)
-                                  Exec("delete from touroperator where toid = @p0", T)
-                                  Exec("delete from resort where resortid = @p0", R)
-                                  Exec("delete from userrightsdetails where userid = @p0", T)
-                              End Sub
-        clean()
-        Exec("insert into resort (resortid, companyid, resortcode, name, prefix) values (@p0, 1, 'OVR', 'Overlap Resort', 'OR')", R)
-        Exec("insert into touroperator (toid, companyid, tocode, toname, prefix, creditlimit) values (@p0, 1, 'OVT', 'Overlap Tours', 'OT', 2500)", T)
-        Exec("insert into roomcategory (roomcategoryid, companyid, roomcategorycode, roomcategorydescription) values (@p0, 1, 'OVRC', 'Overlap room')", T)
-        Exec("insert into resortcontractheader (companyid, rescontractid, contractno, contractdate, resortid, cancelled, signedby) values (1, @p0, 'RC-9422', '2024-01-05', @p1, 0, 'Resort manager')", T, R)
-        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, '2024-03-01', '2024-06-30', 14, 2)", T)
-        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 6)", T)
+        SeedResortContract(T, R)
         Exec("insert into tocontractheader (companyid, tocontractid, contractno, contractdate, toid, cancelled, signedby, remarks) values (1, @p0, 'OT9422', '2024-01-10', @p0, 0, 'Signer', 'terms')", T)
         Exec("insert into tocontractdetail (companyid, tocontractid, tocontractdetailid, resortid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, @p1, '2024-06-01', '2024-08-31', 7, 3)", T, R)
         Exec("insert into tocontractallotmentdetail (companyid, tocontractid, tocontractdetailid, tcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 5)", T)
-        Exec("insert into userrightsdetails (companyid, userid, interfaceid, functionrights) values (1, @p0, 1502, 'NEDP')", T)
         Try
             Dim c As ElriTec.Clstoc = Launcher()
             c.intUserID = T
@@ -380,7 +370,7 @@ Public Class ElriTecTests
                 End Function,
                 Function()
                     If VisibleForm("frmCYMessage") IsNot Nothing Then Return False
-                    Assert.Contains("is overlapping for roomcategory OVRC", Messages(0))
+                    Assert.Contains("is overlapping for roomcategory NCRC", Messages(0))
                     Return Later(Sub() entry.Close())
                 End Function,
                 Function() Answer("No"),
@@ -393,7 +383,7 @@ Public Class ElriTecTests
                 End Function)
             Assert.Equal(1, CInt(Scalar("select count(*) from tocontractheader where companyid = 1 and toid = @p0", T)))
         Finally
-            clean()
+            CleanResortContract(T, R)
         End Try
     End Sub
 End Class

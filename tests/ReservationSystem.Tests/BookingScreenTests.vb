@@ -307,4 +307,81 @@ Public Class BookingScreenTests
             Booking.Remove()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' On the room chart form given: Zeta Bay Resort and Zeta Bay Tours picked, Show pressed under
+    ''' en-US (a month-first culture), the resort and T/O grids added to charts (each row's cell
+    ''' texts joined with "|", the rows with " / "), and the form closed.
+    ''' </summary>
+    Private Shared Function ChartStepsUnderEnUs(ByVal form As String, ByVal charts As List(Of String)) As Func(Of Boolean)()
+        Dim dump As Func(Of Object, String) =
+            Function(grid)
+                Dim rows As New List(Of String)
+                For Each row As Object In grid.Rows
+                    Dim cells As New List(Of String)
+                    For Each c As Object In row.Cells
+                        cells.Add(CStr(c.Text))
+                    Next
+                    rows.Add(String.Join("|", cells))
+                Next
+                Return String.Join(" / ", rows)
+            End Function
+        Return {Function()
+                    Dim f As Form = VisibleForm(form)
+                    If f Is Nothing Then Return False
+                    Assert.True(Pick(f, "cboResort", "Zeta Bay Resort"))
+                    Assert.True(Pick(f, "cboTouroperator", "Zeta Bay Tours"))
+                    Dim saved As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                    Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+                    Try
+                        CType(Ctl(f, "cmdOK"), Button).PerformClick()
+                    Finally
+                        Threading.Thread.CurrentThread.CurrentCulture = saved
+                    End Try
+                    Return True
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm(form)
+                    If Not Ctl(f, "ugStatusTab").Visible Then Return False
+                    charts.Add(dump(Ctl(f, "ugResortStatus")))
+                    charts.Add(dump(Ctl(f, "ugTourOperator")))
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function() VisibleForm(form) Is Nothing}
+    End Function
+
+    ''' <summary>Room Status on a machine set to a month-first culture: the resort and T/O charts get the 14th's row as under en-GB.</summary>
+    <Fact>
+    Public Sub RoomStatusChartFillsUnderAMonthFirstCulture()
+        Booking.Seed()
+        Try
+            Dim charts As New List(Of String)
+            OpenTool("Room Status", ChartStepsUnderEnUs("frmRoomAllocationChart", charts))
+            Assert.Equal("14/12/2026|4|1|3|25.00|2|4|1|3|25.00 / TOTAL|4|1|3|25.00|2|4|1|3|25.00", charts(0))
+            Assert.Equal("14/12/2026|0|1|-1|0.00|2|0|1|-1|0.00 / TOTAL|0|1|-1|0.00|2|0|1|-1|0.00", charts(1))
+        Finally
+            Booking.Remove()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' frmShowRoomStatus, opened as frmRoomStatus opens it, under en-US: Show fills the resort chart
+    ''' with the Villa's 4 allotted and 1 occupied, and the T/O chart with the operator's 1 occupied room.
+    ''' </summary>
+    <Fact>
+    Public Sub ShowRoomStatusFillsTheResortAndOperatorCharts()
+        Booking.Seed()
+        Try
+            Dim charts As New List(Of String)
+            Run(Sub() StartHub())
+            Run(Sub()
+                    Dim f As New ReservationSystem.frmShowRoomStatus
+                    f.ShowDialog()
+                End Sub, ChartStepsUnderEnUs("frmShowRoomStatus", charts))
+            Assert.Equal("14/12/2026|4|1|3|25.00|2|4|1|3|25.00 / TOTAL|4|1|3|25.00|2|4|1|3|25.00", charts(0))
+            Assert.Equal("14/12/2026|0|1|-1|0.00|2|0|1|-1|0.00 / TOTAL|0|1|-1|0.00|2|0|1|-1|0.00", charts(1))
+        Finally
+            Booking.Remove()
+        End Try
+    End Sub
 End Class

@@ -11,6 +11,19 @@ Public Class TourOperatorTests
         Exec("delete from country where companyid = 1 and countryid = @p0", Country)
     End Sub
 
+    ''' <summary>Fills the details form with T/O ZTO, Zeta Tours, Zeta Country, US Dollar and contact Zed; False while its lists are not loaded.</summary>
+    Private Shared Function Fill(ByVal f As Form) As Boolean
+        If f Is Nothing OrElse CType(Ctl(f, "cbocountry"), ComboBox).Items.Count = 0 Then Return False
+        Ctl(f, "txtcode").Text = "ZTO"
+        Ctl(f, "txtname").Text = "Zeta Tours"
+        Dim country As ComboBox = CType(Ctl(f, "cbocountry"), ComboBox)
+        country.SelectedIndex = country.FindStringExact("Zeta Country")
+        Dim currency As ComboBox = CType(Ctl(f, "cboCurrency"), ComboBox)
+        currency.SelectedIndex = currency.FindStringExact("US Dollar")
+        Ctl(f, "txtcontactperson").Text = "Zed"
+        Return True
+    End Function
+
     <Fact>
     Public Sub TourOperatorIsAddedAsAnAccountsCustomerAndEdited()
         Cleanup()
@@ -25,15 +38,7 @@ Public Class TourOperatorTests
                 End Function,
                 Function()
                     Dim f As Form = VisibleForm("frmTourOperatorDetails")
-                    If f Is Nothing OrElse CType(Ctl(f, "cbocountry"), ComboBox).Items.Count = 0 Then Return False
-                    Ctl(f, "txtcode").Text = "ZTO"
-                    Ctl(f, "txtname").Text = "Zeta Tours"
-                    Dim country As ComboBox = CType(Ctl(f, "cbocountry"), ComboBox)
-                    country.SelectedIndex = country.FindStringExact("Zeta Country")
-                    Dim currency As ComboBox = CType(Ctl(f, "cboCurrency"), ComboBox)
-                    currency.SelectedIndex = currency.FindStringExact("US Dollar")
-                    Ctl(f, "txtcontactperson").Text = "Zed"
-                    Return Click(Ctl(f, "cmdOK"))
+                    Return Fill(f) AndAlso Click(Ctl(f, "cmdOK"))
                 End Function,
                 Function()
                     Dim f As Form = VisibleForm("frmTourOperatorDetails")
@@ -82,18 +87,14 @@ Public Class TourOperatorTests
             Dim list As Form = Nothing
             Dim details As Form = Nothing
             Dim reported As Boolean = False
-            Dim fill As Func(Of Form, Boolean) =
-                Function(f)
-                    If f Is Nothing OrElse CType(Ctl(f, "cbocountry"), ComboBox).Items.Count = 0 Then Return False
-                    Ctl(f, "txtcode").Text = "ZTO"
-                    Ctl(f, "txtname").Text = "Zeta Tours"
-                    Dim country As ComboBox = CType(Ctl(f, "cbocountry"), ComboBox)
-                    country.SelectedIndex = country.FindStringExact("Zeta Country")
-                    Dim currency As ComboBox = CType(Ctl(f, "cboCurrency"), ComboBox)
-                    currency.SelectedIndex = currency.FindStringExact("US Dollar")
-                    Ctl(f, "txtcontactperson").Text = "Zed"
-                    Return True
-                End Function
+            ' OK pressed on the details, noting whether the error window came up (and closing it).
+            Dim saveFailing As Func(Of Boolean) =
+                Function() Later(Sub()
+                                     CType(Ctl(details, "cmdOK"), Button).PerformClick()
+                                     Dim errForm As Form = VisibleForm("frmException")
+                                     reported = errForm IsNot Nothing
+                                     If reported Then errForm.Close()
+                                 End Sub)
             OpenTool("Tour Operator",
                 Function()
                     list = VisibleForm("frmMaster")
@@ -102,13 +103,8 @@ Public Class TourOperatorTests
                 End Function,
                 Function()
                     details = VisibleForm("frmTourOperatorDetails")
-                    If Not fill(details) Then Return False
-                    Return Later(Sub()
-                                     CType(Ctl(details, "cmdOK"), Button).PerformClick()
-                                     Dim errForm As Form = VisibleForm("frmException")
-                                     reported = errForm IsNot Nothing
-                                     If reported Then errForm.Close()
-                                 End Sub)
+                    If Not Fill(details) Then Return False
+                    Return saveFailing()
                 End Function,
                 Function()
                     If details.Visible OrElse details.Modal Then Return False
@@ -121,7 +117,7 @@ Public Class TourOperatorTests
                 End Function,
                 Function()
                     Dim f As Form = VisibleForm("frmTourOperatorDetails")
-                    Return fill(f) AndAlso Click(Ctl(f, "cmdOK"))
+                    Return Fill(f) AndAlso Click(Ctl(f, "cmdOK"))
                 End Function,
                 Function()
                     Dim f As Form = VisibleForm("frmTourOperatorDetails")
@@ -139,12 +135,7 @@ Public Class TourOperatorTests
                     Ctl(details, "txtname").Text = "Zeta Tours Two"
                     Exec("alter table tocontactperson rename to tocontactperson_zoff")
                     renamed = True
-                    Return Later(Sub()
-                                     CType(Ctl(details, "cmdOK"), Button).PerformClick()
-                                     Dim errForm As Form = VisibleForm("frmException")
-                                     reported = errForm IsNot Nothing
-                                     If reported Then errForm.Close()
-                                 End Sub)
+                    Return saveFailing()
                 End Function,
                 Function()
                     If details.Visible OrElse details.Modal Then Return False
