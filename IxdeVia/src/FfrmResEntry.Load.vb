@@ -316,10 +316,13 @@ Partial Friend Class FfrmResEntry
             ' The list is cleared only after the query returns, so a failing query leaves the old
             ' items in place.
             strCategoryVL.ValueListItems.Clear()
-            Do While Rec.Read = True
-                ' Item values are numeric IDs and the display text is the type code.
-                strCategoryVL.ValueListItems.Add(Val(Rec.GetValue(0)), CStr(Rec.GetValue(1)))
-            Loop
+            ' The reader already stands on the first row, so the body runs before Read.
+            If Rec.HasRows Then
+                Do
+                    ' Item values are numeric IDs and the display text is the type code.
+                    strCategoryVL.ValueListItems.Add(Val(Rec.GetValue(0)), CStr(Rec.GetValue(1)))
+                Loop While Rec.Read
+            End If
         Catch Excp As Exception
             FiesMsgBox.Show(Excp.Message, gstrMsgBoxCaption, FiesMsgBox.CYButtons.TYPEOKONLY, FiesMsgBox.CYIcon.TYPEERROR)
         Finally
