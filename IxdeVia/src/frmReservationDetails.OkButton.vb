@@ -1500,8 +1500,9 @@ Partial Friend Class frmReservationDetails
                         End If
 
                         ' ResSupID and ResAccId both take the grid position, so they renumber from
-                        ' 0 on every save.
-                        SupDetSql = "insert into ReservationSupDetails (CompanyID,  ResSupID , ReservationID , supplementid, supplementtype, ResAccId,  NoOfTimes ,  SupplementRate , SupplementBillRate ) values( " & GintCompanyID & ", " & I & " ," & intReservationid & ", " & Val(UltraSupplmtts.Rows(I).Cells(0).Value) & ",'" & SupType & "'," & I & " ,    " & TotalAdultSup & " , " & J & ", " & J & " )"
+                        ' 0 on every save. The supplement entry takes no rate, so SupplementRate and
+                        ' SupplementBillRate are stored as 0.
+                        SupDetSql = "insert into ReservationSupDetails (CompanyID,  ResSupID , ReservationID , supplementid, supplementtype, ResAccId,  NoOfTimes ,  SupplementRate , SupplementBillRate ) values( " & GintCompanyID & ", " & I & " ," & intReservationid & ", " & Val(UltraSupplmtts.Rows(I).Cells(0).Value) & ",'" & SupType & "'," & I & " ,    " & TotalAdultSup & " , 0, 0 )"
 
                         objclscommRes.TransactionfnInsertRecord(SupDetSql, Restrans, Res)
 

@@ -202,10 +202,11 @@ Public Class EditorJobsTests
                     s.Post(Sub() CType(UiSession.Part(history, "cmdOK"), Button).PerformClick())
                     s.WaitUntil("the amendment to be stored", Function() CStr(Bookings.Header(880091, "toremarks")) = "Gala dinner each night", 20)
                 End Sub)
-            ' Two adults for five nights: the supplement is taken ten times.
-            Dim sup As DataTable = Table("select supplementid, supplementtype, nooftimes from reservationsupdetails where companyid = @p0 and reservationid = 880091", CompanyID)
+            ' Two adults for five nights: the supplement is taken ten times. The editor takes no rate for a
+            ' supplement, so none is stored (not the count of guest rows).
+            Dim sup As DataTable = Table("select supplementid, supplementtype, nooftimes, supplementrate, supplementbillrate from reservationsupdetails where companyid = @p0 and reservationid = 880091", CompanyID)
             Assert.Equal(1, sup.Rows.Count)
-            Assert.Equal(New Object() {supplementID, "Per Person / Night", 10}, New Object() {CInt(sup.Rows(0)(0)), CStr(sup.Rows(0)(1)), CInt(sup.Rows(0)(2))})
+            Assert.Equal(New Object() {supplementID, "Per Person / Night", 10, 0D, 0D}, New Object() {CInt(sup.Rows(0)(0)), CStr(sup.Rows(0)(1)), CInt(sup.Rows(0)(2)), CDec(sup.Rows(0)(3)), CDec(sup.Rows(0)(4))})
         Finally
             Exec("delete from reservationsupdetails where companyid = @p0 and reservationid = 880091", CompanyID)
             Exec("delete from supplements where companyid = @p0 and supplementid = @p1", CompanyID, supplementID)
