@@ -33,6 +33,9 @@ Partial Friend Class frmReservationDetails
                 If blnProforma Then
                     'AccomRates
                     Accvalue = 0 : resValue = 0
+                    ' The flags are reset for each invoice, so an invoice is marked altered only by
+                    ' its own checks.
+                    blnBillingRates = False : blnTransfer1 = False : blnFaci1 = False : blnsupp1 = False
                     ' The accounts side counts the invoice's Rate plus TourLeaderRate times
                     ' NoofTourLeader. Rate 100 with 2 tour leaders at 20 gives 140. The
                     ' reservation side has no invoice filter and adds adult, child and infant

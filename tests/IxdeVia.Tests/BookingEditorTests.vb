@@ -86,6 +86,40 @@ Public Class BookingEditorTests
     End Sub
 
     <Fact>
+    Public Sub Amending_a_booking_with_two_proformas_marks_altered_only_the_one_that_differs()
+        Dim arrival As Date = ProductDate.AddDays(26)
+        Bookings.Create(880036, "TT/880036", "Confirmed", arrival, 3, "Mr Kryten")
+        Bookings.EnsureRateSheet(50D)
+        Exec("update reservationheader set marketid = @p1, ratesheetid = @p2 where companyid = @p0 and reservationid = 880036", CompanyID, MarketID, RateSheetID)
+        ' Two adults for three nights at 50 come to 300: the first proforma holds 250, the second 300.
+        For Each proforma As Object() In {New Object() {880361, 250D}, New Object() {880362, 300D}}
+            Exec("delete from accounts.dbo.resaccountsinvoice where companyid = @p0 and invoiceid = @p1", CompanyID, proforma(0))
+            Exec("delete from accounts.dbo.resaccomodationrates where companyid = @p0 and invoiceid = @p1", CompanyID, proforma(0))
+            Exec("insert into accounts.dbo.resaccountsinvoice (companyid, invoiceid, cancelled, proforma) values (@p0, @p1, 0, 1)", CompanyID, proforma(0))
+            Exec("insert into accounts.dbo.resaccomodationrates (companyid, invoiceid, reservationid, fromdate, todate, noofrooms, offdays, rate, tourleaderrate, nooftourleader, amount, altered) values (@p0, @p1, 880036, @p2, @p3, 1, 0, @p4, 0, 0, @p4, 0)",
+                 CompanyID, proforma(0), arrival, arrival.AddDays(3), proforma(1))
+        Next
+        Try
+            UiSession.Run(Sub(mdi) Launcher().Show(mdi),
+                Sub(s)
+                    Dim frm As Form = s.Amend(880036)
+                    s.OnUi(Sub() UiSession.Part(frm, "TxtTORemarks").Text = "Two proformas")
+                    s.Answer("Yes", "Yes", "Yes", "Yes")
+                    s.Post(Sub() CType(UiSession.Part(frm, "cmdOK"), Button).PerformClick())
+                    Dim history As Form = s.WaitForm("frmRemarks")
+                    s.Post(Sub() CType(UiSession.Part(history, "cmdOK"), Button).PerformClick())
+                    s.WaitUntil("the amendment to be checked", Function() frm.IsDisposed OrElse Not frm.Visible, 20)
+                End Sub)
+            Dim altered As DataTable = Table("select invoiceid, altered from accounts.dbo.resaccomodationrates where companyid = @p0 and reservationid = 880036 order by invoiceid", CompanyID)
+            Assert.Equal("880361:1 880362:0", String.Join(" ", altered.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & ":" & r(1))))
+        Finally
+            Exec("delete from accounts.dbo.resaccountsinvoice where companyid = @p0 and invoiceid in (880361, 880362)", CompanyID)
+            Exec("delete from accounts.dbo.resaccomodationrates where companyid = @p0 and invoiceid in (880361, 880362)", CompanyID)
+            Bookings.Remove(880036)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Adults_added_to_a_room_line_get_guests_numbered_on_from_the_line_s_last_guest()
         Bookings.Create(880032, "TT/880032", "Confirmed", ProductDate.AddDays(25), 4, "Mr Rimmer")
         Bookings.EnsureResortRooms()
