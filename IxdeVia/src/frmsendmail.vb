@@ -74,18 +74,19 @@ Public Class frmsendmail
 
     Private Sub cmdview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdview.Click
         If ResevationFlag = "Reservation" Then
-            Dim objmail As New Email.Clsdatabase
             Dim FRM As New frmviewmail
-            objmail.Companyid = Companyid
-            objmail.reservationid = reservationid
-            objmail.emailidfrom = emailidfrom
-            objmail.emailidto = emailidto
-            objmail.heading = heading
-            objmail.emailtype = emailtype
-            objmail.contactperson = contactperson
-            objmail.faxno = faxno
-            objmail.toaddressinmail = toaddressinmail
-            objmail.username = username
+            ' The preview builds the mail from its own fields, and only when its Tag is "Res".
+            FRM.Tag = "Res"
+            FRM.Companyid = Companyid
+            FRM.reservationid = reservationid
+            FRM.emailidfrom = emailidfrom
+            FRM.emailidto = emailidto
+            FRM.heading = heading
+            FRM.emailtype = emailtype
+            FRM.contactperson = contactperson
+            FRM.faxno = faxno
+            FRM.toaddressinmail = toaddressinmail
+            FRM.username = username
             ' ShowDialog blocks, so Tag is set and the activity logged only after the preview is
             ' closed.
             FRM.ShowDialog()

@@ -64,6 +64,34 @@ Public Class EditorJobsTests
     End Sub
 
     <Fact>
+    Public Sub View_on_the_send_mail_screen_previews_the_booking_s_mail()
+        Bookings.Create(880093, "TT/880093", "Confirmed", ProductDate.AddDays(74), 3, "Mr Holly")
+        Try
+            UiSession.Run(Sub(mdi) Launcher().Show(mdi),
+                Sub(s)
+                    s.WaitForm("frmReservationGrid")
+                    Dim send As Form = s.OnUi(Function()
+                                                  Dim f As New IxdeVia.frmsendmail With {.ResevationFlag = "Reservation", .Companyid = CompanyID, .reservationid = 880093, .emailidto = "bookings@testtravel.example",
+                                                                                         .heading = "Tour Operator Confirm", .emailtype = "TO", .contactperson = "Ms Toaster", .username = "admin"}
+                                                  f.Show()
+                                                  Return CType(f, Form)
+                                              End Function)
+                    s.Post(Sub() CType(UiSession.Part(send, "cmdview"), Button).PerformClick())
+                    Dim preview As Form = s.WaitForm("frmviewmail")
+                    ' The browser shows no text under Mono: the mail the preview built for it is read instead.
+                    Dim shown As String = s.OnUi(Function() CStr(UiSession.Part(preview, "objEmail").getemail()))
+                    For Each part As String In {"TT/880093", "Ms Toaster", "Mr Holly"}
+                        Assert.Contains(part, shown)
+                    Next
+                    s.Post(Sub() preview.Close())
+                    s.WaitUntil("the send mail screen to close", Function() send.IsDisposed OrElse Not send.Visible)
+                End Sub)
+        Finally
+            Bookings.Remove(880093)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub A_booking_over_two_resorts_opens_from_the_list_with_each_stay_and_each_stay_opens_its_own_booking()
         Const secondResortID As Integer = 9102
         Bookings.Create(880081, "TT/880081", "Confirmed", ProductDate.AddDays(60), 3, "Mr Ace")
