@@ -747,7 +747,8 @@ Friend Class frmTOContract
                 objclsComnRes.TransactionfnUpdateSelectedRecord("Update TOcontractheader set TOID=" & "" & CboTOList.SelectedItem.row(1) & ", " _
                                                                         & " Remarks='" & Replace(txtRem.Text, "'", "''") & "',contractdate='" & Format(dtpdate.Value, "yyyy/MM/dd") & "',contractNo = '" & StrContractno & "', " _
                                                                         & " Signedby='" & Replace(txtSignedBy.Text, "'", "''") & "',ModeofPayment='" & strModeOfPayment & "',Cancelled = 0 where companyid = " & "" & "" & GintCompanyID & " and ToContractID = " & lngCOntractID & "", Restrans, Res)
-                Dim lngrowcount As Object = Ugperiod.Selected.Rows(0).Index
+                Dim lngrowcount As Object
+                For lngrowcount = 0 To Ugperiod.Rows.Count - 1
                 If strAction = "A" Then
                     strsql = "select count(isnull(h.toContractID,0))as intcount " & _
                                      "from tocontractheader h, " & _
@@ -806,6 +807,7 @@ Friend Class frmTOContract
                         dr.Close()
                     End If
                 End If
+                Next
 
                 Dim strToDetail As String
                 For lngrowcount = 0 To Ugperiod.Rows.Count - 1

@@ -313,6 +313,69 @@ Public Class ElriTecTests
     End Sub
 
     ''' <summary>
+    ''' Operator T's new contract from resort contract T, saved with its periods as loaded: steps through
+    ''' the refusal (OK, then No to saving on close) and returns the message shown.
+    ''' </summary>
+    Private Shared Function RefusedNewContractMessage(ByVal T As Integer) As String
+        Dim c As ElriTec.Clstoc = Launcher()
+        c.intUserID = T
+        Dim hub As Form = Nothing
+        Dim master As Form = Nothing
+        Dim lst As Form = Nothing
+        Dim entry As Form = Nothing
+        Run(Sub()
+                hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                hub.Show()
+                c.show(hub)
+            End Sub,
+            Function()
+                master = VisibleForm("FrmMaster")
+                If master Is Nothing Then Return False
+                Return Click(Ctl(master, "cmdnew"))
+            End Function,
+            Function()
+                lst = VisibleForm("FrmTO")
+                If lst Is Nothing Then Return False
+                CType(Ctl(lst, "CboTOList"), ComboBox).SelectedValue = T
+                Return Click(Ctl(lst, "cmdadd"))
+            End Function,
+            Function()
+                Dim cbo As ComboBox = CType(Ctl(lst, "cboResortList"), ComboBox)
+                If Not cbo.Visible Then Return False
+                For i As Integer = 0 To cbo.Items.Count - 1
+                    If CInt(cbo.Items(i).Row(0)) = T Then cbo.SelectedIndex = i
+                Next
+                Return Press(cbo, Keys.Enter)
+            End Function,
+            Function()
+                entry = VisibleForm("frmTOContract")
+                If entry Is Nothing Then Return False
+                Ctl(entry, "txtSignedBy").Text = "Sales head"
+                Ctl(entry, "txtGeneralremarks").Text = "allotment terms"
+                Ctl(entry, "txtRem").Text = "second season"
+                Return Click(Ctl(entry, "CmdOK"))
+            End Function,
+            Function()
+                If Answer("OK") Then Return True
+                Assert.NotNull(VisibleForm("frmTOContract"))
+                Return False
+            End Function,
+            Function()
+                If VisibleForm("frmCYMessage") IsNot Nothing Then Return False
+                Return Later(Sub() entry.Close())
+            End Function,
+            Function() Answer("No"),
+            Function()
+                If VisibleForm("frmTOContract") IsNot Nothing Then Return False
+                lst.Close()
+                master.Close()
+                hub.Close()
+                Return True
+            End Function)
+        Return Messages(0)
+    End Function
+
+    ''' <summary>
     ''' A new contract whose period (the resort contract's 2024-03-01 to 2024-06-30) partly overlaps
     ''' a period that another contract of the same operator already holds for the same resort and
     ''' room category (2024-06-01 to 2024-08-31) is refused with the overlap message, and nothing is saved.
@@ -325,62 +388,29 @@ Public Class ElriTecTests
         Exec("insert into tocontractdetail (companyid, tocontractid, tocontractdetailid, resortid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, @p1, '2024-06-01', '2024-08-31', 7, 3)", T, R)
         Exec("insert into tocontractallotmentdetail (companyid, tocontractid, tocontractdetailid, tcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 5)", T)
         Try
-            Dim c As ElriTec.Clstoc = Launcher()
-            c.intUserID = T
-            Dim hub As Form = Nothing
-            Dim master As Form = Nothing
-            Dim lst As Form = Nothing
-            Dim entry As Form = Nothing
-            Run(Sub()
-                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
-                    hub.Show()
-                    c.show(hub)
-                End Sub,
-                Function()
-                    master = VisibleForm("FrmMaster")
-                    If master Is Nothing Then Return False
-                    Return Click(Ctl(master, "cmdnew"))
-                End Function,
-                Function()
-                    lst = VisibleForm("FrmTO")
-                    If lst Is Nothing Then Return False
-                    CType(Ctl(lst, "CboTOList"), ComboBox).SelectedValue = T
-                    Return Click(Ctl(lst, "cmdadd"))
-                End Function,
-                Function()
-                    Dim cbo As ComboBox = CType(Ctl(lst, "cboResortList"), ComboBox)
-                    If Not cbo.Visible Then Return False
-                    For i As Integer = 0 To cbo.Items.Count - 1
-                        If CInt(cbo.Items(i).Row(0)) = T Then cbo.SelectedIndex = i
-                    Next
-                    Return Press(cbo, Keys.Enter)
-                End Function,
-                Function()
-                    entry = VisibleForm("frmTOContract")
-                    If entry Is Nothing Then Return False
-                    Ctl(entry, "txtSignedBy").Text = "Sales head"
-                    Ctl(entry, "txtGeneralremarks").Text = "allotment terms"
-                    Ctl(entry, "txtRem").Text = "second season"
-                    Return Click(Ctl(entry, "CmdOK"))
-                End Function,
-                Function()
-                    If Answer("OK") Then Return True
-                    Assert.NotNull(VisibleForm("frmTOContract"))
-                    Return False
-                End Function,
-                Function()
-                    If VisibleForm("frmCYMessage") IsNot Nothing Then Return False
-                    Assert.Contains("is overlapping for roomcategory NCRC", Messages(0))
-                    Return Later(Sub() entry.Close())
-                End Function,
-                Function() Answer("No"),
-                Function()
-                    If VisibleForm("frmTOContract") IsNot Nothing Then Return False
-                    lst.Close()
-                    master.Close()
-                    hub.Close()
-                    Return True
-                End Function)
+            Assert.Contains("is overlapping for roomcategory NCRC", RefusedNewContractMessage(T))
+            Assert.Equal(1, CInt(Scalar("select count(*) from tocontractheader where companyid = 1 and toid = @p0", T)))
+        Finally
+            CleanResortContract(T, R)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A new contract from a resort contract with two periods, only the second of which (2024-07-01 to
+    ''' 2024-09-30) overlaps another contract's period (2024-08-01 to 2024-08-31), is refused with the
+    ''' overlap message for that period, and nothing is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub NewContractWhoseSecondPeriodOverlapsIsRefused()
+        Const T As Integer = 9432, R As Integer = 9433
+        SeedResortContract(T, R)
+        Exec("insert into resortcontractdetail (companyid, rescontractid, resortcontractdetailid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 2, '2024-07-01', '2024-09-30', 14, 2)", T)
+        Exec("insert into resortcontractallotmentdetail (companyid, rescontractid, rescontractdetailid, rcadid, roomcategoryid, noofrooms) values (1, @p0, 2, 2, @p0, 6)", T)
+        Exec("insert into tocontractheader (companyid, tocontractid, contractno, contractdate, toid, cancelled, signedby, remarks) values (1, @p0, 'OT9432', '2024-01-10', @p0, 0, 'Signer', 'terms')", T)
+        Exec("insert into tocontractdetail (companyid, tocontractid, tocontractdetailid, resortid, fromdate, todate, releaseperiod, minbednights) values (1, @p0, 1, @p1, '2024-08-01', '2024-08-31', 7, 3)", T, R)
+        Exec("insert into tocontractallotmentdetail (companyid, tocontractid, tocontractdetailid, tcadid, roomcategoryid, noofrooms) values (1, @p0, 1, 1, @p0, 5)", T)
+        Try
+            Assert.Contains("Period " & New Date(2024, 7, 1) & " to " & New Date(2024, 9, 30) & " is overlapping for roomcategory NCRC", RefusedNewContractMessage(T))
             Assert.Equal(1, CInt(Scalar("select count(*) from tocontractheader where companyid = 1 and toid = @p0", T)))
         Finally
             CleanResortContract(T, R)
