@@ -219,8 +219,7 @@ Partial Public Class frmReport
 
     ''' <summary>
     ''' Runs when the shown To date changes, including when the From handler or a preset moves it.
-    ''' For the Room Nights reports and Accounts &amp; Airport Remarks, the operator list is only
-    ''' cleared.
+    ''' For Accounts &amp; Airport Remarks, the operator list is only cleared.
     ''' </summary>
     Private Sub dtpGTO_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpGTO.TextChanged, dtpGTO.ValueChanged
         lstOperators.Items.Clear()
@@ -257,7 +256,7 @@ Partial Public Class frmReport
                     Loop While dr.Read
                 End If
 
-            Case "Occupancy Analysis Graph"
+            Case "Occupancy Analysis Graph", "Room Nights Analysis Graph Resort Wise"
 
                 Sq = "select  rh.resortid,r.name from reservationheader rh " & _
                          " inner join  reservationaccomodationdetails rad on rh.ReservationID=rad.ReservationID " & _
@@ -271,7 +270,7 @@ Partial Public Class frmReport
 
                     Loop While dr.Read
                 End If
-            Case "Occupancy Analysis Graph T/O Wise"
+            Case "Occupancy Analysis Graph T/O Wise", "Room Nights Analysis Graph T/O Wise"
 
                 Sq = "select  rh.Toid,r.Toname from reservationheader rh " & _
                          " inner join  reservationaccomodationdetails rad on rh.ReservationID=rad.ReservationID " & _
