@@ -174,8 +174,8 @@ Friend Class frmView
                 ' For transfer codes, 1 shows the current company's name, 2 shows " None", and any
                 ' other value shows "By Resort".
                 If intArrivalTransport = 1 Then
-
-                    drCompany = mReservation.objclsComnRes.fnReturnRecordset("Select CompanyName from Company where companyID=" & mReservation.GintCompanyID)
+                    ' The second connection, so drInfo stays open for DepTransferCompany below.
+                    drCompany = mReservation.objclsComnRes1.fnReturnRecordset("Select CompanyName from Company where companyID=" & mReservation.GintCompanyID)
                     If Not IsDBNull(drCompany("CompanyName")) Then lblAArr.Text = drCompany("CompanyName")
                 Else
                     If intArrivalTransport = 2 Then
