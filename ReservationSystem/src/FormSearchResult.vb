@@ -62,7 +62,7 @@ Public Class FormSearchResult
                 objRes.password = respassword
                 objRes.Rdatabase = accdatabase
                 objRes.Apassword = accpassword
-                objRes.Auserid = accpassword
+                objRes.Auserid = accuserid
                 objRes.dtmProductDate = dtmProductDateR
                 objRes.intCompanyID = intCompanyID
                 objRes.intUserID = intUserID

@@ -240,6 +240,55 @@ Public Class BookingScreenTests
     End Sub
 
     ''' <summary>
+    ''' A double-click on a reservation found by the search pane opens the booking editor, whose
+    ''' accounts helpers log in as the accounts user of conacc (here one whose password differs).
+    ''' </summary>
+    <Fact>
+    Public Sub SearchResultBookingOpensWithTheAccountsUser()
+        Booking.Seed()
+        Dim oldPassword As String = ReservationSystem.Module1.accpassword
+        Dim login As String = Nothing
+        Try
+            Run(Sub() StartHub(),
+                Function() OpenPane("Search"))
+            ReservationSystem.Module1.accpassword = "accpw"
+            Run(Sub()
+                    Dim tree As TreeView = CType(Ctl(MainForm, "treeViewTrans"), TreeView)
+                    For Each n As TreeNode In tree.Nodes(0).Nodes
+                        n.Checked = (n.Index = 6)
+                    Next
+                    CType(Ctl(MainForm, "optContains"), RadioButton).Checked = True
+                    Ctl(MainForm, "cboSearchText").Text = "Zora"
+                    Click(Ctl(MainForm, "cmdfindNow"))
+                End Sub,
+                Function()
+                    Dim f As Form = VisibleForm("FormSearchResult")
+                    If f Is Nothing Then Return False
+                    Dim grid As Control = Ctl(f, "ultraGridSercch")
+                    Return DoubleClickRow(grid, CObj(grid).Rows(0))
+                End Function,
+                Function()
+                    ' the editor has loaded (its user name is in the status bar), or its load told of a failure
+                    If AnswerBox("OK") Then Return True
+                    Dim f As Form = VisibleForm("frmReservationDetails")
+                    Return f IsNot Nothing AndAlso CStr(CObj(Ctl(f, "StatusBar1")).Panels(0).Text) <> ""
+                End Function,
+                Function()
+                    Dim f As Form = VisibleForm("frmReservationDetails")
+                    Dim acc As Object = GetType(IxdeVia.Class1).Assembly.GetType("IxdeVia.Module2").GetField("objclscommAcc").GetValue(Nothing)
+                    login = acc.ConString().ConnectionString
+                    Return Click(Ctl(f, "cmdClose"))
+                End Function,
+                Function() VisibleForm("frmReservationDetails") Is Nothing AndAlso Later(Sub() VisibleForm("FormSearchResult").Close()),
+                Function() VisibleForm("FormSearchResult") Is Nothing)
+            Assert.Contains(";uid=" & ReservationSystem.Module1.accuserid & ";", login)
+        Finally
+            ReservationSystem.Module1.accpassword = oldPassword
+            Booking.Remove()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Tray menu, resort request: an amendment request for the booking found by its number is
     ''' stored with its comment and previewed as the resort request letter for that booking.
     ''' </summary>
