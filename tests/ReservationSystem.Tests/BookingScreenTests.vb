@@ -205,22 +205,30 @@ Public Class BookingScreenTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Slides out the search pane (unless a previous test left it out) and searches reservations
+    ''' whose pax name contains the text; the steps then work on the results.
+    ''' </summary>
+    Private Shared Sub SearchReservations(ByVal text As String, ByVal ParamArray steps() As Func(Of Boolean))
+        Run(Sub() StartHub(),
+            Function() Ctl(MainForm, "cmdfindNow").Visible OrElse OpenPane("Search"))
+        Run(Sub()
+                Dim tree As TreeView = CType(Ctl(MainForm, "treeViewTrans"), TreeView)
+                For Each n As TreeNode In tree.Nodes(0).Nodes
+                    n.Checked = (n.Index = 6)
+                Next
+                CType(Ctl(MainForm, "optContains"), RadioButton).Checked = True
+                Ctl(MainForm, "cboSearchText").Text = text
+                Click(Ctl(MainForm, "cmdfindNow"))
+            End Sub, steps)
+    End Sub
+
     ''' <summary>The search pane: a search of reservations for the pax name lists the booking.</summary>
     <Fact>
     Public Sub SearchPaneFindsTheBookingByPaxName()
         Booking.Seed()
         Try
-            Run(Sub() StartHub(),
-                Function() OpenPane("Search"))
-            Run(Sub()
-                    Dim tree As TreeView = CType(Ctl(MainForm, "treeViewTrans"), TreeView)
-                    For Each n As TreeNode In tree.Nodes(0).Nodes
-                        n.Checked = (n.Index = 6)
-                    Next
-                    CType(Ctl(MainForm, "optContains"), RadioButton).Checked = True
-                    Ctl(MainForm, "cboSearchText").Text = "Zora"
-                    Click(Ctl(MainForm, "cmdfindNow"))
-                End Sub,
+            SearchReservations("Zora",
                 Function()
                     Dim f As Form = VisibleForm("FormSearchResult")
                     If f Is Nothing Then Return False
@@ -249,21 +257,11 @@ Public Class BookingScreenTests
         Dim oldPassword As String = ReservationSystem.Module1.accpassword
         Dim login As String = Nothing
         Try
-            Run(Sub() StartHub(),
-                Function() OpenPane("Search"))
-            ReservationSystem.Module1.accpassword = "accpw"
-            Run(Sub()
-                    Dim tree As TreeView = CType(Ctl(MainForm, "treeViewTrans"), TreeView)
-                    For Each n As TreeNode In tree.Nodes(0).Nodes
-                        n.Checked = (n.Index = 6)
-                    Next
-                    CType(Ctl(MainForm, "optContains"), RadioButton).Checked = True
-                    Ctl(MainForm, "cboSearchText").Text = "Zora"
-                    Click(Ctl(MainForm, "cmdfindNow"))
-                End Sub,
+            SearchReservations("Zora",
                 Function()
                     Dim f As Form = VisibleForm("FormSearchResult")
                     If f Is Nothing Then Return False
+                    ReservationSystem.Module1.accpassword = "accpw"
                     Dim grid As Control = Ctl(f, "ultraGridSercch")
                     Return DoubleClickRow(grid, CObj(grid).Rows(0))
                 End Function,
