@@ -116,6 +116,8 @@ Partial Friend Class frmResortContract
                             Call FiesMsgBox.Show(" Period " & ugPeriodDetails.Rows(intcount).Cells(ColIndex.FromDate).Value & " to " & _
                                     ugPeriodDetails.Rows(intcount).Cells(ColIndex.Todate).Value & _
                                     " is overlaping for roomcategory " & ugPeriodDetails.Rows(intcount).Cells(ColIndex.RoomCategory).Text, GStrMsgBoxCaption, CYButtons.OK, CYIcon.Exclamation)
+                            dr.Close()
+                            Restrans.Rollback()
                             Exit Sub
 
 
@@ -145,6 +147,8 @@ Partial Friend Class frmResortContract
                                     ugPeriodDetails.Rows(intcount).Cells(ColIndex.Todate).Value & _
                                     " is overlaping for roomcategory " & _
                                     ugPeriodDetails.Rows(intcount).Cells(ColIndex.RoomCategory).Text, GStrMsgBoxCaption, CYButtons.OK, CYIcon.Exclamation)
+                            dr.Close()
+                            Restrans.Rollback()
                             Exit Sub
                         End If
 

@@ -347,4 +347,41 @@ Public Class SolviVikTests
             clean()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Direct edit of a contract whose period overlaps contract k's (same resort and room category):
+    ''' the save is refused, and while the contract stays open another user can still cancel it.
+    ''' </summary>
+    <Fact>
+    Public Sub RefusedOverlapLeavesTheContractFreeForOthers()
+        Const K As Integer = 9445, Other As Integer = 9446
+        SeedContract(K, "OL", "Overlapped", 6)
+        SeedContract(Other, "OT", "Overlapping", 6)
+        Exec("update resortcontractheader set resortid = @p0 where rescontractid = @p1", K, Other)
+        Exec("update resortcontractallotmentdetail set roomcategoryid = @p0 where rescontractid = @p1", K, Other)
+        Try
+            Dim c As SolviVik.clsResortContract = Launcher()
+            c.ResortConID = Other
+            c.intDirEdit = 1
+            c.strCan = "No"
+            Dim entry As Form = Nothing
+            Run(Sub() c.Edit(),
+                Function()
+                    entry = VisibleForm("frmResortContract")
+                    Return entry IsNot Nothing AndAlso Click(Ctl(entry, "CmdOK"))
+                End Function,
+                Function() Answer("OK"),
+                Function()
+                    Exec("update resortcontractheader set cancelled = 1 where companyid = 1 and rescontractid = @p0", Other)
+                    entry.Close()
+                    Return True
+                End Function,
+                Function() VisibleForm("frmResortContract") Is Nothing)
+            Assert.Contains("is overlaping for roomcategory OLRC", String.Join(" | ", Messages))
+            Assert.Equal("1|1", RowText("select h.cancelled, count(*) from resortcontractheader h, resortcontractdetail d where h.rescontractid = @p0 and d.rescontractid = @p0 group by h.cancelled", Other))
+        Finally
+            CleanContract(K)
+            CleanContract(Other)
+        End Try
+    End Sub
 End Class
