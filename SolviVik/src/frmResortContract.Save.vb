@@ -103,9 +103,9 @@ Partial Friend Class frmResortContract
                                " h.ResContractID = d.ResContractID and d.CompanyID = ad.CompanyID and " & _
                                " d.ResContractID = ad. ResContractID and d.ResortContractDetailID = " & _
                                " ad.ResContractDetailID and " & _
-                               " (('" & Format(ugPeriodDetails.Rows(intcount).Cells(ColIndex.Todate).Value, "yyyy/MM/dd") & "'  between FromDate and ToDate)" & _
-                               "  or ('" & Format(ugPeriodDetails.Rows(intcount).Cells(ColIndex.FromDate).Value, "yyyy/MM/dd") & "'" & _
-                               " between FromDate and ToDate)) and " & _
+                               " FromDate <= '" & Format(ugPeriodDetails.Rows(intcount).Cells(ColIndex.Todate).Value, "yyyy/MM/dd") & "'" & _
+                               " and ToDate >= '" & Format(ugPeriodDetails.Rows(intcount).Cells(ColIndex.FromDate).Value, "yyyy/MM/dd") & "'" & _
+                               " and " & _
                                " h.companyid = " & GintCompanyID & "" & _
                                " and RoomCategoryID = " & (ugPeriodDetails.Rows(intcount).Cells(ColIndex.RoomCategoryid).Value) & _
                                " and resortid = " & CboResortList.SelectedItem.row(1) & _
@@ -132,9 +132,9 @@ Partial Friend Class frmResortContract
                                " h.ResContractID = d.ResContractID and d.CompanyID = ad.CompanyID and " & _
                                " d.ResContractID = ad. ResContractID and d.ResortContractDetailID = " & _
                                " ad.ResContractDetailID and " & _
-                               " (('" & Format(ugPeriodDetails.Rows(intcount).Cells(ColIndex.Todate).Value, "yyyy/MM/dd") & "'  between FromDate and ToDate)" & _
-                               "  or ('" & Format(ugPeriodDetails.Rows(intcount).Cells(ColIndex.FromDate).Value, "yyyy/MM/dd") & "'" & _
-                               " between FromDate and ToDate)) and " & _
+                               " FromDate <= '" & Format(ugPeriodDetails.Rows(intcount).Cells(ColIndex.Todate).Value, "yyyy/MM/dd") & "'" & _
+                               " and ToDate >= '" & Format(ugPeriodDetails.Rows(intcount).Cells(ColIndex.FromDate).Value, "yyyy/MM/dd") & "'" & _
+                               " and " & _
                                " h.companyid = " & GintCompanyID & "" & _
                                " and RoomCategoryID = " & (ugPeriodDetails.Rows(intcount).Cells(ColIndex.RoomCategoryid).Value) & _
                                " and resortid = " & CboResortList.SelectedValue & _

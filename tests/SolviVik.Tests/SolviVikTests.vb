@@ -348,22 +348,33 @@ Public Class SolviVikTests
         End Try
     End Sub
 
+    Private Const Overlapped As Integer = 9445, Overlapping As Integer = 9446
+
     ''' <summary>
-    ''' Direct edit of a contract whose period overlaps contract k's (same resort and room category):
-    ''' the save is refused, and while the contract stays open another user can still cancel it.
+    ''' Contract 9445 (February to May 2024, room category 9445 of resort 9445) and contract 9446 moved
+    ''' to the same resort and room category with the given period; returns 9446's direct edit.
+    ''' </summary>
+    Private Shared Function SeedOverlapping(ByVal fromDate As Date, ByVal toDate As Date) As SolviVik.clsResortContract
+        SeedContract(Overlapped, "OL", "Overlapped", 6)
+        SeedContract(Overlapping, "OT", "Overlapping", 6)
+        Exec("update resortcontractheader set resortid = @p0 where rescontractid = @p1", Overlapped, Overlapping)
+        Exec("update resortcontractallotmentdetail set roomcategoryid = @p0 where rescontractid = @p1", Overlapped, Overlapping)
+        Exec("update resortcontractdetail set fromdate = @p0, todate = @p1 where rescontractid = @p2", fromDate, toDate, Overlapping)
+        Dim c As SolviVik.clsResortContract = Launcher()
+        c.ResortConID = Overlapping
+        c.intDirEdit = 1
+        c.strCan = "No"
+        Return c
+    End Function
+
+    ''' <summary>
+    ''' Direct edit of a contract whose period is contract 9445's: the save is refused, and while the
+    ''' contract stays open another user can still cancel it.
     ''' </summary>
     <Fact>
     Public Sub RefusedOverlapLeavesTheContractFreeForOthers()
-        Const K As Integer = 9445, Other As Integer = 9446
-        SeedContract(K, "OL", "Overlapped", 6)
-        SeedContract(Other, "OT", "Overlapping", 6)
-        Exec("update resortcontractheader set resortid = @p0 where rescontractid = @p1", K, Other)
-        Exec("update resortcontractallotmentdetail set roomcategoryid = @p0 where rescontractid = @p1", K, Other)
+        Dim c As SolviVik.clsResortContract = SeedOverlapping(New Date(2024, 2, 1), New Date(2024, 5, 31))
         Try
-            Dim c As SolviVik.clsResortContract = Launcher()
-            c.ResortConID = Other
-            c.intDirEdit = 1
-            c.strCan = "No"
             Dim entry As Form = Nothing
             Run(Sub() c.Edit(),
                 Function()
@@ -372,16 +383,39 @@ Public Class SolviVikTests
                 End Function,
                 Function() Answer("OK"),
                 Function()
-                    Exec("update resortcontractheader set cancelled = 1 where companyid = 1 and rescontractid = @p0", Other)
+                    Exec("update resortcontractheader set cancelled = 1 where companyid = 1 and rescontractid = @p0", Overlapping)
                     entry.Close()
                     Return True
                 End Function,
                 Function() VisibleForm("frmResortContract") Is Nothing)
             Assert.Contains("is overlaping for roomcategory OLRC", String.Join(" | ", Messages))
-            Assert.Equal("1|1", RowText("select h.cancelled, count(*) from resortcontractheader h, resortcontractdetail d where h.rescontractid = @p0 and d.rescontractid = @p0 group by h.cancelled", Other))
+            Assert.Equal("1|1", RowText("select h.cancelled, count(*) from resortcontractheader h, resortcontractdetail d where h.rescontractid = @p0 and d.rescontractid = @p0 group by h.cancelled", Overlapping))
         Finally
-            CleanContract(K)
-            CleanContract(Other)
+            CleanContract(Overlapped)
+            CleanContract(Overlapping)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Direct edit of a contract whose period, January to June, encloses contract 9445's February
+    ''' to May: the save is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub PeriodEnclosingAnotherContractsPeriodIsRefused()
+        Dim c As SolviVik.clsResortContract = SeedOverlapping(New Date(2024, 1, 1), New Date(2024, 6, 30))
+        Try
+            Dim entry As Form = Nothing
+            Run(Sub() c.Edit(),
+                Function()
+                    entry = VisibleForm("frmResortContract")
+                    Return entry IsNot Nothing AndAlso Click(Ctl(entry, "CmdOK"))
+                End Function,
+                Function() Answer("OK") AndAlso Later(AddressOf entry.Close),
+                Function() VisibleForm("frmResortContract") Is Nothing)
+            Assert.Contains("Period 01/01/2024 to 30/06/2024 is overlaping for roomcategory OLRC", String.Join(" | ", Messages))
+        Finally
+            CleanContract(Overlapped)
+            CleanContract(Overlapping)
         End Try
     End Sub
 End Class
