@@ -139,7 +139,9 @@ Partial Friend Class frmClientHandling
                 Restrans.Commit()
             End If
         Catch ex As Exception
-            Restrans.Rollback()
+            If Restrans IsNot Nothing AndAlso Restrans.Connection IsNot Nothing Then
+                Restrans.Rollback()
+            End If
             objLog.WriteEventLog(intCompanyID, intUserID, intInterfaceid, objfrmclinthan.Tag, "Albatross 2008", ex, Err)
             objLog.DisplayMessage(Err, GStrMsgBoxCaption)
             Me.Close()
