@@ -46,7 +46,7 @@ Partial Friend Class frmClientHandling
 
     Public Sub updateClient()
         Dim rsNew As SqlDataReader
-        Dim intClientID As Short
+        Dim intClientID As Integer
         Dim strInsert As String
         Dim intcounter, j As Integer
         Try

@@ -86,6 +86,7 @@ Public Class ClientServiceTests
     <Fact>
     Public Sub NewServiceSavesHeaderDetailsAndTickets()
         Seed()
+        Exec("insert into clientheader (companyid, clientheaderid, toid, bookingrefno, cancelled) values (@p0, 40000, @p1, @p2, 1)", CompanyId, Id, RefPrefix & "B")
         Try
             Dim stage As Integer = 0
             Dim boxes As List(Of String) = RunUi(
@@ -146,6 +147,7 @@ Public Class ClientServiceTests
             Dim header As DataTable = Table("select clientheaderid, toid, remarks, cancelled, invoicechk, tickethandling, clienthandlingno from clientheader where companyid = @p0 and bookingrefno = @p1", CompanyId, RefPrefix & "N1")
             Assert.Equal(1, header.Rows.Count)
             Dim hid As Integer = CInt(header.Rows(0)("clientheaderid"))
+            Assert.Equal(40001, hid)
             Assert.Equal(Id, CInt(header.Rows(0)("toid")))
             Assert.Equal("new service edited", CStr(header.Rows(0)("remarks")))
             Assert.False(CBool(header.Rows(0)("invoicechk")))
