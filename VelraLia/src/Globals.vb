@@ -6,8 +6,8 @@ Imports DotnetEncoding
 Module Globals
 
     ''' <summary>
-    ''' These globals hold the context of the most recent failure. WriteEventLog sets them, and
-    ''' EmailBody and DisplayMessage read them.
+    ''' These globals hold the context of the most recent failure. WriteEventLog sets them (a failed
+    ''' ClearEventLog sets the exception and error number), and EmailBody and DisplayMessage read them.
     ''' </summary>
     Public GintCompanyID As Integer
     Public GintUserID As Integer

@@ -92,6 +92,8 @@ Public Class WriteEventLog
             objLog.Clear()
 
         Catch ex As Exception
+            GErrObject = Err.Number
+            GException = ex
             DisplayMessage(Err, "FI-ES Event Log")
         End Try
     End Sub
