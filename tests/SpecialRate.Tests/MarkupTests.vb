@@ -216,4 +216,52 @@ Public Class MarkupTests
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
         Assert.Equal("185.0000", Seed.Rows("select a.rate from ratesheetaccodetail a inner join ratesheetheader h on h.companyid=a.companyid and h.ratesheetid=a.ratesheetid where h.companyid=1 and h.refno=@p0", Resort))
     End Sub
+    ''' <summary>A max limit typed as text on a detailed sheet with a separate meal-plan markup stops the save with an error.</summary>
+    <Fact>
+    Public Sub MaxLimitTypedAsTextStopsTheSave()
+        Const Resort As Integer = 9287
+        Dim errors As New List(Of Exception)
+        Dim report As String = ""
+        Dim ui As New Ui With {.Answer = "No"}
+        Seed.Reference()
+        ClearSelling(Resort)
+        Seed.Sheet(Resort, "TI-MAXTXT", True)
+        OnRates(ui, Resort, errors, separate:=True)
+        ui.OnForm("frmMarkup", Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    For Each item As ListViewItem In Ui.Find(Of ListView)(f, "lvwTourOp").Items
+                        item.Checked = item.SubItems(1).Text = CStr(Seed.TourOp)
+                    Next
+                    Dim rooms As UltraGrid = Ui.Find(Of UltraGrid)(f, "ugTourRoomRate")
+                    rooms.Rows(0).Cells(2).Value = "ten"
+                    rooms.Rows(0).Cells(3).Value = "25"
+                    Ui.Find(Of UltraGrid)(f, "ugTourRoomRateChild").Rows(0).Cells(2).Value = "10"
+                    For Each row As UltraGridRow In Ui.Find(Of UltraGrid)(f, "ugMealPlanMarkup").Rows
+                        row.Cells(2).Value = "5"
+                    Next
+                    Ui.Find(Of Button)(f, "cmdOk").PerformClick()
+                    For Each shown As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        If shown.Name <> "frmException" OrElse Not shown.Visible Then Continue For
+                        report = Ui.Find(Of TextBox)(shown, "txtDescription").Text
+                        Ui.Find(Of Button)(shown, "cmdOk").PerformClick() ' closed, not left to a later test's thread
+                    Next
+                Catch ex As Exception
+                    errors.Add(ex)
+                Finally
+                    If Not f.IsDisposed AndAlso f.Visible Then f.Close() ' the user leaves a refused markup
+                End Try
+            End Sub)))
+        Dim detailed As Object = Ui.Scalar("select detailedratesheet from settings where companyid=1")
+        Dim separate As Object = Ui.Scalar("select seperatemealplanmarkup from settings where companyid=1")
+        Ui.Exec("update settings set detailedratesheet=1, seperatemealplanmarkup=1 where companyid=1")
+        Try
+            RunList(ui, 0, "cmdnew")
+        Finally
+            Ui.Exec("update settings set detailedratesheet=@p0, seperatemealplanmarkup=@p1 where companyid=1", detailed, separate)
+        End Try
+        Assert.Empty(errors)
+        Assert.Contains("""ten""", report)
+        Assert.Equal(0, CInt(Ui.Scalar("select count(*) from ratesheetheader where companyid=1 and refno=@p0", Resort)))
+    End Sub
 End Class
