@@ -38,8 +38,16 @@ Partial Friend Class frmReservationDetails
 			If strAction = "E" Then
 				' AND binds tighter than OR, so the reservation's current tour operator is listed
 				' even if it has stopped sales or fails the other conditions. This keeps an edited
-				' booking's operator selectable.
-				objclscommRes.PopulateComboMultipleTable(cmbTOName, "SELECT DISTINCT TOID, TOName FROM   TourOperator  WHERE     (CompanyID = " & GintCompanyID & " ) AND (TOID > 0)AND StopSales=0 OR TOID=" & objfrmreservationgrid.touroperatorid & " order by  TOName")
+				' booking's operator selectable. Opened from search (blsearch) no booking list is
+				' open, so the operator is read from the booking, as the list does before opening.
+				Dim lngSearchToid As Long
+				If blsearch Then
+					Dim cmdToid As New SqlClient.SqlCommand("Select toid from reservationheader where companyId=@CompanyID and reservationid=@ReservationID", objclscommRes.ConString)
+					cmdToid.Parameters.AddWithValue("@CompanyID", GintCompanyID)
+					cmdToid.Parameters.AddWithValue("@ReservationID", jrid)
+					lngSearchToid = Val(cmdToid.ExecuteScalar() & "")
+				End If
+				objclscommRes.PopulateComboMultipleTable(cmbTOName, "SELECT DISTINCT TOID, TOName FROM   TourOperator  WHERE     (CompanyID = " & GintCompanyID & " ) AND (TOID > 0)AND StopSales=0 OR TOID=" & If(blsearch, lngSearchToid, objfrmreservationgrid.touroperatorid) & " order by  TOName")
 			Else
 				objclscommRes.PopulateComboMultipleTable(cmbTOName, "SELECT DISTINCT TOID, TOName FROM   TourOperator  WHERE     (CompanyID = " & GintCompanyID & " ) AND (TOID > 0) AND (StopSales=0) order by  TOName")
 			End If
@@ -159,9 +167,10 @@ Partial Friend Class frmReservationDetails
 			blnFirst = False
 			keyprv = False
             ' The edit-right check runs after all loading, so no earlier step can re-enable OK for
-            ' a user without edit rights.
+            ' a user without edit rights. From search no booking list is open: the hub's search
+            ' opens the booking only for a user with the edit right (E) on reservations.
             If cmdOK.Enabled = True Then
-                If objfrmreservationgrid.blnEditRightUser = False Then cmdOK.Enabled = False
+                If Not blsearch AndAlso objfrmreservationgrid.blnEditRightUser = False Then cmdOK.Enabled = False
             End If
 
             objUserActivity.Init()

@@ -249,13 +249,17 @@ Public Class BookingScreenTests
 
     ''' <summary>
     ''' A double-click on a reservation found by the search pane opens the booking editor, whose
-    ''' accounts helpers log in as the accounts user of conacc (here one whose password differs).
+    ''' accounts helpers log in as the accounts user of conacc (here one whose password differs),
+    ''' and which loads without an error, its operator (stopped sales since) listed and chosen.
     ''' </summary>
     <Fact>
     Public Sub SearchResultBookingOpensWithTheAccountsUser()
         Booking.Seed()
+        Exec("update touroperator set stopsales = 1 where companyid = 1 and toid = @p0", Booking.Id)
+        Exec("update reservationaccomodationdetails set samepaxbit = 0, dayuseid = 0, offdays = 0, noofchildsupplement = 0 where companyid = 1 and reservationid = @p0", Booking.Id)
         Dim oldPassword As String = ReservationSystem.Module1.accpassword
         Dim login As String = Nothing
+        Dim toName As String = Nothing
         Try
             SearchReservations("Zora",
                 Function()
@@ -275,11 +279,14 @@ Public Class BookingScreenTests
                     Dim f As Form = VisibleForm("frmReservationDetails")
                     Dim acc As Object = GetType(IxdeVia.Class1).Assembly.GetType("IxdeVia.Module2").GetField("objclscommAcc").GetValue(Nothing)
                     login = acc.ConString().ConnectionString
+                    toName = Ctl(f, "cmbTOName").Text
                     Return Click(Ctl(f, "cmdClose"))
                 End Function,
                 Function() VisibleForm("frmReservationDetails") Is Nothing AndAlso Later(Sub() VisibleForm("FormSearchResult").Close()),
                 Function() VisibleForm("FormSearchResult") Is Nothing)
             Assert.Contains(";uid=" & ReservationSystem.Module1.accuserid & ";", login)
+            Assert.Empty(Messages)
+            Assert.Equal("Zeta Bay Tours", toName)
         Finally
             ReservationSystem.Module1.accpassword = oldPassword
             Booking.Remove()
