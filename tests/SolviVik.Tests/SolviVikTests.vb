@@ -368,12 +368,12 @@ Public Class SolviVikTests
     End Function
 
     ''' <summary>
-    ''' Direct edit of a contract whose period is contract 9445's: the save is refused, and while the
-    ''' contract stays open another user can still cancel it.
+    ''' Direct edit of a contract whose period, January to June, encloses contract 9445's February to
+    ''' May: the save is refused, and while the contract stays open another user can still cancel it.
     ''' </summary>
     <Fact>
     Public Sub RefusedOverlapLeavesTheContractFreeForOthers()
-        Dim c As SolviVik.clsResortContract = SeedOverlapping(New Date(2024, 2, 1), New Date(2024, 5, 31))
+        Dim c As SolviVik.clsResortContract = SeedOverlapping(New Date(2024, 1, 1), New Date(2024, 6, 30))
         Try
             Dim entry As Form = Nothing
             Run(Sub() c.Edit(),
@@ -388,31 +388,8 @@ Public Class SolviVikTests
                     Return True
                 End Function,
                 Function() VisibleForm("frmResortContract") Is Nothing)
-            Assert.Contains("is overlaping for roomcategory OLRC", String.Join(" | ", Messages))
-            Assert.Equal("1|1", RowText("select h.cancelled, count(*) from resortcontractheader h, resortcontractdetail d where h.rescontractid = @p0 and d.rescontractid = @p0 group by h.cancelled", Overlapping))
-        Finally
-            CleanContract(Overlapped)
-            CleanContract(Overlapping)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Direct edit of a contract whose period, January to June, encloses contract 9445's February
-    ''' to May: the save is refused.
-    ''' </summary>
-    <Fact>
-    Public Sub PeriodEnclosingAnotherContractsPeriodIsRefused()
-        Dim c As SolviVik.clsResortContract = SeedOverlapping(New Date(2024, 1, 1), New Date(2024, 6, 30))
-        Try
-            Dim entry As Form = Nothing
-            Run(Sub() c.Edit(),
-                Function()
-                    entry = VisibleForm("frmResortContract")
-                    Return entry IsNot Nothing AndAlso Click(Ctl(entry, "CmdOK"))
-                End Function,
-                Function() Answer("OK") AndAlso Later(AddressOf entry.Close),
-                Function() VisibleForm("frmResortContract") Is Nothing)
             Assert.Contains("Period 01/01/2024 to 30/06/2024 is overlaping for roomcategory OLRC", String.Join(" | ", Messages))
+            Assert.Equal("1|1", RowText("select h.cancelled, count(*) from resortcontractheader h, resortcontractdetail d where h.rescontractid = @p0 and d.rescontractid = @p0 group by h.cancelled", Overlapping))
         Finally
             CleanContract(Overlapped)
             CleanContract(Overlapping)
