@@ -203,38 +203,8 @@ Public Class ElriTecTests
         Const T As Integer = 9412, R As Integer = 9413
         SeedResortContract(T, R)
         Try
-            Dim c As ElriTec.Clstoc = Launcher()
-            c.intUserID = T
-            Dim hub As Form = Nothing
-            Dim master As Form = Nothing
-            Dim lst As Form = Nothing
             Dim entry As Form = Nothing
-            Run(Sub()
-                    hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
-                    hub.Show()
-                    c.show(hub)
-                End Sub,
-                Function()
-                    master = VisibleForm("FrmMaster")
-                    If master Is Nothing Then Return False
-                    Return Click(Ctl(master, "cmdnew"))
-                End Function,
-                Function()
-                    lst = VisibleForm("FrmTO")
-                    If lst Is Nothing Then Return False
-                    CType(Ctl(lst, "CboTOList"), ComboBox).SelectedValue = T
-                    Assert.Equal("New Contract Tours", Ctl(lst, "CboTOList").Text)
-                    Return Click(Ctl(lst, "cmdadd"))
-                End Function,
-                Function()
-                    Dim cbo As ComboBox = CType(Ctl(lst, "cboResortList"), ComboBox)
-                    If Not cbo.Visible Then Return False
-                    For i As Integer = 0 To cbo.Items.Count - 1
-                        If CInt(cbo.Items(i).Row(0)) = T Then cbo.SelectedIndex = i
-                    Next
-                    Assert.Contains("New Contract Resort", cbo.Text)
-                    Return Press(cbo, Keys.Enter)
-                End Function,
+            RunNewContract(T,
                 Function()
                     entry = VisibleForm("frmTOContract")
                     If entry Is Nothing Then Return False
@@ -312,22 +282,17 @@ Public Class ElriTecTests
         End Try
     End Sub
 
+    ''' <summary>The hub, the contract list (FrmMaster) and operator T's contracts (FrmTO) of RunNewContract.</summary>
+    Private Shared hub, master, lst As Form
+
     ''' <summary>
-    ''' Operator T's new contract from resort contract T, saved with its periods as loaded: steps through
-    ''' the refusal (OK, then No to saving on close) and returns the message shown.
+    ''' New from the list for operator T (user T): the operator's contracts (FrmTO), Add, and resort
+    ''' contract T picked and Enter pressed on it; then the steps given, from the contract entry on.
     ''' </summary>
-    Private Shared Function RefusedNewContractMessage(ByVal T As Integer) As String
+    Private Shared Sub RunNewContract(ByVal T As Integer, ByVal ParamArray steps() As Func(Of Boolean))
         Dim c As ElriTec.Clstoc = Launcher()
         c.intUserID = T
-        Dim hub As Form = Nothing
-        Dim master As Form = Nothing
-        Dim lst As Form = Nothing
-        Dim entry As Form = Nothing
-        Run(Sub()
-                hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
-                hub.Show()
-                c.show(hub)
-            End Sub,
+        Dim opening As Func(Of Boolean)() = {
             Function()
                 master = VisibleForm("FrmMaster")
                 If master Is Nothing Then Return False
@@ -337,6 +302,7 @@ Public Class ElriTecTests
                 lst = VisibleForm("FrmTO")
                 If lst Is Nothing Then Return False
                 CType(Ctl(lst, "CboTOList"), ComboBox).SelectedValue = T
+                Assert.Equal("New Contract Tours", Ctl(lst, "CboTOList").Text)
                 Return Click(Ctl(lst, "cmdadd"))
             End Function,
             Function()
@@ -345,8 +311,23 @@ Public Class ElriTecTests
                 For i As Integer = 0 To cbo.Items.Count - 1
                     If CInt(cbo.Items(i).Row(0)) = T Then cbo.SelectedIndex = i
                 Next
+                Assert.Contains("New Contract Resort", cbo.Text)
                 Return Press(cbo, Keys.Enter)
-            End Function,
+            End Function}
+        Run(Sub()
+                hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                hub.Show()
+                c.show(hub)
+            End Sub, opening.Concat(steps).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Operator T's new contract from resort contract T, saved with its periods as loaded: steps through
+    ''' the refusal (OK, then No to saving on close) and returns the message shown.
+    ''' </summary>
+    Private Shared Function RefusedNewContractMessage(ByVal T As Integer) As String
+        Dim entry As Form = Nothing
+        RunNewContract(T,
             Function()
                 entry = VisibleForm("frmTOContract")
                 If entry Is Nothing Then Return False

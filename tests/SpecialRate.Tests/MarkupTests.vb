@@ -78,6 +78,18 @@ Public Class MarkupTests
                End Sub)
     End Sub
 
+    ''' <summary>RunList for a new sheet with the detailed rate sheet and the separate meal-plan markup settings on, then set back.</summary>
+    Private Shared Sub RunNewUnderDetailedSeparate(ByVal ui As Ui)
+        Dim detailed As Object = Ui.Scalar("select detailedratesheet from settings where companyid=1")
+        Dim separate As Object = Ui.Scalar("select seperatemealplanmarkup from settings where companyid=1")
+        Ui.Exec("update settings set detailedratesheet=1, seperatemealplanmarkup=1 where companyid=1")
+        Try
+            RunList(ui, 0, "cmdnew")
+        Finally
+            Ui.Exec("update settings set detailedratesheet=@p0, seperatemealplanmarkup=@p1 where companyid=1", detailed, separate)
+        End Try
+    End Sub
+
     Private Shared Function Value(ByVal sql As String, ByVal id As Integer) As Decimal
         Return CDec(Ui.Scalar(sql & " where companyid=1 and ratesheetid=@p0", id))
     End Function
@@ -204,14 +216,7 @@ Public Class MarkupTests
                          row.Cells(2).Value = "5"
                      Next
                  End Sub)
-        Dim detailed As Object = Ui.Scalar("select detailedratesheet from settings where companyid=1")
-        Dim separate As Object = Ui.Scalar("select seperatemealplanmarkup from settings where companyid=1")
-        Ui.Exec("update settings set detailedratesheet=1, seperatemealplanmarkup=1 where companyid=1")
-        Try
-            RunList(ui, 0, "cmdnew")
-        Finally
-            Ui.Exec("update settings set detailedratesheet=@p0, seperatemealplanmarkup=@p1 where companyid=1", detailed, separate)
-        End Try
+        RunNewUnderDetailedSeparate(ui)
         Assert.Empty(errors)
         Assert.True(ui.Messages.Count = 0, String.Join(" | ", ui.Messages))
         Assert.Equal("185.0000", Seed.Rows("select a.rate from ratesheetaccodetail a inner join ratesheetheader h on h.companyid=a.companyid and h.ratesheetid=a.ratesheetid where h.companyid=1 and h.refno=@p0", Resort))
@@ -252,14 +257,7 @@ Public Class MarkupTests
                     If Not f.IsDisposed AndAlso f.Visible Then f.Close() ' the user leaves a refused markup
                 End Try
             End Sub)))
-        Dim detailed As Object = Ui.Scalar("select detailedratesheet from settings where companyid=1")
-        Dim separate As Object = Ui.Scalar("select seperatemealplanmarkup from settings where companyid=1")
-        Ui.Exec("update settings set detailedratesheet=1, seperatemealplanmarkup=1 where companyid=1")
-        Try
-            RunList(ui, 0, "cmdnew")
-        Finally
-            Ui.Exec("update settings set detailedratesheet=@p0, seperatemealplanmarkup=@p1 where companyid=1", detailed, separate)
-        End Try
+        RunNewUnderDetailedSeparate(ui)
         Assert.Empty(errors)
         Assert.Contains("""ten""", report)
         Assert.Equal(0, CInt(Ui.Scalar("select count(*) from ratesheetheader where companyid=1 and refno=@p0", Resort)))
