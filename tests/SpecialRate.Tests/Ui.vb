@@ -92,8 +92,6 @@ Public Class Ui
                 If target.Length = 0 AndAlso stopping Then target = f.Controls.Find("btnOK", True)
                 If target.Length = 1 Then
                     CType(target(0), Button).PerformClick()
-                ElseIf f.Name = "frmException" Then
-                    f.Hide() ' VelraLia shows this one form again for the next error
                 Else
                     Later(f)
                 End If
