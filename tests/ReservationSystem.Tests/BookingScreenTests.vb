@@ -122,6 +122,39 @@ Public Class BookingScreenTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Room Status with only the tour operator chosen, not category-wise, shown twice: the second
+    ''' chart has the booked category's column as the first, though its code was the last one seen.
+    ''' </summary>
+    <Fact>
+    Public Sub RoomStatusOfAnOperatorShownTwiceKeepsItsCategoryColumn()
+        Booking.Seed()
+        Try
+            Dim heads As New List(Of String)
+            OpenTool("Room Status",
+                Function()
+                    Dim f As Form = VisibleForm("frmRoomAllocationChart")
+                    If f Is Nothing Then Return False
+                    Assert.True(Pick(f, "cboTouroperator", "Zeta Bay Tours"))
+                    CType(Ctl(f, "ChkRC"), CheckBox).Checked = False
+                    For n As Integer = 1 To 2
+                        CType(Ctl(f, "cmdOK"), Button).PerformClick()
+                        Dim cols As New List(Of String)
+                        For Each c As Object In CType(Ctl(f, "ugTourOperator"), Object).DisplayLayout.Bands(0).Columns
+                            cols.Add(CStr(c.Header.Caption))
+                        Next
+                        heads.Add(String.Join("|", cols))
+                    Next
+                    Return Click(Ctl(f, "cmdCancel"))
+                End Function,
+                Function() VisibleForm("frmRoomAllocationChart") Is Nothing)
+            Assert.Equal("Date|ZBV|Total Pax|Altd|Occ|Avl|Occ%", heads(0))
+            Assert.Equal(heads(0), heads(1))
+        Finally
+            Booking.Remove()
+        End Try
+    End Sub
+
     ''' <summary>Room Status lists the company's tour operators only, not another company's one without a stop-sales flag.</summary>
     <Fact>
     Public Sub RoomStatusListsOnlyTheCompanysTourOperators()
