@@ -760,7 +760,7 @@ Friend Class frmnorateres
         If rs.HasRows() = True Then stradd = rs.GetValue(0)
         rs.Close()
         rs = objcommres.fnReturnRecordset("Select FunctionRights from userrightsdetails where companyid = " & GintCompanyID & " and  userid = " & GintUserID & " and interfaceid = " & GintInterfaceID)
-        strPass = rs.GetValue(0)
+        If rs.HasRows() = True Then strPass = rs.GetValue(0)
         rs.Close()
         ' Only the "E" right is tested. Other letters in the rights string do not affect this
         ' screen.

@@ -298,4 +298,26 @@ Public Class EvraRixTests
             Exec("delete from userrightsdetails where userid = @p0", U)
         End Try
     End Sub
+
+    ''' <summary>A user without a rights row for the interface gets the list with the rate button off.</summary>
+    <Fact>
+    Public Sub ListOpensWithoutARightsRowAndRatesOff()
+        Const U As Integer = 9447
+        Exec("delete from userrightsdetails where userid = @p0", U)
+        Dim c As EvraRix.clsUpdateRate = Launcher(U)
+        Dim hub As Form = Nothing
+        Run(Sub()
+                hub = New Form With {.IsMdiContainer = True, .Name = "hub"}
+                hub.Show()
+                c.Show(hub)
+            End Sub,
+            Function()
+                Dim list As Form = VisibleForm("frmnorateres")
+                If list Is Nothing Then Return False
+                Assert.False(Ctl(list, "cmdrate").Enabled)
+                list.Close()
+                hub.Close()
+                Return True
+            End Function)
+    End Sub
 End Class

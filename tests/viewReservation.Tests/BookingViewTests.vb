@@ -96,6 +96,43 @@ Public Class BookingViewTests
         End Try
     End Sub
 
+    ''' <summary>A user without a rights row for the interface searches: the one match is listed with View off, and not opened.</summary>
+    <Fact>
+    Public Sub SearchWithoutARightsRowListsTheBookingWithViewOff()
+        Seed()
+        Try
+            Dim stage As Integer = 0, viewOn As Boolean = True, rows As Integer = -1
+            Dim boxes As List(Of String) = RunUi(
+                Sub()
+                    Dim host As New Form With {.IsMdiContainer = True}
+                    host.Show()
+                    Dim launch As viewReservation.clsReservationMain = Launcher()
+                    launch.intUserID = Id
+                    launch.Show(host)
+                    Dim finished As Boolean = PumpUntil(Function() stage = 2, 60)
+                    host.Close()
+                    Assert.True(finished, "the search did not finish")
+                End Sub,
+                Sub(frm)
+                    If frm.Name = "frmReservationSearch" AndAlso stage = 0 Then
+                        Find(frm, "txtPAXName").Text = "Viewguest"
+                        Find(frm, "MskArrDate").Text = "14122026"
+                        stage = 1
+                        ClickLater(Find(frm, "cmdOK"))
+                    ElseIf frm.Name = "frmReservationSearch" AndAlso stage = 1 AndAlso Find(frm, "txtPAXName").Text = "" Then
+                        rows = CType(Find(frm, "ugMasterGrid"), Infragistics.Win.UltraWinGrid.UltraGrid).Rows.Count
+                        viewOn = Find(frm, "cmdView").Enabled
+                        stage = 2
+                    End If
+                End Sub, 90)
+            Assert.True(boxes.Count = 0, String.Join(" | ", boxes))
+            Assert.Equal(1, rows)
+            Assert.False(viewOn)
+        Finally
+            Remove()
+        End Try
+    End Sub
+
     ''' <summary>The folder where the SMTP stand-in that tests/run.sh starts keeps the messages (build/mail).</summary>
     Private Shared Function MailFolder() As IO.DirectoryInfo
         Return New IO.DirectoryInfo(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(BookingViewTests).Assembly.Location), "..", "..", "..", "mail"))

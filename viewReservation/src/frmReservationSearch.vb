@@ -743,7 +743,9 @@ Public Class frmReservationSearch
 
         reader = objclsComnRes.fnReturnRecordset("Select FunctionRights from userrightsdetails where companyid = " & GintCompanyID & " and" & _
                                                   "  userid = " & GintUserID & " and interfaceid = " & GintInterfaceID)
-        strrights = reader.GetValue(0)
+        If reader.HasRows Then
+            strrights = reader.GetValue(0)
+        End If
         reader.Close()
         ' InStr returns the 1-based position of the match or 0 when there is none. Any occurrence
         ' counts, for example position 3 in a rights string.
