@@ -81,6 +81,15 @@ Public Class BookingScreenTests
         End Try
     End Sub
 
+    ''' <summary>The column headers of a room chart grid, joined with "|".</summary>
+    Private Shared Function Heads(ByVal grid As Object) As String
+        Dim names As New List(Of String)
+        For Each c As Object In grid.DisplayLayout.Bands(0).Columns
+            names.Add(CStr(c.Header.Caption))
+        Next
+        Return String.Join("|", names)
+    End Function
+
     ''' <summary>
     ''' Room Status, not category-wise, for a resort whose room categories are not set yet, with its
     ''' tour operator: the chart opens on the T/O tab with the Date and total columns and no rows.
@@ -107,11 +116,7 @@ Public Class BookingScreenTests
                 Function()
                     If AnswerBox("OK") Then Return False
                     If Not tab.Visible Then Return False
-                    Dim heads As New List(Of String)
-                    For Each c As Object In grid.DisplayLayout.Bands(0).Columns
-                        heads.Add(CStr(c.Header.Caption))
-                    Next
-                    Assert.Equal("Date|Total Pax|Altd|Occ|Avl|Occ%", String.Join("|", heads))
+                    Assert.Equal("Date|Total Pax|Altd|Occ|Avl|Occ%", Heads(grid))
                     Assert.Equal(0, CInt(grid.Rows.Count))
                     Return Click(Ctl(VisibleForm("frmRoomAllocationChart"), "cmdCancel"))
                 End Function,
@@ -130,7 +135,7 @@ Public Class BookingScreenTests
     Public Sub RoomStatusOfAnOperatorShownTwiceKeepsItsCategoryColumn()
         Booking.Seed()
         Try
-            Dim heads As New List(Of String)
+            Dim shown As New List(Of String)
             OpenTool("Room Status",
                 Function()
                     Dim f As Form = VisibleForm("frmRoomAllocationChart")
@@ -139,17 +144,13 @@ Public Class BookingScreenTests
                     CType(Ctl(f, "ChkRC"), CheckBox).Checked = False
                     For n As Integer = 1 To 2
                         CType(Ctl(f, "cmdOK"), Button).PerformClick()
-                        Dim cols As New List(Of String)
-                        For Each c As Object In CType(Ctl(f, "ugTourOperator"), Object).DisplayLayout.Bands(0).Columns
-                            cols.Add(CStr(c.Header.Caption))
-                        Next
-                        heads.Add(String.Join("|", cols))
+                        shown.Add(Heads(Ctl(f, "ugTourOperator")))
                     Next
                     Return Click(Ctl(f, "cmdCancel"))
                 End Function,
                 Function() VisibleForm("frmRoomAllocationChart") Is Nothing)
-            Assert.Equal("Date|ZBV|Total Pax|Altd|Occ|Avl|Occ%", heads(0))
-            Assert.Equal(heads(0), heads(1))
+            Assert.Equal("Date|ZBV|Total Pax|Altd|Occ|Avl|Occ%", shown(0))
+            Assert.Equal(shown(0), shown(1))
         Finally
             Booking.Remove()
         End Try
